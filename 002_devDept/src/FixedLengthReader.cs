@@ -1,0 +1,17 @@
+using System.IO;
+
+internal sealed class FixedLengthReader : ReadOperation
+{
+  private uint length;
+
+  public FixedLengthReader(uint a)
+  {
+    this.length = a;
+  }
+
+  public override void Read(BinaryBuffer a)
+  {
+    if (InputStream.Read(a.axq, 0, (int) this.length) != (int) this.length)
+      throw new EndOfStreamException();
+  }
+}

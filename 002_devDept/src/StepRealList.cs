@@ -1,0 +1,14 @@
+using StepTranslator;
+using System.Collections;
+using System.Collections.Generic;
+
+internal sealed class StepRealList : StepEntity
+{
+  private List<double> values = new List<double>();
+
+  internal StepRealList(StepRecord a, Hashtable b)
+    : base(a.asl, a.ask, string.Empty, b)
+  {
+    a.asr(0, ref this.values);
+  }
+}

@@ -1,0 +1,17 @@
+using System;
+using System.IO;
+
+sealed class TriangleReader : ReadOperation {
+
+	public override void ReadTriangle(BinaryBuffer data) {
+		byte[] b=new byte[6];
+
+		// A triangle is three 16-bit indices in six bytes; a short read throws.
+		if(InputStream.Read(b,0,b.Length)!=b.Length)
+			throw new EndOfStreamException();
+
+		data.Values[0]=BitConverter.ToUInt16(b,0);
+		data.Values[1]=BitConverter.ToUInt16(b,2);
+		data.Values[2]=BitConverter.ToUInt16(b,4);
+	}
+}

@@ -1,0 +1,179 @@
+using System;
+using System.Collections.Generic;
+using devDept.Velsadex.Entities;
+using devDept.Velsadex.Translators;
+
+/// <summary>
+/// Composite curve record (type 308) that writes a depth, a name and a list of segment directory
+/// pointers, and reads them back.
+/// </summary>
+sealed class CompositeCurveEntity : IgesEntity
+{
+    private List<int> segmentIds;
+    private string curveName;
+    private IList<Entity> entities;
+    private int depth;
+
+    #region Constructors
+    public CompositeCurveEntity(string name, int depth, IList<Entity> csls)
+        : base(StringLookup.Get(1484014973), colorMethodType.byEntity, 0, System.Drawing.Color.Empty)
+    {
+        TypeNumber = 308;
+        TypeName = StringLookup.Get(1484014946);
+        curveName = name;
+        entities = csls;
+        this.depth = depth;
+    }
+
+    internal CompositeCurveEntity(int type, int layer, int colorIndex, int color, bool isVisible, bool lineTypeFlags, int lineWeight)
+        : base(type, layer, colorIndex, color, isVisible, lineTypeFlags, lineWeight)
+    {
+
+    }
+    #endregion
+
+    #region Methods
+
+    public IList<int> GetSegmentIds()
+    {
+        return segmentIds;
+    }
+
+    public string GetCurveName()
+    {
+        return curveName;
+    }
+
+    /// <summary>
+    /// Gives each part of each member entity its id and records which ids become segments; parts
+    /// are added to Children in the same order they are numbered.
+    /// </summary>
+    public override void AssignIds(ref int newId)
+    {
+        IgesEntity[] parts;
+        int previousId, i;
+        int count = entities.Count;
+        segmentIds = new List<int>(count);
+        for (i = 0; i < count; i++)
+        {
+            Entity entity = entities[i];
+            // previousId holds the id of the part just before the current one, so a trimmed or
+            // bounded surface can point back at the surface written before it.
+            previousId = 0;
+            int surfaceId = 0;
+            List<int> boundaryIds = new List<int>();
+            parts = entity.ToIgesEntities();
+            if (parts != null)
+            {
+                foreach (IgesEntity part in parts)
+                {
+                    part.AssignIds(ref newId);
+                    part.SetStatus("7");
+                    Children.Add(part);
+                    // A two-part result is a surface followed by its trimmed wrapper; only the
+                    // wrapper goes into the segment list.
+                    if (parts.Length == 2 && part is TrimmedSurface)
+                    {
+                        segmentIds.Add(newId);
+                        ((TrimmedSurface)part).SurfaceIndex = previousId;
+                    }
+                    else if (parts.Length > 2)
+                    {
+                        // With more than two parts, boundary curves gather their ids here and the
+                        // bounded surface that follows takes all of them at once, so boundaries
+                        // must come before it.
+                        if (part is BoundaryCurve)
+                        {
+                            BoundaryCurve boundary = (BoundaryCurve)part;
+                            boundary.SurfacePointer = previousId;
+                            surfaceId = boundary.SurfacePointer;
+                            boundaryIds.Add(newId);
+                        }
+                        else if (part is BoundedSurface2)
+                        {
+                            segmentIds.Add(newId);
+                            BoundedSurface2 bounded = (BoundedSurface2)part;
+                            bounded.SurfacePointer = surfaceId;
+                            bounded.BoundaryPointers = boundaryIds.ToArray();
+                        }
+                    }
+                    else if (parts.Length == 1)
+                    {
+                        // A single-part result is itself the segment.
+                        segmentIds.Add(newId);
+                    }
+                    // newId is read as this part's id before AdvanceId moves it past the part, so
+                    // the order of these two lines matters.
+                    previousId = newId;
+                    part.AdvanceId(ref newId);
+                }
+            }
+        }
+    }
+
+    public override void WriteFields(Dictionary<string, int> s)
+    {
+        base.WriteFields(s);
+        AppendField(depth, ',');
+
+        AppendField(curveName, ',');
+
+        // An empty segmentIds makes segmentIds[count - 1] throw, so AssignIds must have produced
+        // at least one segment before this runs.
+        int count = segmentIds.Count;
+        AppendField(count, ',');
+        for (int i = 0; i < count - 1; i++)
+        {
+            AppendField(segmentIds[i], ',');
+        }
+
+        AppendField(segmentIds[count - 1], ';');
+    }
+
+    internal override void ReadFields(string arrayOfStrings, List<IgesEntity> igesEntities)
+    {
+        // Fields after the first two are pointers when they parse as integers; anything that does
+        // not parse is taken as a piece of the name.
+        string[] split = arrayOfStrings.TrimEnd(new char[] { ';' }).Split(new char[] { ',' });
+        int fieldCount = split.Length;
+        segmentIds = new List<int>(fieldCount);
+        string text = string.Empty;
+        ReadIGES.ParseIntegerField(split[1]);
+        for (int i = 2; i < fieldCount; ++i)
+        {
+            int myPtr;
+            if (int.TryParse(split[i], out myPtr))
+            {
+                if (myPtr != 0)
+                    segmentIds.Add(myPtr);
+            }
+            else
+            {
+                // A name that held commas was split apart above, so its pieces are joined again
+                // with commas.
+                if (string.IsNullOrEmpty(text))
+                    text = split[i];
+                else
+                    text = text + "," + split[i];
+            }
+        }
+
+        curveName = DecodeString(text);
+        // A record with no name falls back to its own sequence number.
+        if (string.IsNullOrEmpty(curveName))
+            curveName = SequenceNumber.ToString(System.Globalization.CultureInfo.InvariantCulture);
+
+
+        // The first integer read is the count field, not a pointer, so it is dropped before
+        // references are resolved.
+        if (segmentIds.Count > 0)
+        {
+            segmentIds.RemoveAt(0);
+            foreach (int id in segmentIds)
+            {
+                ResolveReference(id, igesEntities);
+            }
+        }
+    }
+    #endregion
+}

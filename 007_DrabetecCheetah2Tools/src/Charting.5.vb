@@ -1,0 +1,311 @@
+Imports Drabetec.Cheetah2
+Imports ZedGraph
+Imports System.Runtime.InteropServices
+Imports Drabetec.Cheetah2.Constants
+Imports Drabetec.Cheetah2.My.Resources
+Imports System.Drawing.Drawing2D
+
+Partial Public Class Charting
+
+    ''' <summary>
+    ''' Builds a contour for each pitch angle in the list. A left pass walks each curve from its
+    ''' end, and a right pass walks it from its start. One angle can give several separate segments
+    ''' in each pass.
+    ''' </summary>
+    Public Shared Sub CreateContours(ByVal Fan As Fan)
+        'generate performance contours.
+
+        'load processing variables
+        _Contours = New List(Of Curve)
+        ' The list is already reset here, so returning early leaves no contours from an earlier
+        ' fan.
+        If Fan.Curves.Count = 0 Then Return
+        If Fan.Curves(0).PowerCurve = False And Fan.Curves(0).InputPowerCurve = False Then Return 'this is mandatory.
+
+        Dim cpy As Curve
+        ' A separate list, so Fan.Curves itself is not changed by the loops below.
+        Dim curves As New List(Of Curve)
+        For i As Integer = 0 To Fan.Curves.Count - 1
+            curves.Add(Fan.Curves(i))
+        Next
+
+        'determine these values so that the slope at these values is a nice round number all the way from 90 to the outlet.
+        Dim pitchAngleList() As Double = {90.0, 89.5, 89, 87, 85, 83, 80, 79, 78, 75, 70, 65, 60, 55, 50, 45, 40, 35, 30, 25, 20}
+
+        Dim i2, j As Integer
+        Dim x1, y1, w1, x2, y2, w2 As Double
+        Dim p1 As Double
+        Dim p2 As Double
+        Dim p3, p4 As Double
+        Dim ratioOfPointToTotalPressure As Double
+
+        For Each Val1 In pitchAngleList
+            Dim newCurve As New Curve
+
+            'iterate through each curve until we find the two points that span the requested value
+            For i As Integer = 0 To curves.Count - 1
+                cpy = CType(curves(i), Curve)
+
+                'accomodate various fatal situations
+                If cpy.Volume.Count <> cpy.Pressure.Count Or cpy.Volume.Count <> cpy.Power.Count Then Exit For
+
+                'locate the points on either side of the requested value
+                i2 = -1 'set the failure condition
+                ' Starting at Count-2 keeps j+1 in range. A curve with fewer than two points never
+                ' enters the loop and stays at i2 = -1.
+                For j = cpy.Volume.Count - 2 To 0 Step -1
+                    x1 = cpy.Volume(j) : y1 = cpy.Pressure(j) : w1 = cpy.Power(j)
+                    p1 = 0 : p2 = 0
+                    x2 = cpy.Volume(j + 1) : y2 = cpy.Pressure(j + 1) : w2 = cpy.Power(j + 1)
+                    p3 = 0 : p4 = 0
+                    ' The value computed for point j ends up in p1, and the value for point j+1 in
+                    ' p3. Both are compared against the angle.
+                    ScalePerformance(Fan, cpy, x1, y1, w1, p1, p2, 1, 1, 1, cpy.Speed, cpy.Diameter, Fan.SelectionInformation.PressureType, Constants.PressureType.Static, False, False)
+                    ScalePerformance(Fan, cpy, x2, y2, w2, p3, p4, 1, 1, 1, cpy.Speed, cpy.Diameter, Fan.SelectionInformation.PressureType, Constants.PressureType.Static, False, False)
+
+                    'rapidly progress through the curve until you reach the outlet or exceed the value
+                    If p1 < p3 Then Exit For
+                    ' A match needs the value at j at or above the angle and the value at j+1 at
+                    ' or below it.
+                    If p1 >= Val1 And p3 <= Val1 Then i2 = j : Exit For
+                Next
+
+                'if above located a point pair, add the intermediary point to the contour calculator.
+                If i2 > -1 Then
+                    'add a point to the contours.
+                    If newCurve.Volume Is Nothing Then
+                        ' The arrays grow by one slot per matched curve. ReDim (0) gives the first
+                        ' slot.
+                        ReDim Preserve newCurve.Volume(0)
+                        ReDim Preserve newCurve.Pressure(0)
+                    Else
+                        ReDim Preserve newCurve.Volume(newCurve.Volume.Length)
+                        ReDim Preserve newCurve.Pressure(newCurve.Pressure.Length)
+                    End If
+
+                    'step up one point so that the two bounding points for interpolation are defined.
+                    x1 = cpy.Volume(i2) : y1 = cpy.Pressure(i2) : w1 = cpy.Power(i2)
+                    p1 = 0 : p2 = 0
+                    x2 = cpy.Volume(i2 + 1) : y2 = cpy.Pressure(i2 + 1) : w2 = cpy.Power(i2 + 1)
+                    p3 = 0 : p4 = 0
+                    ScalePerformance(Fan, cpy, x1, y1, w1, p1, p2, 1, 1, 1, cpy.Speed, cpy.Diameter, Fan.SelectionInformation.PressureType, Constants.PressureType.Static, False, False)
+                    ScalePerformance(Fan, cpy, x2, y2, w2, p3, p4, 1, 1, 1, cpy.Speed, cpy.Diameter, Fan.SelectionInformation.PressureType, Constants.PressureType.Static, False, False)
+
+                    'interpolate between the two bounding points to determine the intermediary point.
+                    'add it to the contour calculator.
+                    If i2 > 0 Then
+                        ' Worked example: p1 = 85, p3 = 80, angle 83 gives a ratio of 3 / 5 = 0.6.
+                        ' So the point sits 60% of the way from point j+1 toward point j.
+                        ratioOfPointToTotalPressure = (Val1 - p3) / (p1 - p3)
+                        newCurve.Volume(newCurve.Volume.Length - 1) = x2 + (x1 - x2) * ratioOfPointToTotalPressure
+                        newCurve.Pressure(newCurve.Pressure.Length - 1) = y2 + (y1 - y2) * ratioOfPointToTotalPressure
+                    Else
+                        'if we are at the boundary, use the last point
+                        newCurve.Volume(newCurve.Volume.Length - 1) = x1
+                        newCurve.Pressure(newCurve.Pressure.Length - 1) = y1
+                    End If
+                End If
+
+                'if we are at a termination point or boundary, process the curve.
+                If i2 = -1 Or i = curves.Count - 1 Then
+                    If Not newCurve.Volume Is Nothing Then
+                        ' A single point is enough to pass this check. The right pass below needs
+                        ' at least two.
+                        If newCurve.Volume.Length > 0 Then 'this condition absolutely must hold for the bezier() processor to load AND not cause an overlap exception.
+
+                            'assign the angle to the newCurve Structure and process
+                            newCurve.PitchAngle1 = Val1
+                            ' Smoothing runs on the raw interpolated points. The angle is set
+                            ' beforehand so it stays with the smoothed curve.
+                            Dim Bz As New Bezier(newCurve.Volume, newCurve.Pressure, Bezier.eBezierMode.RosenbergXY)
+                            Bz.Calculate(50)
+
+                            'optimize the point set
+                            newCurve.Volume = (From x In Bz.BezierCurve Select x.x).ToArray
+                            ' The Bezier output replaces the interpolated points, so the contour
+                            ' holds only smoothed points.
+                            newCurve.Pressure = (From x In Bz.BezierCurve Select x.y).ToArray
+
+                            'add newCurve to contours
+                            _Contours.Add(newCurve)
+
+                            'establish a new curve
+                            newCurve = New Curve
+                        End If
+                    End If
+                End If
+            Next
+
+            'ascend right side
+            newCurve = New Curve
+            ' Mirror of the left pass. A curve whose arrays differ in length ends the pass. Points
+            ' already gathered for this angle in that pass are never added.
+            For i As Integer = 0 To curves.Count - 1
+                cpy = CType(curves(i), Curve)
+
+                'accomodate various fatal situations
+                If cpy.Volume.Count <> cpy.Pressure.Count Or cpy.Volume.Count <> cpy.Power.Count Then Exit For
+                'locate the points on either side of the requested value
+                i2 = -1 'set the failure condition
+                ' Starting at 1 keeps j-1 in range.
+                For j = 1 To cpy.Volume.Count - 1
+                    x1 = cpy.Volume(j) : y1 = cpy.Pressure(j) : w1 = cpy.Power(j)
+                    p1 = 0 : p2 = 0
+                    x2 = cpy.Volume(j - 1) : y2 = cpy.Pressure(j - 1) : w2 = cpy.Power(j - 1)
+                    p3 = 0 : p4 = 0
+                    ScalePerformance(Fan, cpy, x1, y1, w1, p1, p2, 1, 1, 1, cpy.Speed, cpy.Diameter, Fan.SelectionInformation.PressureType, Constants.PressureType.Static, False, False)
+                    ScalePerformance(Fan, cpy, x2, y2, w2, p3, p4, 1, 1, 1, cpy.Speed, cpy.Diameter, Fan.SelectionInformation.PressureType, Constants.PressureType.Static, False, False)
+
+                    'rapidly progress through the curve until you reach the outlet or exceed the value
+                    If p1 < p3 Then Exit For
+                    ' Same bracket test as the left pass, but point j-1 plays the role of j+1.
+                    If p1 >= Val1 And p3 <= Val1 Then i2 = j : Exit For
+                Next
+
+                'if above located a point pair, add the intermediary point to the contour calculator.
+                If i2 > -1 Then
+                    'add a point to the contours.
+                    If newCurve.Volume Is Nothing Then
+                        ReDim Preserve newCurve.Volume(0)
+                        ReDim Preserve newCurve.Pressure(0)
+                    Else
+                        ReDim Preserve newCurve.Volume(newCurve.Volume.Length)
+                        ReDim Preserve newCurve.Pressure(newCurve.Pressure.Length)
+                    End If
+
+                    'step up one point so that the two bounding points for interpolation are defined.
+                    x1 = cpy.Volume(i2) : y1 = cpy.Pressure(i2) : w1 = cpy.Power(i2)
+                    p1 = 0 : p2 = 0
+                    x2 = cpy.Volume(i2 - 1) : y2 = cpy.Pressure(i2 - 1) : w2 = cpy.Power(i2 - 1)
+                    p3 = 0 : p4 = 0
+                    ScalePerformance(Fan, cpy, x1, y1, w1, p1, p2, 1, 1, 1, cpy.Speed, cpy.Diameter, Fan.SelectionInformation.PressureType, Constants.PressureType.Static, False, False)
+                    ScalePerformance(Fan, cpy, x2, y2, w2, p3, p4, 1, 1, 1, cpy.Speed, cpy.Diameter, Fan.SelectionInformation.PressureType, Constants.PressureType.Static, False, False)
+
+                    'interpolate between the two bounding points to determine the intermediary point.
+                    'add it to the contour calculator.
+                    If i2 < cpy.Volume.Count - 1 Then
+                        ' Same ratio as the left pass, with x2 being the earlier point i2-1.
+                        ratioOfPointToTotalPressure = (Val1 - p3) / (p1 - p3)
+                        newCurve.Volume(newCurve.Volume.Length - 1) = x2 + (x1 - x2) * ratioOfPointToTotalPressure
+                        newCurve.Pressure(newCurve.Pressure.Length - 1) = y2 + (y1 - y2) * ratioOfPointToTotalPressure
+                    Else
+                        'if we are at the boundary, use the last point
+                        newCurve.Volume(newCurve.Volume.Length - 1) = x1
+                        newCurve.Pressure(newCurve.Pressure.Length - 1) = y1
+                    End If
+                End If
+
+                'if we are at a termination point or boundary, process the curve.
+                If i2 = -1 Or i = curves.Count - 1 Then
+                    If Not newCurve.Volume Is Nothing Then
+                        ' This pass needs at least two points before a segment is smoothed and
+                        ' kept.
+                        If newCurve.Volume.Length > 1 Then 'this condition absolutely must hold for the bezier() processor to load AND not cause an overlap exception.
+
+                            'assign the angle to the newCurve Structure and process
+                            newCurve.PitchAngle1 = Val1
+                            Dim Bz As New Bezier(newCurve.Volume, newCurve.Pressure, Bezier.eBezierMode.RosenbergXY)
+                            Bz.Calculate(50)
+
+                            'optimize the point set
+                            newCurve.Volume = (From x In Bz.BezierCurve Select x.x).ToArray
+                            newCurve.Pressure = (From x In Bz.BezierCurve Select x.y).ToArray
+
+                            'add newCurve to contours
+                            _Contours.Add(newCurve)
+
+                            'establish a new curve
+                            newCurve = New Curve
+                        End If
+                    End If
+                End If
+            Next
+        Next
+    End Sub
+    ''' <summary>
+    ''' Clears contours without needing a fan.
+    ''' </summary>
+    Public Shared Sub DropContours()
+        _Contours = New List(Of Curve)
+    End Sub
+
+    ''' <summary>
+    ''' Wraps each pane's Y-axis title to the chart height, then shrinks its font until the longest
+    ''' row fits. Finally every pane gets the smallest size reached.
+    ''' </summary>
+    Public Shared Sub CheckYAxisTitles(ByVal MasterPane As MasterPane, ByVal g As Graphics)
+
+        'do not accept empty inputs.
+        If MasterPane.PaneList.Count = 0 Then Exit Sub
+
+        'shift down the titles if any text will not fit within the width of the plot.
+        'gen temp variables
+        Dim ChartFont As Single
+        Dim ScaleFactor As Single
+        'determine the smallest label size possible
+        For i As Integer = 0 To MasterPane.PaneList.Count - 1
+            Dim GraphPane As GraphPane = MasterPane.PaneList(i)
+            ChartFont = GraphPane.YAxis.Title.FontSpec.Size
+            ' The scale factor is per pane, so each title is measured at its own pane's scale.
+            ScaleFactor = GraphPane.CalcScaleFactor()
+            Dim Chart As RectangleF = GraphPane.CalcChartRect(g, ScaleFactor)
+            Dim Message As String = GraphPane.YAxis.Title.Text
+            Dim font = GraphPane.YAxis.Title.FontSpec
+            Dim messageSize As SizeF = font.MeasureString(g, Message, ScaleFactor)
+
+            'first, try to wordparse the text to multiline best	fit.
+            Dim Rows As New List(Of String)
+            Dim Words() As String = Message.Split(" "c)
+            Dim CurrentRow As String = ""
+            Dim RowWidth As Double = 0
+            ' The Y title runs along the chart's height, so the height is the width limit for each
+            ' row.
+            Dim MaxCharWidth As Single = Chart.Height
+            For Each Word As String In Words
+                Dim ChrSize = font.MeasureString(g, Word, ScaleFactor)
+                Dim n As String = CurrentRow
+                CurrentRow &= Word & " "
+                RowWidth += ChrSize.Width
+                ' The word that overflows starts the next row. If the first word alone is wider
+                ' than the limit, an empty row is added before it.
+                If RowWidth > MaxCharWidth Then
+                    Rows.Add(n.Trim)
+                    CurrentRow = Word & " "
+                    RowWidth = ChrSize.Width
+                ElseIf RowWidth = MaxCharWidth Then
+                    Rows.Add(CurrentRow.Trim)
+                    CurrentRow = ""
+                    RowWidth = 0
+                End If
+            Next
+            ' Rows is never empty here, so First below cannot fail.
+            If CurrentRow.Length > 0 Then Rows.Add(CurrentRow.Trim)
+
+            'join the items.
+            GraphPane.YAxis.Title.Text = String.Join(System.Environment.NewLine, Rows.ToArray)
+
+            'compare the longest string with the actual.
+            Message = (From t In Rows Order By t.Length Descending).First
+
+            'get the string size scaled appropriately.
+            messageSize = font.MeasureString(g, Message, ScaleFactor)
+
+            ' Worked example: starting at 12 with no size fitting, the font steps 11, 10 … down to
+            ' 3 and stops. A fractional start such as 10.5 ends at 2.5.
+            Do While messageSize.Width > Chart.Height AndAlso ChartFont > 3
+                'reduce the font size by 1 point and try to fit again.
+                ChartFont -= 1
+                ' This FontSpec belongs to the pane, so the title changes as the loop runs.
+                font.Size = ChartFont
+                messageSize = font.MeasureString(g, Message, ScaleFactor)
+            Loop
+        Next
+
+        ' Using the minimum gives all panes one title size. Sizes can only shrink, never grow.
+        Dim MinFont = (From p As GraphPane In MasterPane.PaneList Select p.YAxis.Title.FontSpec.Size).Min
+        For i As Integer = 0 To MasterPane.PaneList.Count - 1
+            MasterPane.PaneList(i).YAxis.Title.FontSpec.Size = MinFont
+        Next
+    End Sub
+
+End Class

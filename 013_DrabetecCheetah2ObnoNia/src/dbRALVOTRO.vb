@@ -1,0 +1,6 @@
+Partial Class dbRALVOTRO
+End Class
+
+
+Partial Class dbRALVOTRO
+End Class
