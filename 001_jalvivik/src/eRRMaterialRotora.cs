@@ -2,10 +2,8 @@ namespace jalvivik
 {
 	public enum eRRMaterialRotora
 	{
-		/// <summary>
-		/// Value 1 is skipped, so cast numbers are not contiguous.
-		/// </summary>
 		Niehigroskopijny = 0,
+		Metaliczny = 1,
 		Higroskopijny = 2
 	}
 }
