@@ -2164,9 +2164,9 @@ Public Class Rotor
                     Else
                         ' Do Nothing
                     End If
-                    ' 4 is the number of knots filled above. Entries past it keep the FillArray
+                    ' 5 is the number of knots filled above. Entries past it keep the FillArray
                     ' values, and the x values must rise within that count.
-                    modSpline1D.Spline1DBuildLinear(tempArrX, tempArrY, 4, tempSpline)
+                    modSpline1D.Spline1DBuildLinear(tempArrX, tempArrY, 5, tempSpline)
                     dpBypassFactorS *= modSpline1D.Spline1DCalc(tempSpline, sSupplyFaceHastighet)
                     dpBypassFactorE *= modSpline1D.Spline1DCalc(tempSpline, sExhaustFaceHastighet)
                 ElseIf strType = "SE1" Or strType = "SE3" Then
@@ -2780,7 +2780,7 @@ Public Class Rotor
                 tempArrY(8) = 0.985
                 tempArrY(9) = 0.984
 
-                modSpline1D.Spline1DBuildLinear(tempArrX, tempArrY, 9, tempSpline)
+                modSpline1D.Spline1DBuildLinear(tempArrX, tempArrY, 10, tempSpline)
                 dpBypassFactorS *= modSpline1D.Spline1DCalc(tempSpline, sSupplyFaceHastighet)
                 dpBypassFactorE *= modSpline1D.Spline1DCalc(tempSpline, sExhaustFaceHastighet)
 
