@@ -1,12 +1,13 @@
 using System;
 using System.Data.SqlClient;
-using System.Data.OleDb;
+using System.IO;
+using Mono.Data.Sqlite;
 using System.Windows.Forms;
 
 namespace jalvivik
 {
     /// <summary>
-    /// Static helpers that open the application's local Access databases and read exchanger data;
+    /// Static helpers that open the application's local SQLite databases and read exchanger data;
     /// each opened connection belongs to the caller, who must close it.
     /// </summary>
     public class cCPdm
@@ -14,22 +15,24 @@ namespace jalvivik
         /// <summary>
         /// Zwraca połączenie z domyślną bazą całej aplikacji
         /// </summary>
-        public static System.Data.OleDb.OleDbConnection Conn()
+        public static SqliteConnection Conn()
         {
-            string c = "Provider=Microsoft.Jet.OLEDB.4.0;"
-                     + "Persist Security Info=True;"
-                     + "Jet OLEDB:Database Password=DB_PASSWORD;"
-                     + "Data Source=";
+            string c = "Data Source=";
 
-            // The database file is looked up next to the executable, so it has to ship in the
-            // startup folder.
+            // The database file is looked up next to the executable; when it is missing (or empty)
+            // it is made there from the script welvavex.sql that ships beside this library (in the
+            // application folder).
             string s = Application.StartupPath;
-            s += "\\welvavex.mdb";
+            s = Path.Combine(s, "welvavex.mdb");
 
-            System.Data.OleDb.OleDbConnection conn = new System.Data.OleDb.OleDbConnection(c + s);
+            SqliteConnection conn = new SqliteConnection(c + s);
             try
             {
                 conn.Open();
+                if (Convert.ToInt32(new SqliteCommand("select count(*) from sqlite_master", conn).ExecuteScalar()) == 0)
+                {
+                    new SqliteCommand(File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "welvavex.sql")), conn).ExecuteNonQuery();
+                }
             }
             catch (Exception x)
             {
@@ -46,7 +49,7 @@ namespace jalvivik
         public static cRC_dane RCCzytajDaneWymiennika(int A_mm, double L_mm)
         {
             cRC_dane daneWymiennika = new cRC_dane();
-            System.Data.OleDb.OleDbConnection conn;
+            SqliteConnection conn;
 
             try
             {
@@ -59,13 +62,12 @@ namespace jalvivik
                 throw new Exception("Database error/Błąd otwarcia bazy danych: " + exc.Message);
             }
 
-            // OLE DB binds parameters by position, not by name, so the AddWithValue calls must
-            // stay in the placeholder order.
-            System.Data.OleDb.OleDbCommand comm = new System.Data.OleDb.OleDbCommand("select * from RC where A_mm = @A_mm and L_mm = @Lmm", conn);
+            // SQLite binds parameters by name, so each placeholder has a parameter of the same name.
+            SqliteCommand comm = new SqliteCommand("select * from RC where A_mm = @A_mm and L_mm = @L_mm", conn);
             comm.Parameters.AddWithValue("@A_mm", A_mm);
             comm.Parameters.AddWithValue("@L_mm", L_mm);
 
-            System.Data.OleDb.OleDbDataReader reader;
+            SqliteDataReader reader;
             reader = comm.ExecuteReader();
             
             // Only the first matching row is used; any further rows for the same size and length
@@ -96,16 +98,13 @@ namespace jalvivik
         /// <summary>
         /// Returns database connection
         /// </summary>
-        public static System.Data.OleDb.OleDbConnection ConnKlienci()
+        public static SqliteConnection ConnKlienci()
         {
-            string c = "Provider=Microsoft.Jet.OLEDB.4.0;"
-                     + "Persist Security Info=True;"
-                     + "Jet OLEDB:Database Password=CLIENTS_DB_PASSWORD;"
-                     + "Data Source=";
+            string c = "Data Source=";
             string s = Application.StartupPath;
-            s += "\\klienci.mdb";
+            s = Path.Combine(s, "klienci.mdb");
 
-            System.Data.OleDb.OleDbConnection conn = new System.Data.OleDb.OleDbConnection(c + s);
+            SqliteConnection conn = new SqliteConnection(c + s);
             try
             {
                 conn.Open();

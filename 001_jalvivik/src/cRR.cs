@@ -1,5 +1,5 @@
 using System;
-using System.Data.OleDb;
+using Mono.Data.Sqlite;
 
 namespace jalvivik
 {
@@ -354,7 +354,7 @@ namespace jalvivik
 
 		public int iObliczSpadek(int V, int t)
 		{
-			OleDbConnection conn;
+			SqliteConnection conn;
 			try
 			{
 				conn = cCPdm.Conn();
@@ -364,8 +364,8 @@ namespace jalvivik
 				throw ex;
 			}
 			// Nearest row with Vn >= V. Ties on Vn are broken by the closest tn.
-			string cmdText = "SELECT top 1 Vn,dP  FROM dane_RR where idRR=@idRR and (Vn-@Vn)>=0  order by abs(Vn-@Vn),abs(tn-@tn) ";
-			OleDbCommand cmd = new OleDbCommand(cmdText, conn);
+			string cmdText = "SELECT Vn,dP  FROM dane_RR where idRR=@idRR and (Vn-@Vn)>=0  order by abs(Vn-@Vn),abs(tn-@tn) limit 1 ";
+			SqliteCommand cmd = new SqliteCommand(cmdText, conn);
 			cmd.Parameters.Clear();
 			cmd.Parameters.AddWithValue("@idRR", this._idRR);
 			cmd.Parameters.AddWithValue("@Vn", V);
@@ -376,7 +376,7 @@ namespace jalvivik
 			int dpDown = 0;
 			try
 			{
-				OleDbDataReader reader = cmd.ExecuteReader();
+				SqliteDataReader reader = cmd.ExecuteReader();
 				if (!reader.HasRows)
 				{
 					conn.Close();
@@ -391,7 +391,7 @@ namespace jalvivik
 			{
 				throw ex2;
 			}
-			cmdText = "SELECT top 1 Vn,dP  FROM dane_RR where idRR=@idRR and (Vn-@Vn)<=0  order by abs(Vn-@Vn),abs(tn-@tn) ";
+			cmdText = "SELECT Vn,dP  FROM dane_RR where idRR=@idRR and (Vn-@Vn)<=0  order by abs(Vn-@Vn),abs(tn-@tn) limit 1 ";
 			cmd.CommandText = cmdText;
 			cmd.Parameters.Clear();
 			cmd.Parameters.AddWithValue("@idRR", this._idRR);
@@ -399,7 +399,7 @@ namespace jalvivik
 			cmd.Parameters.AddWithValue("@tn", t);
 			try
 			{
-				OleDbDataReader reader = cmd.ExecuteReader();
+				SqliteDataReader reader = cmd.ExecuteReader();
 				if (!reader.HasRows)
 				{
 					conn.Close();
@@ -438,7 +438,7 @@ namespace jalvivik
 
 		public int iObliczOszczednosci()
 		{
-			OleDbConnection conn;
+			SqliteConnection conn;
 			try
 			{
 				conn = cCPdm.Conn();
@@ -447,10 +447,10 @@ namespace jalvivik
 			{
 				throw ex;
 			}
-			OleDbCommand cmd = new OleDbCommand("select * from temperatury where idMiasto = @idMiasto order by idMiesiac", conn);
+			SqliteCommand cmd = new SqliteCommand("select * from temperatury where idMiasto = @idMiasto order by idMiesiac", conn);
 			cmd.Parameters.Clear();
 			cmd.Parameters.AddWithValue("@idMiasto", this.idMiasto);
-			OleDbDataReader reader = cmd.ExecuteReader();
+			SqliteDataReader reader = cmd.ExecuteReader();
 			while (reader.Read())
 			{
 				int idMiesiac = (int)reader["idMiesiac"];
@@ -547,7 +547,7 @@ namespace jalvivik
 
 		private int iCzytajID()
 		{
-			OleDbConnection conn;
+			SqliteConnection conn;
 			try
 			{
 				conn = cCPdm.Conn();
@@ -556,13 +556,13 @@ namespace jalvivik
 			{
 				throw ex;
 			}
-			OleDbCommand cmd = new OleDbCommand("select idRR, V_min, V_max, B_min, B_max, H_min, H_max from RR where srednica_mm = @srednica_mm and rodzaj_wirnika = @rodzaj_wirnika", conn);
+			SqliteCommand cmd = new SqliteCommand("select idRR, V_min, V_max, B_min, B_max, H_min, H_max from RR where srednica_mm = @srednica_mm and rodzaj_wirnika = @rodzaj_wirnika", conn);
 			cmd.Parameters.Clear();
 			cmd.Parameters.AddWithValue("@srednica_mm", (int)this.SrednicaRotora);
 			cmd.Parameters.AddWithValue("@rodzaj_wirnika", (int)this.MaterialRotora);
 			try
 			{
-				OleDbDataReader reader = cmd.ExecuteReader();
+				SqliteDataReader reader = cmd.ExecuteReader();
 				if (reader.Read())
 				{
 					this._idRR = (int)reader["idRR"];
@@ -876,7 +876,7 @@ namespace jalvivik
 				this._dPn = this.iObliczSpadek(this.Vn, (int)this.tn_in);
 				this._dPw = this.iObliczSpadek(this.Vw, (int)this.tw_in);
 			}
-			OleDbConnection conn;
+			SqliteConnection conn;
 			try
 			{
 				conn = cCPdm.Conn();
@@ -886,7 +886,7 @@ namespace jalvivik
 				throw ex;
 			}
 			string cmdText = "";
-			OleDbCommand cmd = new OleDbCommand(cmdText, conn);
+			SqliteCommand cmd = new SqliteCommand(cmdText, conn);
 			cmdText = "select max(tw) as max_tw from dane_RR where idRR = @idRR";
 			// If the table's highest tw is below the input, the search value is set 0.1 under that
 			// maximum. The "tw > @param" query in step 7 then still finds a row, the maximum
@@ -897,7 +897,7 @@ namespace jalvivik
 			cmd.Parameters.AddWithValue("@idRR", this._idRR);
 			try
 			{
-				OleDbDataReader reader = cmd.ExecuteReader();
+				SqliteDataReader reader = cmd.ExecuteReader();
 				if (reader.Read())
 				{
 					double maxTw = (double)reader["max_tw"];
@@ -928,7 +928,7 @@ namespace jalvivik
 			cmd.Parameters.AddWithValue("@idRR", this._idRR);
 			try
 			{
-				OleDbDataReader reader = cmd.ExecuteReader();
+				SqliteDataReader reader = cmd.ExecuteReader();
 				if (reader.Read())
 				{
 					double maxTn = (double)reader["max_tn"];
@@ -970,50 +970,50 @@ namespace jalvivik
 				switch (step)
 				{
 				case 0:
-					cmdText = "select top 1 Vn from dane_RR where idRR = @idRR and Vn<@param order by Vn desc";
+					cmdText = "select Vn from dane_RR where idRR = @idRR and Vn<@param order by Vn desc limit 1";
 					cmd.Parameters.AddWithValue("@param", this.Vn);
 					break;
 				case 1:
-					cmdText = "select top 1 Vn from dane_RR where idRR = @idRR and Vn>=@param order by Vn";
+					cmdText = "select Vn from dane_RR where idRR = @idRR and Vn>=@param order by Vn limit 1";
 					cmd.Parameters.AddWithValue("@param", this.Vn);
 					break;
 				case 2:
-					cmdText = "select top 1 r from dane_RR where idRR = @idRR and r<=@param order by r desc";
+					cmdText = "select r from dane_RR where idRR = @idRR and r<=@param order by r desc limit 1";
 					cmd.Parameters.AddWithValue("@param", ratio);
 					break;
 				case 3:
-					cmdText = "select top 1 r from dane_RR where idRR = @idRR and r>@param order by r";
+					cmdText = "select r from dane_RR where idRR = @idRR and r>@param order by r limit 1";
 					cmd.Parameters.AddWithValue("@param", ratio);
 					break;
 				case 4:
-					cmdText = "select top 1 fi_w from dane_RR where idRR = @idRR and fi_w<=@param order by fi_w desc";
+					cmdText = "select fi_w from dane_RR where idRR = @idRR and fi_w<=@param order by fi_w desc limit 1";
 					cmd.Parameters.AddWithValue("@param", this.fiw_in_pr);
 					break;
 				case 5:
-					cmdText = "select top 1 fi_w from dane_RR where idRR = @idRR and fi_w>@param order by fi_w";
+					cmdText = "select fi_w from dane_RR where idRR = @idRR and fi_w>@param order by fi_w limit 1";
 					cmd.Parameters.AddWithValue("@param", this.fiw_in_pr);
 					break;
 				case 6:
-					cmdText = "select top 1 tw from dane_RR where idRR = @idRR and tw<=@param order by tw desc";
+					cmdText = "select tw from dane_RR where idRR = @idRR and tw<=@param order by tw desc limit 1";
 					cmd.Parameters.AddWithValue("@param", twSearch);
 					break;
 				case 7:
-					cmdText = "select top 1 tw from dane_RR where idRR = @idRR and tw>@param order by tw";
+					cmdText = "select tw from dane_RR where idRR = @idRR and tw>@param order by tw limit 1";
 					cmd.Parameters.AddWithValue("@param", twSearch);
 					break;
 				case 8:
-					cmdText = "select top 1 tn from dane_RR where idRR = @idRR and tn<=@param order by tn desc";
+					cmdText = "select tn from dane_RR where idRR = @idRR and tn<=@param order by tn desc limit 1";
 					cmd.Parameters.AddWithValue("@param", tnSearch);
 					break;
 				case 9:
-					cmdText = "select top 1 tn from dane_RR where idRR = @idRR and tn>@param order by tn";
+					cmdText = "select tn from dane_RR where idRR = @idRR and tn>@param order by tn limit 1";
 					cmd.Parameters.AddWithValue("@param", tnSearch);
 					break;
 				}
 				cmd.CommandText = cmdText;
 				try
 				{
-					OleDbDataReader reader = cmd.ExecuteReader();
+					SqliteDataReader reader = cmd.ExecuteReader();
 					if (!reader.Read())
 					{
 						throw new Exception("Brak danych dla i= " + step);
@@ -1188,7 +1188,7 @@ namespace jalvivik
 				}
 				try
 				{
-					OleDbDataReader reader = cmd.ExecuteReader();
+					SqliteDataReader reader = cmd.ExecuteReader();
 					if (reader.Read())
 					{
 						retried = false;
