@@ -71,23 +71,36 @@ Public Class AMCAFanClass
         Class5 = 5
     End Enum
 
+    ''' <summary>
+    ''' The lowest class whose limit, the line through (VMin, PMin) and (VMax, PMax) capped at PMax,
+    ''' lies at or above the selection's outlet velocity (m/s) and static pressure (Pa); Undefined
+    ''' above every class.
+    ''' </summary>
     Public Shared Function CalculateClass(Fan As Fan, BlowerType As Constants.BlowerType) As eAMCAFanClass
+        Dim FanProfile As List(Of FanClass)
         Select Case BlowerType
             ' Double-width BC and AF types share one table.
             Case Constants.BlowerType.DWDI_BC, Constants.BlowerType.DWDI_AF
-                Dim FanProfile = AF_BC_DW_Profile
+                FanProfile = AF_BC_DW_Profile
 
             Case Constants.BlowerType.SWSI_AF
-                Dim FanProfile = AF_BC_SW_Profile
+                FanProfile = AF_BC_SW_Profile
 
             Case Constants.BlowerType.SWSI_FC
-                Dim FanProfile = FC_SW_Profile
+                FanProfile = FC_SW_Profile
 
             Case Constants.BlowerType.DWDI_FC
-                Dim FanProfile = FC_DW_Profile
+                FanProfile = FC_DW_Profile
 
             Case Else
                 Return eAMCAFanClass.Undefined
         End Select
+
+        Dim V As Double = Conversion.ChangeVelocityUnit(Fan.SelectionVelocity, Fan.SelectionInformation.VelocityUnit, Constants.VelocityUnit.vuMS)
+        Dim P As Double = Conversion.ChangePressureUnit(Fan.SelectionStaticPressure, Fan.SelectionInformation.PressureUnit, Constants.PressureUnit.puPa)
+        For Each c As FanClass In FanProfile
+            If P <= Math.Min(c.PMax, c.PMin + (c.PMax - c.PMin) * (V - c.VMin) / (c.VMax - c.VMin)) Then Return c.ak
+        Next
+        Return eAMCAFanClass.Undefined
     End Function
 End Class

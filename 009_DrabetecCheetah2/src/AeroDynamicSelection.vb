@@ -1201,10 +1201,10 @@ Public Class AeroDynamicSelection
     Private Function IsVariableSpeed(ByVal SelectionType As SelectionType) As Boolean
 
         Select Case SelectionType
-            Case Cheetah2.SelectionType.VariableSpeedIndexSpecified,
-                 Cheetah2.SelectionType.VariableSpeedMinimumPitch,
-                 Cheetah2.SelectionType.VariableSpeedPitchSpecified,
-                 Cheetah2.SelectionType.VariableSpeedHighestEfficiency
+            Case Constants.SelectionType.VariableSpeedIndexSpecified,
+                 Constants.SelectionType.VariableSpeedMinimumPitch,
+                 Constants.SelectionType.VariableSpeedPitchSpecified,
+                 Constants.SelectionType.VariableSpeedHighestEfficiency
                 Return True
             Case Else
                 Return False
@@ -1485,7 +1485,7 @@ Public Class AeroDynamicSelection
                         ' Index 0 can hold a curve below 100% only through the single-point
                         ' path, which records every index. In that case the next curve is
                         ' taken.
-                        If postIntercepCurveIndex = 0 AndAlso Fan.Curves.Items.Count > 1 AndAlso (Fan.Curves.Item(postIntercepCurveIndex).InterceptPressureDuty < 100 Or Fan.Curves.Item(postIntercepCurveIndex).InterceptDuty < 100) Then
+                        If postIntercepCurveIndex = 0 AndAlso Fan.Curves.Count > 1 AndAlso (Fan.Curves.Item(postIntercepCurveIndex).InterceptPressureDuty < 100 Or Fan.Curves.Item(postIntercepCurveIndex).InterceptDuty < 100) Then
                             postIntercepCurveIndex += 1
                             selectedCurveIndex = postIntercepCurveIndex
                         End If
@@ -1563,7 +1563,7 @@ Public Class AeroDynamicSelection
 
                         For search As Int32 = Fan.Curves.Count - 1 To 0 Step -1
                             If Fan.Curves.Item(search).InterceptOK Then
-                                If Info.InterceptionType = Cheetah2.InterceptionType.itConstantVolume Then
+                                If Info.InterceptionType = Constants.InterceptionType.itConstantVolume Then
                                     curveVolDiff = Math.Abs(100 - Fan.Curves.Item(search).InterceptPressureDuty)
                                 Else
                                     curveVolDiff = Math.Abs(100 - Fan.Curves.Item(search).InterceptDuty)

@@ -182,7 +182,7 @@ Public Class Fan : Inherits SelectionData
                 ' the required power is raised by BeltDriveLossFactor. For example, 5.5 / (4 +
                 ' 4 × 0.1) - 1 = 0.25.
                 Dim dFactor As Double = (Me.Motors.ActiveMotor.RatedPower / (Me.SelectionPower + _
-                    (Me.SelectionPower * If(Me.SelectionInformation.DriveType = Constants.DriveType.dtBeltDrive, Me.SelectionInformation.BeltDriveLossFactor, 0)))) - 1
+                    (Me.SelectionPower * If(Me.SelectionInformation.DriveType = Constants.DriveType.Belt, Me.SelectionInformation.BeltDriveLossFactor, 0)))) - 1
                 ' A motor smaller than the required power would give a negative margin, so it
                 ' reports 0 instead.
                 Return CType(If(dFactor < 0, 0, dFactor), Decimal)

@@ -134,6 +134,7 @@ Public Class Constants
     Public Enum AttenuatorType
         Rectangular = 1
         Cicular = 2
+        Circular = Cicular
     End Enum
     Public Enum BearingLoad
         beAutomatic = -1
@@ -144,6 +145,13 @@ Public Class Constants
         ''' 3 has no member here, so beExtra is 4, not 3.
         ''' </summary>
         beExtra = 4
+        Light = beLight
+        Low = beLight
+        Medium = beMedium
+        Heavy = beHeavy
+        Extra = beExtra
+        NotApplied = 5
+        NA = NotApplied
     End Enum
     Public Enum BlowerType
         [Undefined]
@@ -192,10 +200,47 @@ Public Class Constants
         ''' Declared last but has value -1; every other value follows its explicit number.
         ''' </summary>
         Unspecified = -1
+        Volume = Pressure
+        TPT_WOV = Combined
+        STP_WOV = CombinedSeperatePanes
+        OEMEurope = MultiSpeed
+        MultiSpeedLine = MultiSpeed
+        Shading = MultiSpeed
+        P_Combined = Power
+        SFP_C = SFP
+        PowerVsRPM = RPM
+        SpectrumPerUnit = SoundSpectrumUnit
+        SpectrumPerType = SoundSpectrumType
+        CustomSpectrum = SoundSpectrumCustom
+        Design = 22
+        PressureVolumePower
+        ResultingCurve
+        SoundPower
+        SPL
+        SpeedList
+        CombinedLeftAxis
+        CombinedSinglePane
+        ChartDBA
+        ChartNR
+        ChartDBAOptimized
+        ChartNROptimized
+        SoundLevel
+        SoundLevelBar
+        SoundVector
+        SoundVectorBar
+        ThirdOctaveSpectrumPerUnit
+        ThirdOctaveSpectrumPerType
+        SpectrumFilter
+        SpectrumFilterdBA
+        SpectrumInAndOutlet
+        SpectrumInAndOutletdBA
+        CustomCombinedSpectrums
     End Enum
     Public Enum DensityUnit
         duKgM3
         duLbFt3
+        kg_m3 = duKgM3
+        CubicMetres = duKgM3
     End Enum
     Public Enum DistanceUnit
         duNone = -1
@@ -203,6 +248,7 @@ Public Class Constants
         duFT
         duMM
         duINCH
+        m = duM
     End Enum
     Public Enum DriveLossType
         DrabetecEquation = 0
@@ -219,6 +265,8 @@ Public Class Constants
         Belt = 0
         Direct = 1
         DirectInverter = 2
+        Coupling = 3
+        Bare_Shaft
     End Enum
     Public Enum DuctType
         UnlinedStaightDuct = 0
@@ -238,10 +286,15 @@ Public Class Constants
         MotorRating = 2
         FullLoadCurrent = 3
         InputPower = 4
+        LowPowerOverride = 5
     End Enum
     Public Enum FanArrangement
         faBare
         faSet
+        Bare = faBare
+        BareShaft = faBare
+        [Set] = faSet
+        BeltOrCoupling = faSet
     End Enum
     Public Enum FanCasing
         fcShort
@@ -270,6 +323,29 @@ Public Class Constants
         ''' </summary>
         fhCW0
         fhCCW0
+        CW90 = fhCW90
+        CW180 = fhCW180
+        CW270 = fhCW270
+        CW360 = fhCW360
+        CCW90 = fhCCW90
+        CCW180 = fhCCW180
+        CCW270 = fhCCW270
+        CCW360 = fhCCW360
+        Clockwise90 = fhCW90
+        Clockwise180 = fhCW180
+        Clockwise270 = fhCW270
+        Clockwise360 = fhCW360
+        CounterClockwise90 = fhCCW90
+        CounterClockwise180 = fhCCW180
+        CounterClockwise270 = fhCCW270
+        CounterClockwise360 = fhCCW360
+        InVerticalOutHorizontal = 11
+        InHorizontalOutVertical
+        UpBlastHorizontal
+        DownBlastHorizontal
+        DiffuserHorizontal
+        InletAxialAndDischargeHorizontal
+        InletHorizontalAndDischargeAxial
     End Enum
     '   Fan Installation Connection Types.
     Public Enum FanInstallationConnection
@@ -296,6 +372,17 @@ Public Class Constants
         ftInline
         ftRoof
         ftUndefined = -1
+        Axial = ftAxial
+        Centrifugal = ftCentrifugal
+        RoofExtract = ftRoof
+        CabinetFan = ftBox
+        Mixed = 7
+        AxialTurbo
+        Jet
+        TubeAxial
+        VaneAxial
+        Propeller
+        CentriaxFan
     End Enum
     Public Enum FilterState
         Undefined
@@ -334,18 +421,23 @@ Public Class Constants
         B 'NEBB- Free Inlet, Ducted Outlet
         C 'NEBB- Ducted Inlet, Ducted Outlet
         D 'NEBB- Ducted Inlet, Free Outlet
+        Direct_Without_Casing = A
+        Motor_In_Airstream = 5
     End Enum
     Public Enum InterceptionType
         itConstantSystem
         itConstantVolume
         itConstantPressure
         itVolumePressureRange
+        OutOfPressureRange = 4
     End Enum
     Public Enum InterpolationType
         PitchAngleNone
         PitchAngleLinear
         PitchAngleSystemCurve
         GeneralCurveSolve
+        None = PitchAngleNone
+        Angle = PitchAngleLinear
     End Enum
     Public Enum KFactorPolyType
         Velocity
@@ -377,6 +469,7 @@ Public Class Constants
     End Enum
     Public Enum MotorLossType
         AMCA208MotorLoss
+        IEEE112_MethodB = AMCA208MotorLoss
     End Enum
     Public Enum MotorPosition
         ''' <summary>
@@ -392,6 +485,14 @@ Public Class Constants
         mpPz
         mpPf
         mpNone = 0
+        Z = mpZ
+        W = mpW
+        RightExtension = mpZ
+        LeftExtension = mpW
+        Top = 10
+        Underslung
+        Integrated
+        BottomLeft
     End Enum
     Public Enum MotorType
         [mtUndefined]
@@ -428,10 +529,14 @@ Public Class Constants
         puHP
         puW
         puCV
+        <Constants.SignificantFigures(3)> kW = pukW
     End Enum
     Public Enum PressureBasis
         pbDischarge
         pbSuction
+        Outlet = pbDischarge
+        Inlet = pbSuction
+        InletStaticPressure = pbSuction
     End Enum
     Public Enum PressureType
         ptUndefined = -1
@@ -444,6 +549,11 @@ Public Class Constants
         ptTotalTotal
         ptTotal = 1
         ptTotalStatic
+        [Static] = ptStatic
+        Total = ptTotal
+        FanTotalPressure = ptTotal
+        NotSpecified = ptUndefined
+        Both = 3
     End Enum
     Public Enum PressureUnit
         puNONE = -1
@@ -463,6 +573,8 @@ Public Class Constants
         puKgFm2
         puM
         puBar
+        <Rounded(0)> Pa = puPa
+        <Rounded(0)> Pascal = puPa
     End Enum
     Public Enum PumpType
         ftGeneric = -1
@@ -491,10 +603,15 @@ Public Class Constants
     Public Enum ScaleType
         Linear = 0
         Logrithmic
+        Normal = Linear
+        Metric = 2
     End Enum
     Public Enum SelectionResult
         Unselected
         Selected
+        Success = Selected
+        OK = Selected
+        Selecting = 2
     End Enum
     Public Enum SelectionType
         None = 0
@@ -515,6 +632,10 @@ Public Class Constants
         FixedSpeedMaximum = 5
         FixedSpeedMinimum = 6
         FixedSpeedAboveAndBelow = 15
+        UserDefined = FixedSpeedAbove
+        SpecifySpeed = FixedSpeedAbove
+        Optimized = VariableSpeedHighestEfficiency
+        BruteSelect = VariableSpeed
     End Enum
     Public Enum SoundType
         stNone = -1
@@ -522,6 +643,10 @@ Public Class Constants
         stOutlet
         stBreakout
         stNCLevel
+        None = stNone
+        Inlet = stInlet
+        Outlet = stOutlet
+        Breakout = stBreakout
     End Enum
     Public Enum SoundUnit
         None = -1
@@ -532,6 +657,10 @@ Public Class Constants
         BreakOutLw
         BreakOutLwA
         BreakOutLpA
+        dBA = SoundPowerLwA
+        Lw_freejet = 7
+        Lp_freejet
+        Sv_freejet
     End Enum
     Public Enum Stage
         Suction = 0
@@ -569,6 +698,8 @@ Public Class Constants
         DegreeF
         DegreeR
         Kelvin
+        <Rounded(1)> C = DegreeC
+        F = DegreeF
     End Enum
     ''' <summary>
     ''' Describes the unit in which tip clearance is expressed.
@@ -581,6 +712,7 @@ Public Class Constants
     Public Enum VelocityUnit
         <Constants.SignificantFigures(3)> vuMS
         vuFTM
+        <Constants.SignificantFigures(3)> MeterPerSecond = vuMS
     End Enum
     Public Enum VolumeType
         vtUndefined = -1
@@ -588,6 +720,9 @@ Public Class Constants
         vtNormalDIN
         vtNormalISO
         vtStandard
+        Actual = vtActual
+        Total = vtActual
+        Free = vtActual
     End Enum
     '   Volume Units (Excludes all mass flow units).
     Public Enum VolumeUnit
@@ -607,6 +742,8 @@ Public Class Constants
         vuGPM
         vuUSGPM
         vuLH
+        <Constants.SignificantFigures(3)> m3s = vuM3S
+        <Constants.SignificantFigures(3)> Cubic_Metres_Per_Second = vuM3S
     End Enum
     Public Enum Weight
         [KG]

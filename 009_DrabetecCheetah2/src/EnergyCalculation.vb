@@ -21,6 +21,9 @@ Public Class EnergyCalculation
         MixedFlowFan = 5
         CrossFlowFan = 6
         Lot6 = 7
+        ForwardCurved = CentrifugalForwardOrRadialCurved
+        AirfoilCurve = CentrifugalBackwardCurvedWithoutHousing
+        BackwardForwardCurve = CentrifugalBackwardCurvedWithHousing
     End Enum
     Public Enum ErPMethod
         Undefined
@@ -585,10 +588,10 @@ Public Class EnergyCalculation
 
         ' Belt drives, or forced scaling, move the point to the motor's rated power unless
         ' prevented or there is no motor. For example, speed 1000, rated 4 kW and a 3 kW point
-        ' give (1333.3)^(1/3) * 100 ≈ 1100 rpm.
+        ' give 1000 * (4 / 3)^(1/3) ≈ 1100 rpm.
         If (Fan.SelectionInformation.DriveType = Constants.DriveType.Belt Or ForceScaleToMotorPower) AndAlso Not PreventScaleToMotorPower AndAlso Motor IsNot Nothing Then
             ' Scale the power to motor power while preserving efficiency
-            NewSpeed = (Fan.SelectionSpeed * (Motor.RatedPower / OptimalEfficiencyPoint.Power)) ^ (1 / 3) * 100
+            NewSpeed = Fan.SelectionSpeed * (Motor.RatedPower / OptimalEfficiencyPoint.Power) ^ (1 / 3)
 
             ' Volume, pressure and power scale by the speed ratio to the powers 1, 2 and 3. Q * p
             ' / P therefore changes by r * r² / r³ = 1, so efficiency is kept.

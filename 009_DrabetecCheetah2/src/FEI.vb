@@ -50,7 +50,7 @@ Public Class FEI
         If Not WireToAir Then
             ' Without wire-to-air, only belt drives get a drive efficiency below 1. Other drives
             ' keep 1.
-            If fan.SelectionInformation.DriveType = Constants.DriveType.dtBelt Then
+            If fan.SelectionInformation.DriveType = Constants.DriveType.Belt Then
                 nTrans0 = sTools.CalculateDriveLoss(fan, Constants.DriveLossType.AMCA208VBelt)
             End If
 

@@ -133,7 +133,7 @@ Public Module FEICalculationExtensions
         Output.Hiref = MetricDDInputPower
 
         'Calculate nTransRef for belt drive at the refference point
-        If SI.DriveType = Constants.DriveType.dtBelt Then
+        If SI.DriveType = Constants.DriveType.Belt Then
             ' For direct drive both belt efficiencies stay 0 in Output while 1 is used in the
             ' arithmetic. The reference motor efficiency below takes this belt efficiency, so it
             ' must follow this step.
@@ -141,7 +141,7 @@ Public Module FEICalculationExtensions
             Output.FEPrefBeltEfficiency = FefficiencyPrefSub1
             'Actual Belt Losses at FanPoint
 
-            If SI.DriveType = Constants.DriveType.dtBelt AndAlso FEICalculation.WireToAir = True Then
+            If SI.DriveType = Constants.DriveType.Belt AndAlso FEICalculation.WireToAir = True Then
                 ' The actual belt loss counts only when the drive is sold with the fan. Otherwise
                 ' the actual side keeps efficiency 1.
                 FefficiencyActSub1 = STools.CalculateDriveLoss(Fan, Constants.DriveLossType.AMCA208VBelt)
@@ -265,7 +265,7 @@ Public Module FEICalculationExtensions
 
             Dim aTotalMotorPower = Motor.RatedPower
             Dim FefficiencyActSub1 As Double = 0.0
-            If Fan.SelectionInformation.DriveType = Constants.DriveType.dtBelt Then
+            If Fan.SelectionInformation.DriveType = Constants.DriveType.Belt Then
                 sb.AppendLine("ntrans,act = 0.96 * (Hi,ref / (Hi,ref + (2.2 * 0.746))^0.05)")
                 sb.AppendLine(String.Format("ntrans,act = {0}", item.FEICalculation.Output.FEPactBeltEfficiency))
             Else

@@ -77,7 +77,7 @@ Public Class ImpellerScaling
     Public Sub NormaliseCurves(ByVal Curves As Curves, ByVal Diameter As Double, ByVal HubDiameter As Double, ByVal Speed As Double)
 
         'First We will normalize flow, pressure and power to the target diameter,speed
-        For Each Curve As Curve In Curves
+        For Each Curve As Curve In Curves.ac
             ' Pressure and Power are indexed by Volume's length, so those arrays must be at least
             ' that long.
             For ix As Integer = 0 To Curve.Volume.Length - 1

@@ -7,7 +7,7 @@ Public Class Interpolation
   ''' </summary>
   Public Shared Function LinearInterpolateSpectrum(ByVal ABOVE As SoundSpectrum, ByVal BELOW As SoundSpectrum, Ratio As Double) As SoundSpectrum
     Dim Spec As New SoundSpectrum
-    Spec = Clone(ABOVE)
+    Spec = Helpers.Clone(ABOVE)
     For AX = 0 To ABOVE.dB.Length - 1
       Spec.dB(AX) = BELOW.dB(AX) + (ABOVE.dB(AX) - BELOW.dB(AX)) * Ratio
     Next

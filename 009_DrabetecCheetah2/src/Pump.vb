@@ -28,7 +28,7 @@ Public Class Pump
             ' Rated power over absorbed power, minus one. Belt drives add the loss factor
             ' first. Rated 11 against 10 gives 0.1 direct, or 0 with a 0.1 belt loss. It is 0
             ' without a motor or power.
-            Return If(Me.Motors.ActiveMotor IsNot Nothing And SelectionPower > 0, Me.Motors.ActiveMotor.RatedPower / (SelectionPower + SelectionPower * If(SelectionInformation.DriveType = Constants.DriveType.dtBelt, SelectionInformation.BeltDriveLossFactor, 0)) - 1, 0)
+            Return If(Me.Motors.ActiveMotor IsNot Nothing And SelectionPower > 0, Me.Motors.ActiveMotor.RatedPower / (SelectionPower + SelectionPower * If(SelectionInformation.DriveType = Constants.DriveType.Belt, SelectionInformation.BeltDriveLossFactor, 0)) - 1, 0)
         End Get
     End Property
 

@@ -22,7 +22,7 @@ Public Class Scaling
         ' The duty point's own density is used only if the index is set, is not -1, is within the
         ' list and the point has a density. The ratio is taken against the test density.
         If ChartOptions IsNot Nothing AndAlso ChartOptions.DutyPointIndex.HasValue AndAlso ChartOptions.DutyPointIndex <> -1 AndAlso ChartOptions.DutyPointIndex < Fan.SelectionInformation.Advanced.DutyPoints.Count AndAlso Fan.SelectionInformation.Advanced.DutyPoints(ChartOptions.DutyPointIndex.Value).Density.HasValue Then
-            mySelectionDensity = G.ChangeDensityUnit(Fan.SelectionInformation.Advanced.DutyPoints(ChartOptions.DutyPointIndex.Value)._Density.Value, Fan.SelectionInformation.Conditions.DensityUnit, Constants.DensityUnit.duKgM3) / Fan.SelectionInformation.Conditions.cTestDensity
+            mySelectionDensity = Conversion.ChangeDensityUnit(Fan.SelectionInformation.Advanced.DutyPoints(ChartOptions.DutyPointIndex.Value)._Density.Value, Fan.SelectionInformation.Conditions.DensityUnit, Constants.DensityUnit.duKgM3) / Fan.SelectionInformation.Conditions.cTestDensity
         Else
             mySelectionDensity = Fan.SelectionInformation.Conditions.ADR
         End If
@@ -100,7 +100,7 @@ Public Class Scaling
 
             myAtmosphericPressure = Fan.SelectionInformation.Conditions.BarometricPressure
 
-            AirDensity = G.ChangeDensityUnit(Fan.SelectionInformation.Conditions.CalculatedDensity, Fan.SelectionInformation.Conditions.DensityUnit, Constants.DensityUnit.duKgM3)
+            AirDensity = Conversion.ChangeDensityUnit(Fan.SelectionInformation.Conditions.CalculatedDensity, Fan.SelectionInformation.Conditions.DensityUnit, Constants.DensityUnit.duKgM3)
 
             ' Pressure must be in the same unit as BarometricPressure. For example, 101325 and
             ' 2000 at a density ratio of 1 give about 0.980.

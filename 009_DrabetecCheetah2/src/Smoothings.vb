@@ -23,6 +23,7 @@ Public Class Bezier
     Public Enum eBezierMode
         bmEqualDistanceVolume = 0
         bmEqualDistance = 1
+        RosenbergXY = 2
     End Enum
 
     Private BezierMode As eBezierMode = eBezierMode.bmEqualDistanceVolume
@@ -82,7 +83,7 @@ Public Class Bezier
         ' Resolution becomes points per segment, rounded up. For example, 100 requested over 7
         ' input points gives Ceiling(14.29) = 15.
         Resolution = Ceiling(Resolution / XPoints.Length)
-        ReDim Me.BezierCurve(0 To (XPoints.Length * Resolution) - 1)
+        ReDim Me.BezierCurve(0 To (XPoints.Length - 1) * Resolution)
 
         Dim IPl1, Ipl2 As Integer
         Dim BezierPosition As Double
@@ -155,8 +156,8 @@ Public Class Bezier
                     XVal += 1
                 Next
             Case 1
-                ReDim xAxis(NoOfPoints - 2)
-                ReDim yAxis(NoOfPoints - 2)
+                ReDim xAxis(BezierCurve.Length - 2)
+                ReDim yAxis(BezierCurve.Length - 2)
 
                 Dim XVal As Integer = 0
                 For x As Integer = BezierCurve.Length - 2 To 0 Step -1

@@ -248,5 +248,6 @@ Public Class SoundSpectrum
         D2
         D3
         D4
+        Q1 = FreeField
     End Enum
 End Class

@@ -1,6 +1,6 @@
 Imports System.Collections.Generic
 Imports System.Data
-Imports System.Data.OleDb
+Imports Mono.Data.Sqlite
 
 ''' <summary>
 ''' Key/value map loaded from the first two columns of a query.
@@ -24,15 +24,15 @@ Public Class LookUp
       Return Ret
     End Get
   End Property
-  Public Sub New(Name As String, Conn As Data.OleDb.OleDbConnection, Sql As String)
+  Public Sub New(Name As String, Conn As SqliteConnection, Sql As String)
     GetLookUp(Name, Conn, Sql)
   End Sub
-  Public Sub GetLookUp(Name As String, Conn As OleDbConnection, Sql As String)
+  Public Sub GetLookUp(Name As String, Conn As SqliteConnection, Sql As String)
     Me.Name = Name
     ' Cleared first so reloading replaces the entries. The connection must already be open. A
     ' duplicate key throws from Add, leaving the lookup partly filled.
     Me.Clear()
-    Using Com = New OleDbCommand(Sql, Conn)
+    Using Com = New SqliteCommand(Sql, Conn)
       Dim Row = Com.ExecuteReader
       While Row.Read
         Me.Add(Row.GetValue(0), Row.GetValue(1))
