@@ -13,8 +13,14 @@ namespace TaldaNo
 
         public static string ServiceAddress
         {
-            // net.pipe://localhost/TeltavelTheBest/{InstanceID}
-            get { return string.Format("net.pipe://localhost/TeltavelTheBest/{0}", InstanceID); }
+            // net.tcp://127.0.0.1:{port}/TeltavelTheBest/{InstanceID}, the port (20000-29999) from the characters of the id
+            get
+            {
+                int port = 0;
+                foreach (char c in InstanceID)
+                    port = (port * 31 + c) % 10000;
+                return string.Format("net.tcp://127.0.0.1:{0}/TeltavelTheBest/{1}", 20000 + port, InstanceID);
+            }
         }
 
         static void Main(string[] args)
@@ -48,7 +54,7 @@ namespace TaldaNo
         {
             ServiceHost serviceHost = new ServiceHost(typeof(TeltavelTheBest_Service), new Uri(address));
 
-            var endpoint = serviceHost.AddServiceEndpoint(typeof(ITeltavelTheBest), new NetNamedPipeBinding(System.ServiceModel.NetNamedPipeSecurityMode.None), string.Empty);
+            var endpoint = serviceHost.AddServiceEndpoint(typeof(ITeltavelTheBest), new NetTcpBinding(SecurityMode.None), string.Empty);
 
             // Limit the amount of time a connection can be alive
             endpoint.Binding.OpenTimeout = TimeSpan.FromMinutes(10);
@@ -61,8 +67,8 @@ namespace TaldaNo
 
         private static void SetSyncronizationHandle()
         {
-            EventWaitHandle newInstanceEvent = new EventWaitHandle(false, EventResetMode.AutoReset, InstanceID);
-            newInstanceEvent.Set();
+            // A named event does not cross processes on Mono: the launcher reads this line from standard output
+            Console.WriteLine(string.Format("Pronto: {0}", ServiceAddress));
         }
     }
 
