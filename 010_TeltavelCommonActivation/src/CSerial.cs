@@ -534,6 +534,12 @@ namespace Teltavel.Common.Activation
         public long NumeroSerie()
         {
             string letteradisco = "C";
+            if (Environment.OSVersion.Platform == PlatformID.Unix)
+            {
+                // No WMI here: this machine's id (systemd/D-Bus machine-id) stands for the volume serial.
+                string idFile = File.Exists("/etc/machine-id") ? "/etc/machine-id" : "/var/lib/dbus/machine-id";
+                return (long)Math.Round(Conversion.Val("&H" + File.ReadAllText(idFile).Trim().Substring(0, 8)));
+            }
             System.Management.ManagementObject dsk = new System.Management.ManagementObject(@"Win32_LogicalDisk.DeviceID=""" + letteradisco + @":""");
             string valore = dsk.Properties["Volumeserialnumber"].Value.ToString();
             return (long)Math.Round(Conversion.Val("&H" + valore));

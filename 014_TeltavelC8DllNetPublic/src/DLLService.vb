@@ -45,7 +45,7 @@ Friend NotInheritable Class DLLService
 
         Dim new3des As New Simple3Des("<ENCRYPTION_KEY>")
 
-        Dim sFilePath As String = Replace(sPath & "\Identity.ini", "\\", "\")
+        Dim sFilePath As String = IO.Path.Combine(sPath, "Identity.ini")
         Dim sKey As String = ""
         If IO.File.Exists(sFilePath) Then
             sKey = new3des.DecryptData(IO.File.ReadAllText(sFilePath))
@@ -54,18 +54,18 @@ Friend NotInheritable Class DLLService
             IO.File.WriteAllText(sFilePath, new3des.EncryptData(sKey))
         End If
 
-        Dim myConfiguration = System.Configuration.ConfigurationManager.AppSettings
+        Dim myConfiguration = CalculationModule.Settings
         myConfiguration.Set("globalDLLPath", sPath)
 
 
         If sDatabasePath = "" Then
-            sDatabasePath = sPath & "\Database"
+            sDatabasePath = IO.Path.Combine(sPath, "Database")
         End If
         If myConfiguration.Get("InstallationFolderPath") = "" Then
             myConfiguration.Set("InstallationFolderPath", sDatabasePath)
         End If
 
-        If isDebugMode() Or System.IO.File.Exists(Replace(sDatabasePath & "\IdentityDebug.ini", "\\", "\")) Then
+        If isDebugMode() Or System.IO.File.Exists(IO.Path.Combine(sDatabasePath, "IdentityDebug.ini")) Then
             myConfiguration.Set("dbPassword", "")
         Else
             myConfiguration.Set("dbPassword", sKey)
@@ -234,7 +234,7 @@ Friend NotInheritable Class DLLService
         CalculationModule.bLog = (Me.ControllaOpzioniIni("WriteLog", 0) = 1)
         Dim percorsoFileLog As String = Nothing
         If CalculationModule.bLog Then
-            percorsoFileLog = My.Computer.FileSystem.CurrentDirectory & "\InputArray_" & Format(Now, "ddMMyyyy-hhmmss") & ".log"
+            percorsoFileLog = IO.Path.Combine(My.Computer.FileSystem.CurrentDirectory, "InputArray_" & Format(Now, "ddMMyyyy-hhmmss") & ".log")
             System.IO.File.WriteAllLines(percorsoFileLog, inputArray)
         End If
 
@@ -420,14 +420,14 @@ Friend NotInheritable Class DLLService
     End Function
 
     Private Function ATTIVAZIONE_MODIFICHE_TERMOKAR() As Boolean
-        ATTIVAZIONE_MODIFICHE_TERMOKAR = My.Computer.FileSystem.FileExists(String.Format("{0}\{1}", Me.sPath, "Termokar.ini"))
+        ATTIVAZIONE_MODIFICHE_TERMOKAR = My.Computer.FileSystem.FileExists(IO.Path.Combine(Me.sPath, "Termokar.ini"))
     End Function
 
     Private Function ControllaOpzioniIni(ByVal nomeOpzione As String, ByVal bCustomer As Boolean) As Integer
         Dim sResult As Integer = 0
-        Dim sFilePathIni As String = sPath & "\Options.ini"
+        Dim sFilePathIni As String = IO.Path.Combine(sPath, "Options.ini")
         If bCustomer Then
-            sFilePathIni = sPath & "\Database\Options.ini"
+            sFilePathIni = IO.Path.Combine(sPath, "Database", "Options.ini")
         End If
         If My.Computer.FileSystem.FileExists(sFilePathIni) Then
             Dim sContent As String = My.Computer.FileSystem.ReadAllText(sFilePathIni)
