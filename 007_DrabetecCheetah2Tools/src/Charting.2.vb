@@ -176,21 +176,13 @@ Partial Public Class Charting
                   text.FontSpec.Fill = New Fill(System.Drawing.Color.White)
                   text.FontSpec.Border.Style = Drawing2D.DashStyle.Solid
                   text.FontSpec.Border.IsAntiAlias = True
-                  Try
-                    text.FontSpec.Shape = _ChartOptions.BorderShape
-                  Catch ex As Exception
-
-                  End Try
-
                   text.FontSpec.Border.InflateFactor = _ChartOptions.BorderPadding
-                  text.FontSpec.Fill.InflateFactor = _ChartOptions.BorderPadding
                 Else
                   text.FontSpec.Fill.IsVisible = False
                   text.FontSpec.Border.IsVisible = False
                 End If
                 text.FontSpec.IsAntiAlias = False
                 text.FontSpec.Size = _ChartOptions.LabelFontSize
-                text.PreventOverlap = _ChartOptions.PreventOverlapOnLabels
 
                 Pane.GraphObjList.Add(text)
               End If
@@ -325,21 +317,13 @@ Partial Public Class Charting
                     text.FontSpec.Fill = New Fill(System.Drawing.Color.White)
                     text.FontSpec.Border.Style = Drawing2D.DashStyle.Solid
                     text.FontSpec.Border.IsAntiAlias = True
-                    Try
-                      text.FontSpec.Shape = _ChartOptions.BorderShape
-                    Catch ex As Exception
-
-                    End Try
-
                     text.FontSpec.Border.InflateFactor = _ChartOptions.BorderPadding
-                    text.FontSpec.Fill.InflateFactor = _ChartOptions.BorderPadding
                   Else
                     text.FontSpec.Fill.IsVisible = False
                     text.FontSpec.Border.IsVisible = False
                   End If
                   text.FontSpec.IsAntiAlias = False
                   text.FontSpec.Size = _ChartOptions.LabelFontSize
-                  text.PreventOverlap = _ChartOptions.PreventOverlapOnLabels
 
                   Pane.GraphObjList.Add(text)
                 End If
@@ -355,19 +339,13 @@ Partial Public Class Charting
                       text.FontSpec.Fill = New Fill(System.Drawing.Color.White)
                       text.FontSpec.Border.Style = Drawing2D.DashStyle.Solid
                       text.FontSpec.Border.IsAntiAlias = True
-                      Try
-                        text.FontSpec.Shape = _ChartOptions.BorderShape
-                      Catch ex As Exception
-                      End Try
                       text.FontSpec.Border.InflateFactor = _ChartOptions.BorderPadding
-                      text.FontSpec.Fill.InflateFactor = _ChartOptions.BorderPadding
                     Else
                       text.FontSpec.Fill.IsVisible = False
                       text.FontSpec.Border.IsVisible = False
                     End If
                     text.FontSpec.IsAntiAlias = False
                     text.FontSpec.Size = _ChartOptions.LabelFontSize
-                    text.PreventOverlap = _ChartOptions.PreventOverlapOnLabels
 
                     Pane.GraphObjList.Add(text)
                   End If

@@ -99,7 +99,6 @@ Partial Public Class Charting
                     label.FontSpec.Fill.IsVisible = False
                     label.FontSpec.IsAntiAlias = False
                     label.FontSpec.Size = _ChartOptions.LabelFontSize
-                    label.PreventOverlap = _ChartOptions.PreventOverlapOnLabels
                     Pane.GraphObjList.Add(label)
                 End If
             Next
@@ -328,7 +327,6 @@ Partial Public Class Charting
             CustomTextLabel.FontSpec.IsAntiAlias = False
             CustomTextLabel.FontSpec.Size = 10
             CustomTextLabel.Tag = "CustomTextLabel"
-            CustomTextLabel.PreventOverlap = _ChartOptions.PreventOverlapOnLabels
             MasterPane.PaneList(0).GraphObjList.Add(CustomTextLabel)
         End If
 

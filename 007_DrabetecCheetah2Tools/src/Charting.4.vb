@@ -145,6 +145,18 @@ Partial Public Class Charting
                 Graph.MasterPane.Legend.IsVisible = False
 
 
+            Case Constants.ChartType.STP_WOV
+                ' Separate charts: pressure, power and efficiency, each pane with its own X axis.
+                For Each PaneType As Constants.ChartType In {Constants.ChartType.Volume, Constants.ChartType.Power, Constants.ChartType.Efficiency}
+                    Dim _GraphPane As New GraphPane
+                    Graph.MasterPane.Add(_GraphPane)
+                    DrawPane(_GraphPane, PaneType, Fan, _Options, If(PaneType = Constants.ChartType.Volume, existingHeatMap, Nothing))
+                    _GraphPane.YAxis.MinSpace = _Options.MinSpace
+                    _GraphPane.Y2Axis.MinSpace = _Options.MinSpaceRight
+                Next
+                Graph.MasterPane.SetLayout(Graph.CreateGraphics, 3, 1)
+                Graph.MasterPane.Legend.IsVisible = False
+
             Case Constants.ChartType.Design
                 Dim _GraphPane As New GraphPane
                 _GraphPane.YAxis.MinSpace = _Options.MinSpace
@@ -651,7 +663,6 @@ Partial Public Class Charting
                 ITextObj.FontSpec.Size = 10
                 ' The tag lets other code find this label among the pane's objects.
                 ITextObj.Tag = "CustomTextLabel"
-                ITextObj.PreventOverlap = _ChartOptions.PreventOverlapOnLabels
                 ' The label is added only to the first pane.
                 Graph.MasterPane.PaneList(0).GraphObjList.Add(ITextObj)
             End If

@@ -2,7 +2,6 @@ Imports Drabetec.Cheetah2
 Imports ZedGraph
 Imports System.Runtime.InteropServices
 Imports Drabetec.Cheetah2.Constants
-Imports Drabetec.Cheetah2.My.Resources
 Imports System.Drawing.Drawing2D
 
 Partial Public Class Charting

@@ -1,6 +1,5 @@
 Imports Drabetec.Cheetah2
 Imports Drabetec.Cheetah2.Constants
-Imports Drabetec.Cheetah2.FormatHelper
 Imports ZedGraph
 Imports System.Drawing.Drawing2D
 
@@ -13,7 +12,7 @@ Partial Public Class Charting
     ''' <param name="g">Drawing surface</param>
     ''' <param name="Fan">Fan object</param>
     ''' <param name="OverrideChartOptions">Use this override chart options</param>
-    Public Shared Sub CreateWebGraph(ByVal MasterPane As MasterPane, ByVal g As Graphics, ByVal Fan As Fan, Optional ByVal OverrideChartOptions As Cheetah2.Tools.ChartOptions = Nothing)
+    Public Shared Sub CreateWebGraph(ByVal MasterPane As MasterPane, ByVal g As Graphics, ByVal Fan As Fan, Optional ByVal OverrideChartOptions As ChartOptions = Nothing)
         Dim ChartOptionsv4 As ChartOptions
         Dim n As Integer
 
@@ -736,7 +735,6 @@ Partial Public Class Charting
             textlabel.FontSpec.IsAntiAlias = False
             textlabel.FontSpec.Size = 10 'setting font size.
             textlabel.Tag = "CustomTextLabel" 'mark the textlabel in order for it to be catched if we need it afterwards.
-            textlabel.PreventOverlap = _ChartOptions.PreventOverlapOnLabels
 
             ' The label is attached to the first pane only, so its chart fraction coordinates
             ' refer to that pane's chart area.

@@ -1,7 +1,4 @@
 Imports System.IO
-Imports Drabetec.Tables
-Imports Drabetec.CustomOptions
-Imports Drabetec.Spectra
 Imports AxisType = ZedGraph.AxisType
 Imports Color = System.Drawing.Color
 Imports CurveItem = ZedGraph.CurveItem

@@ -50,7 +50,7 @@ Partial Public Class Charting
     If Fan.SelectionInformation.ConsiderCompressibility AndAlso IgnoreCompressibility = False Then
       ' Compressibility and accessory losses work on the catalogue point, so they must run
       ' before the fan-law scaling below.
-      Dim LocalKpR As Double = CalculateKpR(Volume, Pressure, Power, Curve.Diameter, Curve.Speed, Curve.OutletArea, Fan.Diameter, Speed, (1.204 * ADRFactor), ChangePressureUnit(Fan.SelectionInformation.Conditions.BarometricPressure, Fan.SelectionInformation.Conditions.PressureUnit, PressureUnit.Pa, False))
+      Dim LocalKpR As Double = AeroDynamicSelection.CalculateKpR(Volume, Pressure, Power, Curve.Diameter, Curve.Speed, Curve.OutletArea, Fan.Diameter, Speed, (1.204 * ADRFactor), ChangePressureUnit(Fan.SelectionInformation.Conditions.BarometricPressure, Fan.SelectionInformation.Conditions.PressureUnit, PressureUnit.Pa, False))
       Volume *= LocalKpR
       Pressure *= LocalKpR
       ' Only a shaft power curve takes the compressibility factor; input power curves do not.
@@ -60,7 +60,7 @@ Partial Public Class Charting
     If LegacyMode = False Then
       'Apply Accessory factors.
       If Fan.Accessories.UseKFactor AndAlso IgnoreAccessoryLoss = False Then
-        Dim kR As Double = CalculateKfR(Fan.Accessories, Volume, Pressure, Curve.Diameter, Curve.Speed, Fan.Area, Fan.Diameter, Speed)
+        Dim kR As Double = AeroDynamicSelection.CalculateKfR(Fan.Accessories, Volume, Pressure, Curve.Diameter, Curve.Speed, Fan.Area, Fan.Diameter, Speed)
         Pressure *= kR
       End If
     End If
