@@ -1,8 +1,8 @@
-Imports System.Data.OleDb
+Imports Mono.Data.Sqlite
 
 Public Class Selection
     Private WithEvents DataLayer As New DataLayer
-    Private Connection As New OleDbConnection(My.Settings.ConnectionString)
+    Private Connection As New SqliteConnection(My.Settings.ConnectionString)
 
     Private AeroDynamic As Boolean
 

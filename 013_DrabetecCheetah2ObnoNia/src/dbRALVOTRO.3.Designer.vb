@@ -6,7 +6,7 @@ Partial Public Class dbRALVOTRO
     '''</summary>
     <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
      Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
-    Friend Sub InitVars(ByVal initTable As Boolean)
+    Friend Overloads Sub InitVars(ByVal initTable As Boolean)
         Me.tabletFanHeader = CType(MyBase.Tables("tFanHeader"),tFanHeaderDataTable)
         If (initTable = true) Then
             If (Not (Me.tabletFanHeader) Is Nothing) Then
