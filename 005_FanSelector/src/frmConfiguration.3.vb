@@ -1,7 +1,6 @@
 Imports Drabetec.Cheetah2.ObnoNia.dbRALVOTROTableAdapters
 Imports Drabetec.Cheetah2.ObnoNia
 Imports DevExpress.XtraEditors.Controls
-Imports FanSelector.dsLanguagesTableAdapters
 Imports DevExpress.Utils
 Imports System.IO
 Imports Drabetec.Cheetah2
@@ -103,7 +102,7 @@ Partial Public Class frmConfiguration
         End Using
 
         Using taLanguages As New tLexiconLanguageTableAdapter
-            Using dtLanguages As New dsLanguages.tLexiconLanguageDataTable
+            Using dtLanguages As New dbRALVOTRO.tLexiconLanguageDataTable
                 Try
                     ' If the fill fails, the message is shown and the loop below runs over
                     ' whatever rows were read, possibly none.
@@ -229,6 +228,17 @@ Partial Public Class frmConfiguration
         chkNonStandard.Checked = My.Settings.ShowNonStandard
         chkShowDebug.Checked = My.Settings.ShowDebug
 
+        chkSelectedOnly.Checked = My.Settings.UseClipboardSelections
+        chkCopyHeadingsToClipboard.Checked = My.Settings.CopyHeadingsToClipboard
+        ' With no stored list, the default columns are shown, all checked.
+        Dim headings As System.Collections.Specialized.StringCollection = My.Settings.ClipboardHeadings
+        Dim selections As System.Collections.Specialized.StringCollection = My.Settings.ClipboardSelections
+        lstClipboard.Items.Clear()
+        For Each heading As String In If(headings IsNot Nothing, headings.Cast(Of String)(), DefaultClipboardColumns)
+            lstClipboard.Items.Add(heading)
+            lstClipboard.Items(lstClipboard.Items.Count - 1).CheckState = If(headings Is Nothing OrElse (selections IsNot Nothing AndAlso selections.Contains(heading)), CheckState.Checked, CheckState.Unchecked)
+        Next
+
         cmbUpdateMode.SelectedIndex = My.Settings.WU_UpdateMode
         cmbPitchMode.SelectedIndex = My.Settings.PitchMode
 
@@ -319,6 +329,15 @@ Partial Public Class frmConfiguration
 
         My.Settings.ShowNonStandard = chkNonStandard.Checked
         My.Settings.ShowDebug = chkShowDebug.Checked
+
+        My.Settings.UseClipboardSelections = chkSelectedOnly.Checked
+        My.Settings.CopyHeadingsToClipboard = chkCopyHeadingsToClipboard.Checked
+        My.Settings.ClipboardHeadings = New System.Collections.Specialized.StringCollection()
+        My.Settings.ClipboardSelections = New System.Collections.Specialized.StringCollection()
+        For i As Integer = 0 To lstClipboard.Items.Count - 1
+            My.Settings.ClipboardHeadings.Add(CStr(lstClipboard.Items(i).Value))
+            If lstClipboard.Items(i).CheckState = CheckState.Checked Then My.Settings.ClipboardSelections.Add(CStr(lstClipboard.Items(i).Value))
+        Next
 
         My.Settings.WU_UpdateMode = cmbUpdateMode.SelectedIndex
         My.Settings.PitchMode = cmbPitchMode.SelectedIndex

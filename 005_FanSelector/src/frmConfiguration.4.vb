@@ -34,6 +34,29 @@ Partial Public Class frmConfiguration
 
     End Sub
 
+    ''' <summary>The columns a fan's row can be copied to the clipboard with.</summary>
+    Private Shared ReadOnly DefaultClipboardColumns() As String = {"Fan Type", "Fan Ref", "Product Code", "Fan Speed in RPM", _
+                      "Sound Level", "Rated Power", _
+                     "Absorbed Power", "Fan Total Efficiency", _
+                     "Motor Frame", "Electrical Details", "Requested Flow"}
+
+    Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click
+        ' Adds back the first column that is not in the list, checked; with every column listed,
+        ' nothing is added.
+        For Each column As String In DefaultClipboardColumns
+            Dim listed As Boolean = False
+            For i As Integer = 0 To lstClipboard.Items.Count - 1
+                If CStr(lstClipboard.Items(i).Value) = column Then listed = True
+            Next
+            If Not listed Then
+                lstClipboard.Items.Add(column)
+                lstClipboard.Items(lstClipboard.Items.Count - 1).CheckState = CheckState.Checked
+                lstClipboard.SelectedIndex = lstClipboard.Items.Count - 1
+                Exit For
+            End If
+        Next
+    End Sub
+
     Private Sub chkMaximumTipSpeed_CheckedChanged(ByVal sender As System.Object, _
                 ByVal e As System.EventArgs) Handles chkMaximumTipSpeed.CheckedChanged
         ' The tip speed value can only be edited while the limit is turned on.

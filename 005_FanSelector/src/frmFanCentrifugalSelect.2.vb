@@ -18,11 +18,6 @@ Partial Public Class frmFanCentrifugalSelect
 
 #Region "Variables"
 
-    ''' <summary>
-    ''' As New creates the instance when the form is constructed, so it is not Nothing unless
-    ''' reassigned.
-    ''' </summary>
-    Private Property RALVOTRO As New Drabetec.Cheetah2.ObnoNia.Selection
 
     Private SelectionInformation As New Drabetec.Cheetah2.ObnoNia.RALVOTROSelectionInformation
     Private ResultInformation As New List(Of Drabetec.Cheetah2.SelectionInformation.ResultInformation)

@@ -5,7 +5,11 @@ Imports Drabetec.Cheetah2.ObnoNia.dbRALVOTROTableAdapters
 Partial Public Class frmFanCentrifugalSelect
     Inherits System.Windows.Forms.Form
 
-    Private WithEvents RALVOTRO As Selection
+    ''' <summary>
+    ''' As New creates the instance when the form is constructed, so it is not Nothing unless
+    ''' reassigned.
+    ''' </summary>
+    Private WithEvents RALVOTRO As New Selection
 
     Public Sub ResetPermissions()
         ' Both checks set the state every time, so a later call can grant rights as well as take

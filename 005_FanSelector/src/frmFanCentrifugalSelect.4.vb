@@ -209,7 +209,7 @@ Partial Public Class frmFanCentrifugalSelect
 
 		Dim fFanGroupId As String = ""
 		For i As Integer = 0 To FanGroups.Count - 1
-			' OleDb matches parameters by position, not by name, so the order of the "?" marks
+			' SQLite matches the unnamed parameters by position, not by name, so the order of the "?" marks
 			' must match the order of the AddWithValue calls below. For example, three groups give
 			' "?,?,?".
 			fFanGroupId = fFanGroupId & "?"
@@ -234,7 +234,7 @@ Partial Public Class frmFanCentrifugalSelect
 		btnSmokespill.Visible = False
 		btnTriFrame.Visible = False
 
-		Using tFanGroupsTA As New OleDb.OleDbDataAdapter(sqlQuery, My.Settings.ConnectionString)
+		Using tFanGroupsTA As New Mono.Data.Sqlite.SqliteDataAdapter(sqlQuery, Global.Drabetec.Cheetah2.ObnoNia.My.MySettings.Default.ConnectionString)
 			For i As Integer = 0 To FanGroups.Count - 1
 				tFanGroupsTA.SelectCommand.Parameters.AddWithValue("p" & i, FanGroups(i))
 			Next

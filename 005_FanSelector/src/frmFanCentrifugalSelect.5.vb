@@ -157,11 +157,11 @@ Partial Public Class frmFanCentrifugalSelect
                 End If
             Next
 
-            ' OleDb binds the ? placeholders by position, not by name. The parameters must be
+            ' SQLite binds the ? placeholders by position, not by name. The parameters must be
             ' added in this order: drive, construction, then one per fan group, matching the
             ' placeholders built above.
             strSQL = String.Format("SELECT DISTINCT fFanStyle, fOrder FROM tClasses WHERE (COMPILE = True) AND (fDrive = ?) AND (nConstruction = ?) AND (fFanGroupId IN ({0})) ORDER BY fOrder, fFanStyle", FanObject)
-            Dim trAdapter As New OleDbDataAdapter(strSQL, My.Settings.ConnectionString)
+            Dim trAdapter As New Mono.Data.Sqlite.SqliteDataAdapter(strSQL, Global.Drabetec.Cheetah2.ObnoNia.My.MySettings.Default.ConnectionString)
             ' Anything other than direct drive, including radNone, is queried as BELT.
             trAdapter.SelectCommand.Parameters.AddWithValue("@Drive", IIf(radDirect.Checked, "DIRECT", "BELT"))
             trAdapter.SelectCommand.Parameters.AddWithValue("@Construction", Construction & "")

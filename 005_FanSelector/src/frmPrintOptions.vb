@@ -1,6 +1,6 @@
 Public Class frmPrintOptions
 
-    Private Sub frmPrintOptions_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmPrintOptions_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Call clsLanguageEngine.ProcessLanguage(Me)
         ' Sets the starting Continue state; the handler reads neither sender nor e, so passing
         ' Nothing is harmless.

@@ -23,7 +23,7 @@ Public Class frmSystemBalance
     ''' <summary>
     ''' Used by SelectFan to build the base fan from the chosen group and size.
     ''' </summary>
-    Private WithEvents SelectEngine As New Selection
+    Private WithEvents SelectEngine As New Drabetec.Cheetah2.ObnoNia.Selection
 
     ''' <summary>
     '''     Handles the interactions between the current variables and the system balance calculation.
@@ -554,7 +554,7 @@ Public Class frmSystemBalance
             Case "ANA", "BNB", "BNA", "BNB-N", "BNB-W", "BPHM", "BPHV"
                 selInfo.FanType = Constants.FanType.Axial
             Case Else
-                selInfo.FanType = Constants.FanType.Centrifual
+                selInfo.FanType = Constants.FanType.Centrifugal
         End Select
 
         selInfo.SKUSpecified = cmbFanGroup.EditValue & cmbSize.EditValue

@@ -157,7 +157,7 @@ Partial Public Class frmTechnical
 
         Dim dl As New DataLayer()
         tlAttenuators.Nodes.Clear()
-        dl.SoundDesignAttenuatorSelection(myFan, New System.Data.OleDb.OleDbConnection(My.Settings.ConnectionString))
+        dl.SoundDesignAttenuatorSelection(myFan, New Mono.Data.Sqlite.SqliteConnection(Global.Drabetec.Cheetah2.ObnoNia.My.MySettings.Default.ConnectionString))
 
         Try
             tlAttenuators.BeginUpdate()
@@ -300,7 +300,7 @@ Partial Public Class frmTechnical
         End With
 
         Dim dl As New DataLayer()
-        dl.SoundDesignCalculateTreatment(myFan, New System.Data.OleDb.OleDbConnection(My.Settings.ConnectionString))
+        dl.SoundDesignCalculateTreatment(myFan, New Mono.Data.Sqlite.SqliteConnection(Global.Drabetec.Cheetah2.ObnoNia.My.MySettings.Default.ConnectionString))
         ' Results are copied to the form only when the data layer reports no error text.
         If myFan.SoundDesign.Calculations.ErrorText = "" Then
             ' Shown to one decimal, e.g. 12.46 dB is shown as 12.5.

@@ -93,7 +93,7 @@ Public Class rptSummary
             tblCell.TextAlignment = TextAlignment.MiddleLeft
             tblRow.Cells.Add(tblCell)
             tblCell = New XRTableCell
-            tblCell.Text = Conversion.PowerToString(fan.SelectionPower, oDecimals:=3)
+            tblCell.Text = Conversion.PowerToString(fan.SelectionPower, MaxDecimalPlaces:=3)
             tblCell.Size = New Drawing.Size(cellGridAbsorbedPower.SizeF.Width, 10)
             tblWidth += tblCell.Width
             tblCell.TextAlignment = TextAlignment.MiddleLeft
@@ -144,7 +144,7 @@ Public Class rptSummary
                 Dim motor As RALVOTROMotor = fan.Motors.ActiveMotor
                 ' The values follow the header order kW/Pole/V/Ph/Hz, with the motor description
                 ' first.
-                tblCell.Text = String.Format("{0} {1}/{2}/{3}/{4}/{5}", motor.Description, Conversion.PowerToString(motor.RatedPower, oDecimals:=3), motor.Poles, motor.MinimumVoltage, motor.Phase, motor.Hertz)
+                tblCell.Text = String.Format("{0} {1}/{2}/{3}/{4}/{5}", motor.Description, Conversion.PowerToString(motor.RatedPower, MaxDecimalPlaces:=3), motor.Poles, motor.MinimumVoltage, motor.Phase, motor.Hertz)
             Else
                 tblCell.Text = "-"
             End If

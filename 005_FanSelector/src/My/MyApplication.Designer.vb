@@ -17,12 +17,12 @@ Namespace My
         
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()>  _
         Protected Overrides Sub OnCreateMainForm()
-            Me.MainForm = Global.frmMain
+            Me.MainForm = Global.FanSelector.frmMain
         End Sub
         
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()>  _
         Protected Overrides Sub OnCreateSplashScreen()
-            Me.SplashScreen = Global.splSolerPalau
+            Me.SplashScreen = Global.FanSelector.splSolerPalau
         End Sub
     End Class
 End Namespace

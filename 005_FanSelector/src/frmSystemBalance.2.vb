@@ -1,0 +1,22 @@
+Imports Drabetec.Cheetah2.ObnoNia
+
+Partial Public Class frmSystemBalance
+
+    ''' <summary>
+    ''' Shows an interest point's selection in its row (volume, static pressure, power, speed,
+    ''' static efficiency) and, with UpdateChart, redraws its curves.
+    ''' </summary>
+    Public Sub UpdateInterestPoint(ByVal Fan As RALVOTROFan, ByVal UpdateChart As Boolean)
+        For Each node As DevExpress.XtraTreeList.Nodes.TreeListNode In Me.tlInterestPoints.Nodes
+            If node.Tag Is Fan Then
+                node.SetValue(colVolume, Fan.SelectionVolume)
+                node.SetValue(colPressure, Fan.SelectionStaticPressure)
+                node.SetValue(colPower, Fan.SelectionPower)
+                node.SetValue(colSpeed, Fan.SelectionSpeed)
+                node.SetValue(colStaticEfficiency, Fan.SelectionStaticEfficiency)
+            End If
+        Next
+        If UpdateChart Then Me.RefreshInterestPoints(Fan.Guid.ToString())
+    End Sub
+
+End Class
