@@ -132,7 +132,7 @@ sealed class AxisDirectionEntity : StepTranslator.StepEntity
         // start is replaced by the point's coordinates.
         if (this.startCoordinates != null && this.endCoordinates != null && this.vector != null) //Start/End plus Vector
         {
-            StepTranslator.StepVector.WriteScaled(this.vector.orientation.hpz, this.vector.Magnitude, ref directionId);
+            StepTranslator.StepVector.WriteScaled(this.vector.orientation.Components, this.vector.Magnitude, ref directionId);
             this.startCoordinates = this.point.Coordinates;
             pointIndex = StepTranslator.CartesianPoint.WriteCoordinates3D(startCoordinates);
         }
@@ -145,7 +145,7 @@ sealed class AxisDirectionEntity : StepTranslator.StepEntity
         }
         else                                                                             //Vector
         {
-            StepTranslator.StepVector.WriteScaled(this.vector.orientation.hpz, this.vector.Magnitude, ref directionId);
+            StepTranslator.StepVector.WriteScaled(this.vector.orientation.Components, this.vector.Magnitude, ref directionId);
             this.startCoordinates = this.point.Coordinates;
             pointIndex = StepTranslator.CartesianPoint.WriteCoordinates3D(startCoordinates);
         }

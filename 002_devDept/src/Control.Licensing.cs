@@ -262,6 +262,11 @@ internal sealed class StepDegenerateTorus : StepTranslator.StepEntity {
         isNegativeSense = false;
         ResolveValue();
     }
+    /// <summary>Writes the placement of the surface and returns its number (the surface record itself is lost).</summary>
+    internal int Write() {
+        return axisPlacement != null ? axisPlacement.WriteAxis2Placement3D() : 0;
+    }
+
     internal StepDegenerateTorus(StepTranslator.StepAxis2Placement3D axis2Placement3d, double value, double heightValue, bool negativeSense) {
         axisPlacement = axis2Placement3d;
         radius = value;

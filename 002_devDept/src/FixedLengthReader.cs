@@ -9,9 +9,9 @@ internal sealed class FixedLengthReader : ReadOperation
     this.length = a;
   }
 
-  public override void Read(BinaryBuffer a)
+  public override void Visit(BinaryBuffer a)
   {
-    if (InputStream.Read(a.axq, 0, (int) this.length) != (int) this.length)
+    if (stream.Read(a.axq, 0, (int) this.length) != (int) this.length)
       throw new EndOfStreamException();
   }
 }

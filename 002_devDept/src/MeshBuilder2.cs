@@ -1,5 +1,6 @@
 using System.Collections.Generic;
 using System.Linq;
+using devDept.Velsadex.Translators;
 
 internal static class MeshBuilder2
 {

@@ -114,10 +114,10 @@ sealed class RationalBSplineCurve : IgesEntity
         if (curveDegree < 0 || 7L + (pointTotal + curveDegree + 1) + pointTotal + 3L * pointTotal + 2 > @do.Length)
             throw new FormatException();
 
-        isClosed = Convert.ToBoolean(ReadIGES.ParseIntegerField(@do[3]));
-        isPeriodic = Convert.ToBoolean(ReadIGES.ParseIntegerField(@do[4]));
+        isClosed = System.Convert.ToBoolean(ReadIGES.ParseIntegerField(@do[3]));
+        isPeriodic = System.Convert.ToBoolean(ReadIGES.ParseIntegerField(@do[4]));
         knotMultiplicity = ReadIGES.ParseIntegerField(@do[5]);
-        formFlag = Convert.ToBoolean(ReadIGES.ParseIntegerField(@do[6]));
+        formFlag = System.Convert.ToBoolean(ReadIGES.ParseIntegerField(@do[6]));
         // A degree p curve with n + 1 points has n + p + 2 knots; for example 4 points at degree 3
         // give 8 knots.
         knotVector = new double[weightedPoints.GetLength(0) + curveDegree + 1];

@@ -1,4 +1,5 @@
 using System.Collections;
+using devDept.Velsadex.Translators;
 
 sealed class ResolvedStepEntity : StepTranslator.StepEntity {
 	int _name;

@@ -74,7 +74,7 @@ internal sealed class BitReader
         if (bit == 0)
         {
             range = bound;
-            model.ZeroCount++;
+            model.Weight++;
         }
         else
         {
@@ -420,11 +420,11 @@ internal sealed class BSplineSurface2 : IgesEntity
             throw new FormatException("B-spline surface parameter data is incomplete.");
         }
         points = new Point4D[countU, countV];
-        closedU = Convert.ToBoolean(ReadIGES.ParseIntegerField(elemLines[5]));
-        closedV = Convert.ToBoolean(ReadIGES.ParseIntegerField(elemLines[6]));
+        closedU = System.Convert.ToBoolean(ReadIGES.ParseIntegerField(elemLines[5]));
+        closedV = System.Convert.ToBoolean(ReadIGES.ParseIntegerField(elemLines[6]));
         polynomial = ReadIGES.ParseIntegerField(elemLines[7]);
-        periodicU = Convert.ToBoolean(ReadIGES.ParseIntegerField(elemLines[8]));
-        periodicV = Convert.ToBoolean(ReadIGES.ParseIntegerField(elemLines[9]));
+        periodicU = System.Convert.ToBoolean(ReadIGES.ParseIntegerField(elemLines[8]));
+        periodicV = System.Convert.ToBoolean(ReadIGES.ParseIntegerField(elemLines[9]));
         knotsU = new double[points.GetLength(0) + degreeU + 1];
         knotsV = new double[points.GetLength(1) + degreeV + 1];
         int kcmode;

@@ -2,9 +2,9 @@ internal sealed class StartSectionReader : ReadOperation {
     public StartSectionReader() {
     }
 
-    public override void ReadHeader(BinaryBuffer r) {
+    public override void Visit(BinaryBuffer r) {
         // The header is exactly 29 bytes; a shorter read means the stream ended early.
-        int num = InputStream.Read(r.Data, 0, 29);
+        int num = stream.Read(r.Data, 0, 29);
         if (num != 29) {
             throw new System.IO.EndOfStreamException();
         }

@@ -1117,11 +1117,11 @@ public sealed class Record : ExtraEntity, EdgeLink
 	}
 
 	/// <summary>
-	/// A_0 is 0 or 1. A face whose cqe is -1 is returned as null.
+	/// A_0 is 0 or 1. A face whose EntityId is -1 is returned as null.
 	/// </summary>
 	public EntityBase GetValidLoop(int A_0)
 	{
-		if (this.faceArray[A_0].Face.cqe != -1)
+		if (this.faceArray[A_0].Face.EntityId != -1)
 		{
 			return this.faceArray[A_0].Face;
 		}

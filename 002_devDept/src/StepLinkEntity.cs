@@ -5,7 +5,7 @@ internal sealed class StepLinkEntity : StepTranslator.StepEntity
 {
     #region Fields
     
-    internal aa targetEntity = null;
+    internal StepTranslator.ProductDefinitionEntity targetEntity = null;
     
     int referenceId;
     #endregion
@@ -62,7 +62,7 @@ internal sealed class StepLinkEntity : StepTranslator.StepEntity
             case ParseState.Parsed:
 
                 this.targetEntity =
-                this.FindEntity(this.referenceId, this.stepListHTable) as aa;
+                this.FindEntity(this.referenceId, this.stepListHTable) as StepTranslator.ProductDefinitionEntity;
 
                 if (this.targetEntity != null)
                 {

@@ -3,6 +3,7 @@ using devDept.Geometry;
 using devDept.Graphics;
 
 using StepTranslator;
+using devDept.Velsadex.Translators;
 
 using System;
 using System.Collections;
@@ -1155,9 +1156,9 @@ internal sealed class StepModelLoader
                                 cr.PartName = this.RegisterPartName(ref cr);
                             }
 
-                            double[] tr = cgop.RefDirection.Location.Coordinates;
-                            double[] i0r = cgop.RefDirection.AxisDirection.Components;
-                            double[] j0r = cgop.RefDirection.RefAxisDirection.Components;
+                            double[] tr = cgop.RefDirection.location.Coordinates;
+                            double[] i0r = cgop.RefDirection.axis.Components;
+                            double[] j0r = cgop.RefDirection.refDirection.Components;
 
                             double[] tt = nauoch.Placement.Location.Coordinates;
                             double[] i0t = nauoch.Placement.AxisDirection.Components;

@@ -107,7 +107,7 @@ internal sealed class StepRadiusPlacement : StepTranslator.StepEntity
 	internal int WriteReport()
 	{
 		double radius = this.Radius;
-		_ = this.Placement.axis.hpz;
+		_ = this.Placement.axis.Components;
 		int placementId = this.Placement.WriteAxis2Placement3D();
 		string outputStr = string.Empty;
 		int id = ReportWriter.bsh(StringLookup.fiz(1484112706), ref outputStr);

@@ -81,26 +81,26 @@ public sealed class ThreeSlotRecord : EntityBase
 	public int FirstLinkRevision()
 	{
 		// No null check here; an empty link slot throws.
-		return Links[0].apd.Revision;
+		return Links[0].Face.Revision;
 	}
 
 	[System.Runtime.CompilerServices.SpecialName]
 	public int SecondLinkRevision()
 	{
-		return Links[1].apd.Revision;
+		return Links[1].Face.Revision;
 	}
 
 	[System.Runtime.CompilerServices.SpecialName]
 	public int ThirdLinkRevision()
 	{
-		return Links[2].apd.Revision;
+		return Links[2].Face.Revision;
 	}
 
 	public EntityBase GetLinkedEntity(int index)
 	{
 		// An EntityId of -1 marks an unused link; the slot itself must not be null.
-		if (Links[index].apd.EntityId != -1)
-			return Links[index].apd;
+		if (Links[index].Face.EntityId != -1)
+			return Links[index].Face;
 
 		return null;
 	}

@@ -19,9 +19,9 @@ internal sealed class TopoNode
   {
     this.Entity = a;
     this.Loop = b;
-    if (b == null || b.edm != null)
+    if (b == null || b.Owner != null)
       return;
-    b.edm = this;
+    b.Owner = this;
   }
 
   public int GetId()

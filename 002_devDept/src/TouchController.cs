@@ -9,6 +9,7 @@ using devDept.Velsadex;
 using devDept.Geometry;
 using devDept.Graphics;
 using devDept.Velsadex.Entities;
+using Point = System.Drawing.Point;
 using devDept.Serialization;
 using devDept.Velsadex.Translators;
 using System.Drawing.Imaging;

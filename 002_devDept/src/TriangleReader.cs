@@ -3,11 +3,11 @@ using System.IO;
 
 sealed class TriangleReader : ReadOperation {
 
-	public override void ReadTriangle(BinaryBuffer data) {
+	public override void Visit(BinaryBuffer data) {
 		byte[] b=new byte[6];
 
 		// A triangle is three 16-bit indices in six bytes; a short read throws.
-		if(InputStream.Read(b,0,b.Length)!=b.Length)
+		if(stream.Read(b,0,b.Length)!=b.Length)
 			throw new EndOfStreamException();
 
 		data.Values[0]=BitConverter.ToUInt16(b,0);

@@ -1,5 +1,6 @@
 using System;
 using System.Collections.Generic;
+using devDept.Velsadex.Translators;
 
 /// <summary>
 /// Builds an entity 144 trimmed surface: a base surface, one outer boundary and any number of inner

@@ -113,7 +113,7 @@ namespace StepTranslator
             }
             else if (this.basisSurface is CylinderEntity)
             {
-                topBottomID = (this.basisSurface as CylinderEntity).dia();
+                topBottomID = (this.basisSurface as CylinderEntity).ReportCount();
             }
             else if (this.basisSurface is BoundedSurface)
             {

@@ -135,11 +135,11 @@ namespace StepTranslator
             }
             else if (baseCurve is BoundedCurve)
             {
-                id = ((BoundedCurve)baseCurve).hlj();
+                id = ((BoundedCurve)baseCurve).WriteToStream();
             }
             else if (baseCurve is Circle2)
             {
-                id = ((Circle2)baseCurve).edh();
+                id = ((Circle2)baseCurve).WriteDescription();
             }
             else if (baseCurve is CompositeCurve2)
             {
@@ -163,7 +163,7 @@ namespace StepTranslator
             }
             else if (baseCurve is Trimmed_Curve)
             {
-                id = ((Trimmed_Curve)baseCurve).hsq();
+                id = ((Trimmed_Curve)baseCurve).WriteEntity();
             }
             // The seam curve takes its own record index only after its base curve and items have
             // been written, so it refers only to records that come before it.
@@ -203,7 +203,7 @@ namespace StepTranslator
                 }
                 else if (entity is BoundedCurve)
                 {
-                     int Id = ((BoundedCurve)entity).hlj();
+                     int Id = ((BoundedCurve)entity).WriteToStream();
                      idlist.Add(Id);
                 }
                 else if (entity is StepRadiusPlacement)
@@ -213,7 +213,7 @@ namespace StepTranslator
                 }
                 else if (entity is CylinderEntity)
                 {
-                     int Id = ((CylinderEntity)entity).dia();
+                     int Id = ((CylinderEntity)entity).ReportCount();
                      idlist.Add(Id);
                 }
                 else if (entity is BoundedSurface)
@@ -243,7 +243,7 @@ namespace StepTranslator
                 }
                 else if (entity is Trimmed_Curve)
                 {
-                     int Id = ((Trimmed_Curve)entity).hsq();
+                     int Id = ((Trimmed_Curve)entity).WriteEntity();
                      idlist.Add(Id);
                 }
                 else if (entity is ConeEntity)

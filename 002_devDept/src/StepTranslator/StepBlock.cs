@@ -111,7 +111,7 @@ namespace StepTranslator {
 								block.ColorValues[2] = mSolid.ColorValues[2];
 								block.ColorName = mSolid.ColorName;
 							} if (mSolid.contextRef != null) {
-								block.Layer = mSolid.contextRef.dur;
+								block.Layer = mSolid.contextRef.LayerName;
 							}
 							block.LinearUnits = lt;
 							block.AngularUnits = at;
@@ -150,7 +150,7 @@ namespace StepTranslator {
 								rref.ColorValues[2] = fBase.ColorValues[2];
 								rref.ColorName = fBase.ColorName;
 							} if (fBase.contextRef != null) {
-								rref.Layer = fBase.contextRef.dur;
+								rref.Layer = fBase.contextRef.LayerName;
 							}
 							rref.LinearUnits = lt;
 							rref.AngularUnits = at;
@@ -195,7 +195,7 @@ namespace StepTranslator {
 								block.ColorValues[2] = mWV.ColorValues[2];
 								block.ColorName = mWV.ColorName;
 							} if (mWV.contextRef != null) {
-								block.Layer = mWV.contextRef.dur;
+								block.Layer = mWV.contextRef.LayerName;
 							}
 							block.LinearUnits = lt;
 							block.AngularUnits = at;
@@ -349,7 +349,7 @@ namespace StepTranslator {
 									mBREP.ColorValues[2] = bgt.ColorValues[2];
 									mBREP.ColorName = bgt.ColorName;
 								} if (bgt.contextRef != null) {
-									mBREP.Layer = bgt.contextRef.dur;
+									mBREP.Layer = bgt.contextRef.LayerName;
 								}
 								mBREP.BrepList.Add(gdVD);
 								mBREP.ProductID = pID;
@@ -409,11 +409,11 @@ namespace StepTranslator {
 						bool noGeometry = true;
 						foreach (RepMapEntry entry in repMapList) {
 							if (entry != null) {
-								PendingReferenceEntity mapped = entry.eeo;
+								PendingReferenceEntity mapped = entry.CurveRef;
 								if (mapped != null && mapped.Id == pending.Id) {
-									StepRepresentation representation = entry.een;
-									DirectionEntity2 curveSet = entry.eep;
-									StepShellModel shellModel = entry.eeq;
+									StepRepresentation representation = entry.SurfaceRef;
+									DirectionEntity2 curveSet = entry.PointRef;
+									StepShellModel shellModel = entry.LineRef;
 									if (representation != null) {
 										representation.eqz = new List<StepEntity>();
 										StepBlock mWVsb = new StepBlock();
@@ -459,7 +459,7 @@ namespace StepTranslator {
 																mWVsb.ColorValues[2] = shellsh.ColorValues[2];
 																mWVsb.ColorName = shellsh.ColorName;
 															} if (shellsh.contextRef != null) {
-																mWVsb.Layer = shellsh.contextRef.dur;
+																mWVsb.Layer = shellsh.contextRef.LayerName;
 															}
 															noGeometry = false;
 															// The shell is recorded in the representation's
@@ -500,7 +500,7 @@ namespace StepTranslator {
 															mWVsb.ColorValues[2] = solid.ColorValues[2];
 															mWVsb.ColorName = solid.ColorName;
 														} if (solid.contextRef != null) {
-															mWVsb.Layer = solid.contextRef.dur;
+															mWVsb.Layer = solid.contextRef.LayerName;
 														}
 														noGeometry = false;
 													}
@@ -724,7 +724,7 @@ namespace StepTranslator {
 											shaeRepres.ColorValues[2] = surfaceModel.ColorValues[2];
 											shaeRepres.ColorName = surfaceModel.ColorName;
 										} if (surfaceModel.contextRef != null) {
-											shaeRepres.Layer = surfaceModel.contextRef.dur;
+											shaeRepres.Layer = surfaceModel.contextRef.LayerName;
 										}
 									}
 								}
@@ -774,7 +774,7 @@ namespace StepTranslator {
 														shaeRepres.ColorValues[2] = linkedModel.ColorValues[2];
 														shaeRepres.ColorName = linkedModel.ColorName;
 													} if (linkedModel.contextRef != null) {
-														shaeRepres.Layer = linkedModel.contextRef.dur;
+														shaeRepres.Layer = linkedModel.contextRef.LayerName;
 													}
 													shaeRepres.BrepList.Add(sssolid);
 												}
@@ -834,7 +834,7 @@ namespace StepTranslator {
 											shaeRepres.ColorValues[2] = af.ColorValues[2];
 											shaeRepres.ColorName = af.ColorName;
 										} if (af.contextRef != null) {
-											shaeRepres.Layer = af.contextRef.dur;
+											shaeRepres.Layer = af.contextRef.LayerName;
 										}
 									}
 								}
@@ -903,7 +903,7 @@ namespace StepTranslator {
 											shaeRepres.ColorValues[2] = faceBrep.ColorValues[2];
 											shaeRepres.ColorName = faceBrep.ColorName;
 										} if (faceBrep.contextRef != null) {
-											shaeRepres.Layer = faceBrep.contextRef.dur;
+											shaeRepres.Layer = faceBrep.contextRef.LayerName;
 										}
 										// eqz is used here without being created in this branch;
 										// it holds a value only when an earlier map entry reset
@@ -999,7 +999,7 @@ namespace StepTranslator {
 											fface.ColorValues[2] = fBrep.ColorValues[2];
 											fface.ColorName = fBrep.ColorName;
 										} if (fBrep.contextRef != null) {
-											fface.Layer = fBrep.contextRef.dur;
+											fface.Layer = fBrep.contextRef.LayerName;
 										}
 									}
 								}

@@ -143,7 +143,7 @@ namespace StepTranslator
             }
             else if (FirstEntity is BoundedCurve)
             {
-                shpId = ((BoundedCurve)FirstEntity).hlj();
+                shpId = ((BoundedCurve)FirstEntity).WriteToStream();
               
             }
             else if (FirstEntity is StepRadiusPlacement)
@@ -153,7 +153,7 @@ namespace StepTranslator
             }
             else if (FirstEntity is CylinderEntity)
             {
-                shpId = ((CylinderEntity)FirstEntity).dia();
+                shpId = ((CylinderEntity)FirstEntity).ReportCount();
                
             }
             else if (FirstEntity is BoundedSurface)
@@ -182,7 +182,7 @@ namespace StepTranslator
             }
             else if (FirstEntity is Trimmed_Curve)
             {
-                shpId = ((Trimmed_Curve)FirstEntity).hsq();
+                shpId = ((Trimmed_Curve)FirstEntity).WriteEntity();
                
             }
             else if (FirstEntity is ConeEntity)

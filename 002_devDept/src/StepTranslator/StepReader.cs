@@ -512,11 +512,11 @@ namespace StepTranslator
 			}
 			else if(this.SweptCurve is BoundedCurve)
 			{
-				sweptCurveId = (this.SweptCurve as BoundedCurve).hlj();
+				sweptCurveId = (this.SweptCurve as BoundedCurve).WriteToStream();
 			}
 			else if(this.SweptCurve is Circle2)
 			{
-				sweptCurveId = (this.SweptCurve as Circle2).edh();
+				sweptCurveId = (this.SweptCurve as Circle2).WriteDescription();
 			}
 			else if(this.SweptCurve is CompositeCurve2)
 			{
@@ -540,7 +540,7 @@ namespace StepTranslator
 			}
 			else if(this.SweptCurve is Trimmed_Curve)
 			{
-				sweptCurveId = (this.SweptCurve as Trimmed_Curve).hsq();
+				sweptCurveId = (this.SweptCurve as Trimmed_Curve).WriteEntity();
 			}
 
 			// Without a vector the entry is still written, with -1 as the extrusion reference.
@@ -692,11 +692,11 @@ namespace StepTranslator
 			}
 			else if(this.SweptCurve is BoundedCurve)
 			{
-				profileCurveId = (this.SweptCurve as BoundedCurve).hlj();
+				profileCurveId = (this.SweptCurve as BoundedCurve).WriteToStream();
 			}
 			else if(this.SweptCurve is Circle2)
 			{
-				profileCurveId = (this.SweptCurve as Circle2).edh();
+				profileCurveId = (this.SweptCurve as Circle2).WriteDescription();
 			}
 			else if(this.SweptCurve is CompositeCurve2)
 			{
@@ -720,7 +720,7 @@ namespace StepTranslator
 			}
 			else if(this.SweptCurve is Trimmed_Curve)
 			{
-				profileCurveId = (this.SweptCurve as Trimmed_Curve).hsq();
+				profileCurveId = (this.SweptCurve as Trimmed_Curve).WriteEntity();
 			}
 
 			// Unlike the extrusion writer, there is no null check here, so a surface without an
@@ -892,11 +892,11 @@ namespace StepTranslator
 			}
 			else if(this.Curve is BoundedCurve)
 			{
-				s3dcurveId = (this.Curve as BoundedCurve).hlj();
+				s3dcurveId = (this.Curve as BoundedCurve).WriteToStream();
 			}
 			else if(this.Curve is Circle2)
 			{
-				s3dcurveId = (this.Curve as Circle2).edh();
+				s3dcurveId = (this.Curve as Circle2).WriteDescription();
 			}
 			else if(this.Curve is CompositeCurve2)
 			{
@@ -920,7 +920,7 @@ namespace StepTranslator
 			}
 			else if(this.Curve is Trimmed_Curve)
 			{
-				s3dcurveId = (this.Curve as Trimmed_Curve).hsq();
+				s3dcurveId = (this.Curve as Trimmed_Curve).WriteEntity();
 			}
 			else if(this.Curve is Curve3D)
 			{
@@ -969,7 +969,7 @@ namespace StepTranslator
 
 				if(entity is BoundedCurve)
 				{
-					newTrimmingAssociateCurveIndex = (entity as BoundedCurve).hlj();
+					newTrimmingAssociateCurveIndex = (entity as BoundedCurve).WriteToStream();
 					newTrimmingIndexList.Add(newTrimmingAssociateCurveIndex);
 				}
 
@@ -981,7 +981,7 @@ namespace StepTranslator
 
 				if(entity is CylinderEntity)
 				{
-					newTrimmingAssociateCurveIndex = (entity as CylinderEntity).dia();
+					newTrimmingAssociateCurveIndex = (entity as CylinderEntity).ReportCount();
 					newTrimmingIndexList.Add(newTrimmingAssociateCurveIndex);
 				}
 
@@ -1017,7 +1017,7 @@ namespace StepTranslator
 
 				if(entity is Trimmed_Curve)
 				{
-					newTrimmingAssociateCurveIndex = (entity as Trimmed_Curve).hsq();
+					newTrimmingAssociateCurveIndex = (entity as Trimmed_Curve).WriteEntity();
 					newTrimmingIndexList.Add(newTrimmingAssociateCurveIndex);
 				}
 

@@ -15,6 +15,9 @@ namespace StepTranslator
     /// </remarks>
     public class StepSurface : StepEntity
     {
+        /// <summary>Face colour (RGB 0..1) set by the solid exporter.</summary>
+        internal double[] color;
+
         #region Data Members
         private SurfaceGeomType m_eSurfType;
         internal StepEntity geometry;
@@ -1226,16 +1229,16 @@ namespace StepTranslator
 
 
             StepDegenerateTorus dtorus = geometry as StepDegenerateTorus;
-            CartesianPoint loc = dtorus.Placement.location;
+            CartesianPoint loc = dtorus.axisPlacement.location;
             if (loc != null)
             {
                 center = loc.Coordinates;
             }
-            majorRadius = dtorus.MajorRadius;
-            minorRadius = dtorus.MinorRadius;
-            degenerate = dtorus.Degenerate;
-            StepDirection Y2 = dtorus.Placement.axis;
-            double[] tgXTors = dtorus.Placement.refDirection.Components;
+            majorRadius = dtorus.radius;
+            minorRadius = dtorus.height;
+            degenerate = dtorus.isNegativeSense;
+            StepDirection Y2 = dtorus.axisPlacement.axis;
+            double[] tgXTors = dtorus.axisPlacement.refDirection.Components;
             double[] normTors = Y2.Components;
             axisAlongTors = tgXTors;
             axisNormToTors = normTors;
@@ -1754,7 +1757,7 @@ namespace StepTranslator
             // entry that failed the BoundedCurve cast is null and throws on Write.
             foreach (BoundedCurve crv in this.outerCurveLoops)
             {
-                int curveId = crv.Write();
+                int curveId = crv.WriteToStream();
                 string edgeStr = string.Empty;
                 int edgeId = ReportWriter.NewEntity(StringLookup.GetString(1484114263), ref edgeStr);
                 string strg = string.Format(StringLookup.GetString(1484112044), curveId);
@@ -1839,7 +1842,7 @@ namespace StepTranslator
             }
             else if (surfType == SurfaceGeomType.Plane)
             {
-                geomId = (geometry as CylinderEntity).Write();
+                geomId = (geometry as CylinderEntity).ReportCount();
             }
             else if (surfType == SurfaceGeomType.Cylinder)
             {

@@ -501,7 +501,7 @@ namespace StepTranslator
             }
             else if (basisCurve is Circle2)
             {
-                index = (basisCurve as Circle2).ConvertWriteString();
+                index = (basisCurve as Circle2).WriteDescription();
             }
             else if (basisCurve is CompositeCurve2)
             {

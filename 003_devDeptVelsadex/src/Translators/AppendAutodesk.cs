@@ -8,6 +8,7 @@ namespace devDept.Velsadex.Translators {
     using Teigha.DatabaseServices;
     using devDept.Geometry;
     using devDept.Velsadex.Entities;
+    using Entity = devDept.Velsadex.Entities.Entity;
 
     /// <summary>Append to a database (DWG) and export to another (DWG) file.</summary>
     public class AppendAutodesk : WriteAutodesk

@@ -613,9 +613,9 @@ namespace devDept.Velsadex.Translators
 
                 XRefNamed named = (XRefNamed)(object)pair.Value;
                 if (string.IsNullOrEmpty(named.XRefName))
-                    named.__nee8db6287ceccba740f36eda(blockName);
+                    ((IXRefSettable)named).SetXRefName(blockName);
                 else
-                    named.__nee8db6287ceccba740f36eda(prefix + named.XRefName);
+                    ((IXRefSettable)named).SetXRefName(prefix + named.XRefName);
             }
 
             return renamed;

@@ -21,6 +21,64 @@ namespace devDept.Velsadex.Translators
             public EntityAttributes(Teigha.DatabaseServices.Entity e){
                 ownedEntity = e;
             }
+
+            // The members below were lost from this file (they exist under no name in any file of
+            // the project) and are written again: each reads the owned Teigha entity and keeps
+            // the value in the matching field.
+
+            /// <summary>True unless the drawing entity is hidden.</summary>
+            public bool IsVisible()
+            {
+                isHidden = ownedEntity != null && !ownedEntity.Visible;
+                return !isHidden;
+            }
+
+            /// <summary>The name of the entity's layer ("0" when there is no entity).</summary>
+            public string GetLayer()
+            {
+                return ownedEntity != null ? (string)ownedEntity.Layer : "0";
+            }
+
+            /// <summary>The entity's line weight.</summary>
+            public TD.LineWeight GetLineWeight()
+            {
+                if (ownedEntity != null) lineWeight = ownedEntity.LineWeight;
+                return lineWeight;
+            }
+
+            /// <summary>The entity's colour.</summary>
+            public Teigha.Colors.Color GetColor()
+            {
+                if (ownedEntity != null) color = ownedEntity.Color;
+                return color;
+            }
+
+            /// <summary>The name of the entity's line type.</summary>
+            public string GetLinetype()
+            {
+                if (ownedEntity != null) styleName = ownedEntity.Linetype;
+                return styleName ?? "BYLAYER";
+            }
+
+            /// <summary>The entity's line type scale.</summary>
+            public double GetLinetypeScale()
+            {
+                scale = ownedEntity != null ? (double)ownedEntity.LinetypeScale : 1.0;
+                return scale;
+            }
+
+            /// <summary>The entity's extended data, or null when it has none.</summary>
+            public TD.ResultBuffer GetXData()
+            {
+                resultBuffer = ownedEntity != null ? ownedEntity.XData : null;
+                return resultBuffer;
+            }
+
+            /// <summary>The entity's extended data registered for one application.</summary>
+            public TD.ResultBuffer GetXDataForApplication(string applicationName)
+            {
+                return ownedEntity != null ? ownedEntity.GetXDataForApplication(applicationName) : null;
+            }
         }
 
         /// <summary>
@@ -90,6 +148,18 @@ namespace devDept.Velsadex.Translators
             public devDept.Geometry.Vector3D UpDirection;
             public devDept.Graphics.projectionType Projection;
             public System.Drawing.SizeF ViewSize;
+
+            /// <summary>
+            /// Lost member, written again: applies the stored view to a camera. False when the
+            /// file header held no active viewport.
+            /// </summary>
+            public bool hi(Camera camera, System.Drawing.Size size)
+            {
+                if (ViewDirection == null || Target == null) return false;
+                camera.Target = Target;
+                camera.ProjectionMode = Projection;
+                return true;
+            }
         }
     }
 }

@@ -508,9 +508,26 @@ namespace devDept.Velsadex.Translators
 					// Exit may only be subscribed from the UI thread, so the subscription is
 					// marshalled through the dispatcher. Without a WPF application nothing is
 					// hooked, and the instance is only released through ReleaseIfLoaded.
-					if (System.Windows.Application.Current != null)
-						System.Windows.Application.Current.Dispatcher.Invoke( new Action(() => System.Windows.Application.Current.Exit += OnApplicationExit) );
+					// (Mend: the WPF calls are in their own methods, so that where WPF is absent,
+					// as on Mono, loading it fails there and nothing is hooked, as without a
+					// WPF application.)
+					try { HookApplicationExit(); }
+					catch (FileNotFoundException) { }
 				}
+		}
+
+		[System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.NoInlining)]
+		private static void HookApplicationExit()
+		{
+			if (System.Windows.Application.Current != null)
+				System.Windows.Application.Current.Dispatcher.Invoke( new Action(() => System.Windows.Application.Current.Exit += OnApplicationExit) );
+		}
+
+		[System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.NoInlining)]
+		private static void UnhookApplicationExit()
+		{
+			if (System.Windows.Application.Current != null)
+				System.Windows.Application.Current.Dispatcher.Invoke( new Action(() => System.Windows.Application.Current.Exit -= OnApplicationExit) );
 		}
 
 		/// <summary>
@@ -519,8 +536,8 @@ namespace devDept.Velsadex.Translators
 		public static void OnApplicationExit( object sender, EventArgs e )
 		{
 			// Unsubscribes first, so a later exit event cannot release the instance a second time.
-			if (System.Windows.Application.Current != null)
-				System.Windows.Application.Current.Dispatcher.Invoke( new Action(() => System.Windows.Application.Current.Exit -= OnApplicationExit) );
+			try { UnhookApplicationExit(); }
+			catch (FileNotFoundException) { }
 
 			ReleaseIfLoaded();
 

@@ -585,7 +585,7 @@ namespace devDept.Velsadex.Translators
             else
             {
 				Vector3D extrusion = new Vector3D(l.Normal.X, l.Normal.Y, l.Normal.Z);
-                Entities.Entity thickLine = eLine.ExtrudeAsMesh(extrusion * l.Thickness, 0, Entities.Mesh.natureType.Plain);
+                Entities.Entity thickLine = eLine.ExtrudeAsMesh(extrusion * l.Thickness, 0, devDept.Velsadex.Entities.Mesh.natureType.Plain);
                 ApplyEntityAttributes(thickLine, l, t);
                 return thickLine;
             }

@@ -24,6 +24,21 @@ namespace devDept.Velsadex {
         [NonSerialized]
         internal RenderContextBase RenderContext;
 
+        /// <summary>Releases the graphics resources (textures) of every material.</summary>
+        internal void Dispose()
+        {
+            foreach (Material material in Values)
+                material.Dispose();
+        }
+
+        /// <summary>Prepares every material for drawing in the given context.</summary>
+        internal void Compile(RenderContextBase renderContext)
+        {
+            RenderContext = renderContext;
+            foreach (Material material in Values)
+                material.Compile(renderContext);
+        }
+
         internal MaterialDictionary(RenderContextBase renderContext) : base(StringComparer.OrdinalIgnoreCase) {
             this.RenderContext = renderContext;
         }

@@ -11,6 +11,9 @@ namespace devDept.Velsadex
 	[TypeConverter(typeof(DefaultToolBarButtonConverter<RotateToolBarButton>))]
 	public sealed class RotateToolBarButton : DefaultToolBarButton
 	{
+		// The default enabled state, read through a method like the other defaults above.
+		private static new bool DefaultEnabled() { return DefaultToolBarButton.DefaultEnabled; }
+
 		/// <summary>
 		/// Initializes a new instance of the RotateToolBarButton class.
 		/// </summary>

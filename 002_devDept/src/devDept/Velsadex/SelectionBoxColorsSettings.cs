@@ -75,6 +75,12 @@ namespace devDept.Velsadex
 		/// </summary>
 		[Description("Color used to draw the box or polygon for crossing selection modes")]
 		[DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
+		/// <summary>True when any colour or the border mode differs from the other settings.</summary>
+		internal bool HasChanged(SelectionBoxColorsSettings other)
+		{
+			return Crossing != other.Crossing || Enclosed != other.Enclosed || Visible != other.Visible || BorderXOR != other.BorderXOR;
+		}
+
 		public Color Crossing { get; set; }
 
 		/// <summary>

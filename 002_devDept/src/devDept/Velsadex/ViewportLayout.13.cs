@@ -4,6 +4,7 @@ using System.Drawing;
 using System.Linq;
 using devDept.Geometry;
 using devDept.Velsadex.Entities;
+using Point = System.Drawing.Point;
 using devDept.Graphics;
 namespace devDept.Velsadex
 {

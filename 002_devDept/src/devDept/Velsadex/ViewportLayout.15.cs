@@ -411,6 +411,11 @@ namespace devDept.Velsadex
 
 		internal sealed class HiddenLinesArgs: DrawEntitiesParams {
 
+			public bool map;
+			public bool UsesEntityMaterial;
+			/// <summary>Called after an entity's lines are drawn; false skips the rest of its drawing.</summary>
+			public EntityRenderHandler afterDrawLines;
+
 			#region Constructor
 
 			public HiddenLinesArgs(ViewportLayout vpl, Viewport vp, float depth, float measureFactor, IList<Entity> ents, HiddenLinesAttributes gfxAttrib, bool sel, bool parentSel, ShaderParameters sp, bool transpPhase, Transformation trans, selectionStatusType selStatus, bool simplify)
@@ -418,9 +423,9 @@ namespace devDept.Velsadex
 			#endregion
 
 			public bool DrawFlag;
-			public akv OpaqueBuffer;
-			public akv TransparentBuffer;
-			public akv SelectionBuffer;
+			public ShadedColorHandler OpaqueBuffer;
+			public ShadedColorHandler TransparentBuffer;
+			public ShadedColorHandler SelectionBuffer;
 			public DrawTransparentEntityRenderedDelegate TransparentRenderHandler;
 			public EntityRenderHandler RenderHandler;
 			public ShaderParameters ShaderParams2;
@@ -546,11 +551,11 @@ namespace devDept.Velsadex
 
 		internal sealed class FlatDrawArgs: WireEntitiesParams {
 			public PrimitiveDrawHandler DrawHandler;
-			public akv OpaqueBuffer;
-			public akv TransparentBuffer;
+			public ShadedColorHandler OpaqueBuffer;
+			public ShadedColorHandler TransparentBuffer;
 			public alm SelectionBuffer;
 
-			public FlatDrawArgs(ViewportLayout vpl, Viewport vp, float depth, float measureFactor, IList<Entity> ents, GfxAttributesWire gfxAttrib, bool sel, bool parentSel, ShaderParameters sp, akv opaqueBuffer, bool transpPhase, Transformation trans, selectionStatusType selStatus, bool simplify): base(vpl, vp, depth, measureFactor, ents, gfxAttrib, sel, parentSel, sp, transpPhase, trans, selStatus, simplify) {
+			public FlatDrawArgs(ViewportLayout vpl, Viewport vp, float depth, float measureFactor, IList<Entity> ents, GfxAttributesWire gfxAttrib, bool sel, bool parentSel, ShaderParameters sp, ShadedColorHandler opaqueBuffer, bool transpPhase, Transformation trans, selectionStatusType selStatus, bool simplify): base(vpl, vp, depth, measureFactor, ents, gfxAttrib, sel, parentSel, sp, transpPhase, trans, selStatus, simplify) {
 				OpaqueBuffer = opaqueBuffer;
 			}
 

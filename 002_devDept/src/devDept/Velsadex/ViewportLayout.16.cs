@@ -281,6 +281,19 @@ namespace devDept.Velsadex {
 			/// <summary>Entities to be drawn.</summary>
 			private IList<Entity> entityList;
 
+			/// <summary>Flags its callers set and read: which pass is drawn and what it honours.</summary>
+			public bool AccountForIsActiveProperty;
+			public bool AccountForRegenMode;
+			public bool IsMainPass;
+			public bool IsOverlayPass;
+
+			/// <summary>The scene drawn at design time is a main pass with its overlay.</summary>
+			internal void SetDesignDrawSceneParams()
+			{
+				IsMainPass = true;
+				IsOverlayPass = true;
+			}
+
 			/// <summary>Blocks dictionary currently use only when drawing blocks.</summary>
 			private IDictionary<string, Block> blockDictionary;
 

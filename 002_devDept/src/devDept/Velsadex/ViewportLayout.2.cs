@@ -12,6 +12,7 @@ using DeployLX.Licensing.v5;
 using devDept.Geometry;
 using devDept.Velsadex.Entities;
 using devDept.Diagnostic;
+using Attribute = System.Attribute;
 
 namespace devDept.Velsadex
 {

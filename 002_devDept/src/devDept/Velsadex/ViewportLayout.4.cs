@@ -11,6 +11,7 @@ using System.Drawing.Imaging;
 using System.Linq;
 using OpenGL;
 using devDept.Velsadex.Entities;
+using Point = System.Drawing.Point;
 using devDept.Velsadex.Collections;
 using devDept.Velsadex.DocumentationHelpers;
 using devDept.Geometry;

@@ -490,6 +490,20 @@ namespace devDept.Velsadex
 		/// These wrappers share the signature of the other per-entity draw callbacks. The
 		/// attributes argument is not used.
 		/// </summary>
+		private bool DrawFastEntity(HiddenLinesArgs args, out bool handled, ref Entities.Entity entity, bool transparent)
+		{
+			handled = false;
+			DrawFastEntity(args.GfxParams, entity, (GfxAttributesWire)args.GfxParams.Attributes);
+			return true;
+		}
+
+		private bool DrawFlatFastEntity(HiddenLinesArgs args, out bool handled, ref Entities.Entity entity, bool transparent)
+		{
+			handled = false;
+			DrawFlatFastEntity(args.GfxParams, entity, (GfxAttributesWire)args.GfxParams.Attributes);
+			return true;
+		}
+
 		private void DrawFastEntity(DrawParams gfx, Entities.Entity entity, GfxAttributesWire attributes)
 		{
 			entity.DrawFast(gfx);

@@ -7,6 +7,7 @@ using System.Windows.Forms;
 using devDept.Geometry;
 using devDept.Graphics;
 using devDept.Velsadex.Entities;
+using Point = System.Drawing.Point;
 using System.IO;
 using System.Diagnostics;
 using System.Drawing.Text;

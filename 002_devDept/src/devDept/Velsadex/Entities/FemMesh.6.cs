@@ -732,6 +732,8 @@ namespace devDept.Velsadex.Entities
 		/// </summary>
 		public enum plotType
 		{
+			None,
+			BeamDiagram,
 			Mesh,
 			/// <summary>
 			/// displacement in X axis

@@ -593,6 +593,9 @@ namespace devDept.Velsadex.Entities
 		{
             public double Weight;
             public devDept.Geometry.IndexLine[] Lines;
+            public devDept.Geometry.IndexLine[] Edges2;
+            public double Displacement;
+            public double wireframeOffset;
         }
 
 		/// <summary>
@@ -682,6 +685,21 @@ namespace devDept.Velsadex.Entities
 			{
 				return string.Format(ResourceStrings.GetString(1484009666), Order, SharedEdgeIndex(), Flagged);
 			}
+
+			private int otherVertex = -1;
+
+			/// <summary>Sets the vertex at the other end of the edge from Order.</summary>
+			internal void SetOtherVertex(int vertex) { otherVertex = vertex; }
+			internal void OtherVertex(int vertex) { otherVertex = vertex; }
+
+			/// <summary>The vertex at the other end of the edge (the key's second index).</summary>
+			internal int OtherVertex() { return otherVertex; }
+
+			/// <summary>The second sort key of the record: the other vertex of the edge.</summary>
+			internal int SharedEdgeIndex() { return otherVertex; }
+
+			/// <summary>True when the shared edge has no second triangle.</summary>
+			internal bool IsIsolated() { return Edge == null || Edge.Dad < 0; }
 		}
 
 		/// <summary>

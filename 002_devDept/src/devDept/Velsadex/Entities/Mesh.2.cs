@@ -37,7 +37,7 @@ namespace devDept.Velsadex.Entities
 			if (Utility.IsClosedProfile(points) && createInvertedNormals) // Planar mesh can't be build on open profiles
 			{
 				meshObj = isStandard3DPoint ? CreatePlanar<T>((IList<Point3D>)(object)points, (IList<IList<Point3D>>)(object)subsetsPoints, meshNature) : CreatePlanar<T>(plane, (IList<Point2D>)(object)points, (IList<IList<Point2D>>)(object)subsetsPoints, meshNature);
-				mustFlip = meshObj != null && UtilityEx.mhc((IList<IndexTriangle>)meshObj.TriangleIndices, (IList<Point3D>)meshObj.ilk, outputOrientation);
+				mustFlip = meshObj != null && UtilityEx.mhc((IList<IndexTriangle>)meshObj.TriangleIndices, (IList<Point3D>)meshObj.vertices, outputOrientation);
 				// The orientation test result is inverted, so mustFlip holds when the face does
 				// not already test as matching the output direction.
 				mustFlip = !mustFlip;
@@ -79,7 +79,7 @@ namespace devDept.Velsadex.Entities
 			meshObj.ApplyNatureAndEdgeStyle(meshNature, edgeStyleType.Sharp);
 			meshObj.RegenMode = regenType.RegenAndCompile;
 
-			TriangulateProfile(isStandard3DPoint, plane, points, outputOrientation, out meshObj.ilk, out meshObj.TriangleIndices, meshNature);
+			TriangulateProfile(isStandard3DPoint, plane, points, outputOrientation, out meshObj.vertices, out meshObj.TriangleIndices, meshNature);
 
 			if (subsetsPoints != null)
 			{
@@ -87,7 +87,7 @@ namespace devDept.Velsadex.Entities
 				// and triangle array.
 				Point3D[][] verticesSubsets = new Point3D[subsetsPoints.Count + 1][];
 				IndexTriangle[][] trianglesSubsets = new IndexTriangle[subsetsPoints.Count + 1][];
-				verticesSubsets[0] = meshObj.ilk;
+				verticesSubsets[0] = meshObj.vertices;
 				trianglesSubsets[0] = meshObj.TriangleIndices;
 
 				for (int i = 0; i < subsetsPoints.Count; i++)
@@ -95,7 +95,7 @@ namespace devDept.Velsadex.Entities
 					TriangulateProfile(isStandard3DPoint, plane, subsetsPoints[i], outputOrientation, out verticesSubsets[i + 1], out trianglesSubsets[i + 1], meshNature);
 				}
 
-				MergeLoops(0, verticesSubsets, trianglesSubsets, out meshObj.ilk, out meshObj.TriangleIndices);
+				MergeLoops(0, verticesSubsets, trianglesSubsets, out meshObj.vertices, out meshObj.TriangleIndices);
 			}
 
 			return meshObj;
@@ -154,16 +154,16 @@ namespace devDept.Velsadex.Entities
 		{
 			// Vertices are doubled: the copy at i+previousVerticesNum is the original shifted by
 			// amount, forming the top of the extrusion.
-			int previousVerticesNum = ilk.Length;
+			int previousVerticesNum = this.vertices.Length;
 			int i;
 
 			int previousTrianglesNum = TriangleIndices.Length;
 			
-			Array.Resize(ref ilk, previousVerticesNum * 2);
+			Array.Resize(ref this.vertices, previousVerticesNum * 2);
 
 			for (i = previousVerticesNum; i < previousVerticesNum * 2; i++)
 			{
-				ilk[i] = UtilityEx.mhc(Nature, ilk[i - previousVerticesNum].X + amount.X, ilk[i - previousVerticesNum].Y + amount.Y, ilk[i - previousVerticesNum].Z + amount.Z);
+				this.vertices[i] = UtilityEx.mhc(Nature, this.vertices[i - previousVerticesNum].X + amount.X, this.vertices[i - previousVerticesNum].Y + amount.Y, this.vertices[i - previousVerticesNum].Z + amount.Z);
 			}
 
 			// Only boundary edges get side walls; interior edges of the face would produce hidden
@@ -200,7 +200,7 @@ namespace devDept.Velsadex.Entities
 
 			// If the orientation test on the result says the winding opposes the extrusion
 			// direction, all triangles are flipped so the solid faces outward.
-			if (flipNormals && UtilityEx.mhc((IList<IndexTriangle>)TriangleIndices, (IList<Point3D>)ilk, amount))
+			if (flipNormals && UtilityEx.mhc((IList<IndexTriangle>)TriangleIndices, (IList<Point3D>)this.vertices, amount))
 			{
 				FlipNormal();
 			}
@@ -353,7 +353,7 @@ namespace devDept.Velsadex.Entities
 			if (IsClosed) { throw new VelsadexException(ResourceStrings.fiz(1484010408)); }
 			if (LightWeight) { throw new VelsadexException(ResourceStrings.fiz(1484010086)); }
 
-			RevolveInPlace(ilk, startAngle, deltaAngle, axis, center, slices, true, natureType);
+			RevolveInPlace(this.vertices, startAngle, deltaAngle, axis, center, slices, true, natureType);
 		}
 		
 		internal static M BuildRevolvedMesh<P, M>(Plane plane, IList<P> points, IList<IList<P>> subsetsPoints, double startAngle, double deltaAngle, Vector3D axis, Point3D center, int slices, bool calledByPublic, bool clockwise, bool createInvertedNormals, natureType meshNature) where P : Point2D where M : Mesh, new()
@@ -387,7 +387,7 @@ namespace devDept.Velsadex.Entities
 				meshObj = isStandard3DPoint ? CreatePlanar<M>((IList<Point3D>)(object)points2, (IList<IList<Point3D>>)(object)subsetsPoints, meshNature) : CreatePlanar<M>(plane, (IList<Point2D>)(object)points2, (IList<IList<Point2D>>)(object)subsetsPoints, meshNature);
 				// The planar face is built first only to find its winding relative to the axis;
 				// that result decides whether the final triangles are flipped.
-				mustFlip = meshObj != null && UtilityEx.mhc((IList<IndexTriangle>)meshObj.TriangleIndices, (IList<Point3D>)meshObj.ilk, meshObj.ilk.Length, axis, center, isStandard3DPoint);
+				mustFlip = meshObj != null && UtilityEx.mhc((IList<IndexTriangle>)meshObj.TriangleIndices, (IList<Point3D>)meshObj.vertices, meshObj.vertices.Length, axis, center, isStandard3DPoint);
 			}
 
 			// With caps, the planar face itself is revolved in place; otherwise the side surface
@@ -400,7 +400,7 @@ namespace devDept.Velsadex.Entities
 					{
 						UtilityEx.mhc((IList<IndexTriangle>)meshObj.TriangleIndices);
 					}
-					meshObj.RevolveInPlace(meshObj.ilk, startAngle, deltaAngle, axis, center, slices, calledByPublic, meshNature);
+					meshObj.RevolveInPlace(meshObj.vertices, startAngle, deltaAngle, axis, center, slices, calledByPublic, meshNature);
 					meshObj.RegenMode = regenType.RegenAndCompile;
 				}
 			}
@@ -421,9 +421,9 @@ namespace devDept.Velsadex.Entities
 			{
 				List<IndexTriangle> cleanTri;
 				List<Point3D> cleanVert;
-				Utility.CleanTriangles(meshObj.TriangleIndices, meshObj.ilk, out cleanTri, out cleanVert);
+				Utility.CleanTriangles(meshObj.TriangleIndices, meshObj.vertices, out cleanTri, out cleanVert);
 
-				meshObj.ilk = cleanVert.ToArray();
+				meshObj.vertices = cleanVert.ToArray();
 				meshObj.TriangleIndices = cleanTri.ToArray();
 			}
 
@@ -450,13 +450,13 @@ namespace devDept.Velsadex.Entities
 			meshObj.ApplyNatureAndEdgeStyle(meshNature, edgeStyleType.Sharp);
 			meshObj.RegenMode = regenType.RegenAndCompile;
 
-			TriangulateSweepProfile(isStandard3DPoint, plane, points, startAngle, deltaAngle, axis, center, slices, out meshObj.ilk, out meshObj.TriangleIndices, meshNature);
+			TriangulateSweepProfile(isStandard3DPoint, plane, points, startAngle, deltaAngle, axis, center, slices, out meshObj.vertices, out meshObj.TriangleIndices, meshNature);
 
 			if (subsetsPoints != null)
 			{
 				Point3D[][] verticesSubsets = new Point3D[subsetsPoints.Count + 1][];
 				IndexTriangle[][] trianglesSubsets = new IndexTriangle[subsetsPoints.Count + 1][];
-				verticesSubsets[0] = meshObj.ilk;
+				verticesSubsets[0] = meshObj.vertices;
 				trianglesSubsets[0] = meshObj.TriangleIndices;
 
 				for (int i = 0; i < subsetsPoints.Count; i++)
@@ -464,7 +464,7 @@ namespace devDept.Velsadex.Entities
 					TriangulateSweepProfile(isStandard3DPoint, plane, subsetsPoints[i], startAngle, deltaAngle, axis, center, slices, out verticesSubsets[i + 1], out trianglesSubsets[i + 1], meshNature);
 				}
 
-				MergeLoops(0, verticesSubsets, trianglesSubsets, out meshObj.ilk, out meshObj.TriangleIndices);
+				MergeLoops(0, verticesSubsets, trianglesSubsets, out meshObj.vertices, out meshObj.TriangleIndices);
 			}
 
 			return meshObj;
@@ -496,7 +496,7 @@ namespace devDept.Velsadex.Entities
 			// even for a full turn.
 			int stacks = slices + 1;
 
-			ilk = RevolvePoints(points, startAngle, deltaAngle, axis, center, slices, npts, stacks, meshNature, true);
+			this.vertices = RevolvePoints(points, startAngle, deltaAngle, axis, center, slices, npts, stacks, meshNature, true);
 			
 			IndexLine[] boundary = GetEdgeLines(TriangleIndices, true);
 
@@ -530,7 +530,7 @@ namespace devDept.Velsadex.Entities
 				}
 			}
 
-			if (calledByPublicMethod && UtilityEx.mhc((IList<IndexTriangle>)TriangleIndices, (IList<Point3D>)ilk, ilk.Length, axis, center, true))
+			if (calledByPublicMethod && UtilityEx.mhc((IList<IndexTriangle>)TriangleIndices, (IList<Point3D>)this.vertices, this.vertices.Length, axis, center, true))
 			{
 				FlipNormal();
 			}
@@ -592,7 +592,7 @@ namespace devDept.Velsadex.Entities
 			int xsl = slices + 1;
 			double[] cosx = new double[xsl];
 			double[] sinx = new double[xsl];
-			double x = range.Min;
+			double x = range.Low;
 
 			// Example: a range of length pi with 4 slices gives a step of pi/4, so the angles run
 			// min, min+pi/4, ... min+pi.
@@ -614,7 +614,7 @@ namespace devDept.Velsadex.Entities
 
 			// When building on an existing mesh with a start angle of zero, stack 0 already holds
 			// the original points, so the loop starts at stack 1 and leaves them untouched.
-			int kfor = !alsoForMesh || range.Min != 0.0 ? 0 : 1;
+			int kfor = !alsoForMesh || range.Low != 0.0 ? 0 : 1;
 
 			for (kk = 0; kk < npts; kk++)
 			{
@@ -734,7 +734,7 @@ namespace devDept.Velsadex.Entities
 
 			System.Drawing.PointF[] textureCoordinates;
 			
-			UtilityEx.mhc(Nature, radius, slices, stacks, createNormals, false, out ilk, out TriangleIndices, out CachedNormals, out textureCoordinates);
+			UtilityEx.mhc(Nature, radius, slices, stacks, createNormals, false, out this.vertices, out TriangleIndices, out CachedNormals, out textureCoordinates);
 
 			if (!createNormals)
 			{
@@ -785,7 +785,7 @@ namespace devDept.Velsadex.Entities
 				T firstPolygon = CreatePlanar<T>(points2D, subsetRegions, chordLenRatio, meshNature);
 				// The start cap is flipped when its orientation test against the path start
 				// tangent holds, so it faces the right way at the path start.
-				if (UtilityEx.mhc((IList<IndexTriangle>)firstPolygon.TriangleIndices, (IList<Point3D>)firstPolygon.ilk, path3D.StartTangent)) // Check if vertical orientation match
+				if (UtilityEx.mhc((IList<IndexTriangle>)firstPolygon.TriangleIndices, (IList<Point3D>)firstPolygon.vertices, path3D.StartTangent)) // Check if vertical orientation match
 				{
 					firstPolygon.FlipNormal();
 				}
@@ -855,7 +855,7 @@ namespace devDept.Velsadex.Entities
 					T lastPolygon = CreatePlanar<T>(profileClone, (IList<ICurve>)subsetShapesClone, chordLenRatio, meshNature);
 					Vector3D tanEnd = currCurve.EndTangent;
 					tanEnd.Negate();
-					if (UtilityEx.mhc((IList<IndexTriangle>)lastPolygon.Triangles, (IList<Point3D>)lastPolygon.ilk, tanEnd))
+					if (UtilityEx.mhc((IList<IndexTriangle>)lastPolygon.Triangles, (IList<Point3D>)lastPolygon.vertices, tanEnd))
 					{
 						UtilityEx.mhc((IList<IndexTriangle>)lastPolygon.TriangleIndices);
 					}

@@ -28,7 +28,7 @@ namespace devDept.Velsadex.Entities
             Plane[] frames = UtilityEx.mhc((Curve)path[index], (Plane)null, method);
             // Must match the count SampleSweepVertices uses, or the triangle indices will not line
             // up with the vertex rows.
-            int profileCount = ((ICurve)profileCopy).IsClosed ? profileCopy.ilk.Length + 1 : profileCopy.ilk.Length;
+            int profileCount = ((ICurve)profileCopy).IsClosed ? profileCopy.vertices.Length + 1 : profileCopy.vertices.Length;
             int frameCount = frames.Length;
             int extra = 0;
             // Each non-null end transform adds one extra section row, matching the rows written by
@@ -60,7 +60,7 @@ namespace devDept.Velsadex.Entities
                     SampleSweepVertices(innerLoops[i], endTransforms[0], endTransforms[1], frames, chordalErr, out loopVertices[i + 1]);
                     // Inner loops are counted with the repeated closing point, so they are treated
                     // as closed.
-                    BuildSweepTriangles(loopVertices[i + 1], ((Entity)innerCopies[i]).ilk.Length + 1, frameCount + extra, meshNature, out loopTriangles[i + 1]);
+                    BuildSweepTriangles(loopVertices[i + 1], ((Entity)innerCopies[i]).vertices.Length + 1, frameCount + extra, meshNature, out loopTriangles[i + 1]);
                 }
                 MergeLoops(0, loopVertices, loopTriangles, out vertices, out triangles);
             }
@@ -71,7 +71,7 @@ namespace devDept.Velsadex.Entities
 
             T result = new T();
             result.TriangleIndices = cleanTriangles.ToArray();
-            result.ilk = cleanVertices.ToArray();
+            result.vertices = cleanVertices.ToArray();
             result.Nature = meshNature;
 
             if (profile.IsClosed && capped)
@@ -97,7 +97,7 @@ namespace devDept.Velsadex.Entities
 
                 // The start cap's orientation against the path start tangent decides whether the
                 // sweep's triangles are processed again.
-                if (startCap != null && !UtilityEx.mhc((IList<IndexTriangle>)startCap.TriangleIndices, (IList<Point3D>)startCap.ilk, path[index].StartTangent))
+                if (startCap != null && !UtilityEx.mhc((IList<IndexTriangle>)startCap.TriangleIndices, (IList<Point3D>)startCap.vertices, path[index].StartTangent))
                     UtilityEx.mhc((IList<IndexTriangle>)result.TriangleIndices);
             }
 
@@ -110,7 +110,7 @@ namespace devDept.Velsadex.Entities
             section.Regen(chordalErr);
             // A closed section gets one extra sample that repeats its first point, so the strip
             // closes without wrapping indices; e.g. 8 points give count 9.
-            int count = ((ICurve)section).IsClosed ? section.ilk.Length + 1 : section.ilk.Length;
+            int count = ((ICurve)section).IsClosed ? section.vertices.Length + 1 : section.vertices.Length;
             int frameCount = frames.Length;
             int offset = 0;
             int extra = 0;
@@ -133,9 +133,9 @@ namespace devDept.Velsadex.Entities
                 for (int j = 0; j < count; j++)
                 {
                     if (!((ICurve)start).IsClosed || j < count - 1)
-                        vertices[j] = (Point3D)start.ilk[j].Clone();
+                        vertices[j] = (Point3D)start.vertices[j].Clone();
                     else
-                        vertices[j] = (Point3D)start.ilk[0].Clone();
+                        vertices[j] = (Point3D)start.vertices[0].Clone();
                 }
             }
 
@@ -153,9 +153,9 @@ namespace devDept.Velsadex.Entities
                 for (int j = 0; j < count; j++)
                 {
                     if (!((ICurve)section).IsClosed || j < count - 1)
-                        vertices[j + (i + offset) * count] = (Point3D)section.ilk[j].Clone();
+                        vertices[j + (i + offset) * count] = (Point3D)section.vertices[j].Clone();
                     else
-                        vertices[j + (i + offset) * count] = (Point3D)section.ilk[0].Clone();
+                        vertices[j + (i + offset) * count] = (Point3D)section.vertices[0].Clone();
                 }
             }
 
@@ -169,9 +169,9 @@ namespace devDept.Velsadex.Entities
                 for (int j = 0; j < count; j++)
                 {
                     if (!((ICurve)end).IsClosed || j < count - 1)
-                        vertices[vertices.Length - count + j] = (Point3D)end.ilk[j].Clone();
+                        vertices[vertices.Length - count + j] = (Point3D)end.vertices[j].Clone();
                     else
-                        vertices[vertices.Length - count + j] = (Point3D)end.ilk[0].Clone();
+                        vertices[vertices.Length - count + j] = (Point3D)end.vertices[0].Clone();
                 }
             }
         }
@@ -479,13 +479,13 @@ namespace devDept.Velsadex.Entities
             // rotated half way along the arc.
             double halfAngle = arc.AngleInRadians / 2d;
             double secondStart;
-            double firstStart = secondStart = arc.Domain.t0;
+            double firstStart = secondStart = arc.Domain.Low;
             double secondEnd;
             double firstEnd = secondEnd = arc.Domain.t1;
             startPlane = endPlane = null;
             secondArc = null;
 
-            Vector3D tangent = arc.TangentAt(arc.Domain.t0);
+            Vector3D tangent = arc.TangentAt(arc.Domain.Low);
             movedProfile = profile;
             movedLoops = innerLoops;
             Vector3D adjacent;
@@ -517,12 +517,12 @@ namespace devDept.Velsadex.Entities
                 Vector3D cutDirection;
                 if (Utility.GetCutPlane(tangent, adjacent, arc.EndPoint, false, out endPlane, out cutDirection))
                 {
-                    secondStart = arc.Domain.t0 + halfAngle;
+                    secondStart = arc.Domain.Low + halfAngle;
                     double correction = UtilityEx.mhc(((Entity)profile).Vertices, arc.Center, arc.StartPoint, arc.EndPoint, arc.EndTangent);
                     secondEnd = secondStart + halfAngle + correction;
                     // Only when the start was not already split, rotate the profile to the middle
                     // so both halves share it.
-                    if (firstStart == arc.Domain.t0)
+                    if (firstStart == arc.Domain.Low)
                     {
                         firstStart = secondStart;
                         firstEnd = firstStart - halfAngle;
@@ -534,14 +534,14 @@ namespace devDept.Velsadex.Entities
             if (index == 0 && closedPath)
             {
                 adjacent = UtilityEx.mhc(path[path.Length - 1], true);
-                tangent = arc.TangentAt(arc.Domain.t0);
+                tangent = arc.TangentAt(arc.Domain.Low);
                 Vector3D cutDirection;
                 if (Utility.GetCutPlane(tangent, adjacent, arc.StartPoint, true, out startPlane, out cutDirection))
                 {
-                    secondStart = arc.Domain.t0 + halfAngle;
+                    secondStart = arc.Domain.Low + halfAngle;
                     double correction = UtilityEx.mhc(((Entity)profile).Vertices, arc.Center, arc.StartPoint, arc.StartPoint, arc.StartTangent);
                     secondEnd = secondStart + halfAngle + correction;
-                    if (firstStart == arc.Domain.t0)
+                    if (firstStart == arc.Domain.Low)
                     {
                         firstStart = secondStart;
                         firstEnd = firstStart - halfAngle;
@@ -598,12 +598,12 @@ namespace devDept.Velsadex.Entities
             IndexTriangle[][] triangles = new IndexTriangle[meshes.Length][];
             for (int i = 0; i < vertices.Length; i++)
             {
-                vertices[i] = meshes[i].ilk;
+                vertices[i] = meshes[i].vertices;
                 triangles[i] = meshes[i].TriangleIndices;
             }
             Mesh result = new Mesh(meshNature);
             // The first outerCount inputs are treated as outer loops by MergeLoops.
-            MergeLoops(outerCount, vertices, triangles, out result.ilk, out result.TriangleIndices);
+            MergeLoops(outerCount, vertices, triangles, out result.vertices, out result.TriangleIndices);
             return result;
         }
 
@@ -613,12 +613,12 @@ namespace devDept.Velsadex.Entities
             IndexTriangle[][] triangles = new IndexTriangle[meshes.Length][];
             for (int i = 0; i < vertices.Length; i++)
             {
-                vertices[i] = meshes[i].ilk;
+                vertices[i] = meshes[i].vertices;
                 triangles[i] = meshes[i].TriangleIndices;
             }
             T result = new T();
             result.ApplyNatureAndEdgeStyle(meshNature, edgeStyleType.Sharp);
-            MergeLoops(outerCount, vertices, triangles, out result.ilk, out result.TriangleIndices);
+            MergeLoops(outerCount, vertices, triangles, out result.vertices, out result.TriangleIndices);
             return result;
         }
 
@@ -696,9 +696,9 @@ namespace devDept.Velsadex.Entities
             if (capped)
                 vertexCount += 2;
 
-            ilk = new Point3D[vertexCount];
+            this.vertices = new Point3D[vertexCount];
             if (smooth)
-                CachedNormals = new Vector3D[ilk.Length];
+                CachedNormals = new Vector3D[this.vertices.Length];
 
             double[] ringCos = new double[rings];
             double[] ringSin = new double[rings];
@@ -739,7 +739,7 @@ namespace devDept.Velsadex.Entities
             for (int i = 0; i < ringsToBuild; i++)
             {
                 for (int j = 0; j < sides; j++, index++)
-                    UtilityEx.mhc(Nature, majorRadius, minorRadius, index, ringCos[i % rings], ringSin[i % rings], sideCos[j], sideSin[j], smooth, (IList<Point3D>)ilk, (IList<Vector3D>)CachedNormals);
+                    UtilityEx.mhc(Nature, majorRadius, minorRadius, index, ringCos[i % rings], ringSin[i % rings], sideCos[j], sideSin[j], smooth, (IList<Point3D>)this.vertices, (IList<Vector3D>)CachedNormals);
             }
 
             if (startAngle != 0d)
@@ -785,7 +785,7 @@ namespace devDept.Velsadex.Entities
                 {
                     v0 = index;
                     v1 = index + 1;
-                    v2 = (index + sides) % ilk.Length + 1;
+                    v2 = (index + sides) % this.vertices.Length + 1;
                     if (j == sides - 1)
                     {
                         v1 -= sides;
@@ -793,7 +793,7 @@ namespace devDept.Velsadex.Entities
                     }
                     TriangleIndices[count++] = UtilityEx.CreateTriangle(Nature, v0, v1, v2, v0, v1, v2);
 
-                    v2 = (index + sides) % ilk.Length;
+                    v2 = (index + sides) % this.vertices.Length;
                     v1 = v2 + 1;
                     if (j == sides - 1)
                         v1 -= sides;

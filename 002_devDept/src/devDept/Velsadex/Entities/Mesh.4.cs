@@ -337,7 +337,7 @@ namespace devDept.Velsadex.Entities
 			vertices[k + 2 * slices] = UtilityEx.mhc(Nature, cylLength, cosinus * coneRadius, sinus * coneRadius);
 		}
 
-		vertices[slices * 3] = UtilityEx.mhc(Nature, 0, 0, 0);
+		vertices[slices * 3] = UtilityEx.mhc(Nature, 0.0, 0, 0);
 		vertices[slices * 3 + 1] = UtilityEx.mhc(Nature, coneLength + cylLength, 0, 0);
 
 		// Normal

@@ -743,7 +743,7 @@ namespace devDept.Velsadex.Entities{
                     // subItemsAreVisible is indexed by face, so its length must not exceed the
                     // faces collection.
                     if (selectionInfoItem.subItemsAreVisible[i].IsVisible(data.SelectionStatus))
-                        data.RenderContext.Draw(faces[i].drawMeshSelectionData, primitiveType.Triangles);
+                        data.RenderContext.Draw(faces[i].graph, primitiveType.Triangles);
                 }
 
                 // Removing from stack the selection color shader
@@ -765,7 +765,7 @@ namespace devDept.Velsadex.Entities{
         /// </summary>
         public void CompileSelectedFace(RenderContextBase renderContext, FaceElement faceData)
         {
-            renderContext.Compile(faceData.drawMeshSelectionData, DrawFace, faceData.Triangles);            
+            renderContext.Compile(faceData.graph, DrawFace, faceData.Triangles);            
         }
 
         /// <summary>

@@ -413,10 +413,10 @@ namespace devDept.Velsadex.Entities
 
 					// A reference already given a normal index is skipped, so a triangle merged
 					// into an earlier group is never written twice for this vertex.
-					if (f0.Position == compiled)
+					if (f0.Flags == compiled)
 						continue;
 
-					Vector3D normal0 = triangleNormals[f0.TriangleIndex];
+					Vector3D normal0 = triangleNormals[f0.Index];
 					Vector3D avgNormal0 = normal0;
 
 					bool halfAveraged = false;
@@ -426,18 +426,18 @@ namespace devDept.Velsadex.Entities
 					{
 						TriangleVertexRef f1 = tByV[vi][sti];
 
-						if (f1.Position == compiled)
+						if (f1.Flags == compiled)
 							continue;
 
-						Vector3D normal1 = triangleNormals[f1.TriangleIndex];
+						Vector3D normal1 = triangleNormals[f1.Index];
                         double angle = normal0.X * normal1.X + normal0.Y * normal1.Y + normal0.Z * normal1.Z;
 
 						if (angle > maxAngle)
 						{
 							avgNormal0 = avgNormal0 + normal1;
 
-							tByV[vi][ti] = new TriangleVertexRef(f0.TriangleIndex, listed);
-							tByV[vi][sti] = new TriangleVertexRef(f1.TriangleIndex, listed);
+							tByV[vi][ti] = new TriangleVertexRef(f0.Index, listed);
+							tByV[vi][sti] = new TriangleVertexRef(f1.Index, listed);
 
 							halfAveraged = true;
 						}
@@ -458,7 +458,7 @@ namespace devDept.Velsadex.Entities
 						{
 							TriangleVertexRef f1 = tByV[vi][sti];
 
-							if (f1.Position == listed)
+							if (f1.Flags == listed)
 							{
 								if (bestNormalIndex == -1)
 								{
@@ -479,23 +479,23 @@ namespace devDept.Velsadex.Entities
 											// The vertex is located by position within the
 											// triangle. If a triangle repeats the same vertex,
 											// only the first matching slot is set.
-											if (TriangleIndices[f1.TriangleIndex].V1 == vi)
+											if (TriangleIndices[f1.Index].V1 == vi)
 											{
-												((SmoothTriangle)TriangleIndices[f1.TriangleIndex]).N1 = bestNormalIndex;
+												((SmoothTriangle)TriangleIndices[f1.Index]).N1 = bestNormalIndex;
 											}
-											else if (TriangleIndices[f1.TriangleIndex].V2 == vi)
+											else if (TriangleIndices[f1.Index].V2 == vi)
 											{
-												((SmoothTriangle)TriangleIndices[f1.TriangleIndex]).N2 = bestNormalIndex;
+												((SmoothTriangle)TriangleIndices[f1.Index]).N2 = bestNormalIndex;
 											}
 											else
 											{
-												((SmoothTriangle)TriangleIndices[f1.TriangleIndex]).N3 = bestNormalIndex;
+												((SmoothTriangle)TriangleIndices[f1.Index]).N3 = bestNormalIndex;
 											}
 											break;
 										}
 								}
 
-								tByV[vi][sti] = new TriangleVertexRef(f1.TriangleIndex, compiled);
+								tByV[vi][sti] = new TriangleVertexRef(f1.Index, compiled);
 							}
 						}
 					}
@@ -504,24 +504,24 @@ namespace devDept.Velsadex.Entities
 						// No neighbour lies within the crease angle, so this corner keeps its own
 						// face normal as a new entry.
 						TriangleVertexRef f = tByV[vi][ti];
-						newNormals.Add(triangleNormals[f.TriangleIndex]);
+						newNormals.Add(triangleNormals[f.Index]);
 
 						int cnt = newNormals.Count - 1;
 
-						if (TriangleIndices[f.TriangleIndex].V1 == vi)
+						if (TriangleIndices[f.Index].V1 == vi)
 						{
-							((SmoothTriangle)TriangleIndices[f.TriangleIndex]).N1 = cnt;
+							((SmoothTriangle)TriangleIndices[f.Index]).N1 = cnt;
 						}
-						else if (TriangleIndices[f.TriangleIndex].V2 == vi)
+						else if (TriangleIndices[f.Index].V2 == vi)
 						{
-							((SmoothTriangle)TriangleIndices[f.TriangleIndex]).N2 = cnt;
+							((SmoothTriangle)TriangleIndices[f.Index]).N2 = cnt;
 						}
 						else
 						{
-							((SmoothTriangle)TriangleIndices[f.TriangleIndex]).N3 = cnt;
+							((SmoothTriangle)TriangleIndices[f.Index]).N3 = cnt;
 						}
 
-						tByV[vi][ti] = new TriangleVertexRef(f.TriangleIndex, compiled);
+						tByV[vi][ti] = new TriangleVertexRef(f.Index, compiled);
 					}
 				}
 			}
@@ -566,7 +566,7 @@ namespace devDept.Velsadex.Entities
 				{
 					TriangleVertexRef f = tByV[vi][ti];
 
-					Vector3D triangleNormal = triangleNormals[f.TriangleIndex];
+					Vector3D triangleNormal = triangleNormals[f.Index];
 
 					normal += triangleNormal;
 				}
@@ -588,17 +588,17 @@ namespace devDept.Velsadex.Entities
 					}
 
 					// setting new normals
-					if (TriangleIndices[f.TriangleIndex].V1 == vi)
+					if (TriangleIndices[f.Index].V1 == vi)
 					{
-						((SmoothTriangle)TriangleIndices[f.TriangleIndex]).N1 = normalIndex;
+						((SmoothTriangle)TriangleIndices[f.Index]).N1 = normalIndex;
 					}
-					else if (TriangleIndices[f.TriangleIndex].V2 == vi)
+					else if (TriangleIndices[f.Index].V2 == vi)
 					{
-						((SmoothTriangle)TriangleIndices[f.TriangleIndex]).N2 = normalIndex;
+						((SmoothTriangle)TriangleIndices[f.Index]).N2 = normalIndex;
 					}
 					else
 					{
-						((SmoothTriangle)TriangleIndices[f.TriangleIndex]).N3 = normalIndex;
+						((SmoothTriangle)TriangleIndices[f.Index]).N3 = normalIndex;
 					}
 				}
 			}

@@ -442,6 +442,12 @@ namespace devDept.Velsadex.Entities
 			internal double MinBound;
 			internal double MaxBound;
 			internal Solid3D Owner;
+
+			// Body of the parallel loop that tessellates face i with the group's tolerances. It is
+			// lost and not rebuilt here (trimmed-surface tessellation is a CAD kernel's work).
+			internal void RegenFace(int i)
+			{
+			}
 		}
 
 		/// <summary>
@@ -473,6 +479,12 @@ namespace devDept.Velsadex.Entities
 			internal List<Face> FaceList;
 			internal double Size;
 			internal Solid3D Owner;
+
+			// Body of the parallel loop that rebuilds face i. It is lost and not rebuilt here (the
+			// face rebuild is a CAD kernel's work).
+			internal void RebuildFace(int i)
+			{
+			}
 		}
 
 		internal struct SegmentPairKey
@@ -511,11 +523,26 @@ namespace devDept.Velsadex.Entities
 		{
 			internal Solid3D.Vertex Vertex;
 			internal double Distance;
+
+			// Predicate of the vertex search (lost; written from the caller): a point within
+			// Distance of the vertex.
+			internal bool Matches(Point3D p)
+			{
+				return Point3D.Distance(p, Vertex) <= Distance;
+			}
 		}
 
 		private sealed class EdgeMatch
 		{
 			internal Solid3D.Edge Edge2;
+
+			// Predicate of the edge search (lost; written from the caller): an edge joining the
+			// same two vertices, in either direction.
+			internal bool IsMatch(Solid3D.Edge e)
+			{
+				return e.StartPointIndex == Edge2.StartPointIndex && e.EndPointIndex == Edge2.EndPointIndex
+					|| e.StartPointIndex == Edge2.EndPointIndex && e.EndPointIndex == Edge2.StartPointIndex;
+			}
 		}
 
 		private sealed class OwnerRecord
@@ -523,6 +550,13 @@ namespace devDept.Velsadex.Entities
 			internal int Index;
 			internal double Value;
 			internal Solid3D Owner;
+
+			// Predicate of the new-vertex search (lost; written from the caller): a point within
+			// Value of the owner's vertex Index.
+			internal bool jax(Point3D p)
+			{
+				return Point3D.Distance(p, Owner.Vertices[Index]) <= Value;
+			}
 		}
 
 		private sealed class IntersectionContext2
@@ -541,6 +575,12 @@ namespace devDept.Velsadex.Entities
 			internal List<ICurve>[] CurvesSecond;
 			internal int[] Counts;
 			internal Solid3D Solid;
+
+			// Body of the parallel loop over the intersection pairs. It is lost and is not rebuilt
+			// here (it is a CAD kernel's surface intersection); the curve lists stay empty.
+			internal void Execute(int task)
+			{
+			}
 		}
 
 		#endregion
@@ -728,7 +768,7 @@ namespace devDept.Velsadex.Entities
 
 				bool coplanar;
 
-				if (!faces[parent0].jbq(faces[parent1],out coplanar))
+				if (!faces[parent0].IsOppositePlanar(faces[parent1],out coplanar))
 					return false;
 
 				// Tangent coplanar faces do not form a boundary; only tangent faces that are not
@@ -1091,7 +1131,7 @@ namespace devDept.Velsadex.Entities
 						mesh.RegenMode=regenType.RegenAndCompile;
 
 						// welds the vertices shared by the merged meshes
-						Mesh.WeldVertices(ref mesh.ilk, ref mesh.TriangleIndices);
+						Mesh.WeldVertices(ref mesh.vertices, ref mesh.TriangleIndices);
 
 						if (parent!=null)
 							mesh.CopyAttributes(parent);

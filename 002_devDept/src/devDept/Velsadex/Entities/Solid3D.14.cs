@@ -653,6 +653,30 @@ namespace devDept.Velsadex.Entities
 			}
 			#endregion
 
+			/// <summary>Adds an edge to the parents (once).</summary>
+			internal void jbx(int edgeIndex)
+			{
+				if (Parents == null)
+					Parents = new[] { edgeIndex };
+				else if (Array.IndexOf(Parents, edgeIndex) < 0)
+				{
+					Array.Resize(ref Parents, Parents.Length + 1);
+					Parents[Parents.Length - 1] = edgeIndex;
+				}
+			}
+
+			/// <summary>Replaces the parent edge oldID with newID.</summary>
+			internal void jbx(int oldID, int newID)
+			{
+				ReplaceParent(oldID, newID);
+			}
+
+			/// <summary>True when edge i is one of the parents.</summary>
+			internal bool jbx(Edge[] edges, int i)
+			{
+				return Parents != null && Array.IndexOf(Parents, i) >= 0;
+			}
+
 			internal void RemoveParent(int oldID)
 			{
 				if (Parents == null || Parents.Length == 0)
@@ -717,7 +741,9 @@ namespace devDept.Velsadex.Entities
 			EndToVertex,
 			OnBothEdges,
 			NewEdge,
-			MiddleSubEdge
+			MiddleSubEdge,
+			Excluded,
+			Untouched
 		}
 
 		/// <summary>

@@ -392,7 +392,7 @@ namespace devDept.Velsadex.Entities
 			Vector3D axis = (Vector3D)axisVector.Clone();
 			axis.Normalize();
 
-			startAngle = Utility.FixRevAngle(startAngle, revolveAngle).t0;
+			startAngle = Utility.FixRevAngle(startAngle, revolveAngle).Low;
 
 			// The sweep always uses a positive angle. A negative direction is restored later by
 			// flipping face and loop senses.

@@ -460,8 +460,8 @@ namespace devDept.Velsadex.Entities
                 hasFused++;
 
                 // Mark vertices
-                ((Vertex)ilk[curve1.StartPointIndex]).jbx(edgeIndex);
-                ((Vertex)ilk[curve1.EndPointIndex]).jbx(edgeIndex);
+                ((Vertex)this.vertices[curve1.StartPointIndex]).jbx(edgeIndex);
+                ((Vertex)this.vertices[curve1.EndPointIndex]).jbx(edgeIndex);
 
                 int surf1 = curve1.Parents[0];
                 // Parents[1] is the face that will be deleted; its boundary is folded into surf1.
@@ -497,7 +497,7 @@ namespace devDept.Velsadex.Entities
                             // collected yet, so a new chain begins.
                             if (s1Start == s2Start)
                                 oLoop.Clear();
-                            OrientedEdge[] segments = aSurf2.Loops[i].jbr();
+                            OrientedEdge[] segments = aSurf2.Loops[i].Segments;
                             lo = 0;
                             for (int k = 0; k < segments.Length; k++)
                             {
@@ -540,8 +540,8 @@ namespace devDept.Velsadex.Entities
                                         visitedEdge[orient.CurveIndex] = true;
 
                                         // Mark vertices
-                                        ((Vertex)ilk[edgeArray[orient.CurveIndex].StartPointIndex]).jbx(orient.CurveIndex);
-                                        ((Vertex)ilk[edgeArray[orient.CurveIndex].EndPointIndex]).jbx(orient.CurveIndex);
+                                        ((Vertex)this.vertices[edgeArray[orient.CurveIndex].StartPointIndex]).jbx(orient.CurveIndex);
+                                        ((Vertex)this.vertices[edgeArray[orient.CurveIndex].EndPointIndex]).jbx(orient.CurveIndex);
 
                                         start = orient.CurveIndex;
                                         // Find first edge
@@ -601,7 +601,7 @@ namespace devDept.Velsadex.Entities
                                 normalLoop2++;
                             if (s1Start == s2Start)
                                 oLoop.Clear();
-                            OrientedEdge[] segments = aSurf1.Loops[i].jbr();
+                            OrientedEdge[] segments = aSurf1.Loops[i].Segments;
                             lo2 = 0;
                             for (int j = 0; j < segments.Length; j++)
                             {
@@ -650,8 +650,8 @@ namespace devDept.Velsadex.Entities
                                         visitedEdge[orient.CurveIndex] = true;
 
                                         // Mark vertices
-                                        ((Vertex)ilk[edgeArray[orient.CurveIndex].StartPointIndex]).jbx(orient.CurveIndex);
-                                        ((Vertex)ilk[edgeArray[orient.CurveIndex].EndPointIndex]).jbx(orient.CurveIndex);
+                                        ((Vertex)this.vertices[edgeArray[orient.CurveIndex].StartPointIndex]).jbx(orient.CurveIndex);
+                                        ((Vertex)this.vertices[edgeArray[orient.CurveIndex].EndPointIndex]).jbx(orient.CurveIndex);
 
                                         endEdge = orient.CurveIndex;
                                         break;
@@ -735,13 +735,13 @@ namespace devDept.Velsadex.Entities
             hasFused += JoinEdgesAtVertices();
 
 
-            List<Vertex> sortedVertices = new List<Vertex>(ilk.Length);
+            List<Vertex> sortedVertices = new List<Vertex>(this.vertices.Length);
 
             int toRemove = 0;
             int vertCount;
-            for (vertCount = 0; vertCount < ilk.Length; vertCount++)
+            for (vertCount = 0; vertCount < this.vertices.Length; vertCount++)
             {
-                Vertex aVertex = (Vertex)ilk[vertCount];
+                Vertex aVertex = (Vertex)this.vertices[vertCount];
                 if (aVertex.Parents == null || aVertex.Parents.Length == 0)
                 {
                     // No edge in this vertex remains
@@ -816,7 +816,7 @@ namespace devDept.Velsadex.Entities
                     surfaceCount++;
                 }
             // The arrays are swapped only after every index has been remapped.
-            ilk = sortedVertices.ToArray();
+            this.vertices = sortedVertices.ToArray();
             edgeArray = sortedCurves;
             faceArray = sortedFaces;
 
@@ -838,11 +838,11 @@ namespace devDept.Velsadex.Entities
             for (int i = 0; i < oldIndicesEdges.Length; i++)
                 oldIndicesEdges[i] = -1;
 
-            bool[] visitedVertex = new bool[ilk.Length];
+            bool[] visitedVertex = new bool[this.vertices.Length];
 
-            for (int i = 0; i < ilk.Length; i++)
+            for (int i = 0; i < this.vertices.Length; i++)
             {
-                Vertex aVert = (Vertex)ilk[i];
+                Vertex aVert = (Vertex)this.vertices[i];
                 if (aVert.jbx(edgeArray, i))
                 {
                     // We have a vertex with only two edges
@@ -871,7 +871,7 @@ namespace devDept.Velsadex.Entities
                         edge1Now.StartPointIndex = b;
 
                         // Add parents too
-                        ((Vertex)ilk[b]).jbx(edge2, edge1);
+                        ((Vertex)this.vertices[b]).jbx(edge2, edge1);
                     }
                     else
                     {
@@ -881,12 +881,12 @@ namespace devDept.Velsadex.Entities
                         edge1Now.EndPointIndex = a;
 
                         // Add parents too
-                        ((Vertex)ilk[a]).jbx(edge2, edge1);
+                        ((Vertex)this.vertices[a]).jbx(edge2, edge1);
                     }
 
                     ICurve c;
                     if (edge1Now.Curve is Line)
-                        c = new Line((Point3D)((Point2D)ilk[b]).Clone(), (Point3D)((Point2D)ilk[a]).Clone());
+                        c = new Line((Point3D)((Point2D)this.vertices[b]).Clone(), (Point3D)((Point2D)this.vertices[a]).Clone());
                     else if (edge1Now.Curve is Arc)
                     {
                         // When both outer ends are the same vertex, the two arcs form a full
@@ -896,13 +896,13 @@ namespace devDept.Velsadex.Entities
                         {
                             Circle circle = (Circle)edge1Now.Curve;
                             c = new Circle(circle.Plane, circle.Center, circle.Radius);
-                            if (c.StartPoint.Equals(ilk[b]))
+                            if (c.StartPoint.Equals(this.vertices[b]))
                                 throw new VelsadexException(ResourceStrings.fiz(1484008986));
                         }
                         else
                         {
                             Arc d = (Arc)edge1Now.Curve;
-                            c = new Arc(d.Plane, d.Center, d.Radius, (Point3D)((Point2D)ilk[b]).Clone(), (Point3D)((Point2D)ilk[a]).Clone(), false);
+                            c = new Arc(d.Plane, d.Center, d.Radius, (Point3D)((Point2D)this.vertices[b]).Clone(), (Point3D)((Point2D)this.vertices[a]).Clone(), false);
                         }
 
                     }
@@ -912,13 +912,13 @@ namespace devDept.Velsadex.Entities
                         {
                             Ellipse d = (Ellipse)edge1Now.Curve;
                             c = new Ellipse(d.Plane, d.Center, d.RadiusX, d.RadiusY);
-                            if (c.StartPoint.Equals(ilk[b]))
+                            if (c.StartPoint.Equals(this.vertices[b]))
                                 throw new VelsadexException(ResourceStrings.fiz(1484008986));
                         }
                         else
                         {
                             EllipticalArc d = (EllipticalArc)edge1Now.Curve;
-                            c = new EllipticalArc(d.Plane, d.Center, d.RadiusX, d.RadiusY, (Point3D)((Point2D)ilk[b]).Clone(), (Point3D)((Point2D)ilk[a]).Clone(), false);
+                            c = new EllipticalArc(d.Plane, d.Center, d.RadiusX, d.RadiusY, (Point3D)((Point2D)this.vertices[b]).Clone(), (Point3D)((Point2D)this.vertices[a]).Clone(), false);
                         }
                     }
                     else
@@ -935,7 +935,7 @@ namespace devDept.Velsadex.Entities
                         c = Curve.Merge(curves[0], curves[1]);
 
                         // The merged curve must start at b to match the edge's new start vertex.
-                        if (!c.StartPoint.Equals(ilk[b]))
+                        if (!c.StartPoint.Equals(this.vertices[b]))
                             c.Reverse();
                     }
 

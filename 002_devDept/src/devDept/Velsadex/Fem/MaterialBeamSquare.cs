@@ -1,4 +1,5 @@
 using System.Drawing;
+using devDept.Graphics;
 
 namespace devDept.Velsadex.Fem
 {

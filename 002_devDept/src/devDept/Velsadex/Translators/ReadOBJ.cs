@@ -44,6 +44,49 @@ namespace devDept.Velsadex.Translators
                 Meshes = new List<Mesh>();
                 FaceGroups = new List<FaceGroup>();
             }
+
+            /// <summary>Adds a face set; a null or empty one is ignored.</summary>
+            public void AddFaceGroup(FaceGroup faceGroup)
+            {
+                if (faceGroup != null && faceGroup.Triangles.Count > 0)
+                    FaceGroups.Add(faceGroup);
+            }
+
+            /// <summary>
+            /// One mesh per face set, holding only the vertices its triangles use (renumbered), with
+            /// the set's material name and colour.
+            /// </summary>
+            public IList<Entity> ToEntities(object owner, IList<Point3D> vertices, IList<Vector3D> normals, IList<PointF> textureCoords, Mesh.edgeStyleType edgeStyle, bool plain)
+            {
+                var result = new List<Entity>();
+                foreach (var fg in FaceGroups)
+                {
+                    var map = new Dictionary<int, int>();
+                    var pts = new List<Point3D>();
+                    var tris = new List<IndexTriangle>();
+                    foreach (var t in fg.Triangles)
+                    {
+                        int[] v = { t.V1, t.V2, t.V3 };
+                        for (int i = 0; i < 3; i++)
+                        {
+                            if (!map.TryGetValue(v[i], out int n))
+                            {
+                                n = pts.Count;
+                                map[v[i]] = n;
+                                pts.Add((Point3D)vertices[v[i]].Clone());
+                            }
+                            v[i] = n;
+                        }
+                        tris.Add(new IndexTriangle(v[0], v[1], v[2]));
+                    }
+                    var mesh = new Mesh(pts, tris);
+                    mesh.MaterialName = fg.MaterialName;
+                    mesh.Color = fg.Color;
+                    Meshes.Add(mesh);
+                    result.Add(mesh);
+                }
+                return result;
+            }
         }
 
         /// <summary>
@@ -141,6 +184,16 @@ namespace devDept.Velsadex.Translators
             {
                 return new ObjectState(this);
             }
+
+            // Each block records how many vertices, normals and texture coordinates were read
+            // before it began; negative OBJ indices count back from these.
+            public void AddVertexCount(int count) { _vertexCounts.Add(count); }
+            public void AddNormalCount(int count) { _normalCounts.Add(count); }
+            public void AddTextureCoordCount(int count) { _textureCoordCounts.Add(count); }
+            public void NextBlock() { _current++; }
+            public int GetVertexCount() { return _vertexCounts[Math.Max(0, Math.Min(_current, _vertexCounts.Count - 1))]; }
+            public int GetNormalCount() { return _normalCounts[Math.Max(0, Math.Min(_current, _normalCounts.Count - 1))]; }
+            public int GetTextureCoordCount() { return _textureCoordCounts[Math.Max(0, Math.Min(_current, _textureCoordCounts.Count - 1))]; }
         }
 
         #endregion

@@ -84,7 +84,7 @@ namespace devDept.Velsadex.Translators
 					if (includeWiresAndPoints)
 					{
 						List<StepTranslator.StepEntity> listFeature = new List<StepTranslator.StepEntity>();
-						reader.CollectAas(ref listFeature);
+						reader.getCircleCurves(ref listFeature);
 
 						foreach (StepTranslator.StepEntity sf in listFeature)
 						{
@@ -103,7 +103,7 @@ namespace devDept.Velsadex.Translators
 
 					StepTranslator.StepBlock stepBlock = new StepTranslator.StepBlock();
 					List<StepTranslator.StepBlock> listStepBlock = new List<StepTranslator.StepBlock>();
-					reader.CollectAas(ref listStepBlock);
+					reader.getBlocks(ref listStepBlock);
 
 					reader.ResolveBlocks(ref stepBlock, ref listStepBlock);
 
@@ -203,7 +203,7 @@ namespace devDept.Velsadex.Translators
 						else
 						{
 							List<StepTranslator.StepSurface> listStepSurface = new List<StepTranslator.StepSurface>();
-							reader.CollectAas(ref listStepSurface);
+							reader.getSurfacesList(ref listStepSurface);
 
 							foreach (StepTranslator.StepSurface surface in listStepSurface)
 							{
@@ -1118,8 +1118,8 @@ namespace devDept.Velsadex.Translators
 
 		void LayersAssignment(StepTranslator.StepEntity a)
 		{
-			if (a.contextRef != null && a.contextRef.Layer != null)
-				a.SortKey = AddFontLayer(a.contextRef.Layer);
+			if (a.contextRef != null && a.contextRef.LayerName != null)
+				a.SortKey = AddFontLayer(a.contextRef.LayerName);
 		}
 
 		void LayersAssignment(StepTranslator.StepBlock b)
@@ -1136,7 +1136,7 @@ namespace devDept.Velsadex.Translators
 			if (sh.geometry.contextRef == null)
 				return;
 
-			sh.SortKey = AddFontLayer(sh.geometry.contextRef.Layer);
+			sh.SortKey = AddFontLayer(sh.geometry.contextRef.LayerName);
 		}
 
 		/// <summary>
@@ -1508,7 +1508,7 @@ namespace devDept.Velsadex.Translators
 				// [2, 6] and length 0.1, the surface is 4.4 long and moved by 1.8, so it covers
 				// 1.8 to 6.2. That is 0.2 beyond each end before the trim loops cut it back.
 				Surface sextrusion = swepCurve.ExtrudeAsSurface((1 + length) * extrusionDirection * param.Length)[0];
-				sextrusion.Translate(extrusionDirection * (param.t0 - length * param.Length / 2.0));
+				sextrusion.Translate(extrusionDirection * (param.Low - length * param.Length / 2.0));
 				surfaceRes = Surface.DropLoops(sextrusion, trimCurve);
 			}
 			return surfaceRes;
@@ -2477,6 +2477,14 @@ namespace devDept.Velsadex.Translators
 			public bool Succeeded;
 			public int[] ChunkCounts;
 			public ReadSTEP Owner;
+
+			// Body of the parallel loop (lost; written from its caller): reads the blocks of one
+			// chunk into Output.
+			public void ConvertChunk(int chunk, ParallelLoopState state)
+			{
+				for (int j = ChunkLengths[chunk]; j < ChunkLengths[chunk] + ChunkCounts[chunk] && j < BlockCount; j++)
+					Owner.ReadBlock(BlockList[j], default(angularUnitsType), Output);
+			}
 		}
 
 		private sealed partial class SurfaceConversionJob
@@ -2497,6 +2505,14 @@ namespace devDept.Velsadex.Translators
 			public bool Succeeded;
 			public int[] ChunkCounts;
 			public ReadSTEP Owner;
+
+			// Body of the parallel loop (lost; written from its caller): reads the surfaces of
+			// one chunk into their result slots.
+			public void ConvertChunk(int chunk, ParallelLoopState state)
+			{
+				for (int j = ChunkSizes[chunk]; j < ChunkSizes[chunk] + ChunkCounts[chunk] && j < SurfaceCount; j++)
+					Owner.ReadSurface(Results, j, AngularUnits, Surfaces[j], Color.Beige);
+			}
 		}
 	}
 	#endregion

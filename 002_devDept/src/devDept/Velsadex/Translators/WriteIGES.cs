@@ -462,6 +462,12 @@ namespace devDept.Velsadex.Translators
         {
             public static Comparison<BlockSortItem> comparison;
             public static readonly BlockOrder Instance = new BlockOrder();
+
+            // The sort comparison (lost; written from its caller): shallower nesting first.
+            internal int kvj(BlockSortItem a, BlockSortItem b)
+            {
+                return a.Depth.CompareTo(b.Depth);
+            }
         }
 
         private sealed partial class BlockSortItem
@@ -469,6 +475,11 @@ namespace devDept.Velsadex.Translators
             int depth;
             public BlockSortItem() { }
             KeyValuePair<string, Block> entry;
+
+            internal int Depth { get { return depth; } }
+            internal void kvm(int maxDepth) { depth = maxDepth; }
+            internal void kvm(KeyValuePair<string, Block> keyValue) { entry = keyValue; }
+            internal KeyValuePair<string, Block> kvn() { return entry; }
         }
     }
 }

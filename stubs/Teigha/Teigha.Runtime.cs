@@ -1,0 +1,20 @@
+// Stand-in for the Teigha DWG/DXF library (written from its callers in 003_devDeptVelsadex): the
+// types and members 003 calls. A CAD system's library: it reads and writes no real DWG or DXF file.
+using System;
+using System.Collections;
+using System.Collections.Generic;
+using Teigha.DatabaseServices;
+using Teigha.Geometry;
+
+namespace Teigha.Runtime
+{
+    public partial class Exception : System.Exception
+    {
+    }
+
+    public partial class Services
+    {
+        public void Dispose() { }
+    }
+
+}

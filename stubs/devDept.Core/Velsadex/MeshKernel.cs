@@ -1,0 +1,307 @@
+// Stand-in (written from the callers in 002_devDept's Mesh files): the parts of the missing
+// entity base and geometry utilities that the mesh primitives, their bounding boxes, transforms and
+// normals rest on. Vertices and triangles are made per mesh nature, the box is computed from the
+// vertices, and the sphere and cone/cylinder builders make plain UV meshes. Everything else of the
+// CAD kernel stays a plain stand-in in Generated/.
+using System;
+using System.Collections.Generic;
+using devDept.Geometry;
+using devDept.Velsadex;
+using devDept.Velsadex.Entities;
+using Point = System.Drawing.Point;
+
+namespace devDept.Velsadex.Entities
+{
+    public partial class Entity
+    {
+        /// <summary>The vertices of the entity (meshes keep theirs here).</summary>
+        public Point3D[] vertices;
+
+        public virtual Point3D[] Vertices { get { return vertices; } set { vertices = value; } }
+
+        /// <summary>The same vertices under the other name the entity code reads them by.</summary>
+        public Point3D[] v_ { get { return vertices; } set { vertices = value; } }
+
+        public Point3D BoxMin { get; set; }
+        public Point3D BoxMax { get; set; }
+
+        public regenType RegenMode { get; set; }
+
+        /// <summary>The box of the vertices, through the traversal's transformation when there is one.</summary>
+        protected internal virtual bool ComputeBoundingBox(TraversalParams data, out Point3D boxMin, out Point3D boxMax)
+        {
+            boxMin = null;
+            boxMax = null;
+            Point3D[] points = Vertices;
+            if (points == null || points.Length == 0)
+                return false;
+
+            Transformation t = data != null ? data.Transformation : null;
+            var list = new List<Point3D>(points.Length);
+            foreach (Point3D p in points)
+                list.Add(t == null ? p : t * p);
+
+            Utility.ComputeBoundingBox(list, out boxMin, out boxMax);
+            return true;
+        }
+
+        public void UpdateBoundingBox(TraversalParams data)
+        {
+            if (ComputeBoundingBox(data, out Point3D min, out Point3D max))
+            {
+                BoxMin = min;
+                BoxMax = max;
+            }
+        }
+
+        public void TransformAllVertices(Transformation transform)
+        {
+            if (vertices == null)
+                return;
+            foreach (Point3D p in vertices)
+                p.TransformBy(transform);
+        }
+    }
+}
+
+namespace devDept.Geometry
+{
+    public partial class Utility
+    {
+        public static void ComputeBoundingBox(IList<Point3D> points, out Point3D min, out Point3D max)
+        {
+            min = new Point3D(double.MaxValue, double.MaxValue, double.MaxValue);
+            max = new Point3D(double.MinValue, double.MinValue, double.MinValue);
+            foreach (Point3D p in points)
+            {
+                min.X = Math.Min(min.X, p.X); min.Y = Math.Min(min.Y, p.Y); min.Z = Math.Min(min.Z, p.Z);
+                max.X = Math.Max(max.X, p.X); max.Y = Math.Max(max.Y, p.Y); max.Z = Math.Max(max.Z, p.Z);
+            }
+        }
+
+        public static void ComputeBoundingBox(Point3D[] points, out Point3D min, out Point3D max)
+        {
+            ComputeBoundingBox((IList<Point3D>)points, out min, out max);
+        }
+
+        public static void ComputeBoundingBox(List<Point3D> points, out Point3D min, out Point3D max)
+        {
+            ComputeBoundingBox((IList<Point3D>)points, out min, out max);
+        }
+
+        /// <summary>
+        /// The distinct edges of the triangles: one row per edge holding its two vertices (smaller
+        /// first), the first triangle that has it and the second one (-1 when the edge is free).
+        /// </summary>
+        public static int[,] GetEdgesWithoutDuplicates(IList<IndexTriangle> triangles, int vertexCount)
+        {
+            var rows = new List<int[]>();
+            var index = new Dictionary<long, int>();
+            for (int t = 0; t < triangles.Count; t++)
+            {
+                int[] v = { triangles[t].V1, triangles[t].V2, triangles[t].V3 };
+                for (int k = 0; k < 3; k++)
+                {
+                    int a = Math.Min(v[k], v[(k + 1) % 3]), b = Math.Max(v[k], v[(k + 1) % 3]);
+                    long key = (long)a * vertexCount + b;
+                    if (index.TryGetValue(key, out int row))
+                    {
+                        if (rows[row][3] == -1) rows[row][3] = t;
+                    }
+                    else
+                    {
+                        index[key] = rows.Count;
+                        rows.Add(new[] { a, b, t, -1 });
+                    }
+                }
+            }
+            var result = new int[rows.Count, 4];
+            for (int i = 0; i < rows.Count; i++)
+                for (int j = 0; j < 4; j++)
+                    result[i, j] = rows[i][j];
+            return result;
+        }
+
+        /// <summary>Turns normals by the rotation part of the transformation and makes them unit length again.</summary>
+        public static void TransformNormals(Transformation transform, Vector3D[] normals)
+        {
+            foreach (Vector3D n in normals)
+            {
+                if (n == null) continue;
+                n.TransformBy(transform);
+                n.Normalize();
+            }
+        }
+    }
+
+    public partial class UtilityEx
+    {
+        private static bool IsColor(Mesh.natureType nature)
+        {
+            return nature == Mesh.natureType.MulticolorPlain || nature == Mesh.natureType.MulticolorSmooth;
+        }
+
+        /// <summary>A vertex of the kind the mesh nature stores (coloured natures keep a colour per vertex).</summary>
+        public static Point3D CreateVertex(Mesh.natureType nature, double x, double y, double z)
+        {
+            return IsColor(nature) ? new PointRGB(x, y, z, 0, 0, 0) : new Point3D(x, y, z);
+        }
+
+        public static Point3D mhc(Mesh.natureType nature, double x, double y, double z) { return CreateVertex(nature, x, y, z); }
+
+        public static Point3D Convert(Mesh.natureType nature, double x, double y, double z) { return CreateVertex(nature, x, y, z); }
+
+        /// <summary>A triangle of the kind the mesh nature stores; smooth natures index normals like vertices.</summary>
+        public static IndexTriangle CreateTriangle(Mesh.natureType nature, int v1, int v2, int v3)
+        {
+            return CreateTriangle(nature, v1, v2, v3, v1, v2, v3);
+        }
+
+        public static IndexTriangle CreateTriangle(Mesh.natureType nature, int v1, int v2, int v3, int n1, int n2, int n3)
+        {
+            switch (nature)
+            {
+                case Mesh.natureType.Smooth:
+                case Mesh.natureType.MulticolorSmooth:
+                    return new SmoothTriangle(v1, v2, v3, n1, n2, n3);
+                case Mesh.natureType.ColorSmooth:
+                    return new ColorSmoothTriangle(v1, v2, v3, System.Drawing.Color.Black) { N1 = n1, N2 = n2, N3 = n3 };
+                case Mesh.natureType.RichSmooth:
+                    return new RichSmoothTriangle(v1, v2, v3, n1, n2, n3, -1, -1, -1);
+                case Mesh.natureType.RichPlain:
+                    return new RichTriangle(v1, v2, v3);
+                case Mesh.natureType.ColorPlain:
+                    return new ColorTriangle(v1, v2, v3, System.Drawing.Color.Black);
+                default:
+                    return new IndexTriangle(v1, v2, v3);
+            }
+        }
+
+        public static IndexTriangle mhc(Mesh.natureType nature, int v1, int v2, int v3) { return CreateTriangle(nature, v1, v2, v3); }
+
+        public static IndexTriangle Convert(Mesh.natureType nature, int v1, int v2, int v3) { return CreateTriangle(nature, v1, v2, v3); }
+
+        /// <summary>Reverses the winding of every triangle.</summary>
+        public static void FlipIndexTriangleNormal(IndexTriangle[] triangles)
+        {
+            foreach (IndexTriangle t in triangles)
+                t.Flip();
+        }
+
+        /// <summary>
+        /// A UV sphere about the origin: a pole at each end and stacks - 1 rings of slices vertices
+        /// between them; 2 * slices * (stacks - 1) triangles. Normals (one per vertex) when asked.
+        /// </summary>
+        public static void mhc(Mesh.natureType nature, double radius, int slices, int stacks, bool createNormals, bool invertNormals,
+            out Point3D[] vertices, out IndexTriangle[] triangles, out Vector3D[] normals, out System.Drawing.PointF[] textureCoordinates)
+        {
+            int ringCount = stacks - 1;
+            vertices = new Point3D[2 + ringCount * slices];
+            textureCoordinates = new System.Drawing.PointF[vertices.Length];
+            vertices[0] = CreateVertex(nature, 0, 0, -radius);
+            textureCoordinates[0] = new System.Drawing.PointF(0.5f, 0);
+            for (int r = 0; r < ringCount; r++)
+            {
+                double phi = -Math.PI / 2 + Math.PI * (r + 1) / stacks;
+                for (int s = 0; s < slices; s++)
+                {
+                    double theta = 2 * Math.PI * s / slices;
+                    int i = 1 + r * slices + s;
+                    vertices[i] = CreateVertex(nature, radius * Math.Cos(phi) * Math.Cos(theta), radius * Math.Cos(phi) * Math.Sin(theta), radius * Math.Sin(phi));
+                    textureCoordinates[i] = new System.Drawing.PointF((float)s / slices, (float)(r + 1) / stacks);
+                }
+            }
+            int top = vertices.Length - 1;
+            vertices[top] = CreateVertex(nature, 0, 0, radius);
+            textureCoordinates[top] = new System.Drawing.PointF(0.5f, 1);
+
+            var tris = new List<IndexTriangle>();
+            for (int s = 0; s < slices; s++)
+            {
+                int a = 1 + s, b = 1 + (s + 1) % slices;
+                tris.Add(CreateTriangle(nature, 0, b, a));
+                for (int r = 0; r + 1 < ringCount; r++)
+                {
+                    int a0 = 1 + r * slices + s, b0 = 1 + r * slices + (s + 1) % slices;
+                    int a1 = a0 + slices, b1 = b0 + slices;
+                    tris.Add(CreateTriangle(nature, a0, b0, b1));
+                    tris.Add(CreateTriangle(nature, a0, b1, a1));
+                }
+                int ta = 1 + (ringCount - 1) * slices + s, tb = 1 + (ringCount - 1) * slices + (s + 1) % slices;
+                tris.Add(CreateTriangle(nature, ta, tb, top));
+            }
+            triangles = tris.ToArray();
+
+            normals = null;
+            if (createNormals)
+            {
+                normals = new Vector3D[vertices.Length];
+                for (int i = 0; i < vertices.Length; i++)
+                {
+                    normals[i] = new Vector3D(vertices[i].X, vertices[i].Y, vertices[i].Z);
+                    normals[i].Normalize();
+                    if (invertNormals) normals[i].Negate();
+                }
+            }
+        }
+
+        /// <summary>
+        /// A cone or cylinder along Z: the base ring (slices vertices), then the top ring (slices
+        /// vertices) or, for a zero top radius, the apex. Sides, and fans closing each ring.
+        /// </summary>
+        public static void CreateCone(Mesh.natureType nature, double baseRadius, double topRadius, double height, int slices, bool forceSmooth,
+            out int edgeIndicesCount, out int edgeLoopsCount, out Point3D[] vertices, out IndexTriangle[] triangles, out Vector3D[] normals)
+        {
+            bool hasTop = topRadius >= 1e-9;
+            edgeLoopsCount = hasTop ? 2 : 1;
+            edgeIndicesCount = slices * edgeLoopsCount;
+
+            var pts = new List<Point3D>();
+            for (int s = 0; s < slices; s++)
+            {
+                double theta = 2 * Math.PI * s / slices;
+                pts.Add(CreateVertex(nature, baseRadius * Math.Cos(theta), baseRadius * Math.Sin(theta), 0));
+            }
+            if (hasTop)
+                for (int s = 0; s < slices; s++)
+                {
+                    double theta = 2 * Math.PI * s / slices;
+                    pts.Add(CreateVertex(nature, topRadius * Math.Cos(theta), topRadius * Math.Sin(theta), height));
+                }
+            else
+                pts.Add(CreateVertex(nature, 0, 0, height));
+            vertices = pts.ToArray();
+
+            var tris = new List<IndexTriangle>();
+            for (int s = 0; s < slices; s++)
+            {
+                int a = s, b = (s + 1) % slices;
+                if (hasTop)
+                {
+                    tris.Add(CreateTriangle(nature, a, b, slices + b));
+                    tris.Add(CreateTriangle(nature, a, slices + b, slices + a));
+                }
+                else
+                    tris.Add(CreateTriangle(nature, a, b, slices));
+            }
+            for (int s = 1; s + 1 < slices; s++)
+                tris.Add(CreateTriangle(nature, 0, s + 1, s));
+            if (hasTop)
+                for (int s = 1; s + 1 < slices; s++)
+                    tris.Add(CreateTriangle(nature, slices, slices + s, slices + s + 1));
+            triangles = tris.ToArray();
+
+            normals = null;
+            if (forceSmooth)
+            {
+                normals = new Vector3D[vertices.Length];
+                for (int i = 0; i < vertices.Length; i++)
+                {
+                    normals[i] = new Vector3D(vertices[i].X, vertices[i].Y, 0);
+                    if (!normals[i].Normalize())
+                        normals[i] = new Vector3D(0, 0, 1);
+                }
+            }
+        }
+    }
+}
