@@ -399,7 +399,7 @@ Partial Public Class Class_MZProduct
     ''' TypeID gives "Undefined TypeID!" and a failure gives the error text, so callers can only
     ''' tell these apart by the text.
     ''' </summary>
-    Public Function GetTypeName_ByID(ByVal TableName As String, ByVal TypeID As Integer, ByVal Language As String, ByRef ResultInfo As String) As String
+    Public Function GetTypeName_ByID(ByVal TableName As String, ByVal TypeID As Integer, ByVal Language As String, Optional ByRef ResultInfo As String = "") As String
         WriteLog(System.Reflection.MethodBase.GetCurrentMethod().Name)
         Dim ExecCMD As String
         Dim Result As New StringBuilder(4000)

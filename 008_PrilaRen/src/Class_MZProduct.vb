@@ -85,109 +85,7 @@ Partial Public Class Class_MZProduct
 #End Region
 
 #Region "DLL接口"
-
-    ''' <summary>
-    ''' Every import below uses ANSI marshalling, so Chinese text passes through the system ANSI
-    ''' code page. StdCall must match how MZFanDll.dll exports each function.
-    ''' </summary>
-    <DllImport("MZFanDll.dll", EntryPoint:="GET_DLL_VERSION", CharSet:=CharSet.Ansi, CallingConvention:=CallingConvention.StdCall)> _
-    Public Shared Function GET_DLL_VERSION() As Integer
-    End Function
-
-    <DllImport("MZFanDll.dll", EntryPoint:="SET_DBPATHNAME", CharSet:=CharSet.Ansi, CallingConvention:=CallingConvention.StdCall)> _
-    Public Shared Function SET_DBPATHNAME(ByVal DbPathName As String, ByVal ErrInfo As StringBuilder) As Integer
-    End Function
-
-    <DllImport("MZFanDll.dll", EntryPoint:="GET_CURRENT_DBNAME", CharSet:=CharSet.Ansi, CallingConvention:=CallingConvention.StdCall)> _
-    Public Shared Function GET_CURRENT_DBNAME(ByVal DbName As StringBuilder, ByVal ErrInfo As StringBuilder) As Integer
-    End Function
-
-    ''' <summary>
-    ''' Language defaults to 1. GetTypes passes 1 for "CH" and 2 otherwise.
-    ''' </summary>
-    <DllImport("MZFanDll.dll", EntryPoint:="GET_PRODUCT_TYPE", CharSet:=CharSet.Ansi, CallingConvention:=CallingConvention.StdCall)> _
-    Public Shared Function GET_PRODUCT_TYPE(ByVal rslt As StringBuilder, ByVal Errinfo As StringBuilder, Optional ByVal Language As Integer = 1) As Integer
-    End Function
-
-    <DllImport("MZFanDll.dll", EntryPoint:="GET_BLADE_TYPE", CharSet:=CharSet.Ansi, CallingConvention:=CallingConvention.StdCall)> _
-    Public Shared Function GET_BLADE_TYPE(ByVal rslt As StringBuilder, ByVal Errinfo As StringBuilder, Optional ByVal Language As Integer = 1) As Integer
-    End Function
-
-    <DllImport("MZFanDll.dll", EntryPoint:="GET_INLET_TYPE", CharSet:=CharSet.Ansi, CallingConvention:=CallingConvention.StdCall)> _
-    Public Shared Function GET_INLET_TYPE(ByVal rslt As StringBuilder, ByVal Errinfo As StringBuilder, Optional ByVal Language As Integer = 1) As Integer
-    End Function
-
-    <DllImport("MZFanDll.dll", EntryPoint:="GET_MASK_TYPE", CharSet:=CharSet.Ansi, CallingConvention:=CallingConvention.StdCall)> _
-    Public Shared Function GET_MASK_TYPE(ByVal rslt As StringBuilder, ByVal Errinfo As StringBuilder, Optional ByVal Language As Integer = 1) As Integer
-    End Function
-
-    <DllImport("MZFanDll.dll", EntryPoint:="GET_PHASE_TYPE", CharSet:=CharSet.Ansi, CallingConvention:=CallingConvention.StdCall)> _
-    Public Shared Function GET_PHASE_TYPE(ByVal rslt As StringBuilder, ByVal Errinfo As StringBuilder, Optional ByVal Language As Integer = 1) As Integer
-    End Function
-
-    <DllImport("MZFanDll.dll", EntryPoint:="GET_MATERIAL_TYPE", CharSet:=CharSet.Ansi, CallingConvention:=CallingConvention.StdCall)> _
-    Public Shared Function GET_MATERIAL_TYPE(ByVal rslt As StringBuilder, ByVal Errinfo As StringBuilder, Optional ByVal Language As Integer = 1) As Integer
-    End Function
-
-    <DllImport("MZFanDll.dll", EntryPoint:="GET_WHEEL_TYPE", CharSet:=CharSet.Ansi, CallingConvention:=CallingConvention.StdCall)> _
-    Public Shared Function GET_WHEEL_TYPE(ByVal rslt As StringBuilder, ByVal Errinfo As StringBuilder, Optional ByVal Language As Integer = 1) As Integer
-    End Function
-
-    <DllImport("MZFanDll.dll", EntryPoint:="GET_PRODUCTLIST", CharSet:=CharSet.Ansi, CallingConvention:=CallingConvention.StdCall)> _
-    Public Shared Function GET_PRODUCTLIST(ByVal rslt As StringBuilder, ByVal Errinfo As StringBuilder) As Integer
-    End Function
-
-    <DllImport("MZFanDll.dll", EntryPoint:="GET_TECHNICAL_DATA", CharSet:=CharSet.Ansi, CallingConvention:=CallingConvention.StdCall)> _
-    Public Shared Function GET_TECHNICAL_DATA(ByVal ProductName As String, ByVal rslt As StringBuilder, ByVal Errinfo As StringBuilder) As Integer
-    End Function
-
-    <DllImport("MZFanDll.dll", EntryPoint:="SEARCH_PRODUCTS", CharSet:=CharSet.Ansi, CallingConvention:=CallingConvention.StdCall)> _
-    Public Shared Function SEARCH_PRODUCTS(ByVal RequestStr As String, ByVal ProductList As StringBuilder, ByVal Errinfo As StringBuilder) As Integer
-    End Function
-
-    ''' <summary>
-    ''' MaxCount is passed to the native search together with the Result buffer.
-    ''' </summary>
-    <DllImport("MZFanDll.dll", EntryPoint:="SEARCH_PRODUCTS_ALL_LIMIT", CharSet:=CharSet.Ansi, CallingConvention:=CallingConvention.StdCall)> _
-    Public Shared Function SEARCH_PRODUCTS_ALL_LIMIT(ByVal RequestStr As String, ByVal Result As StringBuilder, ByVal MaxCount As Integer, ByVal Errinfo As StringBuilder) As Integer
-    End Function
-
-    <DllImport("MZFanDll.dll", EntryPoint:="GET_PRODUCT_INFO", CharSet:=CharSet.Ansi, CallingConvention:=CallingConvention.StdCall)> _
-    Public Shared Function GET_PRODUCT_INFO(ByVal ProductName As String, ByVal FieldList As String, ByVal ProductInfo As StringBuilder, ByVal Errinfo As StringBuilder) As Integer
-    End Function
-
-    <DllImport("MZFanDll.dll", EntryPoint:="GET_PRODUCT_TESTINFO", CharSet:=CharSet.Ansi, CallingConvention:=CallingConvention.StdCall)> _
-    Public Shared Function GET_PRODUCT_TESTINFO(ByVal ProductName As String, ByVal TestInfo As StringBuilder, ByVal Errinfo As StringBuilder) As Integer
-    End Function
-
-    <DllImport("MZFanDll.dll", EntryPoint:="GET_PRODUCT_TESTINFO_NOBASE", CharSet:=CharSet.Ansi, CallingConvention:=CallingConvention.StdCall)> _
-    Public Shared Function GET_PRODUCT_TESTINFO_NOBASE(ByVal ProductName As String, ByVal TestInfo As StringBuilder, ByVal Errinfo As StringBuilder) As Integer
-    End Function
-
-    <DllImport("MZFanDll.dll", EntryPoint:="GET_TESTINFO_BYID", CharSet:=CharSet.Ansi, CallingConvention:=CallingConvention.StdCall)> _
-    Public Shared Function GET_TESTINFO_BYID(ByVal TestID As String, ByVal TestInfo As StringBuilder, ByVal Errinfo As StringBuilder) As Integer
-    End Function
-
-    <DllImport("MZFanDll.dll", EntryPoint:="GET_PRODUCT_TESTDATA", CharSet:=CharSet.Ansi, CallingConvention:=CallingConvention.StdCall)> _
-    Public Shared Function GET_PRODUCT_TESTDATA(ByVal TestID As String, ByVal TestData As StringBuilder, ByVal Errinfo As StringBuilder) As Integer
-    End Function
-
-    <DllImport("MZFanDll.dll", EntryPoint:="GET_GRAPH", CharSet:=CharSet.Ansi, CallingConvention:=CallingConvention.StdCall)> _
-    Public Shared Function GET_GRAPH(ByVal ProductName As String, ByVal GraphType As Integer, ByVal GraphPathName As StringBuilder, ByVal Errinfo As StringBuilder) As Integer
-    End Function
-
-    <DllImport("MZFanDll.dll", EntryPoint:="CALC_FANGRID", CharSet:=CharSet.Ansi, CallingConvention:=CallingConvention.StdCall)> _
-    Public Shared Function CALC_FANGRID(ByVal RequestStr As String, ByVal ResultStr As StringBuilder, ByVal Errinfo As StringBuilder) As Integer
-    End Function
-
-    ''' <summary>
-    ''' CmdType 0 is the query form used by every method in this class, with results returned as
-    ''' ';'-separated text.
-    ''' </summary>
-    <DllImport("MZFanDll.dll", EntryPoint:="EXEC_CMD", CharSet:=CharSet.Ansi, CallingConvention:=CallingConvention.StdCall)> _
-    Public Shared Function EXEC_CMD(ByVal CmdType As Integer, ByVal CmdLine As String, ByVal Result As StringBuilder, ByVal Errinfo As StringBuilder) As Integer
-    End Function
-
+    ' The 22 entry points of the collection file: Class_MZProduct.Sqlite.vb.
 #End Region
 
 #Region "不带事务的通用接口"
@@ -428,7 +326,7 @@ Partial Public Class Class_MZProduct
     ''' <param name="ResultInfo"></param>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Function GetPowerPhase_ByID(ByVal TypeID As String, ByRef ResultInfo As String) As Integer
+    Public Function GetPowerPhase_ByID(ByVal TypeID As String, Optional ByRef ResultInfo As String = "") As Integer
         '====================================================================
         '获得供电电源相数
         '====================================================================

@@ -16,6 +16,14 @@ Partial Public Class Class_SPecPDF
     Private m_StdPageMaxWidth As Double       '标准规格书宽度
     Private m_StdPageContentStart As Point
     Private m_StdPageContentEnd As Point
+
+    Public Sub New(ByVal FanData As Class_MZProduct.ProductAllData, ByVal AirFlowFile As String, ByVal PowerFile As String, ByVal EffFile As String)
+        _m_fandata = FanData
+        _m_AirFlowFile = AirFlowFile
+        _m_PowerFile = PowerFile
+        _m_EffFile = EffFile
+        QP = New PDFLIB.PDFLibrary
+    End Sub
     ''' <summary>
     ''' A subsetted font carries only the characters of str, so every string drawn needs its own
     ''' call with that same text. A CharSetIdx of 0 or an empty FontName means the default for

@@ -10,13 +10,13 @@ Partial Public Class Form_DLLTEST
     ''' 字符拼接操作时使用，拼接原数据库文件夹下路径
     ''' </summary>
     ''' <remarks></remarks>
-    Private m_OldDB As Text.StringBuilder
+    Private m_OldDB As New Text.StringBuilder(4000)
 
     ''' <summary>
     ''' 字符拼接操作时使用，拼接新数据库文件夹下路径
     ''' </summary>
     ''' <remarks></remarks>
-    Private m_NewDB As Text.StringBuilder
+    Private m_NewDB As New Text.StringBuilder(4000)
 
 
 #End Region

@@ -198,7 +198,7 @@ Partial Public Class Form_Curve
 
     Private Sub TextBox_Airflow_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox_Airflow.KeyPress, TextBox_Density.KeyPress, TextBox_StPressure.KeyPress
         If (Char.IsDigit(e.KeyChar) Or e.KeyChar = ControlChars.Back Or e.KeyChar = _
-            ControlChars.Del Or e.KeyChar = ".") Then
+            Chr(127) Or e.KeyChar = ".") Then
             ' A second decimal point is rejected; setting Handled to True drops the key.
             If (e.KeyChar = "." And InStr(sender.Text, ".") > 0) Then
                 e.Handled = True

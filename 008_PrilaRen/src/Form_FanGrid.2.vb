@@ -28,7 +28,7 @@ Partial Public Class Form_FanGrid
     Dim m_WorkPoint_Octave(0) As Series
 
     Dim m_Airflow_DPClick As New Series("Clicked")
-    Dim m_AllFansGet As Boolean = False 'Trigger to kill BGW thread
+    Friend m_AllFansGet As Boolean = False 'Trigger to kill BGW thread
 
     ''' <summary>
     ''' -1 means no fan image is shown yet; check for it before using this as an index.

@@ -39,7 +39,6 @@ Partial Class Form_Spec
         Me.Chart_Power = New System.Windows.Forms.DataVisualization.Charting.Chart()
         Me.Chart_Eff = New System.Windows.Forms.DataVisualization.Charting.Chart()
         Me.PrintDialog1 = New System.Windows.Forms.PrintDialog()
-        Me.PrintForm1 = New Microsoft.VisualBasic.PowerPacks.Printing.PrintForm(Me.components)
         Me.Button_Close = New System.Windows.Forms.Button()
         Me.RichTextBox_Basic = New System.Windows.Forms.RichTextBox()
         Me.RichTextBox_Struct = New System.Windows.Forms.RichTextBox()
@@ -173,14 +172,6 @@ Partial Class Form_Spec
         'PrintDialog1
         '
         Me.PrintDialog1.UseEXDialog = True
-        '
-        'PrintForm1
-        '
-        Me.PrintForm1.DocumentName = "document"
-        Me.PrintForm1.Form = Me
-        Me.PrintForm1.PrintAction = System.Drawing.Printing.PrintAction.PrintToPrinter
-        Me.PrintForm1.PrinterSettings = CType(resources.GetObject("PrintForm1.PrinterSettings"), System.Drawing.Printing.PrinterSettings)
-        Me.PrintForm1.PrintFileName = Nothing
         '
         'Button_Close
         '
@@ -563,7 +554,6 @@ Partial Class Form_Spec
     Friend WithEvents Chart_Power As System.Windows.Forms.DataVisualization.Charting.Chart
     Friend WithEvents Chart_Eff As System.Windows.Forms.DataVisualization.Charting.Chart
     Friend WithEvents PrintDialog1 As System.Windows.Forms.PrintDialog
-    Friend WithEvents PrintForm1 As Microsoft.VisualBasic.PowerPacks.Printing.PrintForm
     Friend WithEvents Button_Close As System.Windows.Forms.Button
     Friend WithEvents RichTextBox_Basic As System.Windows.Forms.RichTextBox
     Friend WithEvents RichTextBox_electric As System.Windows.Forms.RichTextBox

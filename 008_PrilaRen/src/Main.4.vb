@@ -184,8 +184,6 @@ Partial Public Class Main
 	''' index 0 as no filter.
 	''' </summary>
 	Public Sub QueryConditionsPreSet()
-		Dim connection As New OleDbConnection
-		Dim command As New OleDbCommand
 		Dim ErrMessage As String = "OK"
 		Dim ListViewItem_result As New ListViewItem
 		Dim wsDataIO = New Class_MZProduct()

@@ -304,6 +304,13 @@ Partial Public Class Main
 
     End Sub
     ''' <summary>
+    ''' Selects Value when the list holds it and otherwise keeps the selection, as the .NET ComboBox
+    ''' does for SelectedItem; Mono's clears the selection instead.
+    ''' </summary>
+    Private Sub SelectItem(ByVal Box As ComboBox, ByVal Value As String)
+        If Box.Items.Contains(Value) Then Box.SelectedItem = Value
+    End Sub
+    ''' <summary>
     ''' Every control is left unchanged when the file does not exist.
     ''' </summary>
     Public Sub LoadSelectingSet(ByVal CFGFile As String)
@@ -311,18 +318,18 @@ Partial Public Class Main
             Exit Sub
         End If
 
-        ComboBox_FanType.SelectedItem = GetSettingStr("SELECTINGS", "ProductType", "0", CFGFile)
-        ComboBox_Application.SelectedItem = GetSettingStr("SELECTINGS", "Application", "0", CFGFile)
-        ComboBox_MotorType.SelectedItem = GetSettingStr("SELECTINGS", "MotorType", "0", CFGFile)
+        SelectItem(ComboBox_FanType, GetSettingStr("SELECTINGS", "ProductType", "0", CFGFile))
+        SelectItem(ComboBox_Application, GetSettingStr("SELECTINGS", "Application", "0", CFGFile))
+        SelectItem(ComboBox_MotorType, GetSettingStr("SELECTINGS", "MotorType", "0", CFGFile))
         CheckBox_Size.Checked = CBool(GetSettingStr("SELECTINGS", "SizeLimit", "0", CFGFile))
         TextBox_MinSize.Text = GetSettingStr("SELECTINGS", "SizeMin", "0", CFGFile)
         TextBox_MaxSize.Text = GetSettingStr("SELECTINGS", "SizeMax", "0", CFGFile)
-        ComboBox_Direction_Inlet.SelectedItem = GetSettingStr("SELECTINGS", "Direction_Inlet", "0", CFGFile)
-        ComboBox_Housing.SelectedItem = GetSettingStr("SELECTINGS", "Housing", "0", CFGFile)
-        ComboBox_Pole.SelectedItem = GetSettingStr("SELECTINGS", "Pole", "0", CFGFile)
-        ComboBox_supply.SelectedItem = GetSettingStr("SELECTINGS", "Supply", "0", CFGFile)
-        ComboBox_Voltage.SelectedItem = GetSettingStr("SELECTINGS", "Voltage", "0", CFGFile)
-        ComboBox_Frequency.SelectedItem = GetSettingStr("SELECTINGS", "Frequency", "0", CFGFile)
+        SelectItem(ComboBox_Direction_Inlet, GetSettingStr("SELECTINGS", "Direction_Inlet", "0", CFGFile))
+        SelectItem(ComboBox_Housing, GetSettingStr("SELECTINGS", "Housing", "0", CFGFile))
+        SelectItem(ComboBox_Pole, GetSettingStr("SELECTINGS", "Pole", "0", CFGFile))
+        SelectItem(ComboBox_supply, GetSettingStr("SELECTINGS", "Supply", "0", CFGFile))
+        SelectItem(ComboBox_Voltage, GetSettingStr("SELECTINGS", "Voltage", "0", CFGFile))
+        SelectItem(ComboBox_Frequency, GetSettingStr("SELECTINGS", "Frequency", "0", CFGFile))
         CheckBox_AirFlow.Checked = CBool(GetSettingStr("SELECTINGS", "WorkPointLimit", "0", CFGFile))
         TextBox_AirFlow.Text = GetSettingStr("SELECTINGS", "AirFlow", "2500", CFGFile)
         ComboBox_AirflowUnit.Text = GetSettingStr("SELECTINGS", "AirFlowUnit", "m³/h", CFGFile)
@@ -344,9 +351,9 @@ Partial Public Class Main
         TextBox_Altitude.Text = GetSettingStr("SELECTINGS", "Altitude", "0", CFGFile)
         TextBox_suctionT.Text = GetSettingStr("SELECTINGS", "Temperature", "20", CFGFile)
 
-        ComboBox_control.SelectedItem = GetSettingStr("SELECTINGS", "Controller", "0", CFGFile)
-        ComboBox_ProtectionLevel.SelectedItem = GetSettingStr("SELECTINGS", "IPClass", "0", CFGFile)
-        ComboBox_Insulation.SelectedItem = GetSettingStr("SELECTINGS", "Insulation", "0", CFGFile)
+        SelectItem(ComboBox_control, GetSettingStr("SELECTINGS", "Controller", "0", CFGFile))
+        SelectItem(ComboBox_ProtectionLevel, GetSettingStr("SELECTINGS", "IPClass", "0", CFGFile))
+        SelectItem(ComboBox_Insulation, GetSettingStr("SELECTINGS", "Insulation", "0", CFGFile))
         CheckBox_MaxSpeed.Checked = CBool(GetSettingStr("SELECTINGS", "SpeedLimit", "0", CFGFile))
         TextBox_MaxSpeed.Text = GetSettingStr("SELECTINGS", "MaxSpeed", "3000", CFGFile)
         CheckBox_Noise.Checked = CBool(GetSettingStr("SELECTINGS", "NoiseLimit", "0", CFGFile))
