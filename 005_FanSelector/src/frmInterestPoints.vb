@@ -229,7 +229,7 @@ Public Class frmInterestPoints
         ' (×1.2) gives Q ×1.2, P ×1.44 and power ×1.728. Both values must be positive for the
         ' ratio to hold. The focus check stops the speed set by the volume handler from rescaling
         ' again.
-        If e.NewValue > 0 And e.OldValue > 0 And Me.txtSpeed.EditorContainsFocus Then
+        If Me.txtSpeed.EditorContainsFocus AndAlso e.NewValue > 0 AndAlso e.OldValue > 0 Then
             If Not lokVolume.Checked Then Me.txtVolume.EditValue = Me.txtVolume.EditValue * (e.NewValue / e.OldValue)
             If Not lokPressure.Checked Then Me.txtPressure.EditValue = Me.txtPressure.EditValue * (e.NewValue / e.OldValue) ^ 2
             Me.txtPower.EditValue = Me.txtPower.EditValue * (e.NewValue / e.OldValue) ^ 3

@@ -2,6 +2,10 @@ Public Class frmPrintOptions
 
     Private Sub frmPrintOptions_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Call clsLanguageEngine.ProcessLanguage(Me)
+        ' The sound design and isolator sheets are offered only where the licence allows those
+        ' screens.
+        chkSoundDesign.Visible = frmMain.Licence("AllowSoundDesign").AsBoolean(False)
+        chkIsolator.Visible = frmMain.Licence("AllowIsolatorSelection").AsBoolean(False)
         ' Sets the starting Continue state; the handler reads neither sender nor e, so passing
         ' Nothing is harmless.
         chkPrintTechnical_CheckedChanged(sender, Nothing)

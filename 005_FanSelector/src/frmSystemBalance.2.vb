@@ -16,7 +16,24 @@ Partial Public Class frmSystemBalance
                 node.SetValue(colStaticEfficiency, Fan.SelectionStaticEfficiency)
             End If
         Next
-        If UpdateChart Then Me.RefreshInterestPoints(Fan.Guid.ToString())
+        If UpdateChart Then Me.RefreshInterestPoints(Fan.Guid)
+    End Sub
+
+    ''' <summary>
+    ''' Opens frmInterestPoints on a point. The default instance is a new form after each close,
+    ''' so its OnApply is joined (once) every time.
+    ''' </summary>
+    Private Sub EditInterestPoint(ByVal InterestPoint As RALVOTROFan)
+        RemoveHandler frmInterestPoints.OnApply, AddressOf InterestPoints_OnApply
+        AddHandler frmInterestPoints.OnApply, AddressOf InterestPoints_OnApply
+        frmInterestPoints.SetupForm(InterestPoint)
+    End Sub
+
+    ''' <summary>
+    ''' frmInterestPoints hands a point back when editing it ends (Apply, Close, or another point).
+    ''' </summary>
+    Private Sub InterestPoints_OnApply(ByVal InterestPoint As RALVOTROFan)
+        Me.UpdateInterestPoint(InterestPoint, True)
     End Sub
 
 End Class

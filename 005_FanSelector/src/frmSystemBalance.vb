@@ -19,7 +19,7 @@ Public Class frmSystemBalance
     ''' see the change.
     ''' </summary>
     Public Conditions As New Conditions With {.RelativeHumidity = 0, .cTestDensity = 1.2, .cTestTemperature = 20, .StandardDensity = 1.2}
-    Public DeleteInterestPoint As New LangText("Please confirm you wish to delete this Interest Point?", "")
+    Public DeleteInterestPoint As New LangText("DeleteInterestPoint", "Please confirm you wish to delete this Interest Point?")
     ''' <summary>
     ''' Used by SelectFan to build the base fan from the chosen group and size.
     ''' </summary>
@@ -114,7 +114,7 @@ Public Class frmSystemBalance
         Dim ChartCurves As IPointList
         Dim MaxX As Double = 0
         Dim MaxY As Double = 0
-        ' Minima start at Double.MaxValue so the first point sets them. With no untagged points
+        ' Minima start at Double.MaxValue so the first point sets them. With no base chart points
         ' the range stays 0 to MaxValue.
         Dim MinX As Double = Double.MaxValue
         Dim MinY As Double = Double.MaxValue
@@ -123,10 +123,11 @@ Public Class frmSystemBalance
         Dim SystemCurveMinX As Double = Double.MaxValue
 
 
+        Dim TagGuid As System.Guid
         For iChartCurveIndex = 0 To CurveList.Count - 1
-            ' Only untagged curves set the range; in VB a Tag of Nothing also equals "". Every
-            ' curve added below carries a tag, so system and fan curves never widen the range.
-            If CurveList(iChartCurveIndex).Tag = "" Then
+            ' Only the base chart's curves set the range. Every curve added below carries a tag
+            ' that starts with its fan's Guid, so system and fan curves never widen the range.
+            If Not System.Guid.TryParse(Strings.Left(CStr(CurveList(iChartCurveIndex).Tag), 36), TagGuid) Then
                 ChartCurves = CurveList(iChartCurveIndex).Points
                 For iPointIndex = 0 To ChartCurves.Count - 1
                     If MaxX < ChartCurves(iPointIndex).X Then
@@ -187,7 +188,7 @@ Public Class frmSystemBalance
                     Dim MinSpeed As Double = Math.Sqrt(SystemCurveMinY / k)
 
                     ' With k = 0 the quotient is infinite and with k NaN it is NaN. In those cases
-                    ' the curve starts at the untagged minimum instead.
+                    ' the curve starts at the base chart's minimum instead.
                     If Not Double.IsInfinity(MinSpeed) And Not Double.IsNaN(MinSpeed) Then
                         SystemCurveMinX = MinSpeed
                     End If
@@ -243,9 +244,10 @@ Public Class frmSystemBalance
                 'Add Volume Pressure for interest point
                 Dim VolumePressurePoints As New PointPairList
                 ' Only the first curve of the fan is plotted, from PlotStartPoint to PlotEndPoint
-                ' inclusive, with the fan's SelectionSpeed passed to ScalePerformance.
+                ' inclusive (or its last point, where the curve holds fewer points), with the
+                ' fan's SelectionSpeed passed to ScalePerformance.
                 With CurrentInterestPointFan.Curves.Item(0)
-                    For index As Integer = CurrentInterestPointFan.ChartOptions.PlotStartPoint To CurrentInterestPointFan.ChartOptions.PlotEndPoint
+                    For index As Integer = CurrentInterestPointFan.ChartOptions.PlotStartPoint To Math.Min(CurrentInterestPointFan.ChartOptions.PlotEndPoint, .Volume.Length - 1)
                         Dim Volume As Double = .Volume(index)
                         Dim Pressure As Double = .Pressure(index)
                         Dim Power As Double = .Power(index)
@@ -278,7 +280,7 @@ Public Class frmSystemBalance
 
     Public Sub RefreshEntireChart()
         ' The base chart is built first so the range scan in RefreshInterestPoints sees its
-        ' untagged curves.
+        ' curves.
         Charting.CreateGraph(Me.chtSystemBalance, SystemBalance.BaseFan, Nothing)
         Me.RefreshInterestPoints("")
     End Sub
@@ -674,7 +676,7 @@ Public Class frmSystemBalance
         NewNode.Tag = ralvotroFan
 
         ' frmInterestPoints is the form's default instance, shared by every point.
-        frmInterestPoints.SetupForm(ralvotroFan)
+        Me.EditInterestPoint(ralvotroFan)
     End Sub
 
     Private Sub btnDeleteInterestPoint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDeleteInterestPoint.Click
@@ -714,7 +716,7 @@ Public Class frmSystemBalance
         If Me.tlInterestPoints.FocusedNode Is Nothing Then
             Return
         End If
-        frmInterestPoints.SetupForm(CType(Me.tlInterestPoints.FocusedNode.Tag, RALVOTROFan))
+        Me.EditInterestPoint(CType(Me.tlInterestPoints.FocusedNode.Tag, RALVOTROFan))
     End Sub
 
     Private dragCurve As CurveItem
@@ -774,7 +776,7 @@ Public Class frmSystemBalance
 
                     Me.tlInterestPoints.Refresh()
 
-                    frmInterestPoints.SetupForm(dragFan)
+                    Me.EditInterestPoint(dragFan)
                     If Not frmInterestPoints.Visible Then
                         frmInterestPoints.Show()
                     End If
@@ -1069,7 +1071,7 @@ Public Class frmSystemBalance
         ' Fan laws for a speed change by ratio r = new / old: volume × r, pressure × r², power ×
         ' r³. From 1000 to 1200 rpm r = 1.2, giving × 1.2, × 1.44 and × 1.728. Both speeds must be
         ' positive, and only typed changes count.
-        If e.NewValue > 0 And e.OldValue > 0 And Me.txtSpeed.EditorContainsFocus Then
+        If Me.txtSpeed.EditorContainsFocus AndAlso e.NewValue > 0 AndAlso e.OldValue > 0 Then
             If Me.lokVolume.Checked = False Then Me.txtVolume.EditValue *= e.NewValue / e.OldValue
             If Me.lokPressure.Checked = False Then Me.txtPressure.EditValue *= (e.NewValue / e.OldValue) ^ 2
             ' Power has no lock and always scales.

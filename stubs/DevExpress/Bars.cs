@@ -354,7 +354,9 @@ namespace DevExpress.XtraBars
                 t.Width = Width;
                 if (editValue != null) t.Value = Math.Max(t.Minimum, Math.Min(t.Maximum, Convert.ToInt32(editValue)));
                 t.Scroll += (s, e) => SetByUser(t.Value);
-                return new ToolStripControlHost(t) { AutoSize = false, Width = Width };
+                t.Margin = Padding.Empty;
+                t.MaximumSize = new Size(Width, 22);
+                return new ToolStripControlHost(t) { AutoSize = false, Size = new Size(Width, 22), Padding = Padding.Empty };
             }
             if (Edit is RepositoryItemProgressBar) return new ToolStripProgressBar { Width = Width };
             return new ToolStripLabel(Convert.ToString(editValue));

@@ -477,7 +477,8 @@ namespace DevExpress.XtraEditors
         }
         protected override void OnLayout(LayoutEventArgs e) { if (props != null) ApplyProperties(); base.OnLayout(e); }
         public override bool EditorContainsFocus => box.Focused;
-        protected virtual bool Numeric => props.Mask.MaskType == DevExpress.XtraEditors.Mask.MaskType.Numeric;
+        // A numeric mask or a numeric edit format makes the text a number (empty text: no value).
+        protected virtual bool Numeric => props.Mask.MaskType == DevExpress.XtraEditors.Mask.MaskType.Numeric || props.EditFormat.FormatType == FormatType.Numeric;
 
         protected virtual object ParseText(string text)
         {
