@@ -30,6 +30,23 @@ Partial Public Class frmFanCentrifugalSelect
 
     End Sub
 
+    Private Sub OnFanSelected(ByVal Fan As ObnoNia.RALVOTROFan, ByRef Cancel As Boolean) Handles RALVOTRO.OnFanSelected
+        ' One row per fan, its values in the order of trResults.Columns (in the units of the
+        ' selection). The Tag carries the fan to the technical screen and the project.
+        Dim Motor As Motor = Fan.Motors.ActiveMotor
+        Dim Node As DevExpress.XtraTreeList.Nodes.TreeListNode = trResults.AppendNode(New Object() {Fan.Description, Fan.FanGroupId, Fan.Diameter, Fan.FanStyle, Fan.FanClass, _
+            Math.Round(Fan.SelectionVelocity, 1), Math.Round(Fan.SelectionPower, 2), Math.Round(Fan.SelectionTotalEfficiency, 1), Math.Round(Fan.SelectionStaticEfficiency, 1), _
+            Math.Round(Fan.SelectiondB), Math.Round(Fan.SelectionSpeed), Motor.FrameSize, Motor.RatedPower, Math.Round(Fan.SelectionSpecificFanPower, 2), _
+            Math.Round(Fan.SelectionWideOpenVolume), Motor.Hertz, Motor.Poles, Fan.ErPCompliance.FMEGRatingString}, Nothing)
+        Node.Tag = Fan
+
+        ' The footer and its label show while a listed fan is outside the recommended range.
+        If Not Fan.RecommendedOperatingRange Then
+            trResults.OptionsView.ShowSummaryFooter = True
+            lblOutsideOperatingRange.Visible = True
+        End If
+    End Sub
+
     Private Sub OnFanUnSelected(ByVal Fan As ObnoNia.RALVOTROFan, ByRef Cancel As Boolean) Handles RALVOTRO.OnFanUnSelected
         ' ResultInformation must already exist when selection runs, because every rejected fan is
         ' appended here.

@@ -192,13 +192,13 @@ Public Class frmFanSelection
 
                                 scrollResults.Controls.Add(cmd)
 
+                                ' The height is read from the control just added, after
+                                ' AutoHeight has sized it.
+                                posy += scrollResults.Controls(scrollResults.Controls.Count - 1).Height + 10
+
                                 ' A separator line is added only between groups of the same fan
                                 ' type.
                                 If j < dtNew.Count - 1 Then
-                                    ' The height is read from the control just added, after
-                                    ' AutoHeight has sized it.
-                                    posy += scrollResults.Controls(scrollResults.Controls.Count - 1).Height + 10
-
                                     Dim cp As New CustomPanel.CustomPanel
                                     cp.Location = New Point(posx, posy)
                                     cp.Anchor = AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Right
