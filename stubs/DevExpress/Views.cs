@@ -168,7 +168,8 @@ namespace DevExpress.XtraTreeList.Columns
 {
     public class TreeListColumn
     {
-        public string Caption { get; set; } = "";
+        string caption = "";
+        public string Caption { get => caption; set { caption = value; Owner?.Changed(); } }
         public string FieldName { get; set; } = "";
         public string Name { get; set; } = "";
         public bool Visible { get; set; }
@@ -372,6 +373,8 @@ namespace DevExpress.XtraTreeList
                     foreach (var c in visible)
                         table.Columns.Add(new DataGridViewTextBoxColumn { HeaderText = c.Caption, Name = c.Name, Width = Math.Max(c.Width, 5), Tag = c, SortMode = DataGridViewColumnSortMode.NotSortable });
                 }
+                for (int col = 0; col < visible.Count; col++)
+                    table.Columns[col].HeaderText = visible[col].Caption;
                 table.RowHeadersVisible = OptionsView.ShowIndicator;
                 if (Font != null) table.Font = Font;
                 shown.Clear();
