@@ -4,7 +4,7 @@
 Public Class frmInformation
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents htmlInformation As New System.Windows.Forms.WebBrowser
+    Friend WithEvents htmlInformation As New HtmlView.HtmlTextView
 
     Public Sub New()
         htmlInformation.Name = "htmlInformation"

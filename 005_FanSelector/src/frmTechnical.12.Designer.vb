@@ -66,7 +66,7 @@ Partial Class frmTechnical
     Friend WithEvents colIsolatorPtD As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents colIsolatorUnits As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents imgIsolator As System.Windows.Forms.PictureBox
-    Friend WithEvents webSpecification As System.Windows.Forms.WebBrowser
+    Friend WithEvents webSpecification As HtmlView.HtmlTextView
     Friend WithEvents ddlSubDuctType As DevExpress.XtraEditors.LookUpEdit
     Friend WithEvents ddlDuctType As DevExpress.XtraEditors.LookUpEdit
 End Class

@@ -143,8 +143,8 @@ Partial Public Class frmTechnical
         ' Fan types not listed here leave the buttons and combos unchanged.
         Select Case DirectCast(Fan, Drabetec.Cheetah2.Fan).FanType
             Case Drabetec.Cheetah2.Constants.FanType.Axial, Drabetec.Cheetah2.Constants.FanType.TubeAxial, Drabetec.Cheetah2.Constants.FanType.VaneAxial, Drabetec.Cheetah2.Constants.FanType.Centrifugal
-                ' Drive and isolator options apply only to coupling-driven fans.
-                If DirectCast(Fan, Drabetec.Cheetah2.Fan).SelectionInformation.DriveType = Drabetec.Cheetah2.Constants.DriveType.Coupling Then
+                ' Drive and isolator options apply only to belt-driven fans.
+                If DirectCast(Fan, Drabetec.Cheetah2.Fan).SelectionInformation.DriveType = Drabetec.Cheetah2.Constants.DriveType.Belt Then
                     btnDrives.Enabled = True
                     btnIsolator.Enabled = True
                 Else

@@ -343,17 +343,17 @@ Partial Public Class frmTechnical
 
     Private Sub btnNRNoiseInfo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNRNoiseInfo.Click
         ' The help pages must ship in an html folder under the application base directory.
-        frmInformation.htmlInformation.Navigate(AppDomain.CurrentDomain.BaseDirectory & "html\noisecriteriahelp.htm")
+        frmInformation.htmlInformation.Navigate(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "html\noisecriteriahelp.htm"))
         frmInformation.ShowDialog()
     End Sub
 
     Private Sub btnReverberationInfo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReverberationInfo.Click
-        frmInformation.htmlInformation.Navigate(AppDomain.CurrentDomain.BaseDirectory & "html\reverberationhelp.htm")
+        frmInformation.htmlInformation.Navigate(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "html\reverberationhelp.htm"))
         frmInformation.ShowDialog()
     End Sub
 
     Private Sub btnOutletTypeInfo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOutletTypeInfo.Click
-        frmInformation.htmlInformation.Navigate(AppDomain.CurrentDomain.BaseDirectory & "html\outlethelp.htm")
+        frmInformation.htmlInformation.Navigate(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "html\outlethelp.htm"))
         frmInformation.ShowDialog()
     End Sub
 

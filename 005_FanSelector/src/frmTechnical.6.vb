@@ -498,6 +498,8 @@ Partial Public Class frmTechnical
 
             ' DataTable captions do not carry over to the grid headers, so the headers are set
             ' again from the column names.
+            ' Mono's grid cannot size columns made over rows already bound; AutoResizeColumns sizes them below.
+            frmCalculationForm.grdCalculation.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None
             frmCalculationForm.grdCalculation.DataSource = dt
             frmCalculationForm.grdCalculation.Columns("Description").HeaderText = "Octive band centre frequency (Hz)"
             frmCalculationForm.grdCalculation.Columns("f63").HeaderText = "63"
@@ -511,7 +513,8 @@ Partial Public Class frmTechnical
         End With
 
         frmCalculationForm.grdCalculation.AutoResizeColumns()
-        ' The PDF button opens the report preview for myFan.
+        ' The PDF button opens the report preview for myFan; the handler is joined once, however often the sheet is shown.
+        RemoveHandler frmCalculationForm.btnPDF.Click, AddressOf frmCalculationForm_Button1_Click
         AddHandler frmCalculationForm.btnPDF.Click, AddressOf frmCalculationForm_Button1_Click
 
         ' Shown modally, so the table stays in place until the user closes it.

@@ -513,7 +513,7 @@ Partial Class frmTechnical
         Me.LayoutControlItem28 = New DevExpress.XtraLayout.LayoutControlItem()
         Me.LayoutControlItem29 = New DevExpress.XtraLayout.LayoutControlItem()
         Me.tpSpecification = New DevExpress.XtraTab.XtraTabPage()
-        Me.webSpecification = New System.Windows.Forms.WebBrowser()
+        Me.webSpecification = New HtmlView.HtmlTextView()
         Me.tpDrawing = New DevExpress.XtraTab.XtraTabPage()
         Me.imgDrawing = New System.Windows.Forms.PictureBox()
         Me.lstDimensions = New System.Windows.Forms.ListView()

@@ -56,9 +56,6 @@ Public Class PrintTests
     <InlineData("Technical,Chart,Drawing")>
     Public Sub ChosenDatasheetsArePreviewedAndSavedAsPdf(ByVal Sheets As String)
         Dim fan As RALVOTROFan = SelectedFan()
-        ' The shipped dimensions are those of the direct-drive arrangements (bearing L/M/H), which
-        ' the drawing sheet looks up for a direct-drive fan only: the fan is taken as direct drive.
-        fan.SelectionInformation.DriveType = Constants.DriveType.Direct
         Dim chosen As String() = Sheets.Split(","c)
         Dim printed = Print(fan, Sub(options)
                                      options.chkPrintTechnical.Checked = chosen.Contains("Technical")

@@ -174,7 +174,7 @@ Public Class DrawingTests
             Assert.Equal("bdb-cw90-z.wmf", dt(0).fDrawing)
         End Using
         Using ta As New tDimensionsTableAdapter, dt As New dbRALVOTRO.tDimensionsDataTable
-            ta.FillByCriteria(dt, "S2", 500, 112, "W", "M", "BDB-500", 90, "SET")
+            ta.FillByCriteria(dt, "S2", 500, 112, "W", "-", "BDB-500", 90, "SET")
             Assert.Equal({"$A", "$B", "$H"}, dt.Select(Function(r) r.fKey).ToArray())
             ' H is 1.1 × size plus the frame for position W: 550 + 112.
             Assert.Equal("662", dt(2).fValue)
