@@ -170,51 +170,7 @@ Partial Class frmTechnical
     Private Function PopulateDrawing() As Boolean
         Dim FanPosition As String = "-", Load As String = "-", Arrangement As String = "-", Handing As String = "-", Category As String = "-"
         Dim SupportId As Integer = -1
-        Dim Info As RALVOTROSelectionInformation = myFan.SelectionInformation
-        Select Case myFan.FanType
-            Case Constants.FanType.Centrifugal, Constants.FanType.Axial, Constants.FanType.CentriaxFan
-                Select Case Info.Position
-                    Case Constants.MotorPosition.LeftExtension : FanPosition = "W"
-                    Case Constants.MotorPosition.RightExtension : FanPosition = "Z"
-                End Select
-                ' Load stays "-" unless the fan is direct drive.
-                If Info.DriveType = Constants.DriveType.Direct Then
-                    Select Case Info.Bearing
-                        Case Constants.BearingLoad.Light : Load = "L"
-                        Case Constants.BearingLoad.Medium : Load = "M"
-                        Case Constants.BearingLoad.Heavy : Load = "H"
-                        Case Constants.BearingLoad.NA : Load = "X"
-                    End Select
-                End If
-                Select Case Info.Arrangement
-                    Case Constants.FanArrangement.Bare : Arrangement = "BARE"
-                    Case Constants.FanArrangement.Set : Arrangement = "SET"
-                End Select
-                Select Case Info.Handing
-                    Case Constants.FanHanding.CounterClockwise90 : Handing = "CCW90" : SupportId = 90
-                    Case Constants.FanHanding.CounterClockwise180 : Handing = "CCW180" : SupportId = 180
-                    Case Constants.FanHanding.CounterClockwise270 : Handing = "CCW270" : SupportId = 270
-                    Case Constants.FanHanding.CounterClockwise360 : Handing = "CCW360" : SupportId = 360
-                    Case Constants.FanHanding.Clockwise90 : Handing = "CW90" : SupportId = 90
-                    Case Constants.FanHanding.Clockwise180 : Handing = "CW180" : SupportId = 180
-                    Case Constants.FanHanding.Clockwise270 : Handing = "CW270" : SupportId = 270
-                    Case Constants.FanHanding.Clockwise360 : Handing = "CW360" : SupportId = 360
-                End Select
-                Category = myFan.FanStyle
-            Case Constants.FanType.Propeller
-                Select Case myFan.FanGroupId
-                    Case "RCD-B" : Arrangement = "BELT"
-                    Case "RCD-D" : Arrangement = "DIRECT"
-                    Case "RDA" : Arrangement = "ROOF"
-                    Case "APN" : Arrangement = "PLATE"
-                    Case Else : Arrangement = "LONG"
-                End Select
-        End Select
-        If myFan.FanGroupId = "BPHM" Or myFan.FanGroupId = "BPHV" Then
-            Arrangement = "DIRECT"
-            Handing = "NONE"
-        End If
-        If myFan.FanGroupId = "CBP" Then Arrangement = "SET"
+        rptDrawing.DrawingCriteria(myFan, FanPosition, Load, Arrangement, Handing, Category, SupportId)
 
         imgDrawing.Image = Nothing
         Dim found As Boolean = False

@@ -34,6 +34,50 @@ Public Class rptDrawing
         ' This stays -1 for propeller fans and for any handing not listed.
         Dim SupportId As Integer = -1
 
+        DrawingCriteria(myFan, FanPosition, Load, Arrangement, Handing, Category, SupportId)
+
+        Using DrawingAdapter As New dbRALVOTROTableAdapters.tDrawingTableAdapter
+            Using DrawingData As New dbRALVOTRO.tDrawingDataTable
+                DrawingAdapter.FillByCriteria(DrawingData, myFan.FanGroupId, Category, myFan.Diameter, Handing, FanPosition, Arrangement)
+                If DrawingData.Rows.Count > 0 Then
+                    ' Only the first matching row is used. If its file is missing, the picture
+                    ' stays empty.
+                    If System.IO.File.Exists(String.Format(System.AppDomain.CurrentDomain.BaseDirectory & "Drawings\{0}", DrawingData(0).fDrawing)) Then
+                        imgDrawing.ImageUrl = String.Format(System.AppDomain.CurrentDomain.BaseDirectory & "/Drawings/{0}", DrawingData(0).fDrawing)
+                    End If
+                End If
+            End Using
+        End Using
+
+        ' The drawing lookup used "-" as the category for propeller fans. The dimensions lookup
+        ' uses the arrangement in its place.
+        If myFan.FanType = Constants.FanType.Propeller Then Category = Arrangement
+
+        Using DimensionsAdapter As New dbRALVOTROTableAdapters.tDimensionsTableAdapter
+            Using DimensionsData As New dbRALVOTRO.tDimensionsDataTable
+                DimensionsAdapter.FillByCriteria(DimensionsData, Category, myFan.Diameter, myFan.Motors.ActiveMotor.FrameSize, FanPosition, Load, myFan.FanDimensionId, SupportId, Arrangement)
+                tblDims.BeginInit()
+                ' Each row starts with one placeholder cell from the designer. It is removed so
+                ' only looked-up dimensions are shown. This assumes both rows exist and still hold
+                ' that placeholder.
+                tblDims.Rows(0).Cells.RemoveAt(0)
+                tblDims.Rows(1).Cells.RemoveAt(0)
+                ' The table is widened to the detail band width. Added cells then share that width
+                ' by weight.
+                tblDims.WidthF = 2697
+                For index = 0 To DimensionsData.Count - 1
+                    AddDimsColumn(DimensionsData(index).fKey.Replace("$", ""), DimensionsData(index).fValue)
+                Next
+                tblDims.EndInit()
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The criteria of the fan's drawing (tDrawing) and dimensions (tDimensions) lookups; the
+    ''' technical screen's drawing tab takes the same.
+    ''' </summary>
+    Friend Shared Sub DrawingCriteria(ByVal myFan As RALVOTROFan, ByRef FanPosition As String, ByRef Load As String, ByRef Arrangement As String, ByRef Handing As String, ByRef Category As String, ByRef SupportId As Integer)
         Dim Info As RALVOTROSelectionInformation = myFan.SelectionInformation
         Select Case myFan.FanType
             Case Constants.FanType.Centrifugal, Constants.FanType.Axial, Constants.FanType.CentriaxFan
@@ -88,42 +132,6 @@ Public Class rptDrawing
         If myFan.FanGroupId = "CBP" Then
             Arrangement = "SET" 'This should be permanently hidden... do not think it is actually possible to get this...
         End If
-
-        Using DrawingAdapter As New dbRALVOTROTableAdapters.tDrawingTableAdapter
-            Using DrawingData As New dbRALVOTRO.tDrawingDataTable
-                DrawingAdapter.FillByCriteria(DrawingData, myFan.FanGroupId, Category, myFan.Diameter, Handing, FanPosition, Arrangement)
-                If DrawingData.Rows.Count > 0 Then
-                    ' Only the first matching row is used. If its file is missing, the picture
-                    ' stays empty.
-                    If System.IO.File.Exists(String.Format(System.AppDomain.CurrentDomain.BaseDirectory & "Drawings\{0}", DrawingData(0).fDrawing)) Then
-                        imgDrawing.ImageUrl = String.Format(System.AppDomain.CurrentDomain.BaseDirectory & "/Drawings/{0}", DrawingData(0).fDrawing)
-                    End If
-                End If
-            End Using
-        End Using
-
-        ' The drawing lookup used "-" as the category for propeller fans. The dimensions lookup
-        ' uses the arrangement in its place.
-        If myFan.FanType = Constants.FanType.Propeller Then Category = Arrangement
-
-        Using DimensionsAdapter As New dbRALVOTROTableAdapters.tDimensionsTableAdapter
-            Using DimensionsData As New dbRALVOTRO.tDimensionsDataTable
-                DimensionsAdapter.FillByCriteria(DimensionsData, Category, myFan.Diameter, myFan.Motors.ActiveMotor.FrameSize, FanPosition, Load, myFan.FanDimensionId, SupportId, Arrangement)
-                tblDims.BeginInit()
-                ' Each row starts with one placeholder cell from the designer. It is removed so
-                ' only looked-up dimensions are shown. This assumes both rows exist and still hold
-                ' that placeholder.
-                tblDims.Rows(0).Cells.RemoveAt(0)
-                tblDims.Rows(1).Cells.RemoveAt(0)
-                ' The table is widened to the detail band width. Added cells then share that width
-                ' by weight.
-                tblDims.WidthF = 2697
-                For index = 0 To DimensionsData.Count - 1
-                    AddDimsColumn(DimensionsData(index).fKey.Replace("$", ""), DimensionsData(index).fValue)
-                Next
-                tblDims.EndInit()
-            End Using
-        End Using
     End Sub
 
     ''' <summary>
