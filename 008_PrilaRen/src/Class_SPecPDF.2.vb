@@ -27,7 +27,7 @@ Partial Public Class Class_SPecPDF
         TitleStr_0277 = LangConv("Class_SPecPDF", "0277")
 
         '生成和logo图片文件
-        StdSpecData.Logo = Application.StartupPath + "\temp\MZlogo.png"
+        StdSpecData.Logo = IO.Path.Combine(Application.StartupPath, "temp", "MZlogo.png")
         My.Resources.MZLogo.Save(StdSpecData.Logo)
         StdSpecData.Title = LangConv("Class_SPecPDF", "0262")
         StdSpecData.ModelName = LangConv("Class_SPecPDF", "0269") & FanData.ProductInfo.BaseInfo.ProductName

@@ -600,7 +600,7 @@ Partial Public Class Class_SPecPDF
 
             ' The logo resource is written to disk on every page because AddImageFromFile reads
             ' from a file. The temp folder under the startup path is not created here.
-            tempStr = Application.StartupPath & "\temp\MZlogo.png"
+            tempStr = IO.Path.Combine(Application.StartupPath, "temp", "MZlogo.png")
             My.Resources.MZLogo.Save(tempStr)
             QP.AddImageFromFile(tempStr, 0)
 

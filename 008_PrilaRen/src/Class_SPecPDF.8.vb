@@ -95,7 +95,7 @@ Partial Public Class Class_SPecPDF
         Dim Strtemp As String
         ' The temp folder under the startup path must already exist, or the save fails before any
         ' logo is drawn. The file is overwritten on each call.
-        Strtemp = Application.StartupPath + "\temp\MZlogo.png"
+        Strtemp = IO.Path.Combine(Application.StartupPath, "temp", "MZlogo.png")
         My.Resources.MZLogo.Save(Strtemp)
         Me.QP.AddImageFromFile(Strtemp, 0)
         ' The image is inset by one point and the frame is drawn after it, so the border stays on

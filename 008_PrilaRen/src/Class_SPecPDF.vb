@@ -23,6 +23,12 @@ Partial Public Class Class_SPecPDF
         _m_PowerFile = PowerFile
         _m_EffFile = EffFile
         QP = New PDFLIB.PDFLibrary
+        ' The standard spec's content area on its A4 pages (595 x 842): 20 in from either side,
+        ' below the header that StdSpec_AddCommonContent draws down to 110 and above its footer
+        ' line at 800.
+        m_StdPageMaxWidth = 560
+        m_StdPageContentStart = New Point(20, 120)
+        m_StdPageContentEnd = New Point(580, 790)
     End Sub
     ''' <summary>
     ''' A subsetted font carries only the characters of str, so every string drawn needs its own
@@ -185,7 +191,7 @@ Partial Public Class Class_SPecPDF
         ' The logo is written to a file because AddImageFromFile takes a path. The temp folder is
         ' not created here, so it must already exist. Any exception thrown here reaches the
         ' caller's Try.
-        Dim file As String = Application.StartupPath & "\temp\MZlogo.png"
+        Dim file As String = IO.Path.Combine(Application.StartupPath, "temp", "MZlogo.png")
         My.Resources.MZLogo.Save(file)
         QP.AddImageFromFile(file, 6)
         QP.FitImage(20, 20, 80, 40, ImageAlign.Mode_Align_Left, ImageAlign.Mode_Align_Left, ImageScale.Mode_Scale_ShrinkOnly)

@@ -275,7 +275,7 @@ Partial Public Class Form_FanGrid
             ' Each image gets a random 8-character suffix so repeated exports do not overwrite one
             ' another. The temp folder under the startup path must already exist, since nothing
             ' here creates it.
-            .Logo = Application.StartupPath & "\temp\MZlogo" & RandomStr(8)
+            .Logo = IO.Path.Combine(Application.StartupPath, "temp", "MZlogo" & RandomStr(8))
             My.Resources.NewMZLogo.Save(.Logo, System.Drawing.Imaging.ImageFormat.Png)
 
             .Chart_Airflow = Application.StartupPath & "\temp\Airflow" & RandomStr(8)
@@ -292,7 +292,7 @@ Partial Public Class Form_FanGrid
             .Chart_Octave = Application.StartupPath & "\temp\Octave" & RandomStr(8)
             Me.Chart_Octave.SaveImage(.Chart_Octave, ChartImageFormat.Emf)
 
-            .Chart_Layout = Application.StartupPath & "\temp\LayOut" & RandomStr(8)
+            .Chart_Layout = IO.Path.Combine(Application.StartupPath, "temp", "LayOut" & RandomStr(8))
             SavePanelAsPic(Me.Panel_Illust, .Chart_Layout)
 
             .ExportMark = "Exported from NortaVo Fan Selector V" & Me.ProductVersion & " " & Format(Now, "yyyyMMdd HH:mm")

@@ -627,7 +627,7 @@ Partial Public Class Form_Spec
         ' The export runs on the UI thread, and DoEvents lets the status text and cursor repaint
         ' before the slow steps.
         Application.DoEvents()
-        ' These names have no extension, and SaveImage writes EMF data to exactly these paths.
+        ' These names have no extension, and SaveImage writes PNG data (Mono cannot write EMF) to exactly these paths.
         l_ImagePath_AirFlow = l_ImagePath + m_ProductInfo.BaseInfo.ProductName + "_AirFlow"
         l_ImagePath_Power = l_ImagePath + m_ProductInfo.BaseInfo.ProductName + "_Power"
         ' This variable holds the efficiency chart image path, which is passed on as the third

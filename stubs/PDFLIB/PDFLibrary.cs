@@ -45,6 +45,9 @@ namespace PrilaRen.PDFLIB
             if (GlobalFontSettings.FontResolver == null) GlobalFontSettings.FontResolver = new FontFiles();
         }
 
+        /// <summary>A new library holds a document of one empty A4 page, as after NewDocument.</summary>
+        public PDFLibrary() { NewDocument(); }
+
         /// <summary>Starts a new document of one empty A4 page.</summary>
         public int NewDocument()
         {

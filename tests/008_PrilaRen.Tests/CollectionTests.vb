@@ -111,8 +111,8 @@ Public Class CollectionTests
         Assert.Equal(0, Class_MZProduct.EXEC_CMD(1, "update FanInfo set [Memo]='note;1' where [ProductName]='NVA-300-4E'", m_Out, m_Err))
         Assert.Equal(1, Class_MZProduct.EXEC_CMD(3, "select [Memo] from FanInfo where [ProductName]='NVA-300-4E'", m_Out, m_Err))
         Assert.Equal("note;1", m_Out.ToString())
-        Assert.Equal(2, Class_MZProduct.EXEC_CMD(0, "select [TypeID],[descript_EN] from WheelType", m_Out, m_Err))
-        Assert.Equal("1#Forward curved impeller;2#Backward curved impeller", m_Out.ToString())
+        Assert.Equal(3, Class_MZProduct.EXEC_CMD(0, "select [TypeID],[descript_EN] from WheelType", m_Out, m_Err))
+        Assert.Equal("0#N/A;1#Forward curved impeller;2#Backward curved impeller", m_Out.ToString())
         ' A picture stored from a file (mode 2) comes back as a file (mode 4).
         Dim pic As String = Path.Combine(m_Dir, "in.bin")
         File.WriteAllBytes(pic, {1, 2, 3, 250})

@@ -13,14 +13,14 @@ Public Class ProgramTests
     ''' initialise (Chart.BeginInit throws); these tests wait for the chart stand-in (issue 15).
     ''' Set to Nothing to run them.
     ''' </summary>
-    Friend Const WaitsForCharts As String = "Form_FanGrid.InitializeComponent (MyGlobal.vb:17) throws in Mono's Chart.BeginInit until the chart stand-in of issue 15 is in"
+    Friend Const WaitsForCharts As String = Nothing
 
     Private Shared s_Started As Boolean
 
     ''' <summary>
     ''' The start sequence of My.MyApplication: the Startup dialog modally, then the main form.
     ''' </summary>
-    Private Shared Sub Start()
+    Friend Shared Sub Start()
         If s_Started Then Return
         s_Started = True
         ' The program's folder is this test's output folder, not the test host's.
@@ -37,7 +37,7 @@ Public Class ProgramTests
         Pump(Function() g_MainWin.ComboBox_FanType.Items.Count > 0)
     End Sub
 
-    Private Shared Sub Pump(ByVal Done As Func(Of Boolean))
+    Friend Shared Sub Pump(ByVal Done As Func(Of Boolean))
         Dim until As DateTime = DateTime.Now.AddSeconds(60)
         Do While Not Done() AndAlso DateTime.Now < until
             Application.DoEvents()
@@ -47,7 +47,7 @@ Public Class ProgramTests
         Assert.True(Done())
     End Sub
 
-    Private Shared Function Query(ByVal Button As Button) As List(Of String)
+    Friend Shared Function Query(ByVal Button As Button) As List(Of String)
         Button.PerformClick()
         Pump(Function() Not g_MainWin.BGW_ReadData.IsBusy AndAlso g_MainWin.Button_Query.Enabled)
         Return g_MainWin.ListView_result.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(1).Text).ToList()
