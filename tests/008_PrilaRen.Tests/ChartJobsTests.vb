@@ -10,6 +10,7 @@ Public Class ChartJobsTests
     ''' <summary>Searches the model by name, selects it and clicks Button, then waits for the form of type T.</summary>
     Private Shared Function OpenFor(Of T As Form)(ByVal Model As String, ByVal Button As Button) As T
         ProgramTests.Start()
+        g_MainWin.TextBox_ProductName.Text = ""
         g_MainWin.TextBox_ProductName.Text = Model
         ProgramTests.Query(g_MainWin.Button_NameSearch)
         g_MainWin.ListView_result.Items(0).Selected = True

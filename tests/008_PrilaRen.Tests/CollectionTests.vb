@@ -23,6 +23,7 @@ Public Class CollectionTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        Class_MZProduct.SET_DBPATHNAME(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data", "MZFan.db"), m_Err)
         Directory.Delete(m_Dir, True)
     End Sub
 

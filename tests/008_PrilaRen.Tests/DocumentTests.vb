@@ -178,8 +178,9 @@ Public Class DocumentTests
 
     <Fact>
     Public Sub FanGridSheetHoldsTheGridAndItsCharts()
+        ProgramTests.Start()
+        Global.PrilaRen.My.MyProject.Forms.FanSelMain.MenuItem_FanGrid.PerformClick()
         Dim grid As Form_FanGrid = g_FanGrid
-        grid.Show()
         grid.CheckBox_SpaceLimit.Checked = True
         grid.TextBox_Width.Text = "3000"
         grid.TextBox_Height.Text = "3000"
@@ -201,7 +202,7 @@ Public Class DocumentTests
         Catch ex As ComponentModel.Win32Exception
             ' The export opens the PDF afterwards; this machine has no program for that.
         End Try
-        grid.Hide()
+        Global.PrilaRen.My.MyProject.Forms.FanSelMain.MenuItem_FanSel.PerformClick()
         Dim charts As Integer
         Dim text As String = ReadPdf(Path.Combine(Application.StartupPath, "SPecPDF", "Grid3_NVP-400-EC8000m3h_300Pa_EN.pdf"), charts)
         Assert.Matches("Fan total number.*3 \| \(2,1\)", text)

@@ -34,6 +34,8 @@ Public Class ProgramTests
         Dim splash As New Startup
         splash.ShowDialog()
         Global.PrilaRen.My.MyProject.Forms.FanSelMain.Show()
+        ' Xvfb has no window manager to maximize the window: give it the screen as one would.
+        Global.PrilaRen.My.MyProject.Forms.FanSelMain.Bounds = Screen.PrimaryScreen.WorkingArea
         Pump(Function() g_MainWin.ComboBox_FanType.Items.Count > 0)
     End Sub
 
@@ -118,6 +120,8 @@ Public Class ProgramTests
     <Fact(Skip:=WaitsForCharts)>
     Public Sub SearchByNameAndByMemo()
         Start()
+        ' Typed afresh: a name the box already holds does not enable the search again.
+        g_MainWin.TextBox_ProductName.Text = ""
         g_MainWin.TextBox_ProductName.Text = "NVA-3"
         Assert.Equal({"NVA-300-4D", "NVA-300-4E", "NVA-350-4E"}, Query(g_MainWin.Button_NameSearch).OrderBy(Function(n) n))
         Dim was As Object = g_VerType
