@@ -253,8 +253,9 @@ Partial Public Class Class_MZProduct
     ''' CmdType 0: query, rows joined by ';' and fields by '#', returns the row count.
     ''' 1: statements without result, returns 0. 2: statement whose one '?' takes the bytes of the
     ''' file named in Result, returns 0. 3: the first field of the first row whole, returns the row
-    ''' count. 4: the BLOB of the first row written to temp under the name given in Result, whose
-    ''' full path comes back in Result; returns 1, or 0 when there is none.
+    ''' count. 4: the BLOB of the first row written to temp under the name given in Result (a new
+    ''' name when none is given), whose full path comes back in Result; returns 1, or 0 when there
+    ''' is none.
     ''' </summary>
     Public Shared Function EXEC_CMD(ByVal CmdType As Integer, ByVal CmdLine As String, ByVal Result As StringBuilder, ByVal Errinfo As StringBuilder) As Integer
         Dim given As String = Result.ToString()
@@ -277,7 +278,7 @@ Partial Public Class Class_MZProduct
                 Case 4
                     Dim rows As List(Of Object()) = Query(CmdLine)
                     If rows.Count = 0 OrElse TypeOf rows(0)(0) IsNot Byte() Then Return 0
-                    Dim f As String = Path.Combine(TempFolder(), given)
+                    Dim f As String = Path.Combine(TempFolder(), If(given = "", Guid.NewGuid().ToString("N"), given))
                     File.WriteAllBytes(f, CType(rows(0)(0), Byte()))
                     Result.Append(f)
                     Return 1

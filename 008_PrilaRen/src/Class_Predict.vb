@@ -4,14 +4,15 @@
 Public Module Class_Predict
     ''' <summary>
     ''' Three-point Lagrange interpolation of y at t over the n points (x(i), y(i)), x rising:
-    ''' the three points nearest t are taken; outside the range the end three extrapolate.
+    ''' the two points either side of t and the next point beyond the nearer of them are taken;
+    ''' outside the range the end three extrapolate.
     ''' </summary>
     Public Function INLagrn3(ByVal n As Integer, ByVal x() As Double, ByVal y() As Double, ByVal t As Double) As Double
         If n < 1 Then Return 0
         If n = 1 Then Return y(0)
         If n = 2 Then Return y(0) + (y(1) - y(0)) * (t - x(0)) / (x(1) - x(0))
         Dim k As Integer = 0
-        Do While k < n - 3 AndAlso t > x(k + 1)
+        Do While k < n - 3 AndAlso t > x(k + 2)
             k += 1
         Loop
         If k < n - 3 AndAlso t - x(k + 1) > x(k + 2) - t Then k += 1

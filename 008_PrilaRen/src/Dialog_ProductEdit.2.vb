@@ -80,8 +80,8 @@ Partial Public Class Dialog_ProductEdit
                             ' The main record is updated by its old name first. Related tables
                             ' move to the new name only when that update touched at least one row;
                             ' otherwise they keep the old name.
-                            rCount = g_MZFan.UpdateProductInfoByName(m_OldProductInfo.BaseInfo.ProductName, m_NewProductInfo, ErrorStr)
-                            If rCount > 0 Then
+                            ReturnVal = g_MZFan.UpdateProductInfoByName(m_OldProductInfo.BaseInfo.ProductName, m_NewProductInfo, ErrorStr)
+                            If ReturnVal > 0 Then
                                 '更新其他相关表中的产品代码
                                 SqlString = "update TestInfo set [ProductName]= '" + SqlText(m_NewProductInfo.BaseInfo.ProductName) + "' where [ProductName]='" + SqlText(m_OldProductInfo.BaseInfo.ProductName) + "'"
                                 ' Only the TestInfo update sets InfoStr. The four updates after it
@@ -252,6 +252,9 @@ Partial Public Class Dialog_ProductEdit
         Button_Checked.Visible = False
         Label_IsChecked.Visible = False
 
+        ' The rotation list is left empty and disabled here, before the first product type fills it.
+        Me.ComboBox_Rotation.Items.Clear()
+        Me.ComboBox_Rotation.Enabled = False
         SetTypeToComboBox(g_ProductType, Me.ComboBox_ProductType)
         Me.ComboBox_ProductType.SelectedIndex = 0
 
@@ -339,10 +342,6 @@ Partial Public Class Dialog_ProductEdit
                                                         "1:" + Class_Function.TypeID2Name(1, "RoundNozzle", ""),
                                                         "99:" + Class_Function.TypeID2Name(99, "RoundNozzle", "")})
         Me.ComboBox_Round.SelectedIndex = 0
-
-        Me.ComboBox_Rotation.Items.Clear()
-        ' The rotation list is left empty and disabled here.
-        Me.ComboBox_Rotation.Enabled = False
 
         Me.ComboBox_Volute.Items.Clear()
         Me.ComboBox_Volute.Items.AddRange(New Object() {"0:" + Class_Function.TypeID2Name(0, "Volute", ""),

@@ -143,7 +143,7 @@ Public Class FanSelMain
             Me.BottomTip_count.Text = g_TotalProducts
             Me.BottomTip_DBSNo.Text = "DB serial No.=" & g_DBSerialNo
 
-            Form_FanGrid.m_AllFansGet = False
+            g_FanGrid.m_AllFansGet = False
             LoadAllTypes()
 
             Me.Text = Class_LanguageString.LangConv("FanSelMain", "0001", "") & "(" & g_VerTypeStr & ") V" & My.Application.Info.Version.ToString & "--(" & Class_LanguageString.LangConv("FanSelMain", "0020", "") & g_CurrentDBName & ")"
@@ -595,7 +595,7 @@ Public Class FanSelMain
                     BottomTip_Total.Visible = True
                     BottomTip_count.Visible = True
                     BottomTip_DBSNo.Visible = True
-                    Form_FanGrid.m_AllFansGet = False
+                    g_FanGrid.m_AllFansGet = False
                     LoadAllTypes()
                 End If
             Else

@@ -24,7 +24,7 @@ Public Class Form_DBChangeLog
         ' The setting is saved before the delete runs, so it stays changed even if the delete
         ' fails.
         g_MaxDBLogCount = NumericUpDown_MaxLogCount.Value
-        SetSettingStr("OPTION", "MaxDBLogCount", g_MaxDBLogCount, g_CFGFile)
+        SetSettingStr("OPTIONS", "MaxDBLogCount", g_MaxDBLogCount, g_CFGFile)
 
         '如果目前保留日志数量大于设置后的最大数,则删除多余的日志
         If g_MaxDBLogCount < ListView_ChangeLog.Items.Count Then

@@ -283,7 +283,7 @@ Partial Public Class Form_DLLTEST
             Return
         End If
         Me.RichTextBox_TypeList_GetProductType.Text = ""
-        Me.RichTextBox_ErrInfo_SetDBPathName.Text = ""
+        Me.RichTextBox_ErrInfo_GetProductType.Text = ""
         Me.RichTextBox_Return_GetProductType.Text = ""
         ' DoEvents lets the cleared boxes repaint before the call blocks the UI thread, so old
         ' results are not left on screen while it runs. It also handles any other pending
@@ -301,7 +301,7 @@ Partial Public Class Form_DLLTEST
             ' integer is shown as it is.
             I = Class_MZProduct.GET_PRODUCT_TYPE(ProductType, ErrInfo, CInt(Me.RichTextBox_Language_GetProductType.Text))
             Me.RichTextBox_TypeList_GetProductType.Text = ProductType.ToString()
-            Me.RichTextBox_ErrInfo_SetDBPathName.Text = ErrInfo.ToString()
+            Me.RichTextBox_ErrInfo_GetProductType.Text = ErrInfo.ToString()
             Me.RichTextBox_Return_GetProductType.Text = CStr(I)
         Catch ex As Exception
             MsgBox(ex.Message)

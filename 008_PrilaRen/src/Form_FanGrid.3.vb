@@ -141,6 +141,8 @@ Partial Public Class Form_FanGrid
         Class_Function.SetSettingStr("FANGRID", "Altitude", Me.TextBox_Altitude.Text, g_CFGFile)
         Class_Function.SetSettingStr("FANGRID", "Temperature", Me.TextBox_suctionT.Text, g_CFGFile)
         Class_Function.SetSettingStr("FANGRID", "Density", Me.TextBox_AirDensity.Text, g_CFGFile)
+        Class_Function.SetSettingStr("FANGRID", "Redundant", Me.TextBox_Redundant.Text, g_CFGFile)
+        Class_Function.SetSettingStr("FANGRID", "Fixed", Me.TextBox_Fixed.Text, g_CFGFile)
         If Me.CheckBox_SpaceLimit.Checked Then
             Class_Function.SetSettingStr("FANGRID", "SpaceLimit", "True", g_CFGFile)
             Class_Function.SetSettingStr("FANGRID", "SpaceW", Me.TextBox_Width.Text, g_CFGFile)

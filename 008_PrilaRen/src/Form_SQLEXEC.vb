@@ -2,6 +2,7 @@ Public Class Form_SQLEXEC
     Private Structure CMD
         Dim CMDStr As String
         Dim CMDType As Integer
+        Dim Given As String
     End Structure
 
     Private Structure RESPONSE
@@ -34,7 +35,7 @@ Public Class Form_SQLEXEC
             _CMD.CMDType = 2
         ElseIf RadioButton_GetMemo.Checked Then
             _CMD.CMDType = 3
-        ElseIf RadioButton_SetBlob.Checked Then
+        ElseIf RadioButton_GetBlob.Checked Then
             _CMD.CMDType = 4
         End If
 
@@ -59,6 +60,8 @@ Public Class Form_SQLEXEC
         Label_Hint.Text = "SQL命令执行中..."
         Label_Time.Visible = True
         Label_Time.Text = ""
+        ' The result box is the input of the BLOB commands (the image file to store).
+        _CMD.Given = RichTextBox_Result.Text.Trim
         RichTextBox_Result.Clear()
         BackgroundWorker_SQLEXEC.RunWorkerAsync(_CMD)
 
@@ -76,7 +79,7 @@ Public Class Form_SQLEXEC
     Private Sub BackgroundWorker_SQLEXEC_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker_SQLEXEC.DoWork
         Dim _response As New RESPONSE
         ' 20971520 = 20 × 1024 × 1024 characters are reserved up front for the result text.
-        Dim resultStr As New Text.StringBuilder(20971520)
+        Dim resultStr As New Text.StringBuilder(CStr(e.Argument.Given), 20971520)
         Dim ErrInfoStr As New Text.StringBuilder(4000)
 
         Try
