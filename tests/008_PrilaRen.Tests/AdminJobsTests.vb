@@ -16,10 +16,7 @@ Public Class AdminJobsTests
     Private WithEvents m_Answer As New Timer With {.Interval = 100}
 
     Public Sub New()
-        Directory.CreateDirectory(m_Dir)
-        For Each f As String In Directory.GetFiles(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data"), "*.sql")
-            File.Copy(f, Path.Combine(m_Dir, Path.GetFileName(f)))
-        Next
+        ProgramTests.CopyScripts(m_Dir)
         Assert.Equal(0, Class_MZProduct.SET_DBPATHNAME(Path.Combine(m_Dir, "MZFan.db"), m_Err))
         LoadAllTypes()
         m_Answer.Start()

@@ -15,10 +15,7 @@ Public Class CollectionTests
 
     Public Sub New()
         ' A fresh collection built from the shipped scripts, as at a first start.
-        Directory.CreateDirectory(m_Dir)
-        For Each f As String In Directory.GetFiles(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data"), "*.sql")
-            File.Copy(f, Path.Combine(m_Dir, Path.GetFileName(f)))
-        Next
+        ProgramTests.CopyScripts(m_Dir)
         Assert.Equal(0, Class_MZProduct.SET_DBPATHNAME(Path.Combine(m_Dir, "MZFan.db"), m_Err))
     End Sub
 

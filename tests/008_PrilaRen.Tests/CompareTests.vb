@@ -229,10 +229,7 @@ Public Class CompareTests
     ''' <summary>Points the program at a copy of the shipped collection (given back in Dispose) and runs SQL on it.</summary>
     Private Sub UseCopy(ByVal ParamArray Sql() As String)
         m_Dir = Path.Combine(Path.GetTempPath(), "PrilaRenCompare" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(m_Dir)
-        For Each f As String In Directory.GetFiles(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data"), "*.sql")
-            File.Copy(f, Path.Combine(m_Dir, Path.GetFileName(f)))
-        Next
+        ProgramTests.CopyScripts(m_Dir)
         Dim err As New StringBuilder(4000)
         Assert.Equal(0, Class_MZProduct.SET_DBPATHNAME(Path.Combine(m_Dir, "MZFan.db"), err))
         For Each q As String In Sql

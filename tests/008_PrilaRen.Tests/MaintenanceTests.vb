@@ -31,10 +31,7 @@ Public Class MaintenanceTests
                     End If
                 Next
             End Sub
-        Directory.CreateDirectory(m_Dir)
-        For Each f As String In Directory.GetFiles(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data"), "*.sql")
-            File.Copy(f, Path.Combine(m_Dir, Path.GetFileName(f)))
-        Next
+        ProgramTests.CopyScripts(m_Dir)
         m_DB = Path.Combine(m_Dir, "MZFan.db")
         Assert.Equal(0, Class_MZProduct.SET_DBPATHNAME(m_DB, m_Err))
         LoadAllTypes()

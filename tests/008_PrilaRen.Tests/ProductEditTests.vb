@@ -30,10 +30,7 @@ Public Class ProductEditTests
         ProgramTests.Start()
         AddHandler m_Answer.Tick, AddressOf Answer
         m_Answer.Start()
-        Directory.CreateDirectory(m_Dir)
-        For Each f As String In Directory.GetFiles(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data"), "*.sql")
-            File.Copy(f, Path.Combine(m_Dir, Path.GetFileName(f)))
-        Next
+        ProgramTests.CopyScripts(m_Dir)
         Assert.Equal(0, Class_MZProduct.SET_DBPATHNAME(Path.Combine(m_Dir, "MZFan.db"), m_Err))
         LoadAllTypes()
         ' The picture library keeps what it read in globals: this collection starts without them.

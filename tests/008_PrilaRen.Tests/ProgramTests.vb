@@ -39,6 +39,14 @@ Public Class ProgramTests
         Pump(Function() g_MainWin.ComboBox_FanType.Items.Count > 0)
     End Sub
 
+    ''' <summary>The shipped collection's scripts copied to Dir, where the program builds a fresh collection from them.</summary>
+    Friend Shared Sub CopyScripts(ByVal Dir As String)
+        Directory.CreateDirectory(Dir)
+        For Each f As String In Directory.GetFiles(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data"), "*.sql")
+            File.Copy(f, Path.Combine(Dir, Path.GetFileName(f)))
+        Next
+    End Sub
+
     Friend Shared Sub Pump(ByVal Done As Func(Of Boolean))
         Dim until As DateTime = DateTime.Now.AddSeconds(60)
         Do While Not Done() AndAlso DateTime.Now < until
