@@ -38,8 +38,8 @@ Public Class CollectionTests
         Assert.Equal("DB-2026-12-01", p.GetDBSerialNo())
         Assert.Equal(9, Class_MZProduct.GET_PRODUCT_TYPE(m_Out, m_Err, 2))
         Assert.Contains("6:EC plug fan", m_Out.ToString().Split(";"c))
-        Assert.Equal(3, Class_MZProduct.GET_PHASE_TYPE(m_Out, m_Err, 2))
-        Assert.Equal("2#3#380#415#3~ 380-415V", m_Out.ToString().Split(";"c)(1))
+        Assert.Equal(20, Class_MZProduct.GET_PHASE_TYPE(m_Out, m_Err, 2))
+        Assert.Equal("6#3#380#440#3~ 380-440V", m_Out.ToString().Split(";"c)(5))
     End Sub
 
     <Fact>
@@ -58,7 +58,7 @@ Public Class CollectionTests
         ' Only the unchecked prototype is forward curved.
         Assert.Equal("NVF-160-4E", Search("ProductType=4#"))
         Assert.Equal("", Search("ProductType=4#IsChecked=1"))
-        Assert.Equal("NVP-450-EC", Search("Phase=2#ErP=2015#MaxNoise=80#"))
+        Assert.Equal("NVP-450-EC", Search("Phase=6#ErP=2015#MaxNoise=80#"))
     End Sub
 
     <Fact>

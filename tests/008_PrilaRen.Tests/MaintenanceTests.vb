@@ -31,6 +31,8 @@ Public Class MaintenanceTests
                     End If
                 Next
             End Sub
+        ' The settings file beside the program (this test's output folder), not the test host's.
+        g_CFGFile = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "PrilaRen.CFG")
         ProgramTests.CopyScripts(m_Dir)
         m_DB = Path.Combine(m_Dir, "MZFan.db")
         Assert.Equal(0, Class_MZProduct.SET_DBPATHNAME(m_DB, m_Err))
@@ -198,6 +200,27 @@ Public Class MaintenanceTests
         Box.SelectedIndex = Box.Items.Cast(Of Object)().ToList().FindIndex(Function(i) i.ToString() = Code OrElse i.ToString().StartsWith(Code & ":"))
     End Sub
 
+    ''' <summary>The generator with an EC model's options chosen, its supply Supply, and the name generated.</summary>
+    Private Shared Function GenerateEC(ByVal Supply As String) As Form_ProductName_Generate
+        Dim gen As New Form_ProductName_Generate
+        gen.Show()
+        gen.TabControl_Name.SelectedTab = gen.TabPage_EC_DC
+        Pick(gen.ComboBox_Poles_EC, "4")
+        Pick(gen.ComboBox_Supply_EC, Supply)
+        gen.TextBox_Size_EC.Text = "400"
+        Pick(gen.ComboBox_ProductFunc, "P")
+        Pick(gen.ComboBox_ProductType_EC, "Z")
+        gen.RadioButton_Integrated.Checked = True
+        Pick(gen.ComboBox_Blade_Wheel_Housing, "A")
+        Pick(gen.ComboBox_Blades_Inlet_EC, "5")
+        Pick(gen.ComboBox_Direction_Rotation_EC, "S")
+        Pick(gen.ComboBox_Housing_MASK_EC, "C")
+        gen.TextBox_DesignCode_EC.Text = "01"
+        gen.CheckBox_PFC.Checked = True
+        gen.Button_generate.PerformClick()
+        Return gen
+    End Function
+
     <Fact>
     Public Sub ModelNameIsGeneratedCheckedAndAdded()
         Dim was As Object = g_VerType
@@ -205,22 +228,7 @@ Public Class MaintenanceTests
         Try
             ' Adding to the collection belongs to the Admin edition.
             g_VerType = "Admin"
-            gen = New Form_ProductName_Generate
-            gen.Show()
-            gen.TabControl_Name.SelectedTab = gen.TabPage_EC_DC
-            Pick(gen.ComboBox_Poles_EC, "4")
-            Pick(gen.ComboBox_Supply_EC, "E")
-            gen.TextBox_Size_EC.Text = "400"
-            Pick(gen.ComboBox_ProductFunc, "P")
-            Pick(gen.ComboBox_ProductType_EC, "Z")
-            gen.RadioButton_Integrated.Checked = True
-            Pick(gen.ComboBox_Blade_Wheel_Housing, "A")
-            Pick(gen.ComboBox_Blades_Inlet_EC, "5")
-            Pick(gen.ComboBox_Direction_Rotation_EC, "S")
-            Pick(gen.ComboBox_Housing_MASK_EC, "C")
-            gen.TextBox_DesignCode_EC.Text = "01"
-            gen.CheckBox_PFC.Checked = True
-            gen.Button_generate.PerformClick()
+            gen = GenerateEC("E")
             Assert.Equal("ECF(K)4E400-PZA5SC01-P", gen.TextBox_result.Text)
             Assert.Equal("该型号名称可用", gen.Label_Hint.Text)
             Assert.True(gen.Button_AddProduct.Enabled)
@@ -234,6 +242,32 @@ Public Class MaintenanceTests
             Assert.Equal("该产品型号名称已经存在，无法添加！", m_Messages.Last())
             Assert.Equal("1", Rows("select count(*) from FanInfo where [ProductName]='ECF(K)4E400-PZA5SC01-P'"))
         Finally
+            If gen IsNot Nothing Then gen.Close()
+            g_VerType = was
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ProductAddedFromTheGeneratorOpensInTheEditorWithItsSupply()
+        Dim was As Object = g_VerType
+        Dim gen As Form_ProductName_Generate = Nothing
+        Dim ed As Dialog_ProductEdit = Nothing
+        Try
+            g_VerType = "Admin"
+            ' Three-phase AC for EC is the generator's supply 14.
+            gen = GenerateEC("D")
+            gen.Button_AddProduct.PerformClick()
+            ' Opened as the main window's editing does, with what it reads for the product.
+            Dim p As Class_MZProduct.ProductExtendInfo
+            Dim msg As String = ""
+            Assert.True(g_MZFan.GetProductInfoByName("ECF(K)4D400-PZA5SC01-P", p, msg) > 0, msg)
+            ed = New Dialog_ProductEdit(p, Nothing)
+            ed.Show()
+            Assert.Equal("14:3~ AC", CStr(ed.ComboBox_Phase.SelectedItem))
+            ed.Close()
+            Assert.True(ed.IsDisposed)
+        Finally
+            If ed IsNot Nothing Then ed.Dispose()
             If gen IsNot Nothing Then gen.Close()
             g_VerType = was
         End Try
@@ -266,15 +300,15 @@ Public Class MaintenanceTests
             Assert.NotEqual("", t.RichTextBox_ErrInfo_SetDBPathName.Text)
             Assert.Equal("", t.RichTextBox_ErrInfo_GetProductType.Text)
             ask(t.RichTextBox_Language_GetBladeType, "2", t.Button_GetBladeType)
-            Assert.Equal("0:N/A;1:Sickle blade;2:Aerofoil blade", t.RichTextBox_TypeList_GetBladeTYpe.Text)
+            Assert.Equal("0:N/A;1:Sickle blade;2:Aerofoil blade;3:Blade code C;4:Blade code D;5:Blade code A;8:Blade code E", t.RichTextBox_TypeList_GetBladeTYpe.Text)
             ask(t.RichTextBox_Language_GetInletType, "2", t.Button_GetInletType)
             Assert.Equal("0:N/A;1:Single inlet;2:Double inlet", t.RichTextBox_TypeList_GetInletType.Text)
             ask(t.RichTextBox_Language_GetMaskType, "2", t.Button_GetMaskType)
-            Assert.Equal("4", t.RichTextBox_Return_GetMaskType.Text)
+            Assert.Equal("11", t.RichTextBox_Return_GetMaskType.Text)
             ask(t.RichTextBox_Language_GetPhaseType, "2", t.Button_GetPhaseType)
-            Assert.StartsWith("1#1#200#240#1~ 200-240V;2#3#380#415#3~ 380-415V;3#3#200#240#3~ 200-240V", t.RichTextBox_TypeList_GetPhaseType.Text)
+            Assert.StartsWith("1#1#100#100#1~ 100V;2#1#110#127#1~ 110-127V;3#1#190#208#1~ 190-208V;4#1#220#240#1~ 220-240V;", t.RichTextBox_TypeList_GetPhaseType.Text)
             ask(t.RichTextBox_Language_GetMaterialType, "1", t.Button_GetMaterialType)
-            Assert.Equal("1:镀锌钢板;2:铝合金;3:工程塑料", t.RichTextBox_Typelist_GetMaterialType.Text)
+            Assert.Equal("0:N/A;1:镀锌钢板;2:铝合金;3:工程塑料", t.RichTextBox_Typelist_GetMaterialType.Text)
             ask(t.RichTextBox_Language_GetWheelType, "2", t.Button_GetWheelType)
             Assert.Equal("0:N/A;1:Forward curved impeller;2:Backward curved impeller", t.RichTextBox_TypeList_GetWheelType.Text)
             ask(Nothing, "", t.Button_GetProductList)

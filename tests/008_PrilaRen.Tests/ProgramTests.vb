@@ -8,19 +8,16 @@ Imports Xunit
 ''' </summary>
 Public Class ProgramTests
 
-    ''' <summary>
-    ''' The program's globals build Form_FanGrid, whose charts Mono's DataVisualization cannot
-    ''' initialise (Chart.BeginInit throws); these tests wait for the chart stand-in (issue 15).
-    ''' Set to Nothing to run them.
-    ''' </summary>
-    Friend Const WaitsForCharts As String = Nothing
-
     Private Shared s_Started As Boolean
 
     ''' <summary>
     ''' The start sequence of My.MyApplication: the Startup dialog modally, then the main form.
     ''' </summary>
     Friend Shared Sub Start()
+        ' xunit gives each test a synchronization context that posts to the thread pool: the
+        ' program's workers would end (fill lists, open forms, draw) there, beside this thread's
+        ' drawing. As under Application.Run, they end on this thread, in its Pump.
+        Threading.SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
         If s_Started Then Return
         s_Started = True
         ' The program's folder is this test's output folder, not the test host's.
@@ -67,20 +64,20 @@ Public Class ProgramTests
         Box.SelectedItem = Box.Items.Cast(Of Object)().First(Function(i) i.ToString() = Code OrElse i.ToString().StartsWith(Code & ":"))
     End Sub
 
-    <Fact(Skip:=WaitsForCharts)>
+    <Fact>
     Public Sub StartOpensTheCollectionAndFillsTheQueryLists()
         Start()
         Assert.Equal(6, g_TotalProducts)
         Assert.Equal("DB-2026-12-01", g_DBSerialNo)
         Assert.Equal(9, g_ProductType.Length)
-        Assert.Equal(3, g_SupplyTypeEx(1).Phase)
+        Assert.Equal(3, g_SupplyTypeEx(5).Phase)
         Assert.Equal("6", Global.PrilaRen.My.MyProject.Forms.FanSelMain.BottomTip_count.Text)
         Dim types As List(Of String) = g_MainWin.ComboBox_FanType.Items.Cast(Of Object)().Select(Function(i) i.ToString()).ToList()
         Assert.Contains("6:EC plug fan", types)
         Assert.Contains("400", g_MainWin.ComboBox_Voltage.Items.Cast(Of Object)().Select(Function(i) i.ToString()))
     End Sub
 
-    <Fact(Skip:=WaitsForCharts)>
+    <Fact>
     Public Sub SearchByCriteriaSortAndClear()
         Start()
         g_MainWin.Button_ClearQuery.PerformClick()
@@ -99,7 +96,7 @@ Public Class ProgramTests
         Assert.EndsWith(" ▲", g_MainWin.ListView_result.Columns(1).Text)
     End Sub
 
-    <Fact(Skip:=WaitsForCharts)>
+    <Fact>
     Public Sub SearchWithNoMatchListsNothing()
         Start()
         g_MainWin.Button_ClearQuery.PerformClick()
@@ -109,7 +106,7 @@ Public Class ProgramTests
         Assert.Equal(Class_LanguageString.LangConv("Main", "0085"), g_MainWin.Label_ResultInfo.Text)
     End Sub
 
-    <Fact(Skip:=WaitsForCharts)>
+    <Fact>
     Public Sub SearchByDutyPointWithAndWithoutDensityCorrection()
         Start()
         g_MainWin.Button_ClearQuery.PerformClick()
@@ -125,7 +122,7 @@ Public Class ProgramTests
         Assert.Equal({"NVA-300-4D", "NVA-300-4E"}, Query(g_MainWin.Button_Query))
     End Sub
 
-    <Fact(Skip:=WaitsForCharts)>
+    <Fact>
     Public Sub SearchByNameAndByMemo()
         Start()
         ' Typed afresh: a name the box already holds does not enable the search again.
@@ -145,7 +142,7 @@ Public Class ProgramTests
         End Try
     End Sub
 
-    <Fact(Skip:=WaitsForCharts)>
+    <Fact>
     Public Sub QuerySettingsAreSavedAndLoaded()
         Start()
         Dim f As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".FS")
@@ -164,7 +161,7 @@ Public Class ProgramTests
         End Try
     End Sub
 
-    <Fact(Skip:=WaitsForCharts)>
+    <Fact>
     Public Sub OptionsAreSavedToTheSettingsFileAndReadBack()
         Start()
         Dim keep As String = File.ReadAllText(g_CFGFile)
@@ -186,7 +183,7 @@ Public Class ProgramTests
         End Try
     End Sub
 
-    <Fact(Skip:=WaitsForCharts)>
+    <Fact>
     Public Sub LanguageSwitchesBetweenChineseAndEnglish()
         Start()
         Dim keep As String = File.ReadAllText(g_CFGFile)
@@ -235,7 +232,7 @@ Public Class ProgramTests
         answer.Stop()
     End Sub
 
-    <Fact(Skip:=WaitsForCharts)>
+    <Fact>
     Public Sub AnotherCollectionIsOpenedFromTheSettingsMenu()
         Start()
         Dim first As String = g_CurrentDBName
