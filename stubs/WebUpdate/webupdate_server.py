@@ -43,5 +43,6 @@ class Handler(BaseHTTPRequestHandler):
         self.wfile.write(body)
 
 
+server = ThreadingHTTPServer(("127.0.0.1", port), Handler)
 print("web update stand-in on http://127.0.0.1:%d/ serving %s" % (port, folder), flush=True)
-ThreadingHTTPServer(("127.0.0.1", port), Handler).serve_forever()
+server.serve_forever()

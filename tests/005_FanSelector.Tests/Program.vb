@@ -30,6 +30,10 @@ Friend Module Program
 
     ''' <summary>Starts the program once, from default settings, and returns its main window.</summary>
     Friend Function Start() As frmMain
+        ' xunit gives each test a synchronization context that posts to the thread pool: the web
+        ' update's worker would end (message boxes, forms) there, beside this thread's drawing. As
+        ' under Application.Run, it ends on this thread, in its Pump.
+        Threading.SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
         If Not Started Then
             Started = True
             Settings.Reset()
