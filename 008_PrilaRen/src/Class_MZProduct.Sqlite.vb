@@ -239,14 +239,88 @@ Partial Public Class Class_MZProduct
     End Function
 
     ''' <summary>
-    ''' The FanGrid screen sizes its grids in the program itself (Form_FanGrid); this entry point
-    ''' has no calculation of its own.
+    ''' Sizes fan grids for the 29 ';'-separated request items of the [Form_DLLTEST] strings
+    ''' 1407-1447 through the FanGrid screen's own calculation, on a Form_FanGrid of its own that
+    ''' is never shown (the main window's g_FanGrid is left alone): the items go into that form's
+    ''' inputs and Form_FanGrid.CalcGrid sizes, sorts and filters. Each grid comes back as
+    ''' {attributes ';'-separated[OP1 parameters '#'-separated]...[OPm ...]}, numbers in the
+    ''' invariant culture. Returns the number of grids, 0 when none fits (the screen's message in
+    ''' Errinfo), -1 with the message on a wrong request.
     ''' </summary>
     Public Shared Function CALC_FANGRID(ByVal RequestStr As String, ByVal ResultStr As StringBuilder, ByVal Errinfo As StringBuilder) As Integer
         ResultStr.Clear()
         Errinfo.Clear()
-        Errinfo.Append("CALC_FANGRID is not available in this version; use the FanGrid screen.")
-        Return -1
+        Dim v() As String = Split(RequestStr, ";")
+        If v.Length < 29 Then
+            Errinfo.Append("The request needs 29 items separated by ';', " & v.Length & " given.")
+            Return -1
+        End If
+        Try
+            Using g As New Form_FanGrid
+                ' Duty points with air volume, static pressure and hours all set fill the rows in turn.
+                Dim row As Integer = 0
+                For i As Integer = 0 To 4
+                    If Val(v(3 * i)) <> 0 And Val(v(3 * i + 1)) <> 0 And Val(v(3 * i + 2)) <> 0 Then
+                        For c As Integer = 1 To 3
+                            g.DGV_DPSet(c, row).Value = v(3 * i + c - 1).Trim
+                        Next
+                        row += 1
+                    End If
+                Next
+                g.TextBox_Redundant.Text = v(15).Trim
+                ' The screen limits both directions or neither: a 0 for either means no limit.
+                g.CheckBox_SpaceLimit.Checked = Val(v(16)) <> 0 And Val(v(17)) <> 0
+                If g.CheckBox_SpaceLimit.Checked Then
+                    g.TextBox_Width.Text = v(16).Trim
+                    g.TextBox_Height.Text = v(17).Trim
+                End If
+                ' v(18), backflow loss: the screen's sizing has none; its redundant fans only add units.
+                g.TextBox_Fixed.Text = v(19).Trim
+                g.TextBox_MinCount.Text = v(20).Trim
+                g.TextBox_MaxCount.Text = If(Val(v(21)) = 0, "", v(21).Trim)
+                g.TextBox_FanName.Text = If(v(22).Trim = "0", "", v(22).Trim)
+                g.CheckBox_SizeGroup.Checked = (Val(v(23)) = 1)
+                g.TextBox_MinCD.Text = v(24).Trim
+                g.TextBox_Altitude.Text = v(26).Trim
+                g.TextBox_suctionT.Text = v(27).Trim
+                If Val(v(25)) = 0 Then
+                    g.RadioButton_Altitude.Checked = True
+                Else
+                    g.RadioButton_SpecificDensity.Checked = True
+                    g.TextBox_AirDensity.Text = v(25).Trim
+                End If
+                ' v(28), the acoustic option: the screen keeps one fan's suction-side sound power at
+                ' each point, and that is what comes back either way.
+                Dim msg As String = ""
+                Dim grids() As Form_FanGrid.GridOutput = Nothing
+                Dim fans() As ProductBaseData = Nothing
+                Dim n As Integer = g.CalcGrid(msg, grids, fans)
+                If n <= 0 Then
+                    Errinfo.Append(msg)
+                    Return n
+                End If
+                Dim inv = Function(x As Object) Convert.ToString(x, CultureInfo.InvariantCulture)
+                For i As Integer = 0 To n - 1
+                    With grids(i)
+                        ' Total space W;H, one fan's W;H;D, one fan's cell W;H, impeller, rows, columns.
+                        ResultStr.Append("{" & String.Join(";", {fans(i).ProductInfo.ProductID, .FanName, .FanCount, .TotalPower, .Supply, .Frequency, .Speed, .PowerInput, .Current,
+                            .TotalSpace.Replace("×", ";"), .FanSize.Replace("×", ";"), .LayOut.SizeW, .LayOut.SizeH, .ImpellerSize, .LayOut.FanRows.Length, .LayOut.FanRows(0)}.Select(inv)))
+                        For Each p As Form_FanGrid.GridDPParas In .GridDPParas
+                            ' Working voltage and frequency are those of the fan's test.
+                            ResultStr.Append("[" & String.Join("#", {p.AirFlow, p.StPressure, p.Hours, p.TotalPressure, fans(i).TestInfoData(0).TestInfo.Voltage, fans(i).TestInfoData(0).TestInfo.Frequency,
+                                p.PowerInput, p.Speed, p.Current, p.Eff_S, p.Eff_T, p.SFP, p.CtrlVoltage,
+                                p.Octave_Lw_In.L_Octave.F63, p.Octave_Lw_In.L_Octave.F125, p.Octave_Lw_In.L_Octave.F250, p.Octave_Lw_In.L_Octave.F500,
+                                p.Octave_Lw_In.L_Octave.F1000, p.Octave_Lw_In.L_Octave.F2000, p.Octave_Lw_In.L_Octave.F4000, p.Octave_Lw_In.L_Octave.F8000, p.Octave_Lw_In.LA}.Select(inv)) & "]")
+                        Next
+                        ResultStr.Append("}")
+                    End With
+                Next
+                Return n
+            End Using
+        Catch ex As Exception
+            Errinfo.Append(ex.Message)
+            Return -1
+        End Try
     End Function
 
     ''' <summary>

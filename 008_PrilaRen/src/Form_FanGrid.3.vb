@@ -61,6 +61,49 @@ Partial Public Class Form_FanGrid
 
     End Sub
 
+    ' True on the form CALC_FANGRID sizes on: the filter's message goes back to the caller.
+    Private m_Quiet As Boolean
+
+    ''' <summary>
+    ''' Button_Start_Click's sizing run at once on this form's inputs, for the collection
+    ''' interface's CALC_FANGRID on a Form_FanGrid that is never shown: the same checks, then
+    ''' BGW_GridCalc_DoWork, the sort of BGW_GridCalc_RunWorkerCompleted and the filter of
+    ''' Button_ApplyFilter_Click, with the messages handed back in ErrInfo instead of shown.
+    ''' Returns the number of grids left in ResultFans and FanList, 0 when none is found and -1
+    ''' on a wrong input.
+    ''' </summary>
+    Friend Function CalcGrid(ByRef ErrInfo As String, ByRef ResultFans() As GridOutput, ByRef FanList() As Class_MZProduct.ProductBaseData) As Integer
+        m_Quiet = True
+        If Microsoft.VisualBasic.Val(Me.TextBox_Width.Text.Trim) > 20000 Or Microsoft.VisualBasic.Val(Me.TextBox_Height.Text.Trim) > 20000 Then
+            ErrInfo = Class_LanguageString.LangConv("Form_FanGrid", "2475", "")
+            Return -1
+        End If
+        If Microsoft.VisualBasic.Val(Me.TextBox_MinCD.Text.Trim) < 1.4 Or Microsoft.VisualBasic.Val(Me.TextBox_MinCD.Text.Trim) > 2 Then
+            ErrInfo = Class_LanguageString.LangConv("Form_FanGrid", "2476", "")
+            Return -1
+        End If
+        If GetDPSet(ErrInfo) < 1 Then Return -1
+        m_Redundant = Val(Me.TextBox_Redundant.Text)
+        m_FixedCount = Val(Me.TextBox_Fixed.Text)
+        m_TotalSpaceW = Val(Me.TextBox_Width.Text)
+        m_TotalSpaceH = Val(Me.TextBox_Height.Text)
+
+        Dim work As New System.ComponentModel.DoWorkEventArgs(Nothing)
+        BGW_GridCalc_DoWork(BGW_GridCalc, work)
+        ErrInfo = work.Result
+        If ErrInfo <> "OK" Then Return 0
+        BGW_GridCalc_RunWorkerCompleted(BGW_GridCalc, New System.ComponentModel.RunWorkerCompletedEventArgs(work.Result, Nothing, False))
+        ' The filter button of a form not shown does not click: the filter is run here.
+        Button_ApplyFilter_Click(Button_ApplyFilter, EventArgs.Empty)
+        ResultFans = m_ResultFans
+        FanList = m_FanList
+        If m_ResultFans Is Nothing Then
+            ErrInfo = Class_LanguageString.LangConv("Form_FanGrid", "2477", "")
+            Return 0
+        End If
+        Return m_ResultFans.Length
+    End Function
+
     ' Parameter input limit
     Private Sub TextBox_InputLimit(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) _
         Handles TextBox_Redundant.KeyPress, TextBox_Fixed.KeyPress, TextBox_Height.KeyPress, TextBox_Width.KeyPress, TextBox_MaxCount.KeyPress, TextBox_MinCount.KeyPress, TextBox_suctionT.KeyPress, TextBox_Altitude.KeyPress
@@ -332,7 +375,7 @@ Partial Public Class Form_FanGrid
 
         ' With no matches both filtered arrays stay Nothing, so nothing is shown.
         If cnt = 0 Then
-            MsgBox(Class_LanguageString.LangConv("Form_FanGrid", "2477", ""))
+            If Not m_Quiet Then MsgBox(Class_LanguageString.LangConv("Form_FanGrid", "2477", ""))
             Exit Sub
         End If
 

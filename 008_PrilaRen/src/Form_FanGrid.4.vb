@@ -521,6 +521,7 @@ Partial Public Class Form_FanGrid
 
                         m_ResultFans(Count).GridDPParas(N).Speed = TestResult_Reg(N).Speed
                         m_ResultFans(Count).GridDPParas(N).StPressure = TestResult_Reg(N).StPressure
+                        m_ResultFans(Count).GridDPParas(N).TotalPressure = TestResult_Reg(N).TotalPressure
 
                         m_ResultFans(Count).GridDPParas(N).Hours = m_DPSet(N).Hours
                         ' Per-point consumption is rounded with CInt (banker's rounding), while

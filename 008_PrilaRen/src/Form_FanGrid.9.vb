@@ -25,6 +25,7 @@ Partial Public Class Form_FanGrid
         Public Number As Integer
         Public AirFlow As Double
         Public StPressure As Double
+        Public TotalPressure As Double
         Public Hours As Integer
         Public PowerInput As Integer
         Public Eff_S As Double

@@ -185,6 +185,40 @@ Public Class MenuJobsTests
     End Sub
 
     <Fact>
+    Public Sub DllBenchSizesFanGridsAsTheFanGridScreenDoes()
+        ProgramTests.Start()
+        Dim t As New Form_DLLTEST
+        t.Show()
+        Dim ask = Function(Request As String) As String
+                      t.RichTextBox_INPUT_FanGrid.Text = Request
+                      t.Button_CALC_FANGRID.PerformClick()
+                      Return t.RichTextBox_RCODE_FanGrid.Text
+                  End Function
+        Try
+            t.TabControl_DLLTest.SelectedTab = CType(t.Button_CALC_FANGRID.Parent, TabPage)
+            ' FanGridTests' duty point, 8000 m³/h at 300 Pa for 4000 h at 1.2 kg/m³, no redundancy,
+            ' no space limit, 1.6 × impeller apart, filtered to the models holding "450".
+            Dim rest As String = String.Join(";", Enumerable.Repeat("0", 19)) & ";450;0;1.6;1.2;0;20;0"
+            Assert.Equal("1", ask("8000;300;4000;" & rest))
+            Dim record() As String = t.RichTextBox_OUT1_FanGrid.Text.Split("{"c, "["c, "]"c, "}"c)
+            Dim fan() As String = record(1).Split(";"c), op() As String = record(2).Split("#"c)
+            ' As the screen shows it: NVP-450-EC × 2, 5669 kWh, 720 × 720 mm cells one above the
+            ' other in 720 × 1440 mm; 1417 W, 47.04 % and SFP 0.638 at the duty point.
+            Assert.Equal({"NVP-450-EC", "2", "5669"}, fan.Skip(1).Take(3))
+            Assert.Equal({"720", "1440"}, fan.Skip(9).Take(2))
+            Assert.Equal({"720", "720", "450", "2", "1"}, fan.Skip(14))
+            Assert.Equal({"8000", "300", "4000"}, op.Take(3))
+            Assert.Equal({"1417", "47.04", "0.638"}, {op(6), op(9), op(11)})
+            Assert.Equal(22, op.Length)
+            ' No duty point has all three values.
+            Assert.Equal("-1", ask("8000;300;0;" & rest))
+            Assert.Equal(Class_LanguageString.LangConv("Form_FanGrid", "2469", ""), t.RichTextBox_ERR_FanGrid.Text)
+        Finally
+            t.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub SingleImportRefusesAWorkbookOfAnotherLayout()
         ProgramTests.Start()
         Dim xls As String = Path.Combine(m_Dir, "other.xls")
