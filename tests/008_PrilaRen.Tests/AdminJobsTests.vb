@@ -32,7 +32,7 @@ Public Class AdminJobsTests
     Private Sub m_Answer_Tick(sender As Object, e As EventArgs) Handles m_Answer.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If f.GetType().Name <> "MessageBoxForm" Then Continue For
-            Dim text As String = CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f))
+            Dim text As String = ProgramTests.MessageText(f)
             m_Messages.Add(text)
             Dim ok As Button = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "OK" OrElse b.Text.Replace("&", "") = "Yes")
             If ok IsNot Nothing Then ok.PerformClick() Else f.Close()

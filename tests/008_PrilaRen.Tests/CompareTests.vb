@@ -38,7 +38,7 @@ Public Class CompareTests
     Private Sub m_Answer_Tick(sender As Object, e As EventArgs) Handles m_Answer.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If f.GetType().Name = "MessageBoxForm" Then
-                m_Messages.Add(CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
+                m_Messages.Add(ProgramTests.MessageText(f))
                 f.Close()
             ElseIf f.Modal AndAlso TypeOf f IsNot Startup Then
                 Dim ok As Button = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "OK")

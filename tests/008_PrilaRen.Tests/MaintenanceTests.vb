@@ -24,7 +24,7 @@ Public Class MaintenanceTests
             Sub()
                 For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
                     If f.GetType().Name = "MessageBoxForm" Then
-                        m_Messages.Add(CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
+                        m_Messages.Add(ProgramTests.MessageText(f))
                         Dim answer As String = If(m_Messages.Last().StartsWith("产品型号已添加至产品库"), "No", "Yes")
                         Dim yes As Button = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "OK" OrElse b.Text.Replace("&", "") = answer)
                         If yes IsNot Nothing Then yes.PerformClick() Else f.Close()

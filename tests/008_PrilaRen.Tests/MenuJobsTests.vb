@@ -26,7 +26,7 @@ Public Class MenuJobsTests
             Sub()
                 For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
                     If f.GetType().Name = "MessageBoxForm" Then
-                        m_Messages.Add(CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
+                        m_Messages.Add(ProgramTests.MessageText(f))
                         f.Close()
                     ElseIf f.Modal AndAlso m_Answers.ContainsKey(f.GetType().Name) Then
                         Dim answer As Action(Of Form) = m_Answers(f.GetType().Name)

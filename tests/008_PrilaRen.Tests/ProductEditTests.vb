@@ -63,7 +63,7 @@ Public Class ProductEditTests
             If Not f.Visible Then Continue For
             Dim buttons As List(Of Button) = AllControls(f).OfType(Of Button)().ToList()
             If f.GetType().Name = "MessageBoxForm" Then
-                m_Messages.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
+                m_Messages.Add(ProgramTests.MessageText(f))
                 Dim b As Button = buttons.FirstOrDefault(Function(x) x.Text.Replace("&", "") = m_Reply)
                 If b Is Nothing Then b = buttons.FirstOrDefault(Function(x) x.Text.Replace("&", "") = "OK" OrElse x.Text.Replace("&", "") = "Yes")
                 If b IsNot Nothing Then b.PerformClick() Else f.Close()

@@ -44,6 +44,11 @@ Public Class ProgramTests
         Next
     End Sub
 
+    ''' <summary>The text of one of Mono's message boxes, which its form keeps in a private field.</summary>
+    Friend Shared Function MessageText(ByVal Box As Form) As String
+        Return CStr(Box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Box))
+    End Function
+
     Friend Shared Sub Pump(ByVal Done As Func(Of Boolean))
         Dim until As DateTime = DateTime.Now.AddSeconds(60)
         Do While Not Done() AndAlso DateTime.Now < until
