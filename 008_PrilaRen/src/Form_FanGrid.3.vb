@@ -9,40 +9,10 @@ Partial Public Class Form_FanGrid
 
         ' Start to Calculate
         If Me.Button_Start.Text = Class_LanguageString.LangConv("Form_FanGrid", "2459", "") Then
-            ' Parameter check
-            If Microsoft.VisualBasic.Val(Me.TextBox_Width.Text.Trim) > 20000 Or Microsoft.VisualBasic.Val(Me.TextBox_Height.Text.Trim) > 20000 Then
-                MsgBox(Class_LanguageString.LangConv("Form_FanGrid", "2475", ""))
-                Exit Sub
-            End If
-            ' The minimum value accepted here is 1.4 to 2 inclusive; an empty box gives Val 0 and
-            ' is rejected.
-            If Microsoft.VisualBasic.Val(Me.TextBox_MinCD.Text.Trim) < 1.4 Or Microsoft.VisualBasic.Val(Me.TextBox_MinCD.Text.Trim) > 2 Then
-                MsgBox(Class_LanguageString.LangConv("Form_FanGrid", "2476", ""))
-                Exit Sub
-            End If
-
-            UIClear()
-
-            ' GetDPSet reports a problem by returning a count below 1 with the message in errstr,
-            ' so errstr is primed before the call.
-            errstr = "OK"
-            If GetDPSet(errstr) < 1 Then
+            If Not ReadInputs(errstr) Then
                 MsgBox(errstr)
                 Exit Sub
             End If
-
-            ' Val of an empty box gives 0; the Double is narrowed to Integer on assignment.
-            m_Redundant = Val(Me.TextBox_Redundant.Text)
-            m_FixedCount = Val(Me.TextBox_Fixed.Text)
-            ' With the space limit off, both boxes hold "Auto calculate", which passes this check
-            ' and gives Val 0 below.
-            If Me.TextBox_Width.Text = "" Or Me.TextBox_Height.Text = "" Then
-                errstr = Class_LanguageString.LangConv("Form_FanGrid", "2472", "")
-                MsgBox(errstr)
-                Exit Sub
-            End If
-            m_TotalSpaceW = Val(Me.TextBox_Width.Text)
-            m_TotalSpaceH = Val(Me.TextBox_Height.Text)
 
             ' Start to Calc & Show Result
             Cursor = g_WaitCursor
@@ -61,12 +31,50 @@ Partial Public Class Form_FanGrid
 
     End Sub
 
+    ''' <summary>
+    ''' The Start button's checks of the inputs, then the duty points, redundancy, fixed count and
+    ''' space read into the fields the sizing uses. False with the message in ErrInfo on a wrong input.
+    ''' </summary>
+    Private Function ReadInputs(ByRef ErrInfo As String) As Boolean
+        ' Parameter check
+        If Microsoft.VisualBasic.Val(Me.TextBox_Width.Text.Trim) > 20000 Or Microsoft.VisualBasic.Val(Me.TextBox_Height.Text.Trim) > 20000 Then
+            ErrInfo = Class_LanguageString.LangConv("Form_FanGrid", "2475", "")
+            Return False
+        End If
+        ' The minimum value accepted here is 1.4 to 2 inclusive; an empty box gives Val 0 and
+        ' is rejected.
+        If Microsoft.VisualBasic.Val(Me.TextBox_MinCD.Text.Trim) < 1.4 Or Microsoft.VisualBasic.Val(Me.TextBox_MinCD.Text.Trim) > 2 Then
+            ErrInfo = Class_LanguageString.LangConv("Form_FanGrid", "2476", "")
+            Return False
+        End If
+
+        UIClear()
+
+        ' GetDPSet reports a problem by returning a count below 1 with the message in ErrInfo,
+        ' so ErrInfo is primed before the call.
+        ErrInfo = "OK"
+        If GetDPSet(ErrInfo) < 1 Then Return False
+
+        ' Val of an empty box gives 0; the Double is narrowed to Integer on assignment.
+        m_Redundant = Val(Me.TextBox_Redundant.Text)
+        m_FixedCount = Val(Me.TextBox_Fixed.Text)
+        ' With the space limit off, both boxes hold "Auto calculate", which passes this check
+        ' and gives Val 0 below.
+        If Me.TextBox_Width.Text = "" Or Me.TextBox_Height.Text = "" Then
+            ErrInfo = Class_LanguageString.LangConv("Form_FanGrid", "2472", "")
+            Return False
+        End If
+        m_TotalSpaceW = Val(Me.TextBox_Width.Text)
+        m_TotalSpaceH = Val(Me.TextBox_Height.Text)
+        Return True
+    End Function
+
     ' True on the form CALC_FANGRID sizes on: the filter's message goes back to the caller.
     Private m_Quiet As Boolean
 
     ''' <summary>
     ''' Button_Start_Click's sizing run at once on this form's inputs, for the collection
-    ''' interface's CALC_FANGRID on a Form_FanGrid that is never shown: the same checks, then
+    ''' interface's CALC_FANGRID on a Form_FanGrid that is never shown: ReadInputs, then
     ''' BGW_GridCalc_DoWork, the sort of BGW_GridCalc_RunWorkerCompleted and the filter of
     ''' Button_ApplyFilter_Click, with the messages handed back in ErrInfo instead of shown.
     ''' Returns the number of grids left in ResultFans and FanList, 0 when none is found and -1
@@ -74,19 +82,7 @@ Partial Public Class Form_FanGrid
     ''' </summary>
     Friend Function CalcGrid(ByRef ErrInfo As String, ByRef ResultFans() As GridOutput, ByRef FanList() As Class_MZProduct.ProductBaseData) As Integer
         m_Quiet = True
-        If Microsoft.VisualBasic.Val(Me.TextBox_Width.Text.Trim) > 20000 Or Microsoft.VisualBasic.Val(Me.TextBox_Height.Text.Trim) > 20000 Then
-            ErrInfo = Class_LanguageString.LangConv("Form_FanGrid", "2475", "")
-            Return -1
-        End If
-        If Microsoft.VisualBasic.Val(Me.TextBox_MinCD.Text.Trim) < 1.4 Or Microsoft.VisualBasic.Val(Me.TextBox_MinCD.Text.Trim) > 2 Then
-            ErrInfo = Class_LanguageString.LangConv("Form_FanGrid", "2476", "")
-            Return -1
-        End If
-        If GetDPSet(ErrInfo) < 1 Then Return -1
-        m_Redundant = Val(Me.TextBox_Redundant.Text)
-        m_FixedCount = Val(Me.TextBox_Fixed.Text)
-        m_TotalSpaceW = Val(Me.TextBox_Width.Text)
-        m_TotalSpaceH = Val(Me.TextBox_Height.Text)
+        If Not ReadInputs(ErrInfo) Then Return -1
 
         Dim work As New System.ComponentModel.DoWorkEventArgs(Nothing)
         BGW_GridCalc_DoWork(BGW_GridCalc, work)
