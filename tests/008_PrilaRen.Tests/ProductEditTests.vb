@@ -80,6 +80,27 @@ Public Class ProductEditTests
         Return Parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(AllControls(c)))
     End Function
 
+    ''' <summary>
+    ''' Answers dialog T: Fill fills it in and OK is pressed; once the label Hint shows why that was
+    ''' refused, its text is kept and Cancel pressed. Returns what was kept, Nothing until the dialog opens.
+    ''' </summary>
+    Private Function Refusal(Of T As Form)(ByVal Fill As Action(Of T), ByVal Hint As Func(Of T, Label)) As Func(Of String)
+        Dim kept As String = Nothing
+        m_Answers(GetType(T)) = Sub(f)
+                                    Dim d As T = CType(f, T)
+                                    Dim press = Sub(Name As String) Click(AllControls(f).OfType(Of Button)().First(Function(b) b.Name = Name))
+                                    If kept Is Nothing Then
+                                        kept = ""
+                                        Fill(d)
+                                        press("OK_Button")
+                                    ElseIf Hint(d).Text <> "" Then
+                                        kept = Hint(d).Text
+                                        press("Cancel_Button")
+                                    End If
+                                End Sub
+        Return Function() kept
+    End Function
+
     ''' <summary>Presses a button once the current event is done.</summary>
     Private Shared Sub Click(ByVal Button As Button)
         Button.BeginInvoke(New Action(AddressOf Button.PerformClick))
@@ -166,21 +187,10 @@ Public Class ProductEditTests
     <Fact>
     Public Sub SaveAsAnExistingNameIsRefused()
         Dim ed As Dialog_ProductEdit = OpenEditor("NVP-400-EC")
-        Dim hint As String = Nothing
         Try
-            m_Answers(GetType(Dialog_SaveAs)) = Sub(f)
-                                                    Dim d As Dialog_SaveAs = CType(f, Dialog_SaveAs)
-                                                    If hint Is Nothing Then
-                                                        hint = ""
-                                                        d.TextBox_ProductName.Text = "NVP-450-EC"
-                                                        Click(d.OK_Button)
-                                                    ElseIf d.Label_Hint.Text <> "" Then
-                                                        hint = d.Label_Hint.Text
-                                                        Click(d.Cancel_Button)
-                                                    End If
-                                                End Sub
+            Dim hint As Func(Of String) = Refusal(Of Dialog_SaveAs)(Sub(d) d.TextBox_ProductName.Text = "NVP-450-EC", Function(d) d.Label_Hint)
             ed.Button_SaveAs.PerformClick()
-            Assert.NotEqual("", hint)
+            Assert.NotEqual("", hint())
             Assert.Equal("NVP-400-EC", ed.TextBox_ProductName.Text)
             Assert.Equal(1150.0, CDbl(Info("NVP-450-EC").BaseInfo.Power))
         Finally
@@ -391,22 +401,11 @@ Public Class ProductEditTests
     <Fact>
     Public Sub BaseTypeWithoutTestsIsRefused()
         Dim ed As Dialog_ProductEdit = OpenEditor("NVA-300-4D")
-        Dim hint As String = Nothing
         Try
-            m_Answers(GetType(Dialog_SetBaseType)) = Sub(f)
-                                                         Dim d As Dialog_SetBaseType = CType(f, Dialog_SetBaseType)
-                                                         If hint Is Nothing Then
-                                                             hint = ""
-                                                             d.TextBox_BaseType.Text = "NVP-500-XX"
-                                                             Click(d.OK_Button)
-                                                         ElseIf d.Label_Hint.Text <> "" Then
-                                                             hint = d.Label_Hint.Text
-                                                             Click(d.Cancel_Button)
-                                                         End If
-                                                     End Sub
+            Dim hint As Func(Of String) = Refusal(Of Dialog_SetBaseType)(Sub(d) d.TextBox_BaseType.Text = "NVP-500-XX", Function(d) d.Label_Hint)
             ed.TabControl_Product.SelectTab(ed.TabPage_AirFlow)
             ed.Button_SetBase.PerformClick()
-            Assert.Equal(Class_LanguageString.LangConv("Dialog_SetBaseType", "1011", ""), hint)
+            Assert.Equal(Class_LanguageString.LangConv("Dialog_SetBaseType", "1011", ""), hint())
             Assert.Equal("NVA-300-4E", Scalar("select [BaseType] from FanExtInfo where [ProductName]='NVA-300-4D'"))
         Finally
             ed.Close()
@@ -458,21 +457,10 @@ Public Class ProductEditTests
     <Fact>
     Public Sub LibraryPictureIsNotRenumberedOntoAnIDInUse()
         Dim pick As Form_PicSelect = OpenPhotoLibrary("2")
-        Dim hint As String = Nothing
         Try
-            m_Answers(GetType(Dialog_ChangeGraphID)) = Sub(f)
-                                                           Dim d As Dialog_ChangeGraphID = CType(f, Dialog_ChangeGraphID)
-                                                           If hint Is Nothing Then
-                                                               hint = ""
-                                                               d.TextBox_ID.Text = "1"
-                                                               Click(d.OK_Button)
-                                                           ElseIf d.Label_ErrInfo.Text <> "" Then
-                                                               hint = d.Label_ErrInfo.Text
-                                                               Click(d.Cancel_Button)
-                                                           End If
-                                                       End Sub
+            Dim hint As Func(Of String) = Refusal(Of Dialog_ChangeGraphID)(Sub(d) d.TextBox_ID.Text = "1", Function(d) d.Label_ErrInfo)
             pick.ToolStripMenuItem_ChangeID.PerformClick()
-            Assert.Equal(Class_LanguageString.LangConv("Dialog_ChangeGraphID", "0502", ""), hint)
+            Assert.Equal(Class_LanguageString.LangConv("Dialog_ChangeGraphID", "0502", ""), hint())
             Assert.Equal(2, CInt(Info("NVP-400-EC").BaseInfo.PhotoID))
             Assert.Equal("2", pick.ListView_Pic.Items(1).Text)
         Finally
