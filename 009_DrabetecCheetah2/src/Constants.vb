@@ -286,7 +286,7 @@ Public Class Constants
         MotorRating = 2
         FullLoadCurrent = 3
         InputPower = 4
-        LowPowerOverride = 5
+        LowPowerOverride = AbsorbedPower
     End Enum
     Public Enum FanArrangement
         faBare
