@@ -9,6 +9,8 @@ Partial Public Class DataLayer
     Private Shared ReadOnly RatioBands() As Double = {1.01, 1.05, 1.11, 1.18, 1.26, 1.38, 1.57, 1.94, 3.38}
     Private Const MaximumDeviationPC As Double = 3
     Private Const MaximumBeltSpeed As Double = 40
+    ''' <summary>Run-up time (s) of a direct-on-line start when none is asked.</summary>
+    Private Const StandardStartTime As Double = 10
 
     ''' <summary>
     ''' Lists the belt drives for a belt-driven fan and its active motor in the fan's Drives, fewest
@@ -114,6 +116,12 @@ Partial Public Class DataLayer
                         .JMotorPulley = CSng(MotorPulley(4)), .JFanPulley = CSng(FanPulley(4)), .Motor = Motor, .MotorPoles = Motor.Poles,
                         .JMotor = CSng(Motor.jMotor), .STMotor = CSng(Motor.STMotor)}
                     Drive.JTotal = CSng(Drive.JMotor + Drive.JMotorPulley + (Fan.FanJ + Drive.JFanPulley) / Drive.ActualSpeedRatio ^ 2)
+                    ' Deflection 16 mm per metre of span, the span √(C² - ((D - d)/2)²); starting torque (Nm at the motor
+                    ' shaft) brings the whole inertia to the motor's speed in the start time asked, else the standard time.
+                    Drive.BeltDeflection = CSng(16 * Math.Sqrt(Centres ^ 2 - ((FanPCD - MotorPCD) / 2) ^ 2) / 1000)
+                    Drive.AngularVelocity = CSng(2 * Math.PI * MotorSpeed / 60)
+                    Drive.AngularAcceleration = CSng(Drive.AngularVelocity / If(Information.StartTime > 0, Information.StartTime, StandardStartTime))
+                    Drive.StartingTorque = Drive.JTotal * Drive.AngularAcceleration
                     Found.Add(Drive)
                 Next
             Next

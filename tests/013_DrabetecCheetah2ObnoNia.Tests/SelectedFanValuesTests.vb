@@ -1,0 +1,37 @@
+Imports Drabetec.Cheetah2
+Imports Drabetec.Cheetah2.ObnoNia
+Imports Xunit
+
+''' <summary>Values the selection and the drive selection work out for each fan, as 005's lists show them.</summary>
+Public Class SelectedFanValuesTests
+
+    ' SFP (W/l/s = kW per m³/s) is the fan's absorbed power over the motor's efficiency at that
+    ' load, per m³/s.
+    <Fact>
+    Public Sub SpecificFanPowerFromEachFansOwnPower()
+        Dim o = RunSelection(BeltInfo(2.5, 700, "BDB"))
+        Assert.True(o.Count > 1)
+        For Each f In o.Selected
+            Assert.True(f.Energy.MotorEfficiency > 0 And f.Energy.MotorEfficiency < 100)
+            Assert.Equal(f.SelectionPower / (f.Energy.MotorEfficiency / 100) / 2.5, f.SelectionSpecificFanPower, 6)
+        Next
+    End Sub
+
+    ' Deflection 16 mm per metre of span; starting torque JTotal · ω / t at the motor's speed, t
+    ' the start time asked, else 10 s.
+    <Fact>
+    Public Sub BeltDeflectionFollowsTheSpanAndStartingTorqueTheInertia()
+        Dim fan = BDB630()
+        Call New DataLayer().DriveSelection(fan, SelectedFans.Connection(), New DriveInformation With {.BearingLoad = Constants.BearingLoad.Medium})
+        For Each d In fan.Drives.List
+            Dim omega As Double = 2 * Math.PI * d.MotorSpeed / 60
+            Dim span As Double = Math.Sqrt(d.ActualCentres ^ 2 - ((d.FanPulleySize - d.MotorPulleySize) / 2) ^ 2)
+            Assert.Equal(0.016 * span, d.BeltDeflection, 3)
+            Assert.True(d.JTotal > 0)
+            Assert.Equal(d.JTotal * omega / 10, d.StartingTorque, 3)
+        Next
+        Call New DataLayer().DriveSelection(fan, SelectedFans.Connection(), New DriveInformation With {.BearingLoad = Constants.BearingLoad.Medium, .StartTime = 4})
+        Dim first = fan.Drives.Item(0)
+        Assert.Equal(first.JTotal * 2 * Math.PI * first.MotorSpeed / 60 / 4, first.StartingTorque, 3)
+    End Sub
+End Class
