@@ -332,9 +332,9 @@ Partial Public Class frmTechnical
             txtSWL8000.Text = Math.Round(myFan.InletSpectrum.dB(7), 1)
         End If
 
-        ' Only filled when blank, so a volume typed by the user is kept.
+        ' Only filled when blank, so a volume typed by the user is kept; the box is in m³/s.
         If txtVolume.Text = "" Then
-            txtVolume.Value = myFan.SelectionVolume
+            txtVolume.Value = Conversion.ChangeVolumeUnit(myFan.SelectionVolume, myFan.SelectionInformation.VolumeUnit, VolumeUnit.vuM3S, myFan.SelectionInformation.VolumeType, VolumeType.vtActual, myFan.SelectionInformation.Conditions)
         End If
         If txtPressure.Text = "" Then
             txtPressure.Value = myFan.SelectionStaticPressure

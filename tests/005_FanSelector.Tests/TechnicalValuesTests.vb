@@ -1,0 +1,91 @@
+Imports Drabetec.Cheetah2
+Imports Drabetec.Cheetah2.ObnoNia
+Imports Xunit
+
+''' <summary>
+''' Values of the technical screen for a duty in m³/h (the selection screen's default unit): the
+''' sound tab's volume in m³/s, and the copied performance points in their headings' units.
+''' </summary>
+Public Class TechnicalValuesTests
+
+    ' BDB 630/S1 at 9000 m³/h = 2.5 m³/s, NR65, listener at 8 m, a 600 x 400 mm attenuator.
+    <Fact>
+    Public Sub AttenuatorsAreListedForADutyInCubicMetresPerHour()
+        Dim technical As frmTechnical = Open(Bdb630At9000())
+        technical.btnSound.PerformClick()
+        Application.DoEvents()
+        Assert.Equal(2.5D, technical.txtVolume.Value)
+
+        For Each box As KeyValuePair(Of DevExpress.XtraEditors.CalcEdit, Decimal) In New Dictionary(Of DevExpress.XtraEditors.CalcEdit, Decimal) From {
+                {technical.txtOutletWidth, 400}, {technical.txtOutletHeight, 300}, {technical.txtRoomSizeWidth, 5}, {technical.txtRoomSizeHeight, 3},
+                {technical.txtRoomSizeLength, 4}, {technical.txtSoundReachingRoom, 100}, {technical.txtReverberationTime, 1},
+                {technical.txtSoundReachingOutlet, 100}, {technical.txtDistanceToListener, 8}, {technical.txtAttenuatorWidthOrDiameter, 600}, {technical.txtAttenuatorHeight, 400}}
+            box.Key.Value = box.Value
+        Next
+        technical.ddlNoiseRatingCriterion.EditValue = "NR65"
+        ' The duct added last works out the treatment and enables Select Attenuators.
+        technical.txtDuctWidth.Value = 400
+        technical.txtDuctHeight.Value = 300
+        technical.txtDuctLength.Value = 2
+        technical.btnAddDuct.PerformClick()
+        technical.btnSelection.PerformClick()
+        Assert.NotEqual(0, technical.tlAttenuators.Nodes.Count)
+        ' 2.5 m³/s through the attenuator's face.
+        Dim first As Attenuator = DirectCast(technical.tlAttenuators.Nodes(0).Tag, Attenuator)
+        Assert.Equal(2.5 / (first.Width / 1000 * first.Height / 1000), first.Velocity, 6)
+    End Sub
+
+    <Fact>
+    Public Sub CopiedPerformancePointsAreInTheUnitsOfTheirHeadings()
+        Dim fan As RALVOTROFan = Bdb630At9000()
+        Dim technical As frmTechnical = Open(fan)
+        Dim modals As New Program.Modals
+        modals.Run(Sub() technical.btnCopyPerformancePoints.PerformClick())
+        Assert.Equal({"Performance Points copied to clipboard"}, modals.Messages.ToArray())
+        Dim lines As String() = Clipboard.GetText().Split({vbCrLf}, StringSplitOptions.None)
+        Assert.Equal("Volume (m³/h)" & vbTab & "Pressure (Pa)" & vbTab & "Power (kW)" & vbTab & "Efficiency (%)", lines(0))
+        ' The first point by the fan laws from the curve's speed to the fan's (within the density's 2 %).
+        Dim curve As Curve = DirectCast(fan, Fan).Curves.SelectedCurve
+        Dim ratio As Double = fan.SelectionSpeed / curve.Speed
+        Dim first As String() = lines(1).Split(CChar(vbTab))
+        Assert.InRange(CDbl(first(0)), curve.Volume(0) * 3600 * ratio * 0.98, curve.Volume(0) * 3600 * ratio * 1.02)
+        Assert.InRange(CDbl(first(1)), curve.Pressure(0) * ratio * ratio * 0.98, curve.Pressure(0) * ratio * ratio * 1.02)
+    End Sub
+
+    Private Shared Function Open(ByVal fan As RALVOTROFan) As frmTechnical
+        Program.Start()
+        Dim technical As frmTechnical = Program.Forms.frmTechnical
+        technical.ProcessFan(fan)
+        clsGlobal.SwitchForm(technical)
+        Application.DoEvents()
+        Return technical
+    End Function
+
+    ''' <summary>BDB 630/S1 selected as the centrifugal screen asks for it, for 9000 m³/h at 700 Pa static.</summary>
+    Private Shared Function Bdb630At9000() As RALVOTROFan
+        Program.Start()
+        Dim info As New RALVOTROSelectionInformation
+        info.Volume = 9000
+        info.VolumeUnit = Constants.VolumeUnit.vuM3H
+        info.Pressure = 700
+        info.FanGroups = New ArrayList({"BDB"})
+        info.Construction = "SingleScroll"
+        info.DriveType = Constants.DriveType.Belt
+        info.Hertz = Constants.Hertz.Hertz50
+        info.MotorBrand = "AC Motor"
+        info.MotorVoltage = 400
+        info.ServiceFactor = 0.1
+        info.SelectionType = Constants.SelectionType.Optimized
+        info.Handing = Constants.FanHanding.CW90
+        info.Position = Constants.MotorPosition.Z
+        info.Bearing = Constants.BearingLoad.Medium
+        info.Arrangement = Constants.FanArrangement.Set
+        info.Conditions.OperatingTemperature = 20
+        Dim found As New List(Of RALVOTROFan)
+        Dim engine As New Selection
+        AddHandler engine.OnFanSelected, Sub(f As RALVOTROFan, ByRef Cancel As Boolean) found.Add(f)
+        engine.Selection(info, True)
+        Return found.Single(Function(f) f.FullDescription = "BDB 630/S1 (I)")
+    End Function
+
+End Class
