@@ -440,8 +440,9 @@ Partial Class frmTechnical
         For k As Integer = 0 To curve.Volume.Length - 1
             Dim volume As Double = curve.Volume(k), pressure As Double = curve.Pressure(k), power As Double = curve.Power(k), efficiency As Double, dynamic As Double
             Drabetec.Cheetah2.Tools.Charting.ScalePerformance(fan, curve, volume, pressure, power, efficiency, dynamic)
-            lines.Add(String.Join(vbTab, Conversion.VolumeToString(volume, info.VolumeUnit), Conversion.PressureToString(pressure, info.PressureUnit),
-                                  Conversion.PowerToString(power, info.PowerUnit), efficiency.ToString("0.0")))
+            lines.Add(String.Join(vbTab, Conversion.VolumeToString(Conversion.ChangeVolumeUnit(volume, Constants.VolumeUnit.vuM3S, info.VolumeUnit, Constants.VolumeType.vtActual, Constants.VolumeType.vtActual, info.Conditions), info.VolumeUnit),
+                                  Conversion.PressureToString(Conversion.ChangePressureUnit(pressure, Constants.PressureUnit.puPa, info.PressureUnit), info.PressureUnit),
+                                  Conversion.PowerToString(Conversion.ChangePowerUnit(power, Constants.PowerUnit.pukW, info.PowerUnit), info.PowerUnit), efficiency.ToString("0.0")))
         Next
         Clipboard.SetText(String.Join(vbCrLf, lines))
         MessageBox.Show(dlgPerformancePointsCopied.Text)
