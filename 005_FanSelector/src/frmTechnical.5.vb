@@ -332,12 +332,12 @@ Partial Public Class frmTechnical
             txtSWL8000.Text = Math.Round(myFan.InletSpectrum.dB(7), 1)
         End If
 
-        ' Only filled when blank, so a volume typed by the user is kept; the box is in m³/s.
+        ' Only filled when blank, so a volume typed by the user is kept; the boxes are in m³/s and Pa.
         If txtVolume.Text = "" Then
             txtVolume.Value = Conversion.ChangeVolumeUnit(myFan.SelectionVolume, myFan.SelectionInformation.VolumeUnit, VolumeUnit.vuM3S, myFan.SelectionInformation.VolumeType, VolumeType.vtActual, myFan.SelectionInformation.Conditions)
         End If
         If txtPressure.Text = "" Then
-            txtPressure.Value = myFan.SelectionStaticPressure
+            txtPressure.Value = Conversion.ChangePressureUnit(myFan.SelectionStaticPressure, myFan.SelectionInformation.PressureUnit, PressureUnit.puPa)
         End If
     End Sub
 
