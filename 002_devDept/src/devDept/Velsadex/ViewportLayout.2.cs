@@ -1174,7 +1174,7 @@ namespace devDept.Velsadex
 
 		private void CreateObjectManipulator()
 		{
-			ObjectManipulator = new ObjectManipulator();
+			ObjectManipulator = manipulator = new ObjectManipulator();
 		}
 
 		#endregion

@@ -305,8 +305,8 @@ namespace devDept.Velsadex
 
             LoadCursors();
 
-            ViewportBorder = new BorderSettings();
-            Viewports = new ViewportList(this);
+            ViewportBorder = borderSettings = new BorderSettings();
+            Viewports = viewportCollection = new ViewportList(this);
             groups = new List<List<int>>();
             // Captured before the viewports are laid out, as the reference size for later
             // resizing.
@@ -321,6 +321,7 @@ namespace devDept.Velsadex
 			LineTypes = new LineTypeDictionary();
 			fontDataTable = new FontDataDictionary();
 			BoundingBox = new BoundingBox();
+			ButtonStyle = buttonSettings;
 
 			ActivateLicense(null, null, null, false);
 

@@ -369,9 +369,11 @@ namespace devDept.Geometry
         public static bool AreEdgesGeometricallyCoincident(object curve1, object curve2) {  return default(bool); }
         public static global::System.Collections.Concurrent.ConcurrentBag<global::devDept.Velsadex.ViewportLayout> activeViewportLayouts = new global::System.Collections.Concurrent.ConcurrentBag<global::devDept.Velsadex.ViewportLayout>();
         public static void mhc(global::devDept.Velsadex.Entities.Mesh.natureType nature, double majorRadius, double minorRadius, int index, double p4, double p5, double p6, double p7, bool smooth, global::System.Collections.Generic.IList<global::devDept.Geometry.Point3D> p9, global::System.Collections.Generic.IList<global::devDept.Geometry.Vector3D> p10) { }
-        public static global::System.Drawing.Size ScaleForDPI(global::System.Drawing.Size size) {  return default(global::System.Drawing.Size); }
-        public static int ScaleForDPI(int pickBoxSize) {  return default(int); }
-        public static global::System.Drawing.Font ScaleForDPI(global::System.Drawing.Font font, bool p1) {  return default(global::System.Drawing.Font); }
+        // Sizes are scaled by the screen's DPI over the 96 DPI they are given for.
+        static float DpiScale() { using (var g = global::System.Drawing.Graphics.FromHwnd(global::System.IntPtr.Zero)) return g.DpiX / 96f; }
+        public static global::System.Drawing.Size ScaleForDPI(global::System.Drawing.Size size) { float f = DpiScale(); return new global::System.Drawing.Size((int)Math.Round(size.Width * f), (int)Math.Round(size.Height * f)); }
+        public static int ScaleForDPI(int pickBoxSize) { return (int)Math.Round(pickBoxSize * DpiScale()); }
+        public static global::System.Drawing.Font ScaleForDPI(global::System.Drawing.Font font, bool p1) { float f = DpiScale(); return f == 1 ? font : new global::System.Drawing.Font(font.FontFamily, font.Size * f, font.Style, font.Unit); }
         public static bool AreClockwise(object p0, object axisZ, global::devDept.Geometry.Vector3D axis, global::devDept.Geometry.Point3D axisPoint) {  return default(bool); }
         public static void ExplodeCurve(global::devDept.Velsadex.Entities.ICurve p0, double tolerance, bool p2, out dynamic outerBoundary) { outerBoundary = global::Nothing.Value; }
         public static bool IsLine(global::devDept.Velsadex.Entities.ICurve curve) {  return default(bool); }

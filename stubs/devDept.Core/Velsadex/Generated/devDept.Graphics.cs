@@ -349,7 +349,7 @@ namespace devDept.Graphics
 
     public partial class RenderContextUtility
     {
-        public static global::System.Drawing.Color ConvertColor(global::System.Drawing.Color _color) {  return default(global::System.Drawing.Color); }
+        public static global::System.Drawing.Color ConvertColor(global::System.Drawing.Color _color) { return _color; }
         public static bool AreEqual(global::System.Drawing.Color color, global::System.Drawing.Color p1) {  return default(bool); }
         public static global::System.Drawing.Color ConvertColor(object color) {  return default(global::System.Drawing.Color); }
     }
@@ -381,7 +381,7 @@ namespace devDept.Graphics
 
     public partial class TextureBase
     {
-        public static void MakePowerOfTwoBigger(object renderContext, ref dynamic width) { }
+        public static void MakePowerOfTwoBigger(object renderContext, ref int width) { int p = 1; while (p < width) p <<= 1; width = p; }
         public void Dispose() { }
         public void FreeResources() { }
         public void Load(object renderContext, global::System.Drawing.Bitmap temp, object linear, object p3, bool p4, bool p5, bool p6, bool p7, bool p8) { }

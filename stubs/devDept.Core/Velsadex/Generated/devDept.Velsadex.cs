@@ -97,10 +97,10 @@ namespace devDept.Velsadex
 
     public partial class BorderSettings
     {
-        public dynamic Color { get; set; } = global::Nothing.Value;
-        public dynamic CornerRadius = global::Nothing.Value;
-        public dynamic Visible { get; set; } = global::Nothing.Value;
-        public BorderSettings(global::System.Drawing.Color p0, int p1, bool p2) {  }
+        public global::System.Drawing.Color Color { get; set; }
+        public int CornerRadius;
+        public bool Visible { get; set; }
+        public BorderSettings(global::System.Drawing.Color color, int cornerRadius, bool visible) { Color = color; CornerRadius = cornerRadius; Visible = visible; }
         public void Update(bool p0) { }
         public BorderSettings() {  }
     }
@@ -130,11 +130,11 @@ namespace devDept.Velsadex
 
     public partial class ButtonSettings
     {
-        public dynamic Size = global::Nothing.Value;
-        public dynamic CornerRadius = global::Nothing.Value;
-        public dynamic Gap = global::Nothing.Value;
-        public dynamic HighlightColor = global::Nothing.Value;
-        public ButtonSettings(int p0, int p1, int p2, global::System.Drawing.Color p3) {  }
+        public int Size;
+        public int CornerRadius;
+        public int Gap;
+        public global::System.Drawing.Color HighlightColor;
+        public ButtonSettings(int size, int cornerRadius, int gap, global::System.Drawing.Color highlightColor) { Size = size; CornerRadius = cornerRadius; Gap = gap; HighlightColor = highlightColor; }
         public ButtonSettings() {  }
     }
 
@@ -661,7 +661,7 @@ namespace devDept.Velsadex
     public partial class MagnifyingGlassSettings
     {
         public void Dispose() { }
-        public dynamic Size = global::Nothing.Value;
+        public global::System.Drawing.Size Size;
         public void SetHidden(bool p0) { }
         public bool HasChanged(global::devDept.Velsadex.MagnifyingGlassSettings p0) {  return default(bool); }
         public void DrawKeyboardInput(global::devDept.Velsadex.ViewportLayout p0, global::devDept.Velsadex.ViewportLayout.DrawSceneParams myParams) { }
@@ -743,10 +743,19 @@ namespace devDept.Velsadex
         public void khp(global::devDept.Velsadex.ViewportLayout.DrawSceneParams gpcParams) { }
         public void __ncaa594bbc5ec7422f3b6b743(global::devDept.Velsadex.ViewportLayout.DrawSceneParams gpcParams, bool p1) { }
         public void Dispose() { }
-        public static bool Regenerate() {  return default(bool); }
-        public static bool Visible { get; set; }
-        public static bool Drawable(bool drawForPicking, bool hasFocus) {  return default(bool); }
-        public static dynamic DrawWithPreview = global::Nothing.Value;
+        // The renderer is not here: the manipulator holds its state and draws nothing.
+        public bool Regenerate() {  return default(bool); }
+        public bool Visible { get; set; }
+        public bool Drawable(bool drawForPicking, bool hasFocus) { return Visible; }
+        public void DrawWithPreview() { }
+        public Size Size;
+        public ViewportLayout viewportLayout;
+        public void Compile(ViewportLayout viewportLayout, global::devDept.Graphics.TextureBase defaultTexture) { }
+        public bool IsActive { get { return ObjectBeingManipulated != null; } }
+        public object ObjectBeingManipulated;
+        public void EditClippingPlane(ClippingPlane plane, double size, Color color) { ObjectBeingManipulated = plane; Visible = true; }
+        public void Apply() { ObjectBeingManipulated = null; Visible = false; }
+        public void Cancel() { ObjectBeingManipulated = null; Visible = false; }
     }
 
     public partial class OffsetOnCameraAxesParams
@@ -1155,7 +1164,7 @@ namespace devDept.Velsadex
         public double CompareWithReferenceImage(global::System.Drawing.Bitmap expectedImage, global::System.Drawing.Bitmap actualImage, out global::System.Drawing.Bitmap diffImage, double pixelTransparency, global::System.Drawing.Color errorPixelColor) { diffImage = default(global::System.Drawing.Bitmap);  return default(double); }
         public dynamic GetProgressToolBar() {  return global::Nothing.Value; }
         public void RemoveCancelButton() { }
-        public global::devDept.Velsadex.ZoomSettings Zoom;
+        public global::devDept.Velsadex.ZoomSettings Zoom = new global::devDept.Velsadex.ZoomSettings();
         public global::devDept.Velsadex.PanSettings Pan;
         public void SetInteractionState(bool p0) { }
         public object GetFrustumPlanesForSilhouettes(bool simple) {  return null; }
@@ -1181,7 +1190,7 @@ namespace devDept.Velsadex
         public void SetTouchLocation(global::System.Drawing.Point p) { }
         public int ActiveViewport;
         public global::System.Collections.Generic.List<global::devDept.Velsadex.Viewport> Viewports = new global::System.Collections.Generic.List<global::devDept.Velsadex.Viewport>();
-        public dynamic ObjectManipulator = global::Nothing.Value;
+        public ObjectManipulator ObjectManipulator;
         public static global::devDept.Velsadex.Mouse3DSettings CreateDefaultMouse3D() {  return default(global::devDept.Velsadex.Mouse3DSettings); }
         public static dynamic DefaultAskForHardwareAcceleration() {  return global::Nothing.Value; }
         public static dynamic CreateDefaultLight1() {  return global::Nothing.Value; }
@@ -1226,7 +1235,7 @@ namespace devDept.Velsadex
         public dynamic Wireframe = global::Nothing.Value;
         public bool IsAnimationRunning;
         public dynamic lvf() {  return global::Nothing.Value; }
-        public dynamic ButtonStyle = global::Nothing.Value;
+        public ButtonSettings ButtonStyle;
         public void lus(int x, int y, string p2, global::System.Drawing.Font font2, global::System.Drawing.Color strokeColor, global::System.Drawing.Color fillColor, global::System.Drawing.ContentAlignment middleCenter, global::System.Drawing.RotateFlipType rotate180FlipX, out global::System.Drawing.Rectangle textBounds) { textBounds = default(global::System.Drawing.Rectangle); }
         public void lus(int x, int y, string p2, global::System.Drawing.Font font, object p4, object p5, float p6, global::System.Drawing.ContentAlignment bottomRight, out global::System.Drawing.Rectangle textBounds) { textBounds = default(global::System.Drawing.Rectangle); }
         public dynamic InvGetProjectionMatrix() {  return global::Nothing.Value; }
@@ -1264,8 +1273,8 @@ namespace devDept.Velsadex
         public void ClearCharDefs() { }
         public void SetParentHandle(global::System.IntPtr handle) { }
         public void PrepareToolTip() { }
-        public dynamic Renderer = global::Nothing.Value;
-        public dynamic renderer = global::Nothing.Value;
+        public global::devDept.Graphics.rendererType Renderer { get { return renderer; } set { renderer = value; } }
+        public global::devDept.Graphics.rendererType renderer;
         public dynamic RendererName = global::Nothing.Value;
         public dynamic RendererVersion = global::Nothing.Value;
         public int GetHeight() {  return default(int); }
@@ -1362,7 +1371,7 @@ namespace devDept.Velsadex
         public void LoadCursors() { }
         public int AnimationFrameNumber;
         public int AnimationStep;
-        public void FinishInitialization() { }
+        public void FinishInitialization() { InitializeViewports(); }
         public T GetAttributes<T>() where T : new() { return new T(); }
         public static string _DefaultLayerName = "Default";
         public void DrawEntitiesWithCallback<T>(T myParams, drawCallback<T> callback) { callback(myParams); }
