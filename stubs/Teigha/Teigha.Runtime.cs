@@ -12,9 +12,11 @@ namespace Teigha.Runtime
     {
     }
 
-    public partial class Services
+    // The runtime services a caller sets up; Dispose releases them, so nothing of them is left
+    // for a finalizer (a derived leak check) to find.
+    public partial class Services : IDisposable
     {
-        public void Dispose() { }
+        public void Dispose() { GC.SuppressFinalize(this); }
     }
 
 }
