@@ -22,16 +22,17 @@ public class WriteSTLTests
             var stream = new MemoryStream();
             new WriteSTL(viewportLayout, stream).DoWork();
 
-            // title characters, a 32-bit count, then 12 triangles of 12 floats and a 2-byte attribute
+            // an 80-character header beginning with the title, a 32-bit count, then 12 triangles of
+            // 12 floats and a 2-byte attribute
             const string title = "BINARY STL FILE CREATED WITH VELSADEX";
             byte[] bytes = stream.ToArray();
-            Assert.Equal(title.Length + 4 + 12 * 50, bytes.Length);
-            Assert.Equal(title, System.Text.Encoding.ASCII.GetString(bytes, 0, title.Length));
-            Assert.Equal(12, BitConverter.ToInt32(bytes, title.Length));
+            Assert.Equal(80 + 4 + 12 * 50, bytes.Length);
+            Assert.Equal(title.PadRight(80), System.Text.Encoding.ASCII.GetString(bytes, 0, 80));
+            Assert.Equal(12, BitConverter.ToInt32(bytes, 80));
 
             // The first record's three corners are the mesh's first triangle.
             var t = box.Triangles[0];
-            int at = title.Length + 4 + 12;
+            int at = 80 + 4 + 12;
             foreach (int v in new[] { t.V1, t.V2, t.V3 })
             {
                 Assert.Equal((float)box.Vertices[v].X, BitConverter.ToSingle(bytes, at));

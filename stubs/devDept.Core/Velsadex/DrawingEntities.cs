@@ -1,7 +1,9 @@
 // Stand-in (hand-written part) for the missing base library of 002_devDept: layers, lines,
 // circles and texts keep what they are built with, so that a reader (003's ReadAutodesk) can be
-// seen to make them. No tessellation, drawing or curve evaluation is rebuilt here.
+// seen to make them; the translators' bases take their file, stream, entities and layers. No
+// tessellation, drawing or curve evaluation is rebuilt here.
 using System;
+using System.Collections.Generic;
 using devDept.Geometry;
 
 namespace devDept.Velsadex
@@ -103,7 +105,66 @@ namespace devDept.Velsadex.Translators
             blocks = viewportLayout.Blocks;
         }
 
+        /// <summary>A writer of the viewport's entities, layers and blocks to a file it makes and closes itself.</summary>
+        public WriteFileAsync(ViewportLayout viewportLayout, string fileName) : this(viewportLayout, (System.IO.Stream)null)
+        {
+            FileName = fileName;
+            writeFileCloseStream = true;
+        }
+
+        /// <summary>A writer of the given entities, layers and blocks to a file it makes and closes itself.</summary>
+        public WriteFileAsync(IList<Entities.Entity> entList, IEnumerable<Layer> layerList, IDictionary<string, Block> blockDict, string fileName) : this(entList, layerList, blockDict, (System.IO.Stream)null)
+        {
+            FileName = fileName;
+            writeFileCloseStream = true;
+        }
+
+        /// <summary>A writer of the given entities, layers and blocks to a stream.</summary>
+        public WriteFileAsync(IList<Entities.Entity> entList, IEnumerable<Layer> layerList, IDictionary<string, Block> blockDict, System.IO.Stream stream)
+        {
+            Stream = stream;
+            entities = new List<Entities.Entity>(entList);
+            layersToSave = new LayerList();
+            layersToSave.AddRange(layerList);
+            blocks = blockDict;
+        }
+
         /// <summary>The angular tolerance passed to the entities' tessellation.</summary>
         public double Angle;
+
+        private System.IO.TextWriter textWriter;
+        private System.IO.BinaryWriter binaryWriter;
+
+        public void SetWriter(System.IO.TextWriter writer) { textWriter = writer; }
+        public void SetWriter(System.IO.StreamWriter writer) { textWriter = writer; }
+        public void SetWriter(System.IO.BinaryWriter writer) { binaryWriter = writer; }
+
+        /// <summary>Flushes the writer; closes it too when the writer made the file itself.</summary>
+        public void CloseStream()
+        {
+            textWriter?.Flush();
+            binaryWriter?.Flush();
+            if (writeFileCloseStream)
+            {
+                textWriter?.Close();
+                binaryWriter?.Close();
+            }
+        }
+    }
+
+    public partial class ReadFileAsync
+    {
+        /// <summary>A reader of the named file: it opens the file, and closes it when done; Path is the file's folder.</summary>
+        public ReadFileAsync(string fileName) : this(System.IO.File.OpenRead(fileName))
+        {
+            Path = System.IO.Path.GetDirectoryName(fileName);
+            readFileCloseStream = true;
+        }
+
+        protected internal virtual void CloseStream()
+        {
+            if (readFileCloseStream)
+                Stream.Close();
+        }
     }
 }

@@ -78,7 +78,6 @@ namespace devDept.Velsadex.Translators
     public partial class ReadFileAsync : WorkUnit
     {
         public virtual Geometry.supportedLinearUnitsType SupportedLinearUnitsType { get { return default(Geometry.supportedLinearUnitsType); } }
-        protected internal virtual void CloseStream() { }
         public virtual void AddToScene(ViewportLayout viewportLayout, bool removeJittering = false, string blockName = null) { }
         public virtual void AddToScene(ViewportLayout viewportLayout, int layerIndex) { }
         public virtual void AddToScene(ViewportLayout viewportLayout, int layerIndex, Color color) { }
@@ -88,7 +87,6 @@ namespace devDept.Velsadex.Translators
         public dynamic Stream = global::Nothing.Value;
         public global::System.Text.StringBuilder errorLog { get; set; } = new global::System.Text.StringBuilder();
         public dynamic ReadingText = global::Nothing.Value;
-        public ReadFileAsync(string fileName) {  }
         public ReadFileAsync(global::System.IO.Stream stream) { Stream = stream; }
         public bool UpdateWorkerStatus(int oldPercent, int pointrecordscount, object loadingText, global::System.ComponentModel.BackgroundWorker worker, global::System.ComponentModel.DoWorkEventArgs doWorkEventArgs) { return true; }
         public dynamic LoadingText = global::Nothing.Value;
@@ -227,18 +225,11 @@ namespace devDept.Velsadex.Translators
     public partial class WriteFileAsync : WorkUnit
     {
         public virtual supportedLinearUnitsType SupportedLinearUnitsType { get { return default(supportedLinearUnitsType); } }
-        public WriteFileAsync(global::devDept.Velsadex.ViewportLayout viewportLayout, string fileName) {  }
-        public WriteFileAsync(global::System.Collections.Generic.IList<global::devDept.Velsadex.Entities.Entity> entList, global::System.Collections.Generic.IEnumerable<global::devDept.Velsadex.Layer> layerList, global::System.Collections.Generic.IDictionary<string, global::devDept.Velsadex.Block> blockDict, string fileName) {  }
-        public WriteFileAsync(global::System.Collections.Generic.IList<global::devDept.Velsadex.Entities.Entity> entList, global::System.Collections.Generic.IEnumerable<global::devDept.Velsadex.Layer> layerList, global::System.Collections.Generic.IDictionary<string, global::devDept.Velsadex.Block> blockDict, global::System.IO.Stream stream) {  }
         public double Deviation;
         public bool selectedOnly;
         public void UpdateProgress(int p0, int p1, object savingText, global::System.ComponentModel.BackgroundWorker worker, bool p4) { }
         public dynamic SavingText = global::Nothing.Value;
-        public void CloseStream() { }
         public string FileName;
-        public void SetWriter(global::System.IO.TextWriter writer) { }
-        public void SetWriter(global::System.IO.StreamWriter w) { }
-        public void SetWriter(global::System.IO.BinaryWriter w) { }
         public dynamic entities = global::Nothing.Value;
         public dynamic blocks = global::Nothing.Value;
         public LayerList layersToSave;

@@ -214,10 +214,10 @@ namespace devDept.Velsadex.Translators
 
             string title = "BINARY STL FILE CREATED WITH VELSADEX";
             // A title begins an 80 character string
-            char[] strTitle = title.ToCharArray();
+            char[] strTitle = title.PadRight(80).ToCharArray();
             w.Write(strTitle);
 
-            // The triangle count is written as a 32-bit integer right after the title characters.
+            // The triangle count is written as a 32-bit integer right after the 80-character header.
             w.Write(pointsArrTotCount);
 
             Point3D vertex1 = Point3D.Origin;

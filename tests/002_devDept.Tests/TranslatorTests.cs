@@ -1,0 +1,69 @@
+using System;
+using System.Collections.Generic;
+using System.IO;
+using System.Windows.Forms;
+using devDept.Velsadex;
+using devDept.Velsadex.Entities;
+using devDept.Velsadex.Translators;
+using Xunit;
+
+public class TranslatorTests : IDisposable
+{
+    private readonly string path = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"));
+
+    public void Dispose()
+    {
+        File.Delete(path);
+    }
+
+    [Fact]
+    public void WriteSTLGivenAViewportAndAFileNameWritesAStandardBinarySTLFile()
+    {
+        using (var form = new Form())
+        {
+            var viewportLayout = new ViewportLayout();
+            form.Controls.Add(viewportLayout);
+            viewportLayout.Layers.Add(new Layer("0"));
+            viewportLayout.Entities.Add(Mesh.CreateSphere(1, 8, 4, Mesh.natureType.Plain));
+
+            new WriteSTL(viewportLayout, path).DoWork();
+        }
+
+        // Read back as an STL reader does: 80-byte header, triangle count, 50 bytes per triangle.
+        byte[] bytes = File.ReadAllBytes(path);
+        int count = BitConverter.ToInt32(bytes, 80);
+        Assert.Equal(48, count);
+        Assert.Equal(80 + 4 + 50 * count, bytes.Length);
+        // The first triangle's first corner is the sphere's south pole.
+        Assert.Equal(-1f, BitConverter.ToSingle(bytes, 84 + 12 + 8));
+    }
+
+    [Fact]
+    public void WriteSTLGivenEntitiesAndAFileNameWritesOnlyTheEntitiesOfVisibleLayers()
+    {
+        Mesh shown = Mesh.CreateBox(1, 1, 1);
+        Mesh hidden = Mesh.CreateBox(2, 2, 2);
+        hidden.LayerIndex = 1;
+        var layers = new[] { new Layer("0"), new Layer("hidden") { Visible = false } };
+
+        new WriteSTL(new List<Entity> { shown, hidden }, layers, new Dictionary<string, Block>(), path).DoWork();
+
+        byte[] bytes = File.ReadAllBytes(path);
+        Assert.Equal(12, BitConverter.ToInt32(bytes, 80));
+        Assert.Equal(80 + 4 + 12 * 50, bytes.Length);
+    }
+
+    [Fact]
+    public void ReadOBJGivenAFileNameReadsTheFileAndClosesIt()
+    {
+        File.WriteAllText(path, "v 0 0 0\nv 1 0 0\nv 0 1 0\nf 1 2 3\n");
+
+        var reader = new ReadOBJ(path);
+        reader.DoWork();
+
+        // OBJ keywords are hidden strings, so no entity comes out; but the file was read without error.
+        Assert.Equal(string.Empty, reader.errorLog.ToString());
+        Assert.True(reader.Result);
+        using (File.Open(path, FileMode.Open, FileAccess.ReadWrite, FileShare.None)) { }
+    }
+}
