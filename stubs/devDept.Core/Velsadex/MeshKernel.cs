@@ -1,7 +1,8 @@
 // Stand-in (written from the callers in 002_devDept's Mesh files): the parts of the missing
 // entity base and geometry utilities that the mesh primitives, their bounding boxes, transforms and
 // normals rest on. Vertices and triangles are made per mesh nature, the box is computed from the
-// vertices, and the sphere and cone/cylinder builders make plain UV meshes. Everything else of the
+// vertices, the sphere, cone/cylinder and torus/spring builders make plain UV meshes, and the
+// orientation frame places a primitive between two points. Everything else of the
 // CAD kernel stays a plain stand-in in Generated/.
 using System;
 using System.Collections.Generic;
@@ -62,6 +63,43 @@ namespace devDept.Velsadex.Entities
                 p.TransformBy(transform);
         }
     }
+
+    public partial class Mesh
+    {
+        /// <summary>
+        /// The rings of a spring after the first (which BuildTorus makes): ring i lies at i ring
+        /// steps round the Z axis, the last one at ringCount steps, and rises by startAngle (the spring's pitch)
+        /// each turn of rings steps; a capped spring gets the centres of its first and last rings.
+        /// </summary>
+        public void BuildTorusSections(double ringCount, int rings, int sections, int sides, double ringStep, double startAngle, double majorRadius, bool capped, bool smooth, bool flip)
+        {
+            // The tube radius is the distance from the first ring's centre to its first vertex.
+            double minorRadius = new Vector3D(new Point3D(majorRadius, 0, 0), vertices[0]).Length;
+            for (int i = 1; i < sections; i++)
+            {
+                double step = i == sections - 1 ? ringCount : i;
+                double ring = step * ringStep, rise = startAngle * step / rings;
+                for (int j = 0; j < sides; j++)
+                {
+                    int index = i * sides + j;
+                    UtilityEx.mhc(Nature, majorRadius, minorRadius, index, Math.Cos(ring), Math.Sin(ring), Math.Cos(2 * Math.PI * j / sides), Math.Sin(2 * Math.PI * j / sides), smooth, vertices, CachedNormals);
+                    vertices[index].Z += rise;
+                }
+            }
+            if (!capped)
+                return;
+            double end = ringCount * ringStep;
+            vertices[sections * sides] = UtilityEx.CreateVertex(Nature, majorRadius, 0, 0);
+            vertices[sections * sides + 1] = UtilityEx.CreateVertex(Nature, majorRadius * Math.Cos(end), majorRadius * Math.Sin(end), startAngle * ringCount / rings);
+            if (smooth)
+            {
+                // The caps face back along the first ring's direction and on along the last one's.
+                double sign = Math.Sign(ringStep);
+                CachedNormals[sections * sides] = new Vector3D(0, -sign, 0);
+                CachedNormals[sections * sides + 1] = new Vector3D(-sign * Math.Sin(end), sign * Math.Cos(end), 0);
+            }
+        }
+    }
 }
 
 namespace devDept.Geometry
@@ -120,6 +158,19 @@ namespace devDept.Geometry
                 for (int j = 0; j < 4; j++)
                     result[i, j] = rows[i][j];
             return result;
+        }
+
+        /// <summary>
+        /// The frame whose origin is the start point and whose X axis runs along the direction (Y and
+        /// Z square to it, right-handed): it takes a shape built along +X from the origin there.
+        /// </summary>
+        public static Transformation GetOrientationTransformation(Point3D startPoint, Vector3D direction)
+        {
+            var xAxis = (Vector3D)direction.Clone();
+            xAxis.Normalize();
+            Vector3D yAxis = Vector3D.Cross(Math.Abs(xAxis.Z) < 0.9 ? Vector3D.AxisZ : Vector3D.AxisX, xAxis);
+            yAxis.Normalize();
+            return new Transformation(startPoint, xAxis, yAxis, Vector3D.Cross(xAxis, yAxis));
         }
 
         /// <summary>Turns normals by the rotation part of the transformation and makes them unit length again.</summary>
@@ -243,6 +294,18 @@ namespace devDept.Geometry
                     if (invertNormals) normals[i].Negate();
                 }
             }
+        }
+
+        /// <summary>
+        /// Vertex (and normal, when smooth) number index of a torus about the Z axis: the ring's and
+        /// the side's angles given by their cosines and sines.
+        /// </summary>
+        public static void mhc(Mesh.natureType nature, double majorRadius, double minorRadius, int index, double ringCos, double ringSin, double sideCos, double sideSin, bool smooth, IList<Point3D> vertices, IList<Vector3D> normals)
+        {
+            double r = majorRadius + minorRadius * sideCos;
+            vertices[index] = CreateVertex(nature, r * ringCos, r * ringSin, minorRadius * sideSin);
+            if (smooth)
+                normals[index] = new Vector3D(sideCos * ringCos, sideCos * ringSin, sideSin);
         }
 
         /// <summary>

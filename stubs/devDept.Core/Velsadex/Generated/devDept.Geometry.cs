@@ -275,7 +275,6 @@ namespace devDept.Geometry
         public static global::devDept.Geometry.Plane FitPlane(global::devDept.Geometry.Point3D[] vertexPoints) {  return default(global::devDept.Geometry.Plane); }
         public static void ReverseArray(global::devDept.Geometry.Point2D[] reprojectedPolygon) { }
         public static global::devDept.Geometry.Point2D[] RemoveDuplicates(global::devDept.Geometry.Point2D[] reprojectedPolygon, out global::System.Collections.Generic.IList<int> indexesMap) { indexesMap = default(global::System.Collections.Generic.IList<int>);  return default(global::devDept.Geometry.Point2D[]); }
-        public static global::devDept.Geometry.Transformation GetOrientationTransformation(global::devDept.Geometry.Point3D startPoint, global::devDept.Geometry.Vector3D direction) {  return default(global::devDept.Geometry.Transformation); }
         public static global::System.Enum GetSupportedLinearUnits(object units) {  return default(global::System.Enum); }
         public static dynamic FloatArrayToColor(float[] p0) {  return global::Nothing.Value; }
         public static void Swap(ref int startPointIndex, ref int endPointIndex) { }
@@ -368,7 +367,6 @@ namespace devDept.Geometry
         public static void ReverseCurve(global::devDept.Velsadex.Entities.ICurve logicalC, bool p1) { }
         public static bool AreEdgesGeometricallyCoincident(object curve1, object curve2) {  return default(bool); }
         public static global::System.Collections.Concurrent.ConcurrentBag<global::devDept.Velsadex.ViewportLayout> activeViewportLayouts = new global::System.Collections.Concurrent.ConcurrentBag<global::devDept.Velsadex.ViewportLayout>();
-        public static void mhc(global::devDept.Velsadex.Entities.Mesh.natureType nature, double majorRadius, double minorRadius, int index, double p4, double p5, double p6, double p7, bool smooth, global::System.Collections.Generic.IList<global::devDept.Geometry.Point3D> p9, global::System.Collections.Generic.IList<global::devDept.Geometry.Vector3D> p10) { }
         // Sizes are scaled by the screen's DPI over the 96 DPI they are given for.
         static float DpiScale() { using (var g = global::System.Drawing.Graphics.FromHwnd(global::System.IntPtr.Zero)) return g.DpiX / 96f; }
         public static global::System.Drawing.Size ScaleForDPI(global::System.Drawing.Size size) { float f = DpiScale(); return new global::System.Drawing.Size((int)Math.Round(size.Width * f), (int)Math.Round(size.Height * f)); }

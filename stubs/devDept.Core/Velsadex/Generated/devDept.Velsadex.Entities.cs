@@ -532,7 +532,6 @@ namespace devDept.Velsadex.Entities
         public bool HitTest(global::devDept.Velsadex.HitTestContext context, int mode) {  return default(bool); }
         public global::devDept.Geometry.Point3D[] vertexArray;
         public global::devDept.Velsadex.Entities.Solid3D.silhouettesDrawingType SilhouettesDrawingMode;
-        public void BuildTorusSections(double ringCount, int rings, int sections, int sides, double ringStep, double startAngle, double majorRadius, bool capped, bool smooth, bool flip) { }
         public EntityGraphicsData inc;
         public dynamic NumberOfDimensions = global::Nothing.Value;
         public dynamic GetXAttributes(bool includeAttributes) {  return global::Nothing.Value; }

@@ -1,0 +1,43 @@
+using System;
+using devDept.Geometry;
+using devDept.Velsadex.Entities;
+using Xunit;
+
+public class MeshPrimitiveTests
+{
+    [Fact]
+    public void CylinderBetweenTwoPointsRunsAlongTheirAxisWithItsRadius()
+    {
+        var p1 = new Point3D(1, 2, 3);
+        var p2 = new Point3D(4, 6, 3);    // 5 long, in the XY plane
+
+        Mesh cylinder = Mesh.CreateCylinder(0.5, p1, p2, 12);
+
+        var axis = new Vector3D(p1, p2);
+        axis.Normalize();
+        foreach (Point3D v in cylinder.Vertices)
+        {
+            var d = new Vector3D(p1, v);
+            double along = Vector3D.Dot(d, axis);
+            Assert.True(Math.Abs(along) < 1e-9 || Math.Abs(along - 5) < 1e-9, "vertex on an end ring");
+            Assert.Equal(0.5, Vector3D.Cross(d, axis).Length, 9);
+        }
+        Assert.Equal(3 - 0.5, cylinder.BoxMin.Z, 9);
+        Assert.Equal(3 + 0.5, cylinder.BoxMax.Z, 9);
+    }
+
+    [Fact]
+    public void TorusAndSpringHaveEveryVertexAndTheirBoundingBoxes()
+    {
+        Mesh torus = Mesh.CreateTorus(5, 1, 8, 16);
+        Assert.Equal(8 * 16, torus.Vertices.Length);
+        Assert.Equal(-6, torus.BoxMin.X, 9);
+        Assert.Equal(1, torus.BoxMax.Z, 9);
+
+        // Two turns of 16 rings, rising 3 a turn, closed at both ends.
+        Mesh spring = Mesh.CreateSpring(5, 1, 8, 16, 3, 2, false);
+        Assert.Equal(8 * 33 + 2, spring.Vertices.Length);
+        Assert.Equal(-1, spring.BoxMin.Z, 9);
+        Assert.Equal(2 * 3 + 1, spring.BoxMax.Z, 9);
+    }
+}
