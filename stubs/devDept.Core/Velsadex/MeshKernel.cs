@@ -173,6 +173,21 @@ namespace devDept.Geometry
             return new Transformation(startPoint, xAxis, yAxis, Vector3D.Cross(xAxis, yAxis));
         }
 
+        /// <summary>
+        /// The same distinct edges, listed at their smaller vertex: V2 is the other vertex, Mum and
+        /// Dad the two triangles (Dad -1 when the edge is free). Gives the number of edges.
+        /// </summary>
+        public static int GetEdgesWithoutDuplicates(IndexTriangle[] triangles, int vertexCount, out LinkedList<SharedEdge>[] edgesPerVertex)
+        {
+            int[,] edges = GetEdgesWithoutDuplicates((IList<IndexTriangle>)triangles, vertexCount);
+            edgesPerVertex = new LinkedList<SharedEdge>[vertexCount];
+            for (int i = 0; i < vertexCount; i++)
+                edgesPerVertex[i] = new LinkedList<SharedEdge>();
+            for (int e = 0; e < edges.GetLength(0); e++)
+                edgesPerVertex[edges[e, 0]].AddLast(new SharedEdge { V2 = edges[e, 1], Mum = edges[e, 2], Dad = edges[e, 3] });
+            return edges.GetLength(0);
+        }
+
         /// <summary>Turns normals by the rotation part of the transformation and makes them unit length again.</summary>
         public static void TransformNormals(Transformation transform, Vector3D[] normals)
         {

@@ -140,7 +140,10 @@ namespace devDept.Graphics
         public Material(global::System.Drawing.Color defaultMaterialColor, global::System.Drawing.Color p1, global::System.Drawing.Color black, float p3, float p4, global::System.Drawing.Image p5, global::System.Drawing.Image p6) {  }
         public Material(global::System.Drawing.Image texture) {  }
         public Material(global::System.Drawing.Color ambient, global::System.Drawing.Color specular, float shininess, global::System.Drawing.Image texture) {  }
-        public Material(global::System.Drawing.Color diffuse, double young, double poisson, double yield, double density, double coeffOfThermalExp) {  }
+        public Material(global::System.Drawing.Color diffuse, double young, double poisson, double yield, double density, double coeffOfThermalExp)
+        {
+            Diffuse = diffuse; Young = young; Poisson = poisson; YieldStrength = yield; Density = density; CoeffOfThermalExp = coeffOfThermalExp;
+        }
         public void LoadTexture(global::devDept.Graphics.RenderContextBase renderContext) { }
         public void FreeResources() { }
         public void Dispose() { }

@@ -477,7 +477,6 @@ namespace devDept.Velsadex.Entities
         public global::IgesEntity[] ToIgesEntities() {  return default(global::IgesEntity[]); }
         public string LineTypeName { get; set; }
         public void ResetSelectionMode() { }
-        public global::devDept.Velsadex.Fem.Element[] Elements;
         public string MaterialName;
         public int GroupIndex;
         public bool Selected;

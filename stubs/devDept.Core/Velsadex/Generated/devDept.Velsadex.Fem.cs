@@ -110,7 +110,6 @@ namespace devDept.Velsadex.Fem
     public partial class Element2D : Element
     {
         public dynamic Edges = global::Nothing.Value;
-        public int[] Connection;
     }
 
     public partial class Element3D : Element
@@ -130,21 +129,12 @@ namespace devDept.Velsadex.Fem
         public virtual void SetPressure(int faceIndex, double pressure, Point3D[] nodes) { }
         public virtual void Refine(int divsNum1, int divsNum3, int divsNum2, Entities.FemMesh fm) { }
         public virtual Mesh SliceElementWithPlane(bool useTexture, Plane clippingPlane, Point3D[] vertices, Size3D size, Legend legend) { return default(Mesh); }
-        public Element3D(int p0, global::devDept.Graphics.Material mat) {  }
         public int NumberOfGaussPoints;
-        public int[] Connection;
-        public int NumberOfNodes;
         public global::devDept.Velsadex.Fem.Element.Face[] elFaces;
         public Element3D(global::devDept.Velsadex.Fem.Penta15 another) {  }
         public Element3D(global::devDept.Velsadex.Fem.Hexa20 another) {  }
         public double[,] K;
-        public dynamic TotalDof = global::Nothing.Value;
         public double[,,] StressMatrix;
-        public dynamic NumberOfStressesPerNode = global::Nothing.Value;
-        public void GaussQuadrature(out double[] wGp, out double[] zGp) { wGp = default(double[]); zGp = default(double[]); }
-        public int NumberOfDimensions;
-        public void Jacob3(int gIndex, int elemIndex, global::devDept.Geometry.Point3D[] nodes, double[] n, double[,] jt, out double detJ, double[,] j, double[,] xyz) { detJ = default(double); }
-        public void StiffnessComputation(int gIndex, double[,] xyz, double wx) { }
         public void StiffnessComputation(global::devDept.Geometry.Point3D[] nodes) { }
         public double[] ComputeCartesianStressAtSamplingPoint(int gIndex, global::devDept.Geometry.Point3D[] nodes) {  return default(double[]); }
         public void ComputeThermalLoading(int tnum, bool temperature, double[,] tempstr, double[] xyzs) { }
@@ -215,7 +205,7 @@ namespace devDept.Velsadex.Fem
 
     public partial class Node : Point3D
     {
-        public Node(double x, double y, double z) {  }
+        public Node(double x, double y, double z) : base(x, y, z) { }
         public Node(int p0, int p1, int p2) {  }
         public double Ux;
         public dynamic plotValue = global::Nothing.Value;
@@ -234,9 +224,6 @@ namespace devDept.Velsadex.Fem
         public double VonMises;
         public dynamic Tresca = global::Nothing.Value;
         public dynamic load = global::Nothing.Value;
-        public dynamic X = global::Nothing.Value;
-        public dynamic Y = global::Nothing.Value;
-        public dynamic Z = global::Nothing.Value;
         public bool Loaded;
         public Node() {  }
         public double Temperature;
@@ -278,13 +265,13 @@ namespace devDept.Velsadex.Fem
     public partial class Tria3 : Element2D
     {
         public Tria3() { }
-        public Tria3(int v1, int v2, int v3, global::devDept.Graphics.Material mat) {  }
+        public Tria3(int v1, int v2, int v3, global::devDept.Graphics.Material mat) { Connection = new[] { v1, v2, v3 }; NumberOfNodes = 3; Material = mat; }
     }
 
     public partial class Tria6 : Element2D
     {
         public Tria6() { }
-        public Tria6(int v1, int m1, int v2, int m2, int v3, int m3, global::devDept.Graphics.Material mat) {  }
+        public Tria6(int v1, int m1, int v2, int m2, int v3, int m3, global::devDept.Graphics.Material mat) { Connection = new[] { v1, m1, v2, m2, v3, m3 }; NumberOfNodes = 6; Material = mat; }
     }
 
     public partial class Truss : Element
