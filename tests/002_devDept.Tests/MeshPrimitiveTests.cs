@@ -1,4 +1,5 @@
 using System;
+using System.Collections.Generic;
 using devDept.Geometry;
 using devDept.Velsadex.Entities;
 using Xunit;
@@ -24,6 +25,30 @@ public class MeshPrimitiveTests
         }
         Assert.Equal(3 - 0.5, cylinder.BoxMin.Z, 9);
         Assert.Equal(3 + 0.5, cylinder.BoxMax.Z, 9);
+    }
+
+    [Fact]
+    public void PlanarRegionWithAHoleCoversItsAreaOnItsPlane()
+    {
+        var outer = new List<Point2D> { new Point2D(0, 0), new Point2D(4, 0), new Point2D(4, 4), new Point2D(0, 4), new Point2D(0, 0) };
+        var hole = new List<Point2D> { new Point2D(1, 1), new Point2D(1, 3), new Point2D(3, 3), new Point2D(3, 1) };
+        var plane = new Plane(new Point3D(0, 0, 2), Vector3D.AxisX, Vector3D.AxisY);
+
+        Mesh region = Mesh.CreatePlanar(plane, outer, new List<IList<Point2D>> { hole }, Mesh.natureType.Plain);
+
+        // The closing point is dropped; every triangle turns counter-clockwise, and together they
+        // cover 16 - 4.
+        Assert.Equal(8, region.Vertices.Length);
+        double area = 0;
+        foreach (IndexTriangle t in region.Triangles)
+        {
+            Point3D a = region.Vertices[t.V1], b = region.Vertices[t.V2], c = region.Vertices[t.V3];
+            double twice = (b.X - a.X) * (c.Y - a.Y) - (b.Y - a.Y) * (c.X - a.X);
+            Assert.True(twice > 0);
+            area += twice / 2;
+            Assert.Equal(2, a.Z, 9);
+        }
+        Assert.Equal(12, area, 9);
     }
 
     [Fact]

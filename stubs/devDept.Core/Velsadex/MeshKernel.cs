@@ -1,7 +1,8 @@
 // Stand-in (written from the callers in 002_devDept's Mesh files): the parts of the missing
 // entity base and geometry utilities that the mesh primitives, their bounding boxes, transforms and
 // normals rest on. Vertices and triangles are made per mesh nature, the box is computed from the
-// vertices, the sphere, cone/cylinder and torus/spring builders make plain UV meshes, and the
+// vertices, the sphere, cone/cylinder and torus/spring builders make plain UV meshes, plane regions are
+// triangulated by ear clipping, and the
 // orientation frame places a primitive between two points. Everything else of the
 // CAD kernel stays a plain stand-in in Generated/.
 using System;
@@ -55,6 +56,19 @@ namespace devDept.Velsadex.Entities
             }
         }
 
+        /// <summary>Takes the first count points from the plane's coordinates (X, Y) to the world's, in place.</summary>
+        public static void TransformPoints3D(Plane plane, IList<Point3D> points, object count)
+        {
+            for (int i = 0; i < (int)count; i++)
+            {
+                Point3D p = points[i];
+                double x = p.X, y = p.Y;
+                p.X = plane.Origin.X + x * plane.AxisX.X + y * plane.AxisY.X;
+                p.Y = plane.Origin.Y + x * plane.AxisX.Y + y * plane.AxisY.Y;
+                p.Z = plane.Origin.Z + x * plane.AxisX.Z + y * plane.AxisY.Z;
+            }
+        }
+
         public void TransformAllVertices(Transformation transform)
         {
             if (vertices == null)
@@ -66,6 +80,17 @@ namespace devDept.Velsadex.Entities
 
     public partial class Mesh
     {
+        /// <summary>The vertices (at Z = 0) and triangles of a triangulated plane region, of the mesh's nature.</summary>
+        public void ExecutePlaneMesh(Point2D[] points, IndexTriangle[] triangles)
+        {
+            vertices = new Point3D[points.Length];
+            for (int i = 0; i < points.Length; i++)
+                vertices[i] = UtilityEx.CreateVertex(Nature, points[i].X, points[i].Y, 0);
+            TriangleIndices = new IndexTriangle[triangles.Length];
+            for (int i = 0; i < triangles.Length; i++)
+                TriangleIndices[i] = UtilityEx.CreateTriangle(Nature, triangles[i].V1, triangles[i].V2, triangles[i].V3);
+        }
+
         /// <summary>
         /// The rings of a spring after the first (which BuildTorus makes): ring i lies at i ring
         /// steps round the Z axis, the last one at ringCount steps, and rises by startAngle (the spring's pitch)
@@ -186,6 +211,39 @@ namespace devDept.Geometry
             for (int e = 0; e < edges.GetLength(0); e++)
                 edgesPerVertex[edges[e, 0]].AddLast(new SharedEdge { V2 = edges[e, 1], Mum = edges[e, 2], Dad = edges[e, 3] });
             return edges.GetLength(0);
+        }
+
+        /// <summary>The points without one equal to the point before it, nor a last one equal to the first.</summary>
+        public static IList<T> RemoveDuplicates<T>(IList<T> points)
+        {
+            var result = new List<T>();
+            foreach (T p in points)
+                if (result.Count == 0 || !SamePoint(result[result.Count - 1], p))
+                    result.Add(p);
+            if (result.Count > 1 && SamePoint(result[0], result[result.Count - 1]))
+                result.RemoveAt(result.Count - 1);
+            return result;
+        }
+
+        private static bool SamePoint(object a, object b)
+        {
+            Point2D p = (Point2D)a, q = (Point2D)b;
+            double dz = p is Point3D && q is Point3D ? ((Point3D)p).Z - ((Point3D)q).Z : 0;
+            return Math.Abs(p.X - q.X) < 1e-12 && Math.Abs(p.Y - q.Y) < 1e-12 && Math.Abs(dz) < 1e-12;
+        }
+
+        /// <summary>The plane of a closed contour: through its first point, square to its Newell normal; null when it has no area.</summary>
+        public static Plane GetContourPlane(IList<Point3D> points)
+        {
+            var normal = new Vector3D();
+            for (int i = 0; i < points.Count; i++)
+            {
+                Point3D a = points[i], b = points[(i + 1) % points.Count];
+                normal.X += (a.Y - b.Y) * (a.Z + b.Z);
+                normal.Y += (a.Z - b.Z) * (a.X + b.X);
+                normal.Z += (a.X - b.X) * (a.Y + b.Y);
+            }
+            return normal.Normalize() ? new Plane(points[0], normal) : null;
         }
 
         /// <summary>Turns normals by the rotation part of the transformation and makes them unit length again.</summary>
@@ -309,6 +367,115 @@ namespace devDept.Geometry
                     if (invertNormals) normals[i].Negate();
                 }
             }
+        }
+
+        /// <summary>
+        /// Triangles of a plane region by ear clipping, counter-clockwise: the outer loop and its
+        /// holes (each joined to the outer loop by a cut from its rightmost point). The vertices are
+        /// the outer loop's points, then each hole's.
+        /// </summary>
+        public static void Triangulate(IList<Point2D> outer, IList<IList<Point2D>> inners, bool p2, out Point2D[] vertices, out IndexTriangle[] triangles)
+        {
+            var pts = new List<Point2D>(outer);
+            var polygon = Loop(pts, 0, outer.Count, true);
+            var holes = new List<List<int>>();
+            if (inners != null)
+                foreach (IList<Point2D> inner in inners)
+                {
+                    int start = pts.Count;
+                    pts.AddRange(inner);
+                    holes.Add(Loop(pts, start, inner.Count, false));
+                }
+            holes.Sort((a, b) => pts[Rightmost(b, pts)].X.CompareTo(pts[Rightmost(a, pts)].X));
+            foreach (List<int> hole in holes)
+            {
+                int m = hole.IndexOf(Rightmost(hole, pts));
+                Point2D pm = pts[hole[m]];
+                int best = -1;
+                for (int k = 0; k < polygon.Count; k++)
+                    if ((best < 0 || Dist(pm, pts[polygon[k]]) < Dist(pm, pts[polygon[best]])) && !Crosses(pm, pts[polygon[k]], polygon, holes, pts))
+                        best = k;
+                var bridge = new List<int>();
+                for (int k = 0; k <= hole.Count; k++)
+                    bridge.Add(hole[(m + k) % hole.Count]);
+                bridge.Add(polygon[best]);
+                polygon.InsertRange(best + 1, bridge);
+            }
+
+            var tris = new List<IndexTriangle>();
+            while (polygon.Count > 3)
+            {
+                int ear = -1;
+                for (int k = 0; k < polygon.Count && ear < 0; k++)
+                {
+                    Point2D a = pts[polygon[(k + polygon.Count - 1) % polygon.Count]], b = pts[polygon[k]], c = pts[polygon[(k + 1) % polygon.Count]];
+                    if (Cross(a, b, c) <= 1e-14)
+                        continue;
+                    bool empty = true;
+                    foreach (int i in polygon)
+                    {
+                        Point2D p = pts[i];
+                        if (p != a && p != b && p != c && !Same(p, a) && !Same(p, b) && !Same(p, c) && Cross(a, b, p) >= 0 && Cross(b, c, p) >= 0 && Cross(c, a, p) >= 0)
+                            empty = false;
+                    }
+                    if (empty)
+                        ear = k;
+                }
+                if (ear < 0)
+                    break;
+                tris.Add(new IndexTriangle(polygon[(ear + polygon.Count - 1) % polygon.Count], polygon[ear], polygon[(ear + 1) % polygon.Count]));
+                polygon.RemoveAt(ear);
+            }
+            if (polygon.Count == 3)
+                tris.Add(new IndexTriangle(polygon[0], polygon[1], polygon[2]));
+            vertices = pts.ToArray();
+            triangles = tris.ToArray();
+        }
+
+        private static List<int> Loop(List<Point2D> pts, int start, int count, bool counterClockwise)
+        {
+            var loop = new List<int>();
+            double area = 0;
+            for (int i = 0; i < count; i++)
+            {
+                loop.Add(start + i);
+                Point2D a = pts[start + i], b = pts[start + (i + 1) % count];
+                area += a.X * b.Y - b.X * a.Y;
+            }
+            if (area > 0 != counterClockwise)
+                loop.Reverse();
+            return loop;
+        }
+
+        private static int Rightmost(List<int> loop, List<Point2D> pts)
+        {
+            int best = loop[0];
+            foreach (int i in loop)
+                if (pts[i].X > pts[best].X)
+                    best = i;
+            return best;
+        }
+
+        private static double Cross(Point2D a, Point2D b, Point2D c) { return (b.X - a.X) * (c.Y - a.Y) - (b.Y - a.Y) * (c.X - a.X); }
+
+        private static double Dist(Point2D a, Point2D b) { return (a.X - b.X) * (a.X - b.X) + (a.Y - b.Y) * (a.Y - b.Y); }
+
+        private static bool Same(Point2D a, Point2D b) { return Dist(a, b) < 1e-24; }
+
+        /// <summary>Whether the segment pq properly crosses an edge of the polygon or of a hole.</summary>
+        private static bool Crosses(Point2D p, Point2D q, List<int> polygon, List<List<int>> holes, List<Point2D> pts)
+        {
+            var loops = new List<List<int>>(holes) { polygon };
+            foreach (List<int> loop in loops)
+                for (int k = 0; k < loop.Count; k++)
+                {
+                    Point2D a = pts[loop[k]], b = pts[loop[(k + 1) % loop.Count]];
+                    if (Same(a, p) || Same(a, q) || Same(b, p) || Same(b, q))
+                        continue;
+                    if (Cross(p, q, a) * Cross(p, q, b) < 0 && Cross(a, b, p) * Cross(a, b, q) < 0)
+                        return true;
+                }
+            return false;
         }
 
         /// <summary>

@@ -609,8 +609,6 @@ namespace devDept.Velsadex.Entities
         public global::devDept.Geometry.Point3D Min;
         public global::devDept.Geometry.Point3D Max;
         public void UpdateBoundingBoxSphere() { }
-        public void ExecutePlaneMesh(global::devDept.Geometry.Point2D[] vertices, global::devDept.Geometry.IndexTriangle[] triangles) { }
-        public static void TransformPoints3D(global::devDept.Geometry.Plane sketchPlaneFinal, global::System.Collections.Generic.IList<global::devDept.Geometry.Point3D> p1, object length) { }
         public static dynamic GetTextureByChar(int p0) {  return global::Nothing.Value; }
         public bool ShowIndices;
         public void DrawOnScreenWireframe(global::devDept.Velsadex.DrawOnScreenParams wireParams) { }
