@@ -103,7 +103,7 @@ namespace devDept.Velsadex.Translators
     {
         public ReadFileAsyncWithBlocksAndLayers() { }
         public virtual Geometry.supportedLinearUnitsType SupportedLinearUnitsType { get { return default(Geometry.supportedLinearUnitsType); } }
-        public ReadFileAsyncWithBlocksAndLayers(string fileName) {  }
+        public ReadFileAsyncWithBlocksAndLayers(string fileName) : base(fileName) { }
         public ReadFileAsyncWithBlocksAndLayers(global::System.IO.Stream stream) : base(stream) { }
         public global::devDept.Geometry.linearUnitsType Units;
         public bool UpdateWorkerStatus(int currentLine, int lineCount, object readingText, global::System.ComponentModel.BackgroundWorker worker, global::System.ComponentModel.DoWorkEventArgs doWorkEventArgs) { return true; }
