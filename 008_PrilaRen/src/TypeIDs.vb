@@ -11,14 +11,15 @@ Public Enum EnumGraphType
 End Enum
 
 ''' <summary>
-''' ProductType table IDs (data\MZFan.sql) that pick the ErP target formula.
+''' ProductType table IDs that pick the ErP target formula, as Form_Curve.6.vb compares them with
+''' numbers: 8 axial, 2 and 6 backward curved, 4 forward curved, 9 mixed flow.
 ''' </summary>
 Public Enum ProductTypeID
-    TT = 1
+    TT = 8
     CBT = 2
-    MX = 3
+    MX = 9
     CXTJ = 4
-    TBT = 7
+    TBT = 6
 End Enum
 
 ''' <summary>

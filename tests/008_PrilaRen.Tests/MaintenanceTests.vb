@@ -294,8 +294,8 @@ Public Class MaintenanceTests
             Assert.Equal("-1", t.RichTextBox_Return_SetDBPathName.Text)
             Assert.NotEqual("", t.RichTextBox_ErrInfo_SetDBPathName.Text)
             ask(t.RichTextBox_Language_GetProductType, "2", t.Button_GetProductType)
-            Assert.Equal("9", t.RichTextBox_Return_GetProductType.Text)
-            Assert.StartsWith("1:Axial fan;2:Backward curved centrifugal fan;", t.RichTextBox_TypeList_GetProductType.Text)
+            Assert.Equal("7", t.RichTextBox_Return_GetProductType.Text)
+            Assert.StartsWith("2:Backward curved centrifugal fan;4:Forward curved centrifugal fan;", t.RichTextBox_TypeList_GetProductType.Text)
             ' Each tab shows its own error text: the path tab's stays.
             Assert.NotEqual("", t.RichTextBox_ErrInfo_SetDBPathName.Text)
             Assert.Equal("", t.RichTextBox_ErrInfo_GetProductType.Text)

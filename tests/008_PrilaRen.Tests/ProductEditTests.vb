@@ -185,6 +185,20 @@ Public Class ProductEditTests
     End Sub
 
     <Fact>
+    Public Sub AxialProductSavedWithANewWeightKeepsItsGuards()
+        Dim ed As Dialog_ProductEdit = OpenEditor("NVA-300-4E")
+        ed.TextBox_Weight.Text = "3.6"
+        ed.Button_Save.PerformClick()
+        m_Reply = "No"
+        ed.Close()
+        Dim p As Class_MZProduct.ProductBaseInfo = Info("NVA-300-4E").BaseInfo
+        Assert.Equal(3.6, CDbl(p.Weight))
+        Assert.Equal({3, 1, 0}, {p.MaskType, p.SquarePlate, p.RoundNozzle})
+        ' Nothing was left unsaved to ask about on closing.
+        Assert.False(ed.Visible, String.Join(" | ", m_Messages))
+    End Sub
+
+    <Fact>
     Public Sub SaveAsAnExistingNameIsRefused()
         Dim ed As Dialog_ProductEdit = OpenEditor("NVP-400-EC")
         Try

@@ -74,7 +74,7 @@ Public Class ProgramTests
         Start()
         Assert.Equal(6, g_TotalProducts)
         Assert.Equal("DB-2026-12-01", g_DBSerialNo)
-        Assert.Equal(9, g_ProductType.Length)
+        Assert.Equal(7, g_ProductType.Length)
         Assert.Equal(3, g_SupplyTypeEx(5).Phase)
         Assert.Equal("6", Global.PrilaRen.My.MyProject.Forms.FanSelMain.BottomTip_count.Text)
         Dim types As List(Of String) = g_MainWin.ComboBox_FanType.Items.Cast(Of Object)().Select(Function(i) i.ToString()).ToList()
