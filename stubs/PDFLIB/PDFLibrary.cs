@@ -37,6 +37,7 @@ namespace PrilaRen.PDFLIB
         private XColor textColor = XColors.Black, fillColor = XColors.Black;
         private TextAlign align = TextAlign.Left;
         private string family = FontFiles.Latin;
+        private string subset = "";        // the characters the selected font was added for
         private readonly List<XImage> images = new List<XImage>();
         private XImage image;               // the selected image
 
@@ -140,6 +141,7 @@ namespace PrilaRen.PDFLIB
         public int AddSubsettedFont(string FontName, int CharsetIndex, string SubsetChars)
         {
             family = FontName.IndexOf("Narrow", StringComparison.OrdinalIgnoreCase) >= 0 ? FontFiles.Latin : FontFiles.LatinWide;
+            subset = SubsetChars ?? "";
             return 1;
         }
 
@@ -184,8 +186,9 @@ namespace PrilaRen.PDFLIB
 
         public double GetTextWidth(string Text) => Width(Text ?? "", textSize);
 
-        /// <summary>The height of one line of text in the selected font and size.</summary>
-        public double GetTextHeight() => LineHeight("", textSize);
+        /// <summary>The height of one line of text in the selected font and size, in the fonts its subset's
+        /// characters are set in (as FitTextBox sets them).</summary>
+        public double GetTextHeight() => LineHeight(subset, textSize);
 
         /// <summary>A y of the caller's origin as PDFsharp draws it (from the top, downwards).</summary>
         private double Top(double y) => origin == Origin.TopLeft ? y : PageHeight() - y;

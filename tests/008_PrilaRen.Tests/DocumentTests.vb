@@ -1,6 +1,7 @@
 Imports System.Diagnostics
 Imports System.IO
 Imports System.Text
+Imports System.Text.RegularExpressions
 Imports NPOI.HSSF.UserModel
 Imports NPOI.SS.UserModel
 Imports Xunit
@@ -118,6 +119,15 @@ Public Class DocumentTests
         Assert.Contains("150 W", text)
         Assert.Matches("Page:1/\d", text)
         Assert.Equal(3, charts)
+    End Sub
+
+    <Fact>
+    Public Sub StandardSpecParagraphsWithMarksComeOutWhole()
+        Dim charts As Integer
+        Dim text As String = Regex.Replace(ExportFromSpec("NVA-350-4E", 1, "_Spec", charts), "\s+", " ")
+        For Each key As String In {"0388", "0397"}
+            Assert.Contains(Regex.Replace(Class_LanguageString.LangConv("Class_SPecPDF", key, ""), "\s+", " "), text)
+        Next
     End Sub
 
     <Fact>
