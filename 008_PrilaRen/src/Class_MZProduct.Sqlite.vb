@@ -12,6 +12,8 @@ Imports Mono.Data.Sqlite
 Partial Public Class Class_MZProduct
 
     Private Shared m_DBFile As String = Path.Combine(Application.StartupPath, "data", "MZFan.db")
+    ' The collection's name as SET_DBPATHNAME was given it, which GET_CURRENT_DBNAME gives back.
+    Private Shared m_DBName As String = m_DBFile
 
     ' GET_PRODUCT_INFO's attribute names that differ from the FanInfo column.
     Private Shared ReadOnly m_InfoAlias As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase) From {
@@ -70,13 +72,14 @@ Partial Public Class Class_MZProduct
             Return -1
         End Try
         m_DBFile = f
+        m_DBName = DbPathName
         Return 0
     End Function
 
     Public Shared Function GET_CURRENT_DBNAME(ByVal DbName As StringBuilder, ByVal ErrInfo As StringBuilder) As Integer
         DbName.Clear()
         ErrInfo.Clear()
-        DbName.Append(m_DBFile)
+        DbName.Append(m_DBName)
         Return 0
     End Function
 

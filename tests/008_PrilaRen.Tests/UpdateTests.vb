@@ -105,4 +105,44 @@ Public Class UpdateTests
             g_LocalNetwork = False
         End Try
     End Sub
+
+    <Fact>
+    Public Sub DownloadedCollectionIsReadIntoTheStatusBar()
+        ' The program's collection named as MyGlobal names it ("\" before the file name), opened as the
+        ' program's start opens it; the server's copy newer, one checked product fewer, another serial.
+        Dim dir As String = Path.Combine(m_Root, "data")
+        ProgramTests.CopyScripts(dir)
+        Dim local As String = dir & "\MZFan.db", err As New Text.StringBuilder(4000), name As New Text.StringBuilder(4000)
+        Dim served As String = Path.Combine(m_Root, "AlronoFanData", "AlronoFan.db")
+        Assert.Equal(0, Class_MZProduct.SET_DBPATHNAME(Path.Combine(dir, "MZFan.db"), err))
+        File.Copy(Path.Combine(dir, "MZFan.db"), served)
+        Assert.Equal(0, Class_MZProduct.SET_DBPATHNAME(served, err))
+        Class_MZProduct.EXEC_CMD(1, "delete from FanInfo where [ProductName]='NVP-450-EC'", name, err)
+        Class_MZProduct.EXEC_CMD(1, "update DBINFO set [VALUE]='DB-2027-01-15' where [NAME]='DB_ID'", name, err)
+        File.SetLastWriteTime(Path.Combine(dir, "MZFan.db"), DateTime.Now.AddDays(-10))
+        Dim keepSystem As String = g_SystemDefaultDB, keepUser As String = g_UserDefaultDB, keepCurrent As String = g_CurrentDBName
+        g_SystemDefaultDB = local
+        g_UserDefaultDB = local
+        g_LocalNetwork = True
+        Try
+            Assert.Equal(0, Class_MZProduct.SET_DBPATHNAME(local, err))
+            Class_MZProduct.GET_CURRENT_DBNAME(name, err)
+            g_CurrentDBName = name.ToString()
+            Dim main As New FanSelMain
+            main.MenuItem_DBUpdate.PerformClick()
+            Dim until As DateTime = DateTime.Now.AddSeconds(20)
+            Do While main.BottomTip_count.Text <> "5" AndAlso DateTime.Now < until
+                Application.DoEvents()
+                Threading.Thread.Sleep(20)
+            Loop
+            Assert.True("5" = main.BottomTip_count.Text, String.Join(" | ", m_Messages))
+            Assert.Equal("DB serial No.=DB-2027-01-15", main.BottomTip_DBSNo.Text)
+        Finally
+            g_SystemDefaultDB = keepSystem
+            g_UserDefaultDB = keepUser
+            g_CurrentDBName = keepCurrent
+            g_LocalNetwork = False
+            Class_MZProduct.SET_DBPATHNAME(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data", "MZFan.db"), err)
+        End Try
+    End Sub
 End Class
