@@ -83,6 +83,20 @@ Public Class ProgramTests
     End Sub
 
     <Fact>
+    Public Sub EveryMenuHasACaption()
+        Start()
+        Dim blank As New List(Of String)
+        Dim walk As Action(Of ToolStripItemCollection) = Sub(items)
+                                                             For Each m As ToolStripMenuItem In items.OfType(Of ToolStripMenuItem)()
+                                                                 If m.Name <> "" AndAlso m.Text = "" Then blank.Add(m.Name)
+                                                                 walk(m.DropDownItems)
+                                                             Next
+                                                         End Sub
+        walk(Global.PrilaRen.My.MyProject.Forms.FanSelMain.MenuStrip.Items)
+        Assert.Empty(blank)
+    End Sub
+
+    <Fact>
     Public Sub SearchByCriteriaSortAndClear()
         Start()
         g_MainWin.Button_ClearQuery.PerformClick()
