@@ -58,6 +58,16 @@ Partial Public Class Form_FanGrid
         ' setup calls did to them.
         FilterSetEnabled(False)
     End Sub
+    ''' <summary>
+    ''' AutoScaleMode.Font scales the controls to this machine's font. Mono's split container keeps
+    ''' its splitter distance unscaled, and its fixed Panel1 would end above its lowest controls
+    ''' (Button_Start, ComboBox_SortOption): the distance is scaled with them.
+    ''' </summary>
+    Protected Overrides Sub ScaleControl(ByVal factor As SizeF, ByVal specified As BoundsSpecified)
+        MyBase.ScaleControl(factor, specified)
+        SplitContainer_Set.SplitterDistance = SplitContainer_Set.SplitterDistance * factor.Height
+    End Sub
+
     Private Sub Form_FanGrid_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
     End Sub

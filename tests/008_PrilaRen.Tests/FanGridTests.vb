@@ -99,6 +99,14 @@ Public Class FanGridTests
     End Function
 
     <Fact>
+    Public Sub StartButtonAndSortListShowAboveTheResultFilter()
+        Dim s As SplitContainer = m_Grid.SplitContainer_Set
+        For Each c As Control In {m_Grid.Button_Start, m_Grid.ComboBox_SortOption}
+            Assert.Same(s.Panel1, s.GetChildAtPoint(s.PointToClient(c.PointToScreen(New Drawing.Point(c.Width \ 2, c.Height - 1)))))
+        Next
+    End Sub
+
+    <Fact>
     Public Sub SizingTakesDutyPointsRedundancySpaceAndAirConditions()
         ' 1000 m above sea level at 20 °C: 1.2 × 293.15/293.15 × (1 − 1000/10000) = 1.08 kg/m³, so
         ' every pressure and power of the tests is taken × 0.9.
