@@ -11,15 +11,15 @@ Public Enum EnumGraphType
 End Enum
 
 ''' <summary>
-''' ProductType table IDs that pick the ErP target formula, as Form_Curve.6.vb compares them with
-''' numbers: 8 axial, 2 and 6 backward curved, 4 forward curved, 9 mixed flow.
+''' ProductType table IDs that pick the ErP target formula; the axial (8) and mixed flow (9) types as
+''' Form_Curve.6.vb compares them.
 ''' </summary>
 Public Enum ProductTypeID
     TT = 8
     CBT = 2
     MX = 9
     CXTJ = 4
-    TBT = 6
+    TBT = 7
 End Enum
 
 ''' <summary>

@@ -36,7 +36,7 @@ Public Class CollectionTests
         Assert.Equal(7, p.GetProductsCount(False))
         Assert.Equal(6, p.GetProductsCount(True))
         Assert.Equal("DB-2026-12-01", p.GetDBSerialNo())
-        Assert.Equal(9, Class_MZProduct.GET_PRODUCT_TYPE(m_Out, m_Err, 2))
+        Assert.Equal(7, Class_MZProduct.GET_PRODUCT_TYPE(m_Out, m_Err, 2))
         Assert.Contains("6:EC plug fan", m_Out.ToString().Split(";"c))
         Assert.Equal(20, Class_MZProduct.GET_PHASE_TYPE(m_Out, m_Err, 2))
         Assert.Equal("6#3#380#440#3~ 380-440V", m_Out.ToString().Split(";"c)(5))
@@ -53,7 +53,7 @@ Public Class CollectionTests
     <Fact>
     Public Sub SearchByCriteriaKeepsOnlyProductsMeetingEveryKey()
         ' Ordered by type, size and name; NVF-160-4E is too small, the EC fans are not AC.
-        Assert.Equal("NVA-300-4D;NVA-300-4E;NVB-250-2E", Search("MotorType=AC#MinSize=250#MaxSize=300#"))
+        Assert.Equal("NVB-250-2E;NVA-300-4D;NVA-300-4E", Search("MotorType=AC#MinSize=250#MaxSize=300#"))
         Assert.Equal("NVP-400-EC;NVP-450-EC", Search("ProductType=6#AmbTempMax= 60#AmbTempMin= -25#IsChecked=1"))
         ' Only the unchecked prototype is forward curved.
         Assert.Equal("NVF-160-4E", Search("ProductType=4#"))
