@@ -11,15 +11,14 @@ Public Enum EnumGraphType
 End Enum
 
 ''' <summary>
-''' ProductType table IDs that pick the ErP target formula; the axial (8) and mixed flow (9) types as
-''' Form_Curve.6.vb compares them.
+''' ProductType table IDs that pick the ErP target formula, numbered as Form_Curve.6.vb compares them.
 ''' </summary>
 Public Enum ProductTypeID
     TT = 8
     CBT = 2
     MX = 9
     CXTJ = 4
-    TBT = 7
+    TBT = 6
 End Enum
 
 ''' <summary>

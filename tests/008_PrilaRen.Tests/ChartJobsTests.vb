@@ -270,16 +270,16 @@ Public Class ChartJobsTests
     Public Sub CurveAnalysisErPTargets()
         Dim cur As Form_Curve = OpenFor(Of Form_Curve)("NVP-400-EC", g_MainWin.Button_Curve)
         Try
-            ' A backward curved EC plug fan: static target 4.56·ln(P/kW) - 10.5 + 62, total targets
-            ' with 64 (2015) and 67 (2020); at 406 W ln 0.406 = -0.9014, at 464 W ln 0.464 = -0.7679.
+            ' A backward curved EC plug fan (type 6, no housing): 2015 target 4.56·ln(P/kW) - 10.5 + 62,
+            ' 2020 with 64, static and total alike; at 406 W ln 0.406 = -0.9014, at 464 W ln 0.464 = -0.7679.
             Dim target As Series = cur.Chart_Eff_S.Series("2026111505ErP2015_S")
             Assert.False(target.Enabled)
             cur.CheckBox_ErP2015.Checked = True
             Assert.True(target.Enabled)
             Assert.Equal(47.39, target.Points(0).YValues(0), 2)
             Assert.Equal(48.0, target.Points(2).YValues(0), 2)
-            Assert.Equal(49.39, cur.Chart_Eff_T.Series("2026111505ErP2015_T").Points(0).YValues(0), 2)
-            Assert.Equal(52.39, cur.Chart_Eff_T.Series("2026111505ErP2020_T").Points(0).YValues(0), 2)
+            Assert.Equal(47.39, cur.Chart_Eff_T.Series("2026111505ErP2015_T").Points(0).YValues(0), 2)
+            Assert.Equal(49.39, cur.Chart_Eff_T.Series("2026111505ErP2020_T").Points(0).YValues(0), 2)
             Assert.Equal(2000, cur.Chart_Eff_T.Series("2026111505ErP2020_T").Points(2).XValue)
             Assert.Equal({0.0, 100.0}, {cur.Chart_Eff_T.ChartAreas(0).AxisY.Minimum, cur.Chart_Eff_T.ChartAreas(0).AxisY.Maximum})
         Finally
