@@ -151,12 +151,13 @@ namespace DevExpress.XtraReports.UI
         }
     }
 
-    /// <summary>A cell: its width is WidthF when set, else a share of the row by Weight.</summary>
+    /// <summary>A cell: its width is WidthF when set, else a share of the row by Weight; in a table WidthF reads the width it is drawn at.</summary>
     public class XRTableCell : XRLabel
     {
         internal bool ExplicitWidth;
         public double Weight { get; set; } = 1d;
-        public override float WidthF { get => base.WidthF; set { base.WidthF = value; ExplicitWidth = true; } }
+        public override float WidthF { get => Row?.Table?.CellWidths(Row)[Row.Cells.IndexOf(this)] ?? base.WidthF; set { base.WidthF = value; ExplicitWidth = true; } }
+        internal float OwnWidth => base.WidthF;
         internal XRTableRow Row => Parent as XRTableRow;
     }
 
@@ -222,10 +223,10 @@ namespace DevExpress.XtraReports.UI
         }
         internal float[] CellWidths(XRTableRow row)
         {
-            float fixedWidth = row.Cells.Where(c => c.ExplicitWidth).Sum(c => c.WidthF);
+            float fixedWidth = row.Cells.Where(c => c.ExplicitWidth).Sum(c => c.OwnWidth);
             double weights = row.Cells.Where(c => !c.ExplicitWidth).Sum(c => c.Weight);
             float rest = Math.Max(0f, WidthF - fixedWidth);
-            return row.Cells.Select(c => c.ExplicitWidth ? c.WidthF : weights <= 0 ? 0f : (float)(rest * c.Weight / weights)).ToArray();
+            return row.Cells.Select(c => c.ExplicitWidth ? c.OwnWidth : weights <= 0 ? 0f : (float)(rest * c.Weight / weights)).ToArray();
         }
 
         internal override void Render(Page page, float left, float top)
