@@ -94,6 +94,8 @@ namespace DevExpress.XtraReports.UI
         /// <summary>Adds this element's bricks to a page, its top-left corner at (left, top) in points.</summary>
         internal virtual void Render(Page page, float left, float top) { foreach (var c in Controls.Where(c => c.Visible)) c.Render(page, left + Pt(LeftF), top + Pt(TopF)); }
         internal virtual float RenderHeightPt => Pt(HeightF);
+        /// <summary>The height when the report began its document, before BeforePrint.</summary>
+        internal float? StartHeightF;
 
         internal TextBrick MakeText(RectangleF rect, string text) => new TextBrick
         {
@@ -248,13 +250,17 @@ namespace DevExpress.XtraReports.UI
         }
     }
 
-    /// <summary>A horizontal strip of the report; it is as tall as HeightF or as its lowest control.</summary>
+    /// <summary>A horizontal strip of the report; it is as tall as HeightF or as its lowest control. A control that
+    /// grew while the document was made (rows added in BeforePrint) pushes the controls below it down as much.</summary>
     public class Band : XRControl
     {
         public XtraReport Report { get; internal set; }
         internal override XRControl StyleParent => Report;
         public bool PrintAtBottom { get; set; }
-        internal override float RenderHeightPt => Math.Max(Pt(HeightF), Controls.Where(c => c.Visible).Select(c => Pt(c.TopF) + c.RenderHeightPt).DefaultIfEmpty(0f).Max());
+        internal override float RenderHeightPt => Math.Max(Pt(HeightF), Controls.Where(c => c.Visible).Select(c => Pt(c.TopF) + PushPt(c) + c.RenderHeightPt).DefaultIfEmpty(0f).Max());
+        internal override void Render(Page page, float left, float top) { foreach (var c in Controls.Where(c => c.Visible)) c.Render(page, left + Pt(LeftF), top + Pt(TopF) + PushPt(c)); }
+        internal float PushPt(XRControl c) => Controls.Where(o => o.Visible && o.StartHeightF < o.HeightF && o.TopF < c.TopF && o.TopF + o.StartHeightF <= c.TopF)
+            .Select(o => PushPt(o) + Pt(o.HeightF - o.StartHeightF.Value)).DefaultIfEmpty(0f).Max();
     }
     public class TopMarginBand : Band { public TopMarginBand() { HeightF = 0; } }
     public class BottomMarginBand : Band { public BottomMarginBand() { HeightF = 0; } }
@@ -303,6 +309,7 @@ namespace DevExpress.XtraReports.UI
         /// (at the foot of the last page when PrintAtBottom); margin bands on every page.</summary>
         public void CreateDocument()
         {
+            foreach (var c in Bands.SelectMany(b => b.Controls)) c.StartHeightF = c.HeightF;
             RaiseBeforePrint(new PrintEventArgs());
             var pages = new List<Page>();
             float pw = Pt(pageWidth), ph = Pt(pageHeight), left = Pt(Margins.Left), top = Pt(Margins.Top), bottom = ph - Pt(Margins.Bottom);
@@ -337,15 +344,15 @@ namespace DevExpress.XtraReports.UI
             float offset = 0, bandTop = y;
             foreach (var c in band.Controls.Where(c => c.Visible).OrderBy(c => c.TopF))
             {
-                float ct = band.Pt(c.TopF) - offset, ch = c.RenderHeightPt;
+                float at = band.Pt(c.TopF) + band.PushPt(c), ct = at - offset, ch = c.RenderHeightPt;
                 if (bandTop + ct + ch > bottom && bandTop + ct > top)
                 {
                     newPage();
-                    offset = band.Pt(c.TopF);
+                    offset = at;
                     bandTop = top;
                     ct = 0;
                 }
-                c.Render(page, left, bandTop - offset);
+                c.Render(page, left, bandTop - offset + band.PushPt(c));
             }
             y = bandTop + h - offset;
         }

@@ -128,6 +128,11 @@ Public Class PrintTests
         Assert.Contains("Sound Design Report", text)
         Assert.Contains("90.00", text)
         Assert.Contains("Required noise levels NR35", text)
+        ' The attenuator heading and its column headers stand below the sound table its rows made taller.
+        Dim sheet As List(Of DevExpress.XtraPrinting.TextBrick) = printed.Item1.SelectMany(Function(p) p.Bricks.OfType(Of DevExpress.XtraPrinting.TextBrick)()).ToList()
+        Dim tableBottom As Single = sheet.First(Function(b) b.Text = "Additional treatment required").Rect.Bottom
+        Assert.True(sheet.First(Function(b) b.Text = "Selected Attenuator").Rect.Top >= tableBottom)
+        Assert.True(sheet.First(Function(b) b.Text = "Module").Rect.Top >= sheet.First(Function(b) b.Text = "Selected Attenuator").Rect.Bottom)
         ' The isolator sheet: the load row and the springs of the isolator selection.
         Assert.Contains("Isolator Selection", text)
         For Each value As String In {"60.2", "SM25-90", "SM25-45", "Minimum Deflection 7.95 mm"}
