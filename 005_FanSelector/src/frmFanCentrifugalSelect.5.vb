@@ -95,9 +95,10 @@ Partial Public Class frmFanCentrifugalSelect
     End Sub
 
     ''' <summary>
-    ''' This also handles txtVolume.EditValueChanged, alongside ClearResultGrid.
+    ''' This also handles txtVolume.EditValueChanged and cmbVolumeUnit.EditValueChanged, alongside
+    ''' ClearResultGrid: the volume is read in the unit shown.
     ''' </summary>
-    Private Sub CalculateAdvisedVelocity() Handles txtVolume.EditValueChanged
+    Private Sub CalculateAdvisedVelocity() Handles txtVolume.EditValueChanged, cmbVolumeUnit.EditValueChanged
         ' If the text does not parse, the volume stays 0, which gives the floor of 6.0 m/s and
         ' 21.6 Pa.
         Dim intVolume As Double = 0

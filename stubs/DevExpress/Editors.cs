@@ -133,7 +133,7 @@ namespace DevExpress.XtraEditors.Controls
 
     static class Editors
     {
-        /// <summary>Equal values, also across numeric types (a Short key against an Integer setting).</summary>
+        /// <summary>Equal values, also across numeric types (a Short key against an Integer setting or an enum value).</summary>
         internal static bool Same(object a, object b)
         {
             if (a == null || a == DBNull.Value) return b == null || b == DBNull.Value;
@@ -142,7 +142,7 @@ namespace DevExpress.XtraEditors.Controls
             if (IsNumber(a) && IsNumber(b)) return Convert.ToDecimal(a) == Convert.ToDecimal(b);
             return string.Equals(Convert.ToString(a, CultureInfo.InvariantCulture), Convert.ToString(b, CultureInfo.InvariantCulture));
         }
-        static bool IsNumber(object o) => o is byte || o is short || o is int || o is long || o is float || o is double || o is decimal || o is ushort || o is uint || o is ulong || o is sbyte;
+        static bool IsNumber(object o) => o is byte || o is short || o is int || o is long || o is float || o is double || o is decimal || o is ushort || o is uint || o is ulong || o is sbyte || o is Enum;
     }
 }
 

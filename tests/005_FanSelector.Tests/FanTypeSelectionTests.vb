@@ -1,0 +1,48 @@
+Imports Drabetec.Cheetah2
+Imports Xunit
+
+''' <summary>
+''' The fan type selection (J2, behind the licence's AllowFanTypeSelection) handing its duty to the
+''' centrifugal screen.
+''' </summary>
+Public Class FanTypeSelectionTests
+    Implements IDisposable
+
+    ''' <summary>The tests of the program share its screens: the centrifugal screen's inputs go back as saved.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Program.Forms.frmFanCentrifugalSelect.ResetInputs()
+    End Sub
+
+    ''' <summary>
+    ''' 2.5 m³/s at 700 Pa, 1000 rpm: the BDB group opens the centrifugal screen with the duty in
+    ''' those units (the unit boxes' keys are Short, SetDuty gives the enum values) and its advised
+    ''' velocity 8.04 m/s; with its results listed the screen goes on answering.
+    ''' </summary>
+    <Fact>
+    Public Sub AGroupOpensTheCentrifugalScreenWithTheDutyInItsUnits()
+        Dim main As frmMain = Program.Start()
+        main.btnFanSelection.PerformClick()
+        Dim screen As frmFanSelection = Program.Forms.frmFanSelection
+        Program.Pump(Function() screen.Visible)
+        screen.cmbVolumeUnit.EditValue = CShort(Constants.VolumeUnit.vuM3S)
+        screen.cmbPressureUnit.EditValue = CShort(Constants.PressureUnit.puPa)
+        screen.txtVolume.Text = "2.5"
+        screen.txtPressure.Text = "700"
+        screen.calCentrifugalRequiredOperatingSpeed.Text = "1000"
+
+        Dim modals As New Program.Modals
+        modals.Run(Sub() Program.Click(screen.scrollResults.Controls.OfType(Of HoverButton)().First(Function(b) b.Text = "BDB")))
+        Dim centrifugal As frmFanCentrifugalSelect = Program.Forms.frmFanCentrifugalSelect
+        Assert.True(centrifugal.Visible)
+        Assert.Equal({screen.cmbVolumeUnit.Text, screen.cmbPressureUnit.Text}, {centrifugal.cmbVolumeUnit.Text, centrifugal.cmbPressureUnit.Text})
+        Assert.Equal("8.04 m/s", centrifugal.lblVelocityValue.Text)
+        Assert.NotEmpty(centrifugal.trResults.Nodes)
+
+        ' The screen answers: a message posted to it is handled while it shows the results.
+        Dim answered As Boolean
+        centrifugal.BeginInvoke(Sub() answered = True)
+        Program.Pump(Function() answered)
+        Assert.Empty(modals.Messages)
+    End Sub
+
+End Class
