@@ -8,13 +8,16 @@ Imports Xunit
 Public Class FanTypeSelectionTests
     Implements IDisposable
 
-    ''' <summary>The tests of the program share its screens: the centrifugal screen's inputs go back as saved.</summary>
+    Private Speed As Object
+
+    ''' <summary>The tests of the program share its screens: the centrifugal screen's inputs go back as saved, the speed as it was.</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
         Program.Forms.frmFanCentrifugalSelect.ResetInputs()
+        Program.Forms.frmFanSelection.calCentrifugalRequiredOperatingSpeed.EditValue = Speed
     End Sub
 
     ''' <summary>
-    ''' 2.5 m³/s at 700 Pa, 1000 rpm: the BDB group opens the centrifugal screen with the duty in
+    ''' 5297.2 cfm (2.5 m³/s) at 2.8103 in wg, 1000 rpm: the BDB group opens the centrifugal screen with the duty in
     ''' those units (the unit boxes' keys are Short, SetDuty gives the enum values) and its advised
     ''' velocity 8.04 m/s; with its results listed the screen goes on answering.
     ''' </summary>
@@ -24,10 +27,11 @@ Public Class FanTypeSelectionTests
         main.btnFanSelection.PerformClick()
         Dim screen As frmFanSelection = Program.Forms.frmFanSelection
         Program.Pump(Function() screen.Visible)
-        screen.cmbVolumeUnit.EditValue = CShort(Constants.VolumeUnit.vuM3S)
-        screen.cmbPressureUnit.EditValue = CShort(Constants.PressureUnit.puPa)
-        screen.txtVolume.Text = "2.5"
-        screen.txtPressure.Text = "700"
+        screen.cmbVolumeUnit.EditValue = CShort(Constants.VolumeUnit.vuCFM)
+        screen.cmbPressureUnit.EditValue = CShort(Constants.PressureUnit.puInwg)
+        screen.txtVolume.Text = "5297.2"
+        screen.txtPressure.Text = "2.8103"
+        Speed = screen.calCentrifugalRequiredOperatingSpeed.EditValue
         screen.calCentrifugalRequiredOperatingSpeed.Text = "1000"
 
         Dim modals As New Program.Modals
