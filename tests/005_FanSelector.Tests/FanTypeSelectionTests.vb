@@ -10,9 +10,12 @@ Public Class FanTypeSelectionTests
 
     Private Speed As Object
 
-    ''' <summary>The tests of the program share its screens: the centrifugal screen's inputs go back as saved, the speed as it was.</summary>
+    ''' <summary>The tests of the program share its screens: the centrifugal screen's inputs go back as saved; the
+    ''' fan type screen's volume is emptied while the speed is set (so its specific speed goes back to 0), then the
+    ''' speed is as it was.</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
         Program.Forms.frmFanCentrifugalSelect.ResetInputs()
+        Program.Forms.frmFanSelection.txtVolume.Text = ""
         Program.Forms.frmFanSelection.calCentrifugalRequiredOperatingSpeed.EditValue = Speed
     End Sub
 
