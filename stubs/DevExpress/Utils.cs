@@ -14,6 +14,19 @@ namespace DevExpress.Utils
     public enum WordWrap { Default, Wrap, NoWrap }
     public enum FormatType { None, Numeric, DateTime, Custom }
 
+    /// <summary>The grid the tree list and grid control show their rows in. Mono's DataGridView sets each scroll bar's
+    /// visibility while it paints, from the other bar's: where the rows and columns fit only while the other bar is
+    /// hidden, one shown bar and one hidden swap at every paint and the grid repaints without end. There both are shown.</summary>
+    internal sealed class Grid : DataGridView
+    {
+        protected override void OnPaint(PaintEventArgs e)
+        {
+            bool h = HorizontalScrollBar.Visible, v = VerticalScrollBar.Visible;
+            base.OnPaint(e);
+            if (h != v && HorizontalScrollBar.Visible == v && VerticalScrollBar.Visible == h) HorizontalScrollBar.Visible = VerticalScrollBar.Visible = true;
+        }
+    }
+
     public struct PointFloat
     {
         public PointFloat(float x, float y) { X = x; Y = y; }

@@ -110,7 +110,7 @@ namespace DevExpress.XtraGrid
     {
         public void BeginInit() { }
         public void EndInit() { }
-        readonly DataGridView table = new DataGridView
+        readonly DataGridView table = new Grid
         {
             Dock = DockStyle.Fill, AutoGenerateColumns = false, ReadOnly = true, AllowUserToAddRows = false, AllowUserToDeleteRows = false,
             SelectionMode = DataGridViewSelectionMode.FullRowSelect, MultiSelect = false, RowHeadersVisible = false, BackgroundColor = SystemColors.Window
@@ -267,7 +267,7 @@ namespace DevExpress.XtraTreeList
     {
         public void BeginInit() { BeginUpdate(); }
         public void EndInit() { EndUpdate(); }
-        readonly DataGridView table = new DataGridView
+        readonly DataGridView table = new Grid
         {
             Dock = DockStyle.Fill, ReadOnly = true, AllowUserToAddRows = false, AllowUserToDeleteRows = false, AllowUserToResizeRows = false,
             SelectionMode = DataGridViewSelectionMode.FullRowSelect, MultiSelect = false, RowHeadersVisible = false, BackgroundColor = SystemColors.Window,
