@@ -319,7 +319,7 @@ Public Class TechnicalTests
     End Function
 
     ''' <summary>Opens the technical screen of a fan as the selection screen does.</summary>
-    Private Shared Function Open(ByVal fan As RALVOTROFan) As frmTechnical
+    Friend Shared Function Open(ByVal fan As RALVOTROFan) As frmTechnical
         Program.Start()
         Dim technical As frmTechnical = Program.Forms.frmTechnical
         technical.ProcessFan(fan)
@@ -329,13 +329,15 @@ Public Class TechnicalTests
     End Function
 
     ''' <summary>
-    ''' The BDB fans selected as the centrifugal screen asks for them: 2.5 m³/s at 700 Pa static,
-    ''' belt drive, CW90, medium bearings, a set with the motor at the position given; best first.
+    ''' The BDB fans selected as the centrifugal screen asks for them: 2.5 m³/s (or the volume in the
+    ''' unit given) at 700 Pa static, belt drive, CW90, medium bearings, a set with the motor at the
+    ''' position given; best first.
     ''' </summary>
-    Friend Shared Function SelectedFans(ByVal position As Constants.MotorPosition) As List(Of RALVOTROFan)
+    Friend Shared Function SelectedFans(ByVal position As Constants.MotorPosition, Optional ByVal volume As Double = 2.5, Optional ByVal volumeUnit As Constants.VolumeUnit = Constants.VolumeUnit.vuM3S) As List(Of RALVOTROFan)
         Program.Start()
         Dim info As New RALVOTROSelectionInformation
-        info.Volume = 2.5
+        info.Volume = volume
+        info.VolumeUnit = volumeUnit
         info.Pressure = 700
         info.FanGroups = New ArrayList({"BDB"})
         info.Construction = "SingleScroll"

@@ -11,7 +11,7 @@ Public Class TechnicalValuesTests
     ' BDB 630/S1 at 9000 m³/h = 2.5 m³/s, NR65, listener at 8 m, a 600 x 400 mm attenuator.
     <Fact>
     Public Sub AttenuatorsAreListedForADutyInCubicMetresPerHour()
-        Dim technical As frmTechnical = Open(Bdb630At9000())
+        Dim technical As frmTechnical = TechnicalTests.Open(Bdb630At9000())
         technical.btnSound.PerformClick()
         Application.DoEvents()
         Assert.Equal(2.5D, technical.txtVolume.Value)
@@ -38,7 +38,7 @@ Public Class TechnicalValuesTests
     <Fact>
     Public Sub CopiedPerformancePointsAreInTheUnitsOfTheirHeadings()
         Dim fan As RALVOTROFan = Bdb630At9000()
-        Dim technical As frmTechnical = Open(fan)
+        Dim technical As frmTechnical = TechnicalTests.Open(fan)
         Dim modals As New Program.Modals
         modals.Run(Sub() technical.btnCopyPerformancePoints.PerformClick())
         Assert.Equal({"Performance Points copied to clipboard"}, modals.Messages.ToArray())
@@ -52,40 +52,9 @@ Public Class TechnicalValuesTests
         Assert.InRange(CDbl(first(1)), curve.Pressure(0) * ratio * ratio * 0.98, curve.Pressure(0) * ratio * ratio * 1.02)
     End Sub
 
-    Private Shared Function Open(ByVal fan As RALVOTROFan) As frmTechnical
-        Program.Start()
-        Dim technical As frmTechnical = Program.Forms.frmTechnical
-        technical.ProcessFan(fan)
-        clsGlobal.SwitchForm(technical)
-        Application.DoEvents()
-        Return technical
-    End Function
-
     ''' <summary>BDB 630/S1 selected as the centrifugal screen asks for it, for 9000 m³/h at 700 Pa static.</summary>
     Private Shared Function Bdb630At9000() As RALVOTROFan
-        Program.Start()
-        Dim info As New RALVOTROSelectionInformation
-        info.Volume = 9000
-        info.VolumeUnit = Constants.VolumeUnit.vuM3H
-        info.Pressure = 700
-        info.FanGroups = New ArrayList({"BDB"})
-        info.Construction = "SingleScroll"
-        info.DriveType = Constants.DriveType.Belt
-        info.Hertz = Constants.Hertz.Hertz50
-        info.MotorBrand = "AC Motor"
-        info.MotorVoltage = 400
-        info.ServiceFactor = 0.1
-        info.SelectionType = Constants.SelectionType.Optimized
-        info.Handing = Constants.FanHanding.CW90
-        info.Position = Constants.MotorPosition.Z
-        info.Bearing = Constants.BearingLoad.Medium
-        info.Arrangement = Constants.FanArrangement.Set
-        info.Conditions.OperatingTemperature = 20
-        Dim found As New List(Of RALVOTROFan)
-        Dim engine As New Selection
-        AddHandler engine.OnFanSelected, Sub(f As RALVOTROFan, ByRef Cancel As Boolean) found.Add(f)
-        engine.Selection(info, True)
-        Return found.Single(Function(f) f.FullDescription = "BDB 630/S1 (I)")
+        Return TechnicalTests.SelectedFans(Constants.MotorPosition.Z, 9000, Constants.VolumeUnit.vuM3H).Single(Function(f) f.FullDescription = "BDB 630/S1 (I)")
     End Function
 
 End Class
