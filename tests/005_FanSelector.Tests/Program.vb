@@ -70,6 +70,9 @@ Friend Module Program
         Public ReadOnly Dialogs As New Queue(Of Action(Of Form))
 
         Public Sub Run(ByVal Job As Action)
+            ' Mono's file dialog opens on the folder it last used (~/.mono/mwf_config), and where that
+            ' folder is gone, on a Desktop folder that may not be there, where it takes no file name.
+            GetType(Form).Assembly.GetType("System.Windows.Forms.MWFConfig").GetMethod("SetValue", {GetType(String), GetType(String), GetType(Object)}).Invoke(Nothing, {"FileDialog", "LastFolder", Folder})
             Dim handled As New HashSet(Of Form)
             Dim timer As New Timer With {.Interval = 100}
             AddHandler timer.Tick, Sub()

@@ -22,6 +22,9 @@ Public Class ProgramTests
         s_Started = True
         ' The program's folder is this test's output folder, not the test host's.
         Dim dir As String = AppDomain.CurrentDomain.BaseDirectory
+        ' Mono's file dialog opens on the folder it last used (~/.mono/mwf_config), and where that
+        ' folder is gone, on a Desktop folder that may not be there, where it takes no file name.
+        GetType(Form).Assembly.GetType("System.Windows.Forms.MWFConfig").GetMethod("SetValue", {GetType(String), GetType(String), GetType(Object)}).Invoke(Nothing, {"FileDialog", "LastFolder", dir})
         g_CFGFile = Path.Combine(dir, "PrilaRen.CFG")
         g_AutoCheckUpdate = Class_Function.GetSettingStr("OPTIONS", "CheckUpdate", "True", g_CFGFile)
         g_LocalServer = Class_Function.GetSettingStr("OPTIONS", "LocalServer", "", g_CFGFile)
