@@ -178,11 +178,12 @@ Public Class Fan : Inherits SelectionData
             ' Without an active motor or a positive SelectionPower there is no ratio to take,
             ' so the factor is 0.
             If Not Me.Motors.ActiveMotor Is Nothing And Me.SelectionPower > 0 Then
-                ' This is rated motor power over required power, minus one. For belt drives
+                ' This is rated motor power over required power in kW, minus one. For belt drives
                 ' the required power is raised by BeltDriveLossFactor. For example, 5.5 / (4 +
                 ' 4 × 0.1) - 1 = 0.25.
-                Dim dFactor As Double = (Me.Motors.ActiveMotor.RatedPower / (Me.SelectionPower + _
-                    (Me.SelectionPower * If(Me.SelectionInformation.DriveType = Constants.DriveType.Belt, Me.SelectionInformation.BeltDriveLossFactor, 0)))) - 1
+                Dim PowerkW As Double = Conversion.ChangePowerUnit(Me.SelectionPower, Me.SelectionInformation.PowerUnit, Constants.PowerUnit.pukW, False)
+                Dim dFactor As Double = (Me.Motors.ActiveMotor.RatedPower / (PowerkW + _
+                    (PowerkW * If(Me.SelectionInformation.DriveType = Constants.DriveType.Belt, Me.SelectionInformation.BeltDriveLossFactor, 0)))) - 1
                 ' A motor smaller than the required power would give a negative margin, so it
                 ' reports 0 instead.
                 Return CType(If(dFactor < 0, 0, dFactor), Decimal)

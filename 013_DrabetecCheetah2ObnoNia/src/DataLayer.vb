@@ -160,13 +160,13 @@ Partial Public Class DataLayer
 
     ''' <summary>
     ''' The limits of the fan's test, style and class (LimitFilters) must cover its selection
-    ''' speed, power and the air temperature (°C). The fan takes the limits it passed; a fan
+    ''' speed, power (kW) and the air temperature (°C). The fan takes the limits it passed; a fan
     ''' without such limits fails with 2000.
     ''' </summary>
     Public Function ApplyLimitsFilter(ByVal Fan As RALVOTROFan, ByVal Connection As SqliteConnection) As Boolean
         Dim Temperature As Double = Conversion.ChangeTemperatureUnit(Fan.SelectionInformation.Conditions.OperatingTemperature, Fan.SelectionInformation.Conditions.TemperatureUnit, Constants.TemperatureUnit.C)
         Using Command As New SqliteCommand("SELECT fMinSpeed, fMaxSpeed, fMaxPower, fMinTemperature, fMaxTemperature, fFanWeight FROM LimitFilters WHERE fFanTestId = ? AND fFanStyle = ? AND fFanClass = ? AND fMinSpeed <= ? AND fMaxSpeed >= ? AND fMaxPower >= ? AND fMinTemperature <= ? AND fMaxTemperature >= ? ORDER BY fMaxSpeed", Connection)
-            For Each Value As Object In New Object() {Fan.FanTestId, Fan.FanStyle, Fan.FanClass, Fan.SelectionSpeed, Fan.SelectionSpeed, Fan.SelectionPower, Temperature, Temperature}
+            For Each Value As Object In New Object() {Fan.FanTestId, Fan.FanStyle, Fan.FanClass, Fan.SelectionSpeed, Fan.SelectionSpeed, Conversion.ChangePowerUnit(Fan.SelectionPower, Fan.SelectionInformation.PowerUnit, Constants.PowerUnit.pukW, False), Temperature, Temperature}
                 Command.Parameters.Add(New SqliteParameter() With {.Value = Value})
             Next
             Using Reader As SqliteDataReader = Command.ExecuteReader()
@@ -196,14 +196,15 @@ Partial Public Class DataLayer
         Dim Info As RALVOTROSelectionInformation = CType(Fan.SelectionInformation, RALVOTROSelectionInformation)
         If String.IsNullOrEmpty(Brand) Then Brand = Info.MotorBrand
         Dim Hertz As Integer = If(Info.Hertz = Constants.Hertz.Hertz60, 60, 50)
-        Dim Required As Double = Fan.SelectionPower * (1 + If(Info.DriveType = Constants.DriveType.Belt, Info.BeltDriveLossFactor, 0)) * (1 + Info.ServiceFactor)
+        Dim PowerkW As Double = Conversion.ChangePowerUnit(Fan.SelectionPower, Info.PowerUnit, Constants.PowerUnit.pukW, False)
+        Dim Required As Double = PowerkW * (1 + If(Info.DriveType = Constants.DriveType.Belt, Info.BeltDriveLossFactor, 0)) * (1 + Info.ServiceFactor)
         Fan.Motors.Clear()
         Fan.Motors.ActiveMotor = Nothing
 
         Dim Command As SqliteCommand
         If Info.DriveType = Constants.DriveType.Direct Then
             Command = New SqliteCommand("SELECT fMotorkW, fPoles, fBrand, fSpeed, fRatedHz, fFLC, fSTC, fMotorEfficiency, fWeight, fModelName, fFrameSize FROM tPlugRatings WHERE COMPILE = 1 AND fFanTestId = ? AND fPoles = ? AND fRatedHz = ? AND (? = '' OR fBrand = ?) AND fMotorkW >= ? AND fMinSpeed <= ? AND fMaxSpeed >= ? AND fMaxPower >= ? ORDER BY fMotorkW", Connection)
-            For Each Value As Object In New Object() {Fan.FanTestId, Poles, Hertz, If(Brand, ""), If(Brand, ""), Required, Fan.SelectionSpeed, Fan.SelectionSpeed, Fan.SelectionPower}
+            For Each Value As Object In New Object() {Fan.FanTestId, Poles, Hertz, If(Brand, ""), If(Brand, ""), Required, Fan.SelectionSpeed, Fan.SelectionSpeed, PowerkW}
                 Command.Parameters.Add(New SqliteParameter() With {.Value = Value})
             Next
         Else

@@ -17,6 +17,24 @@ Public Class SelectedFanValuesTests
         Next
     End Sub
 
+    ' The motor is chosen in kW whatever unit the power is shown in: BDB630 S2 at 8000 cfm, 1.5 in wg
+    ' absorbs 6.34 kW (8.50 hp) and takes a 7.5 kW motor, with the same service factor and SFP.
+    <Fact>
+    Public Sub SameMotorServiceFactorAndSFPInKWAndInHp()
+        Dim fans As New List(Of RALVOTROFan)
+        For Each unit In {Constants.PowerUnit.pukW, Constants.PowerUnit.puHP}
+            Dim info = BeltInfo(8000, 1.5, "BDB")
+            info.VolumeUnit = Constants.VolumeUnit.vuCFM
+            info.PressureUnit = Constants.PressureUnit.puInwg
+            info.PowerUnit = unit
+            fans.Add(RunSelection(info).Selected.First(Function(f) f.SKU = "BDB630" And f.FanStyle = "S2"))
+        Next
+        Assert.Equal(8.5, fans(1).SelectionPower, 2)
+        Assert.All(fans, Sub(f) Assert.Equal(7.5, f.Motors.ActiveMotor.RatedPower))
+        Assert.Equal(fans(0).ServiceFactor, fans(1).ServiceFactor, 6)
+        Assert.Equal(fans(0).SelectionSpecificFanPower, fans(1).SelectionSpecificFanPower, 6)
+    End Sub
+
     ' Deflection 16 mm per metre of span; starting torque JTotal · ω / t at the motor's speed, t
     ' the start time asked, else 10 s.
     <Fact>
