@@ -247,7 +247,7 @@ Partial Public Class DataLayer
                         Motor.MaximumVoltage = Motor.MinimumVoltage
                         Motor.RatedHertz = CInt(Reader("fHz"))
                         Motor.Phase = CInt(Reader("fPhase"))
-                        Motor.RatedPower = CDbl(Reader("fRating"))
+                        Motor.RatedPower = Reader.GetDouble(Reader.GetOrdinal("fRating"))
                         Motor.FullLoadCurrent = CDbl(Reader("fFLC"))
                         Motor.StartingCurrent = CDbl(Reader("fSTC"))
                         Motor.STMotor = CDbl(Reader("fSTMotor"))

@@ -35,6 +35,13 @@ Public Class SelectedFanValuesTests
         Assert.Equal(fans(0).SelectionSpecificFanPower, fans(1).SelectionSpecificFanPower, 6)
     End Sub
 
+    ' The motor's rating is the catalogue's 2.2 kW (tMotors.fRating is REAL).
+    <Fact>
+    Public Sub MotorRatingAsInTheCatalogue()
+        Dim fan = RunSelection(BeltInfo(1.5, 700, "BDB")).Selected.First(Function(f) f.SKU = "BDB630")
+        Assert.Equal(2.2, fan.Motors.ActiveMotor.RatedPower)
+    End Sub
+
     ' Deflection 16 mm per metre of span; starting torque JTotal · ω / t at the motor's speed, t
     ' the start time asked, else 10 s.
     <Fact>
