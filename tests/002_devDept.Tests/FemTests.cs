@@ -65,6 +65,18 @@ public class FemTests
         Assert.Equal((a.Z + b.Z) / 2, mid.Z, 9);
     }
 
+    [Fact]
+    public void BeamMaterialKeepsItsYoungAndPoissonForTheBendingStiffness()
+    {
+        MaterialBeam beam = new MaterialBeamRect(Color.Gray, 210000, 0.3, 355, 7.85e-9, 1.2e-5, 4, 2);
+
+        // FemMesh's beam plots take the bending stiffnesses as Young * Iv and Young * Iw
+        // (Iv = 4^3 * 2 / 12, Iw = 4 * 2^3 / 12).
+        Assert.Equal(210000 * 128 / 12.0, beam.Young * beam.Iv, 6);
+        Assert.Equal(210000 * 32 / 12.0, beam.Young * beam.Iw, 6);
+        Assert.Equal(0.3, beam.Poisson);
+    }
+
     private static double Force(double[,] k, double[] u, int row)
     {
         double sum = 0;

@@ -181,7 +181,7 @@ namespace devDept.Velsadex.Fem
         public virtual object Clone() { return null; }
         public virtual void ComputeBeamVertices(Element el, Vector3D v, Vector3D w, Node no1, double deviation) { }
         public virtual void DrawBeam(RenderContextBase context, Point3D[] beamVerts, Point3D no1New, Vector3D wNew, double beamLen, Vector3D uNew, Align3D al, double min, double max, double plotValue0, double plotValue1, bool solved, Color[] colorTable, bool drawStartSection, bool drawEndSection, List<Point3D> pts, List<Vector3D> normals, List<Color> colors, List<float> texCoords, bool withColors) { }
-        public MaterialBeam(global::System.Drawing.Color diffuse, double young, double poisson, double yield, double density, double coeffOfThermExp) {  }
+        public MaterialBeam(global::System.Drawing.Color diffuse, double young, double poisson, double yield, double density, double coeffOfThermExp) : base(diffuse, young, poisson, yield, density, coeffOfThermExp) { }
         public double SectionArea;
         public double Iv;
         public double Iw;
@@ -193,14 +193,12 @@ namespace devDept.Velsadex.Fem
         public MaterialBeam(global::devDept.Velsadex.Fem.MaterialBeamHollowCircle another) {  }
         public MaterialBeam(global::devDept.Velsadex.Fem.MaterialBeamI another) {  }
         public MaterialBeam(global::devDept.Velsadex.Fem.MaterialBeamHollowRect another) {  }
-        public dynamic Diffuse = global::Nothing.Value;
         public void addVertexColorTexture(bool solved, int p1, double min, double max, double plotValue0, global::System.Drawing.Color[] colorTable, global::System.Collections.Generic.List<global::System.Drawing.Color> colors, global::System.Collections.Generic.List<float> texCoords) { }
         public void addVertexColorTexture(bool solved, double min, double max, double plotValue0, double plotValue1, global::System.Drawing.Color[] colorTable, global::System.Collections.Generic.List<global::System.Drawing.Color> colors, global::System.Collections.Generic.List<float> texCoords) { }
         public void maxBeamCalc(double p0) { }
         public void calcIColor(bool solved, int p1, double min, double max, double plotValue0, global::System.Drawing.Color[] colorTable, global::System.Collections.Generic.List<global::System.Drawing.Color> colors, global::System.Collections.Generic.List<float> texCoords) { }
         public void AddFaceData(double min, double max, double plotValue0, double plotValue1, bool solved, global::System.Drawing.Color[] colorTable, global::System.Collections.Generic.List<global::devDept.Geometry.Point3D> pts, global::System.Collections.Generic.List<global::devDept.Geometry.Vector3D> normals, global::System.Collections.Generic.List<global::System.Drawing.Color> colors, global::System.Collections.Generic.List<float> texCoords, global::devDept.Geometry.Vector3D vNew, global::devDept.Geometry.Point3D[] p11, bool withColors) { }
         public double GetSectionSize() {  return default(double); }
-        public double Young;
     }
 
     public partial class Node : Point3D
