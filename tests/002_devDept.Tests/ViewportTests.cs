@@ -30,8 +30,11 @@ public class ViewportTests
             // Picking by the cursor checks no licence; the stand-in renderer draws nothing, so
             // nothing is under it.
             Assert.Equal(-1, viewportLayout.GetEntityUnderMouseCursor(new System.Drawing.Point(200, 150)));
+            // Closing the form releases the control's resources without a throw.
             form.Close();
+            Application.DoEvents();
             Application.ThreadException -= onFailure;
+            Assert.Null(failure);
         }
     }
 }

@@ -61,8 +61,10 @@ namespace devDept.Velsadex
                 manipulator.Dispose();
                 selectionGraphics.Dispose();
 
-                for (int i = 0; i < textures.Length; i++)
-                    textures[i].Dispose();
+                // Without a created context (the error panel) no text texture was made.
+                if (textures != null)
+                    for (int i = 0; i < textures.Length; i++)
+                        textures[i].Dispose();
                 
                 hoverGraphics.Dispose();
                 overlayGraphicsA.Dispose();
