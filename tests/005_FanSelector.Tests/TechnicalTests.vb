@@ -166,6 +166,16 @@ Public Class TechnicalTests
     End Sub
 
     <Fact>
+    Public Sub BeltDrivenFdaDrawingTabShowsItsDimensions()
+        ' Belt drive: the dimensions are looked up without a bearing letter, as BDB's.
+        Dim fan As RALVOTROFan = SelectedFans(Constants.MotorPosition.Z, group:="FDA").First()
+        Dim technical As frmTechnical = Open(fan)
+        technical.btnDrawing.PerformClick()
+        Assert.EndsWith("fda-cw90-z.wmf", technical.imgDrawing.ImageLocation)
+        Assert.Equal({"A", "B", "H"}, technical.lstDimensions.Columns.Cast(Of ColumnHeader)().Select(Function(c) c.Text).ToArray())
+    End Sub
+
+    <Fact>
     Public Sub SoundHelpPagesShowTheirText()
         Dim technical As frmTechnical = Open(SelectedFans(Constants.MotorPosition.Z).First())
         technical.btnSound.PerformClick()
@@ -329,17 +339,17 @@ Public Class TechnicalTests
     End Function
 
     ''' <summary>
-    ''' The BDB fans selected as the centrifugal screen asks for them: 2.5 m³/s (or the volume in the
-    ''' unit given) at 700 Pa static, belt drive, CW90, medium bearings, a set with the motor at the
-    ''' position given; best first.
+    ''' The BDB (or group given) fans selected as the centrifugal screen asks for them: 2.5 m³/s (or
+    ''' the volume in the unit given) at 700 Pa static, belt drive, CW90, medium bearings, a set with
+    ''' the motor at the position given; best first.
     ''' </summary>
-    Friend Shared Function SelectedFans(ByVal position As Constants.MotorPosition, Optional ByVal volume As Double = 2.5, Optional ByVal volumeUnit As Constants.VolumeUnit = Constants.VolumeUnit.vuM3S) As List(Of RALVOTROFan)
+    Friend Shared Function SelectedFans(ByVal position As Constants.MotorPosition, Optional ByVal volume As Double = 2.5, Optional ByVal volumeUnit As Constants.VolumeUnit = Constants.VolumeUnit.vuM3S, Optional ByVal group As String = "BDB") As List(Of RALVOTROFan)
         Program.Start()
         Dim info As New RALVOTROSelectionInformation
         info.Volume = volume
         info.VolumeUnit = volumeUnit
         info.Pressure = 700
-        info.FanGroups = New ArrayList({"BDB"})
+        info.FanGroups = New ArrayList({group})
         info.Construction = "SingleScroll"
         info.DriveType = Constants.DriveType.Belt
         info.Hertz = Constants.Hertz.Hertz50
