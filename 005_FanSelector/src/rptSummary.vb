@@ -38,6 +38,7 @@ Public Class rptSummary
 
             Dim tblRow As New XRTableRow, tblCell As New XRTableCell
             Dim tblGrid As New XRTable, tblWidth As Integer = 0, tblHeight As Integer = 0
+            Dim info As RALVOTROSelectionInformation = fan.SelectionInformation
 
             tblGrid.BeginInit()
             tblGrid.Width = tblSummaryGrid.WidthF
@@ -69,31 +70,31 @@ Public Class rptSummary
             tblRow.Cells.Add(tblCell)
 
             tblCell = New XRTableCell
-            tblCell.Text = Conversion.VolumeToString(fan.SelectionVolume)
+            tblCell.Text = Conversion.VolumeToString(Conversion.ChangeVolumeUnit(fan.SelectionVolume, info.VolumeUnit, Constants.VolumeUnit.vuM3S, info.VolumeType, Constants.VolumeType.vtActual, info.Conditions))
             tblCell.Size = New Drawing.Size(cellGridVolume.SizeF.Width, 10)
             tblWidth += tblCell.Width
             tblCell.TextAlignment = TextAlignment.MiddleLeft
             tblRow.Cells.Add(tblCell)
             tblCell = New XRTableCell
-            tblCell.Text = Conversion.PressureToString(fan.SelectionTotalPressure)
+            tblCell.Text = Conversion.PressureToString(Conversion.ChangePressureUnit(fan.SelectionTotalPressure, info.PressureUnit, Constants.PressureUnit.puPa))
             tblCell.Size = New Drawing.Size(cellGridTotalPressure.SizeF.Width, 10)
             tblWidth += tblCell.Width
             tblCell.TextAlignment = TextAlignment.MiddleLeft
             tblRow.Cells.Add(tblCell)
             tblCell = New XRTableCell
-            tblCell.Text = Conversion.PressureToString(fan.SelectionStaticPressure)
+            tblCell.Text = Conversion.PressureToString(Conversion.ChangePressureUnit(fan.SelectionStaticPressure, info.PressureUnit, Constants.PressureUnit.puPa))
             tblCell.Size = New Drawing.Size(cellGridStaticPressure.SizeF.Width, 10)
             tblWidth += tblCell.Width
             tblCell.TextAlignment = TextAlignment.MiddleLeft
             tblRow.Cells.Add(tblCell)
             tblCell = New XRTableCell
-            tblCell.Text = Conversion.VelocityToString(fan.SelectionVelocity)
+            tblCell.Text = Conversion.VelocityToString(Conversion.ChangeVelocityUnit(fan.SelectionVelocity, info.VelocityUnit, Constants.VelocityUnit.vuMS))
             tblCell.Size = New Drawing.Size(cellGridVelocity.SizeF.Width, 10)
             tblWidth += tblCell.Width
             tblCell.TextAlignment = TextAlignment.MiddleLeft
             tblRow.Cells.Add(tblCell)
             tblCell = New XRTableCell
-            tblCell.Text = Conversion.PowerToString(fan.SelectionPower, MaxDecimalPlaces:=3)
+            tblCell.Text = Conversion.PowerToString(Conversion.ChangePowerUnit(fan.SelectionPower, info.PowerUnit, Constants.PowerUnit.pukW), MaxDecimalPlaces:=3)
             tblCell.Size = New Drawing.Size(cellGridAbsorbedPower.SizeF.Width, 10)
             tblWidth += tblCell.Width
             tblCell.TextAlignment = TextAlignment.MiddleLeft

@@ -227,7 +227,7 @@ Public Class ProjectTests
         Assert.DoesNotContain(first, project.Project.Items.Cast(Of RALVOTROFan)())
         Assert.Same(second, project.dgvFans.Rows(before).Tag)
 
-        ' The menu's Projects, the header and the summary.
+        ' The menu's Projects, the header and the summary, the volume in its heading's m3/s.
         main.btnProjects.PerformClick()
         Assert.True(project.Visible)
         project.txtName.Text = "Harbour Hall"
@@ -238,7 +238,7 @@ Public Class ProjectTests
         Dim printed = PrintTests.PrintFrom(Sub() project.btnPrintSummary.PerformClick(), Sub(options) options.chkSummary.Checked = True)
         Assert.Equal(1, printed.Item1.Count)
         For Each value As String In {"Harbour Hall", "Q-1187", "Jane Arkwright", "Northwind Air", "Plant room fans", second.FullDescription,
-                                     Conversion.VolumeToString(second.SelectionVolume)}
+                                     Conversion.VolumeToString(second.SelectionVolume / 3600)}
             Assert.Contains(value, printed.Item2)
         Next
     End Sub

@@ -1,5 +1,6 @@
 Imports System.Drawing
 Imports DevExpress.XtraPrinting
+Imports Drabetec.Cheetah2
 Imports Drabetec.Cheetah2.ObnoNia
 Imports Xunit
 
@@ -40,6 +41,19 @@ Public Class SummaryReportTests
             Assert.Equal(Math.Round(fan.SelectionSpeed).ToString(), values(13).Text)
             Assert.StartsWith(fan.Motors.ActiveMotor.Description, values(14).Text)
         Next
+    End Sub
+
+    ''' <summary>A fan selected in m³/h (9000): its volume prints in m3/s, as its heading says.</summary>
+    <Fact>
+    Public Sub ValuesOfAFanSelectedInCubicMetresPerHourPrintInTheHeadingsUnits()
+        Dim fan As RALVOTROFan = TechnicalTests.SelectedFans(Constants.MotorPosition.Z, 9000, Constants.VolumeUnit.vuM3H).First()
+        fan.Reference = "Selected in m3/h"
+        Dim project As frmProject = Program.Forms.frmProject
+        project.AddFan(fan)
+        clsGlobal.SwitchForm(project)
+        Dim texts As List(Of TextBrick) = PrintTests.PrintFrom(Sub() project.btnPrintSummary.PerformClick(), Sub(options) options.chkSummary.Checked = True).Item1(0).Bricks.OfType(Of TextBrick)().ToList()
+        Dim y As Single = texts.First(Function(b) b.Text = fan.Reference).Rect.Y
+        Assert.Equal("2.50", texts.Where(Function(b) b.Rect.Y = y).OrderBy(Function(b) b.Rect.X).ElementAt(4).Text)
     End Sub
 
 End Class
