@@ -108,7 +108,7 @@ Partial Class frmTechnical
             Next
         End If
 
-        lblMaxAbsorbedPowerValue.Text = Conversion.PowerToString(fan.MaximumPower, info.PowerUnit, True)
+        lblMaxAbsorbedPowerValue.Text = Conversion.PowerToString(Conversion.ChangePowerUnit(fan.MaximumPower, Constants.PowerUnit.pukW, info.PowerUnit), info.PowerUnit, True)
         lblMaxFanSpeedValue.Text = fan.MaximumSpeed & " rpm"
         lblTemperatureLimitsValue.Text = fan.MinimumTemperature & " - " & fan.MaximumTemperature & " " & Conversion.TemperatureUnitToString(info.Conditions.TemperatureUnit)
 

@@ -341,13 +341,14 @@ Public Class TechnicalTests
     ''' <summary>
     ''' The BDB (or group given) fans selected as the centrifugal screen asks for them: 2.5 m³/s (or
     ''' the volume in the unit given) at 700 Pa static, belt drive, CW90, medium bearings, a set with
-    ''' the motor at the position given; best first.
+    ''' the motor at the position given, power in the unit given (kW); best first.
     ''' </summary>
-    Friend Shared Function SelectedFans(ByVal position As Constants.MotorPosition, Optional ByVal volume As Double = 2.5, Optional ByVal volumeUnit As Constants.VolumeUnit = Constants.VolumeUnit.vuM3S, Optional ByVal group As String = "BDB") As List(Of RALVOTROFan)
+    Friend Shared Function SelectedFans(ByVal position As Constants.MotorPosition, Optional ByVal volume As Double = 2.5, Optional ByVal volumeUnit As Constants.VolumeUnit = Constants.VolumeUnit.vuM3S, Optional ByVal powerUnit As Constants.PowerUnit = Constants.PowerUnit.pukW, Optional ByVal group As String = "BDB") As List(Of RALVOTROFan)
         Program.Start()
         Dim info As New RALVOTROSelectionInformation
         info.Volume = volume
         info.VolumeUnit = volumeUnit
+        info.PowerUnit = powerUnit
         info.Pressure = 700
         info.FanGroups = New ArrayList({group})
         info.Construction = "SingleScroll"

@@ -4,7 +4,8 @@ Imports Xunit
 
 ''' <summary>
 ''' Values of the technical screen for a duty in m³/h (the selection screen's default unit): the
-''' sound tab's volume in m³/s, and the copied performance points in their headings' units.
+''' sound tab's volume in m³/s, the copied performance points in their headings' units, and the
+''' maximum power in the selection's power unit.
 ''' </summary>
 Public Class TechnicalValuesTests
 
@@ -52,9 +53,16 @@ Public Class TechnicalValuesTests
         Assert.InRange(CDbl(first(1)), curve.Pressure(0) * ratio * ratio * 0.98, curve.Pressure(0) * ratio * ratio * 1.02)
     End Sub
 
+    ' Power in hp: the fan's maximum power, 77.5 kW in the data, shows as 104 hp.
+    <Fact>
+    Public Sub MaximumPowerIsShownInHorsepower()
+        Dim technical As frmTechnical = TechnicalTests.Open(Bdb630At9000(Constants.PowerUnit.puHP))
+        Assert.Equal("104 hp", technical.lblMaxAbsorbedPowerValue.Text)
+    End Sub
+
     ''' <summary>BDB 630/S1 selected as the centrifugal screen asks for it, for 9000 m³/h at 700 Pa static.</summary>
-    Private Shared Function Bdb630At9000() As RALVOTROFan
-        Return TechnicalTests.SelectedFans(Constants.MotorPosition.Z, 9000, Constants.VolumeUnit.vuM3H).Single(Function(f) f.FullDescription = "BDB 630/S1 (I)")
+    Private Shared Function Bdb630At9000(Optional ByVal powerUnit As Constants.PowerUnit = Constants.PowerUnit.pukW) As RALVOTROFan
+        Return TechnicalTests.SelectedFans(Constants.MotorPosition.Z, 9000, Constants.VolumeUnit.vuM3H, powerUnit).Single(Function(f) f.FullDescription = "BDB 630/S1 (I)")
     End Function
 
 End Class
