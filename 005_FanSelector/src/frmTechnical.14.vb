@@ -386,7 +386,7 @@ Partial Class frmTechnical
         Dim values As New Dictionary(Of String, String) From {
             {"Fan Type", myFan.FullDescription}, {"Fan Ref", info.Reference}, {"Product Code", myFan.SKU},
             {"Fan Speed in RPM", fan.SelectionSpeed.ToString("0")}, {"Sound Level", fan.SelectiondB.ToString("0") & " dB(A)"},
-            {"Rated Power", If(motor Is Nothing, "-", Conversion.PowerToString(motor.RatedPower, info.PowerUnit, True))},
+            {"Rated Power", If(motor Is Nothing, "-", Conversion.PowerToString(Conversion.ChangePowerUnit(motor.RatedPower, Constants.PowerUnit.pukW, info.PowerUnit), info.PowerUnit, True))},
             {"Absorbed Power", Conversion.PowerToString(fan.SelectionPower, info.PowerUnit, True)},
             {"Fan Total Efficiency", fan.SelectionTotalEfficiency.ToString("0.0") & " %"},
             {"Motor Frame", If(motor Is Nothing, "-", motor.Description)},

@@ -99,7 +99,7 @@ Public Class rptTechInfo
         End If
 
         AddSection(lblOperatingLimits.Text)
-        AddRow(lblMaxAbsorbedPower.Text, Conversion.PowerToString(myFan.MaximumPower, info.PowerUnit, True))
+        AddRow(lblMaxAbsorbedPower.Text, Conversion.PowerToString(Conversion.ChangePowerUnit(myFan.MaximumPower, Constants.PowerUnit.pukW, info.PowerUnit), info.PowerUnit, True))
         AddRow(lblMaxFanSpeed.Text, myFan.MaximumSpeed & " rpm")
         AddRow(lblTemperatureLimits.Text, myFan.MinimumTemperature & " / " & myFan.MaximumTemperature & " °C")
 

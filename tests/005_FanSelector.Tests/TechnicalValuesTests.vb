@@ -53,11 +53,17 @@ Public Class TechnicalValuesTests
         Assert.InRange(CDbl(first(1)), curve.Pressure(0) * ratio * ratio * 0.98, curve.Pressure(0) * ratio * ratio * 1.02)
     End Sub
 
-    ' Power in hp: the fan's maximum power, 77.5 kW in the data, shows as 104 hp.
+    ' Power in hp: the fan's maximum power, 77.5 kW in the data, shows and prints as 104 hp; the
+    ' copied rating of its 4 kW motor as 5.36 hp.
     <Fact>
     Public Sub MaximumPowerIsShownInHorsepower()
-        Dim technical As frmTechnical = TechnicalTests.Open(Bdb630At9000(Constants.PowerUnit.puHP))
+        Dim fan As RALVOTROFan = Bdb630At9000(Constants.PowerUnit.puHP)
+        Dim technical As frmTechnical = TechnicalTests.Open(fan)
         Assert.Equal("104 hp", technical.lblMaxAbsorbedPowerValue.Text)
+        Dim modals As New Program.Modals
+        modals.Run(Sub() technical.btnCopyTechnical.PerformClick())
+        Assert.Contains(vbTab & "5.36 hp" & vbTab, Clipboard.GetText())
+        Assert.Contains("104 hp", PrintTests.Print(fan, Sub(options) options.chkPrintTechnical.Checked = True).Item2)
     End Sub
 
     ''' <summary>BDB 630/S1 selected as the centrifugal screen asks for it, for 9000 m³/h at 700 Pa static.</summary>
