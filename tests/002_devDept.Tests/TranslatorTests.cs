@@ -2,6 +2,7 @@ using System;
 using System.Collections.Generic;
 using System.IO;
 using System.Windows.Forms;
+using devDept.Geometry;
 using devDept.Velsadex;
 using devDept.Velsadex.Entities;
 using devDept.Velsadex.Translators;
@@ -51,6 +52,26 @@ public class TranslatorTests : IDisposable
         byte[] bytes = File.ReadAllBytes(path);
         Assert.Equal(12, BitConverter.ToInt32(bytes, 80));
         Assert.Equal(80 + 4 + 12 * 50, bytes.Length);
+    }
+
+    [Fact]
+    public void WriteIGESAndWriteSTEPWriteTheTrianglesOfAMesh()
+    {
+        var box = new List<Entity> { Mesh.CreateBox(10, 20, 30) };
+        var layers = new[] { new Layer("0") };
+
+        new WriteIGES(box, layers, new Dictionary<string, Block>(), path, linearUnitsType.Millimeters).DoWork();
+        // The far corner is in a triangle's outline (106); the top triangles lie on the plane z = 30 (108).
+        string iges = File.ReadAllText(path);
+        Assert.Contains("10.0,20.0,30.0", iges);
+        Assert.Contains("108,0.0,0.0,1.0,30.0,", iges);
+
+        using (var stream = new MemoryStream())
+        {
+            new WriteSTEP(box, layers, new Dictionary<string, Block>(), stream, linearUnitsType.Millimeters).DoWork();
+            // STEP writes coordinates through hidden formats only; its shell lists the 12 triangles' faces.
+            Assert.Matches(@"=[^=]*\(#\d+(,#\d+){11}\)", System.Text.Encoding.ASCII.GetString(stream.ToArray()));
+        }
     }
 
     [Fact]

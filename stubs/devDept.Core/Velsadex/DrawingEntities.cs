@@ -152,6 +152,48 @@ namespace devDept.Velsadex.Translators
         }
     }
 
+    public partial class WriteFileAsyncWithAttributes
+    {
+        /// <summary>A writer of the viewport's entities, layers and blocks, in its default units, to a file it makes and closes itself.</summary>
+        public WriteFileAsyncWithAttributes(ViewportLayout viewportLayout, string fileName) : this(viewportLayout, (System.IO.Stream)null)
+        {
+            FileName = fileName;
+            writeFileCloseStream = true;
+        }
+
+        /// <summary>A writer of the viewport's entities, layers and blocks, in its default units, to a stream.</summary>
+        public WriteFileAsyncWithAttributes(ViewportLayout viewportLayout, System.IO.Stream stream)
+            : this(viewportLayout.Entities, viewportLayout.Layers, viewportLayout.Blocks, stream, ViewportLayout.defaultLinearUnits) { }
+
+        /// <summary>A writer of the given entities, layers and blocks to a file it makes and closes itself.</summary>
+        public WriteFileAsyncWithAttributes(IList<Entities.Entity> entList, IEnumerable<Layer> layerList, IDictionary<string, Block> blockDict, string fileName, linearUnitsType units)
+            : this(entList, layerList, blockDict, (System.IO.Stream)null, units)
+        {
+            FileName = fileName;
+            writeFileCloseStream = true;
+        }
+
+        /// <summary>A writer of the given entities, layers and blocks to a stream.</summary>
+        public WriteFileAsyncWithAttributes(IList<Entities.Entity> entList, IEnumerable<Layer> layerList, IDictionary<string, Block> blockDict, System.IO.Stream stream, linearUnitsType units)
+        {
+            Stream = stream;
+            entities.AddRange(entList);
+            layersToSave.AddRange(layerList);
+            blocks = blockDict;
+            this.units = units;
+        }
+
+        /// <summary>The box around the entities' boxes (the origin when there is none).</summary>
+        public void ComputeBoundingBox(out Point3D boundingBoxMin, out Point3D boundingBoxMax)
+        {
+            var corners = new List<Point3D>();
+            foreach (var entity in entities)
+                corners.AddRange(new[] { entity.BoxMin, entity.BoxMax });
+            corners.RemoveAll(p => p == null);
+            Utility.ComputeBoundingBox(corners.Count > 0 ? corners : new List<Point3D> { Point3D.Origin }, out boundingBoxMin, out boundingBoxMax);
+        }
+    }
+
     public partial class ReadFileAsync
     {
         /// <summary>A reader of the named file: it opens the file, and closes it when done; Path is the file's folder.</summary>

@@ -321,27 +321,19 @@ public partial class IgesEntity
     internal virtual void ParseFields(string line, List<IgesEntity> entities) { }
     internal virtual Entity Build( List<IgesEntity> a, Dictionary<string, Block> b, bool c) { return default(Entity); }
     public virtual void AssignDirectoryPointers(ref int pDir) { }
-    public virtual void __nd14c62869dd840d956c0a53a( Dictionary<string, int> blockIds ) { }
     internal virtual void __nd14c62869dd840d956c0a53a( string parameters, List<IgesEntity> entities ) { }
     public virtual void WriteMatrix(Dictionary<string, int> A_0) { }
     internal virtual void ReadMatrix(string A_0, List<IgesEntity> A_1) { }
     internal virtual Entity BuildSurface(List<IgesEntity> entities, Dictionary<string, Block> blocks, bool flag) { return default(Entity); }
     public static string[] esl(string line) {  return default(string[]); }
-    public IgesEntity(string p0, global::devDept.Velsadex.Entities.colorMethodType m, int n, global::System.Drawing.Color o) {  }
     public int eru;
     public string erv;
     public IgesEntity(int entityIndex, int p1, int p2, int p3, bool p4, bool p5, int parameterIndex) {  }
-    public void esg(double x, char p1) { }
     public void esg(int kqw2, global::System.Collections.Generic.List<global::IgesEntity> b) { }
-    public void esg(int length, char p1) { }
-    public void esg(string p0, char p1) { }
     public void esg(bool p0, char p1) { }
     internal global::devDept.Geometry.Transformation bqh() {  return default(global::devDept.Geometry.Transformation); }
     public int esa;
     public void esg(bool p0) { }
-    public void esg(ref int identStart) { }
-    public void esg(string p0) { }
-    public dynamic ery = global::Nothing.Value;
     public int erp;
     public global::devDept.Geometry.AnalyticSurf aqd(global::System.Collections.Generic.List<global::IgesEntity> entities, global::devDept.Velsadex.Entities.ICurve[] curves) {  return default(global::devDept.Geometry.AnalyticSurf); }
     public global::devDept.Geometry.AnalyticSurf aoe(global::System.Collections.Generic.List<global::IgesEntity> entities, global::devDept.Velsadex.Entities.ICurve[] curves) {  return default(global::devDept.Geometry.AnalyticSurf); }
@@ -371,7 +363,6 @@ public partial class IgesEntity
     public void WriteValue(bool closedU, char p1) { }
     public void WriteValue(double p0, char p1) { }
     internal global::Placement bqh(out double scale) { scale = default(double);  return default(global::Placement); }
-    public void __n2927c204363d29dd6b89ef01(ref int index) { }
     public int entityType;
     public dynamic entityName = global::Nothing.Value;
     public void writStr(int surfaceIndex, char p1) { }
@@ -393,14 +384,7 @@ public partial class IgesEntity
     public global::devDept.Velsadex.Entities.Entity Convert(global::System.Collections.Generic.List<global::IgesEntity> igesEntities, object blocks, bool doSimplify) {  return default(global::devDept.Velsadex.Entities.Entity); }
     public int GetData() {  return default(int); }
     public bool Dependent;
-    public dynamic esc = global::Nothing.Value;
-    public void esk(ref int sequence) { }
-    public void __n2927c204363d29dd6b89ef01(global::System.IO.TextWriter writer, ref int parameterData) { }
-    public void CalculateNormal(ref int validFaces) { }
-    public void Serialize(ref int validFaces) { }
-    public void Serialize(global::System.Collections.Generic.IList<global::IgesEntity> serFaces) { }
     public IgesEntity() {  }
-    public void __nd14c62869dd840d956c0a53a(global::System.IO.TextWriter writer, ref int directoryEntry) { }
     internal virtual Entity __nd14c62869dd840d956c0a53a( List<IgesEntity> entities, Dictionary<string, Block> blocks, bool flag ) { return default(Entity); }
 }
 
@@ -585,19 +569,6 @@ public partial class ReadOnlyCollectionException : Exception
 public partial class ReportWriter
 {
     public ReportWriter() { }
-    public static int BeginEntity(string p0, ref string outText) {  return default(int); }
-    public static global::System.IO.StreamWriter GetWriter() {  return default(global::System.IO.StreamWriter); }
-    public static int bsh(string p0, ref string line) {  return default(int); }
-    public static global::System.IO.StreamWriter bsm() {  return default(global::System.IO.StreamWriter); }
-    public static int WriteCommand(string p0, ref string stepStr) {  return default(int); }
-    public static int createEntity(object tRIMMED_CURVE, ref string name) {  return default(int); }
-    public static global::System.IO.StreamWriter GetEntityWriter() {  return default(global::System.IO.StreamWriter); }
-    public static int NewEntity(object p0, ref string record) {  return default(int); }
-    public static int bsk() {  return default(int); }
-    public ReportWriter(global::devDept.Velsadex.Translators.WriteSTEP p0) {  }
-    public void SetBlocks(global::System.Collections.Generic.List<global::StepTranslator.StepBlock> usedBlocksList) { }
-    internal void SetProducts(global::System.Collections.Generic.List<global::EntityGroup> rstepProducts) { }
-    public void DoWork(object author, object organization, object originatingSystem, object units, object degrees, global::devDept.Velsadex.Translators.WriteSTEP p5, global::System.ComponentModel.BackgroundWorker worker, global::System.ComponentModel.DoWorkEventArgs doWorkEventArgs) { }
 }
 
 public partial class ResourceResolverBase
@@ -700,15 +671,11 @@ public partial class StepTextParser
     public static void cvk(ref string name) { }
     public static string cvk(string nums) {  return default(string); }
     public static void cvn(ref string remaining, ref string text) { }
-    public static void cvl(global::System.Collections.Generic.List<int> intList, ref string ids) { }
-    public static string cvg;
     public static void Split_1(ref string tmp1, ref string line) { }
     public static void toWrite(global::System.Collections.Generic.List<int> idPoints, ref string value_cs) { }
     public static bool cvi;
     public static double cvh;
-    public static string RecordEnd;
     public static string EntityEnd;
-    public static void FormatIdList(global::System.Collections.Generic.List<int> loop, ref string billStr) { }
     public static string cvf;
     public static void WriteList(global::System.Collections.Generic.List<global::System.Collections.Generic.List<int>> pointIds, ref string listText) { }
     public static void WriteList(global::System.Collections.Generic.List<int> uMultiplicityValues, ref string uMultiplicityText) { }

@@ -218,13 +218,8 @@ namespace devDept.Geometry
     public partial class Triangle : Entity
     {
         public Triangle() { }
-        public dynamic vertices = global::Nothing.Value;
-        public Triangle(global::devDept.Geometry.Point3D p0, global::devDept.Geometry.Point3D p1, global::devDept.Geometry.Point3D p2) {  }
         public void Regen(double tolerance) { }
         public global::devDept.Geometry.Vector3D Normal;
-        public void CopyAttributes(global::devDept.Velsadex.Entities.Mesh p0) { }
-        public dynamic ExplodeToTriangles() {  return global::Nothing.Value; }
-        public dynamic Vertices = global::Nothing.Value;
         public int VisibleEdgeFlag;
     }
 
@@ -272,13 +267,12 @@ namespace devDept.Geometry
         public static double DegToRad(double semi_angle) {  return default(double); }
         public static double DegToRad(float temperature) {  return default(double); }
         public static global::System.Drawing.Color DoubleArrayToColor(double[] rgb) { return global::System.Drawing.Color.FromArgb((int)(rgb[0] * 255), (int)(rgb[1] * 255), (int)(rgb[2] * 255)); }
+        public static double[] ColorToDoubleArray(global::System.Drawing.Color value) { return new[] { value.R / 255.0, value.G / 255.0, value.B / 255.0 }; }
         public static global::devDept.Geometry.Plane FitPlane(global::devDept.Geometry.Point3D[] vertexPoints) {  return default(global::devDept.Geometry.Plane); }
         public static void ReverseArray(global::devDept.Geometry.Point2D[] reprojectedPolygon) { }
         public static global::devDept.Geometry.Point2D[] RemoveDuplicates(global::devDept.Geometry.Point2D[] reprojectedPolygon, out global::System.Collections.Generic.IList<int> indexesMap) { indexesMap = default(global::System.Collections.Generic.IList<int>);  return default(global::devDept.Geometry.Point2D[]); }
-        public static global::System.Enum GetSupportedLinearUnits(object units) {  return default(global::System.Enum); }
         public static dynamic FloatArrayToColor(float[] p0) {  return global::Nothing.Value; }
         public static void Swap(ref int startPointIndex, ref int endPointIndex) { }
-        public static double[] ColorToDoubleArray(global::System.Drawing.Color value) {  return default(double[]); }
         public static dynamic GetLinearUnitsConversionFactor(global::devDept.Geometry.linearUnitsType linearUnits, object units) {  return global::Nothing.Value; }
         public static dynamic GetUniqueEdges(global::System.Collections.Generic.LinkedList<global::devDept.Geometry.SharedEdge>[] p0, int pvertsCount) {  return global::Nothing.Value; }
         public static global::devDept.Geometry.Vector3D NormalInterpolation(global::devDept.Geometry.Point3D p0, global::devDept.Geometry.Vector3D p1, global::devDept.Geometry.Point3D p2, global::devDept.Geometry.Vector3D p3, global::devDept.Geometry.Point3D p4) {  return default(global::devDept.Geometry.Vector3D); }
@@ -456,26 +450,28 @@ namespace devDept.Geometry
         Success,
     }
 
+    /// <summary>The units a translator supports, one flag a unit; Metric and English join their units.</summary>
+    [global::System.Flags]
     public enum supportedLinearUnitsType
     {
-        NoUnits,
-        Unitless,
-        Interchangeable,
-        Inches,
-        Feet,
-        Miles,
-        Millimeters,
-        Centimeters,
-        Meters,
-        Kilometers,
-        Microinches,
-        Mils,
-        Microns,
-        UnitsAndFeet,
-        Metric,
-        English,
-        Micrometers,
-        All,
+        NoUnits = 0,
+        Unitless = 1,
+        Interchangeable = 2,
+        Inches = 4,
+        Feet = 8,
+        Miles = 16,
+        Millimeters = 32,
+        Centimeters = 64,
+        Meters = 128,
+        Kilometers = 256,
+        Microinches = 512,
+        Mils = 1024,
+        Microns = 2048,
+        UnitsAndFeet = 4096,
+        Micrometers = Microns,
+        Metric = Millimeters | Centimeters | Meters | Kilometers | Micrometers,
+        English = Inches | Feet | Miles | Microinches | Mils,
+        All = Unitless | Metric | English,
     }
 
     public partial class sweepMethodType

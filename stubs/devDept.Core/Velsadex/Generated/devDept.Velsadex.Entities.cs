@@ -603,8 +603,6 @@ namespace devDept.Velsadex.Entities
         public bool UsesShadedIsocurves() {  return default(bool); }
         public void DrawIsocurvesForFlat(global::devDept.Velsadex.DrawParams gfxParams) { }
         public dynamic edgeGraphData = global::Nothing.Value;
-        public void SetStepLayerAndColor(global::StepTranslator.StepSurface sbs, global::System.Drawing.Color color, global::System.Collections.Generic.Dictionary<int, global::System.Collections.Generic.List<global::StepTranslator.StepEntity>> stepEntities, global::devDept.Velsadex.Translators.LayerListWithMapping layers) { }
-        public void SetStepLayerAndColor(global::StepTranslator.FaceBrep brep, global::System.Drawing.Color color, global::System.Collections.Generic.Dictionary<int, global::System.Collections.Generic.List<global::StepTranslator.StepEntity>> stepEntities, global::devDept.Velsadex.Translators.LayerListWithMapping layers) { }
         public void AddVerticesToXElement(global::System.Xml.Linq.XElement eVertices) { }
         public global::devDept.Geometry.Point3D Min;
         public global::devDept.Geometry.Point3D Max;

@@ -247,25 +247,18 @@ namespace devDept.Velsadex.Translators
     {
         public WriteFileAsyncWithAttributes() { }
         public virtual supportedLinearUnitsType SupportedLinearUnitsType { get { return default(supportedLinearUnitsType); } }
-        public WriteFileAsyncWithAttributes(global::devDept.Velsadex.ViewportLayout viewportLayout, string fileName) {  }
-        public WriteFileAsyncWithAttributes(global::devDept.Velsadex.ViewportLayout viewportLayout, global::System.IO.Stream stream) {  }
         public bool selectedOnly;
-        public string author;
-        public string organization;
-        public string originatingSystem;
-        public WriteFileAsyncWithAttributes(global::System.Collections.Generic.IList<global::devDept.Velsadex.Entities.Entity> entList, global::System.Collections.Generic.IEnumerable<global::devDept.Velsadex.Layer> layerList, global::System.Collections.Generic.IDictionary<string, global::devDept.Velsadex.Block> blockDict, string fileName, global::devDept.Geometry.linearUnitsType units) {  }
-        public WriteFileAsyncWithAttributes(global::System.Collections.Generic.IList<global::devDept.Velsadex.Entities.Entity> entList, global::System.Collections.Generic.IEnumerable<global::devDept.Velsadex.Layer> layerList, global::System.Collections.Generic.IDictionary<string, global::devDept.Velsadex.Block> blockDict, global::System.IO.Stream stream, global::devDept.Geometry.linearUnitsType units) {  }
+        public string author = string.Empty;
+        public string organization = string.Empty;
+        public string originatingSystem = string.Empty;
         public global::devDept.Geometry.linearUnitsType units;
         public global::System.Collections.Generic.IDictionary<string, global::devDept.Velsadex.Block> blocks;
         public global::System.Collections.Generic.List<global::devDept.Velsadex.Entities.Entity> entities = new global::System.Collections.Generic.List<global::devDept.Velsadex.Entities.Entity>();
         public global::devDept.Velsadex.Translators.LayerListWithMapping layersToSave { get; set; } = new global::devDept.Velsadex.Translators.LayerListWithMapping();
         public global::System.Text.StringBuilder errorLog { get; set; } = new global::System.Text.StringBuilder();
         public string FileName;
-        public void SetWriter(global::System.IO.TextWriter writer) { }
-        public void ComputeBoundingBox(out dynamic boundingBoxMin, out dynamic boundingBoxMax) { boundingBoxMin = global::Nothing.Value; boundingBoxMax = global::Nothing.Value; }
         public bool UpdateWorkerStatus(int p0, int totalProgress, object savingEntitiesText, global::System.ComponentModel.BackgroundWorker worker, global::System.ComponentModel.DoWorkEventArgs e) { return true; }
         public dynamic SavingEntitiesText = global::Nothing.Value;
-        public void CloseStream() { }
     }
 
     public enum lineWeightUnitsType

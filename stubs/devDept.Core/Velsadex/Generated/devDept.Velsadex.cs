@@ -577,15 +577,6 @@ namespace devDept.Velsadex
     {
     }
 
-    public partial class IgesLayer
-    {
-        public IgesLayer() { }
-        public IgesLayer(int i, object name, object color) {  }
-        public void __n2927c204363d29dd6b89ef01(ref int sequence) { }
-        public void esg(ref int sequence) { }
-        public void esg(global::System.Collections.Generic.List<global::IgesEntity> globalEntities) { }
-    }
-
     public partial class InputState
     {
     }
