@@ -1,6 +1,7 @@
 using System;
 using System.Collections.Generic;
 using System.IO;
+using System.Linq;
 using System.Windows.Forms;
 using devDept.Geometry;
 using devDept.Velsadex;
@@ -72,6 +73,22 @@ public class TranslatorTests : IDisposable
             // STEP writes coordinates through hidden formats only; its shell lists the 12 triangles' faces.
             Assert.Matches(@"=[^=]*\(#\d+(,#\d+){11}\)", System.Text.Encoding.ASCII.GetString(stream.ToArray()));
         }
+    }
+
+    [Fact]
+    public void WriteOBJWritesTheVerticesAndFacesOfTheMesh()
+    {
+        Mesh box = Mesh.CreateBox(1, 2, 3);
+        var stream = new MemoryStream();
+
+        new WriteOBJ(new List<Entity> { box }, new[] { new Layer("0") }, new Dictionary<string, Block>(), new Dictionary<string, devDept.Graphics.Material>(), stream).DoWork();
+
+        string[] lines = System.Text.Encoding.ASCII.GetString(stream.ToArray()).Split(new[] { "\r\n", "\n" }, StringSplitOptions.None);
+        var c = System.Globalization.CultureInfo.InvariantCulture;
+        Assert.Equal(box.Vertices.Select(p => string.Format(c, "v {0:R} {1:R} {2:R}", p.X, p.Y, p.Z)), lines.Where(l => l.StartsWith("v ")));
+        // Each face line gives a triangle's three vertex numbers, counted from 1.
+        Assert.Equal(box.Triangles.Select(t => new[] { t.V1 + 1, t.V2 + 1, t.V3 + 1 }),
+            lines.Where(l => l.StartsWith("f ")).Select(l => l.Split(' ').Skip(1).Select(v => int.Parse(v.Split('/')[0])).ToArray()));
     }
 
     [Fact]

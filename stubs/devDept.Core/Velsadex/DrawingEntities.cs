@@ -101,7 +101,8 @@ namespace devDept.Velsadex.Translators
         {
             Stream = stream;
             entities = new System.Collections.Generic.List<Entities.Entity>(viewportLayout.Entities);
-            layersToSave = viewportLayout.Layers;
+            layersToSave = new LayerListWithMapping();
+            layersToSave.AddRange(viewportLayout.Layers);
             blocks = viewportLayout.Blocks;
         }
 
@@ -124,7 +125,7 @@ namespace devDept.Velsadex.Translators
         {
             Stream = stream;
             entities = new List<Entities.Entity>(entList);
-            layersToSave = new LayerList();
+            layersToSave = new LayerListWithMapping();
             layersToSave.AddRange(layerList);
             blocks = blockDict;
         }

@@ -232,7 +232,7 @@ namespace devDept.Velsadex.Translators
         public string FileName;
         public dynamic entities = global::Nothing.Value;
         public dynamic blocks = global::Nothing.Value;
-        public LayerList layersToSave;
+        public LayerListWithMapping layersToSave;
         public global::System.Text.StringBuilder errorLog { get; set; } = new global::System.Text.StringBuilder();
         public dynamic instance_head = global::Nothing.Value;
         public bool UpdateWorkerStatus(int p0, int numEntities, object savingText, global::System.ComponentModel.BackgroundWorker worker, global::System.ComponentModel.DoWorkEventArgs doWorkEventArgs) { return true; }
