@@ -2,8 +2,8 @@
 // entity base and geometry utilities that the mesh primitives, their bounding boxes, transforms and
 // normals rest on. Vertices and triangles are made per mesh nature, the box is computed from the
 // vertices, the sphere, cone/cylinder and torus/spring builders make plain UV meshes, plane regions are
-// triangulated by ear clipping, and the
-// orientation frame places a primitive between two points. Everything else of the
+// triangulated by ear clipping, the orientation frame places a primitive between two points, and a
+// mesh's triangles are written as ASCII STL facets. Everything else of the
 // CAD kernel stays a plain stand-in in Generated/.
 using System;
 using System.Collections.Generic;
@@ -75,6 +75,30 @@ namespace devDept.Velsadex.Entities
                 return;
             foreach (Point3D p in vertices)
                 p.TransformBy(transform);
+        }
+
+        /// <summary>Begins the entity's ASCII STL solid, named by its number.</summary>
+        public void PreProcessVertices(System.IO.TextWriter outFile, int startingLayer)
+        {
+            outFile.WriteLine("solid " + startingLayer);
+        }
+
+        /// <summary>Writes one ASCII STL facet: its normal and its three corners.</summary>
+        public void WriteOFFface(Point3D p0, Point3D p1, Point3D p2, Vector3D n, System.IO.TextWriter outFile)
+        {
+            var c = System.Globalization.CultureInfo.InvariantCulture;
+            outFile.WriteLine(string.Format(c, "  facet normal {0:R} {1:R} {2:R}", n.X, n.Y, n.Z));
+            outFile.WriteLine("    outer loop");
+            foreach (Point3D p in new[] { p0, p1, p2 })
+                outFile.WriteLine(string.Format(c, "      vertex {0:R} {1:R} {2:R}", p.X, p.Y, p.Z));
+            outFile.WriteLine("    endloop");
+            outFile.WriteLine("  endfacet");
+        }
+
+        /// <summary>Ends the entity's ASCII STL solid.</summary>
+        public void PostProcessVertices(System.IO.TextWriter outFile)
+        {
+            outFile.WriteLine("endsolid");
         }
     }
 

@@ -597,9 +597,6 @@ namespace devDept.Velsadex.Entities
         public global::devDept.Velsadex.Entities.ICurve[] iys(global::devDept.Velsadex.Entities.Solid3D.Face p0, global::devDept.Velsadex.Entities.Solid3D.Edge[] edgeArray) {  return default(global::devDept.Velsadex.Entities.ICurve[]); }
         public void WriteUsemtl(int usemtlCount, global::System.IO.TextWriter outFile, global::System.IO.TextWriter mtlFile, global::devDept.Velsadex.Translators.LayerListWithMapping faceLayer) { }
         public void WriteUsemtl(object materialName, global::System.IO.TextWriter outFile) { }
-        public void PreProcessVertices(global::System.IO.TextWriter outFile, int startingLayer) { }
-        public void WriteOFFface(object p0, object p1, object p2, global::devDept.Geometry.Vector3D n, global::System.IO.TextWriter outFile) { }
-        public void PostProcessVertices(global::System.IO.TextWriter outFile) { }
         public bool UsesShadedIsocurves() {  return default(bool); }
         public void DrawIsocurvesForFlat(global::devDept.Velsadex.DrawParams gfxParams) { }
         public dynamic edgeGraphData = global::Nothing.Value;
