@@ -458,6 +458,8 @@ namespace jalvivik
 				// of temperatury.
 				this.temperatury[idMiesiac - 1] = (double)reader["Temp_sr"];
 			}
+			reader.Close();
+			conn.Close();
 			int month = 0;
 			double moc_kW_ = 0.0;
 			double sprawnosc_ = 0.0;
@@ -572,6 +574,8 @@ namespace jalvivik
 					this.Bmax = (int)reader["B_max"];
 					this.Hmin = (int)reader["H_min"];
 					this.Hmax = (int)reader["H_max"];
+					reader.Close();
+					conn.Close();
 				}
 				else
 				{
@@ -734,6 +738,8 @@ namespace jalvivik
 				}
 				this.RR1.KopiujDane(this);
 				this.RR2.KopiujDane(this);
+				this.RR1.D_mm = this.D_mm;
+				this.RR2.D_mm = this.D_mm;
 				this._skod = this.sWyznaczKod();
 				try
 				{
@@ -761,7 +767,7 @@ namespace jalvivik
 					double xnIn = cPowietrze.rPr2gkg(this.fin_in_pr, this.tn_in);
 					double xwIn = cPowietrze.rPr2gkg(this.fiw_in_pr, this.tw_in);
 					double xnOut = xnIn + 0.01 * this.eta_n_wet * (xwIn - xnIn);
-					xwOutBalance = xwIn - (xnOut - xnIn);
+					xwOutBalance = xwIn - (xnOut - xnIn) * (double)this.Vn / (double)this.Vw;
 					double dhN = cPowietrze.rEntalpia_kJ_kg(this.tn_out, xnOut) - cPowietrze.rEntalpia_kJ_kg(this.tn_in, xnIn);
 					// Exhaust enthalpy after the supply side's gain is removed, scaled by the flow
 					// ratio. The outlet temperature is then taken from the saturation relation.
@@ -787,7 +793,7 @@ namespace jalvivik
 					double xwIn = cPowietrze.rPr2gkg(this.fiw_in_pr, this.tw_in);
 					double xwOut = xwIn + 0.01 * this.eta_w_wet * (xnIn - xwIn);
 					this._fiw_out_pr = cPowietrze.rgkg2pr(xwOut, this._tw_out);
-					double xnOut = xnIn + 0.01 * this.RR1.eta_n_wet * (xwIn - xnIn);
+					double xnOut = xnIn - (xwOut - xwIn) * (double)this.Vw / (double)this.Vn;
 					double hwIn = cPowietrze.rEntalpia_kJ_kg(this.tw_in, xwIn);
 					double dhW = cPowietrze.rEntalpia_kJ_kg(this._tw_out, xwOut) - hwIn;
 					// The supply enthalpy follows from the exhaust enthalpy change times Vw/Vn.
@@ -888,7 +894,7 @@ namespace jalvivik
 			string cmdText = "";
 			SqliteCommand cmd = new SqliteCommand(cmdText, conn);
 			cmdText = "select max(tw) as max_tw from dane_RR where idRR = @idRR";
-			// If the table's highest tw is below the input, the search value is set 0.1 under that
+			// If the table's highest tw is at or below the input, the search value is set 0.1 under that
 			// maximum. The "tw > @param" query in step 7 then still finds a row, the maximum
 			// itself.
 			double twSearch = this.tw_in;
@@ -901,7 +907,7 @@ namespace jalvivik
 				if (reader.Read())
 				{
 					double maxTw = (double)reader["max_tw"];
-					if (maxTw < this.tw_in)
+					if (maxTw <= this.tw_in)
 					{
 						twSearch = maxTw - 0.1;
 					}
@@ -920,7 +926,7 @@ namespace jalvivik
 			{
 			}
 			cmdText = "select max(tn) as max_tn from dane_RR where idRR = @idRR";
-			// Same clamp for tn, but it also applies when the input equals the table maximum,
+			// Same clamp for tn, and it also applies when the input equals the table maximum,
 			// because step 9 needs a strictly greater value.
 			double tnSearch = this.tn_in;
 			cmd.CommandText = cmdText;
@@ -1199,14 +1205,14 @@ namespace jalvivik
 					}
 					else
 					{
-						// A missing row is tried once more with Vn moved to vn2. Row 1 also moves
+						// A missing row is tried once more with Vn moved to vn2. Rows 1 and 5 also move
 						// r to r2. A second miss for the same row, or any miss on row 0, throws. A
 						// successful read clears the flag, so each row gets at most one retry.
 						if (retried)
 						{
 							throw new Exception("Database error (no data for exchanger)/Brak danych dla określonych parametrów");
 						}
-						if (row == 1)
+						if (row == 1 || row == 5)
 						{
 							etaDry[row, 0] = vn2;
 							etaDry[row, 1] = r2;
@@ -1214,7 +1220,7 @@ namespace jalvivik
 							reader.Close();
 							continue;
 						}
-						if (row == 2 || row == 3 || row == 4 || row == 5)
+						if (row == 2 || row == 3 || row == 4)
 						{
 							etaDry[row, 0] = vn2;
 							etaDry[row, 1] = r1;
@@ -1288,8 +1294,9 @@ namespace jalvivik
 				this.eta_n_dry = etaDryCalc;
 			}
 			// Applied on every call. In savings mode it also lowers the eta_n_dry kept from the
-			// operating-point run, and the next line uses that value for tnOut. Repeated savings
-			// runs therefore move it further each time.
+			// operating-point run, and the next line uses that value for tnOut. In savings mode
+			// the kept value is put back once tnOut is computed.
+			double etaNDryStored = this.eta_n_dry;
 			this.eta_n_dry -= 0.02;
 			coef[0] = solWet[0, 6];
 			coef[1] = solWet[1, 6];
@@ -1316,6 +1323,10 @@ namespace jalvivik
 				}
 			}
 			double tnOut = _tn + this.eta_n_dry * (this.tw_in - _tn) / 100.0;
+			if (_TypObliczen != TypObliczen.PunktPracy)
+			{
+				this.eta_n_dry = etaNDryStored;
+			}
 			coef[0] = solWDry[0, 6];
 			coef[1] = solWDry[1, 6];
 			coef[2] = solWDry[2, 6];
@@ -1429,6 +1440,7 @@ namespace jalvivik
 					this._fiw_out_pr = this.fiw_in_pr;
 				}
 			}
+			conn.Close();
 			moc_kW_ = 1.2 * (double)this.Vn * (tnOut - _tn) / 3600.0;
 			Sprawnosc_ = etaDryCalc;
 			return tnOut;

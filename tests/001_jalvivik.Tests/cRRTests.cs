@@ -68,6 +68,20 @@ namespace jalvivik.Tests
             Assert.Equal(342, rr.dPw);
             Assert.Equal(15.810425, rr.rMocDry_kW, 5);
             Assert.Equal("CRA-19-400-500-700x700-V-0-1-00", rr.sKod);
+            // two 500 mm wheels of the one-wheel case's mass
+            Assert.Equal(108.290758, rr.rMasa_kg, 5);
+
+            // hygroscopic wheels in mild air: the moisture one stream takes the other gives, so none condenses
+            foreach (var flows in new[] { new[] { 1200, 1300 }, new[] { 1300, 1200 } })
+            {
+                rr = Kolo(flows[0], flows[1]);
+                rr.MaterialRotora = eRRMaterialRotora.Higroskopijny;
+                rr.RRLiczbaWymiennikow = 2;
+                rr.tn_in = 5;
+                rr.fin_in_pr = 50;
+                rr.iOblicz();
+                Assert.Equal(0, rr.kondensat_w_kg_h, 9);
+            }
         }
 
         [Fact]
@@ -118,11 +132,24 @@ namespace jalvivik.Tests
             // January: 1.2*1300*(22+1.8)/3600 kW over 12 h * 31 days, with eta 69.533846 - 0.02
             Assert.Equal(3836.56, rr.bez_wymiennika[0], 6);
             Assert.Equal(2666.940416, rr.oszczednosci[0], 5);
-            // February has 28 days; the efficiency drops another 0.02 each month
+            // February has 28 days, at the same efficiency
             Assert.Equal(3290.56, rr.bez_wymiennika[1], 6);
-            Assert.Equal(2286.736704, rr.oszczednosci[1], 5);
+            Assert.Equal(2287.394816, rr.oszczednosci[1], 5);
             Assert.Equal(69.553846, rr.sprawnosci[6], 5);
-            Assert.Equal(17276.39808, rr.oszczednosci_rok, 4);
+            Assert.Equal(17301.85728, rr.oszczednosci_rok, 4);
+            // a second run gives the same year
+            rr.iObliczOszczednosci();
+            Assert.Equal(17301.85728, rr.oszczednosci_rok, 4);
+        }
+
+        [Fact]
+        public void ExhaustAtTheTablesHighestTemperature()
+        {
+            var rr = Kolo(1000, 1000);
+            rr.tw_in = 40;
+            Assert.Equal(0, rr.iOblicz());
+            // on the tw = 40 rows: -20 + (0.757 - 0.0002)*60
+            Assert.Equal(25.408, rr.tn_out, 6);
         }
 
         [Fact]
