@@ -312,7 +312,7 @@ namespace jalvivik
 				double hOut = cPowietrze.rEntalpia_kJ_kg(this._tn_out, this.fi_n_out_gkg);
 				// Positive when the supply air gains enthalpy. The units are kJ/kg * m3/h * 1.2
 				// kg/m3 / 3600, which gives kW.
-				return (hOut - hIn) * (double)this.Vn * 1.2 / 3600.0;
+				return (hOut - hIn) * this.Vn * 1.2 / 3600.0;
 			}
 		}
 
@@ -322,7 +322,7 @@ namespace jalvivik
 			{
 				double hIn = cPowietrze.rEntalpia_kJ_kg(this.tw_in, this.fi_w_gkg);
 				double hOut = cPowietrze.rEntalpia_kJ_kg(this._tw_out, this.fi_w_out_gkg);
-				return (hOut - hIn) * (double)this.Vw * 1.2 / 3600.0;
+				return (hOut - hIn) * this.Vw * 1.2 / 3600.0;
 			}
 		}
 
@@ -488,56 +488,56 @@ namespace jalvivik
 				// Heating power without recovery, in kW: 1.2 kg/m3 * Vn m3/h * dT / 3600. For
 				// example, Vn = 3600 and dT = 20 K give 24 kW. Times iGodziny hours a day and the
 				// month's days, this gives kWh. February is always 28 days.
-				double heatLoss_kW = 1.2 * (double)this.Vn * (this.tw_in - this.temperatury[month - 1]) / 3600.0;
+				double heatLoss_kW = 1.2 * this.Vn * (this.tw_in - this.temperatury[month - 1]) / 3600.0;
 				switch (month)
 				{
 				case 1:
-					this.bez_wymiennika[month - 1] = heatLoss_kW * (double)this.iGodziny * 31.0;
-					this.oszczednosci[month - 1] = moc_kW_ * (double)this.iGodziny * 31.0;
+					this.bez_wymiennika[month - 1] = heatLoss_kW * this.iGodziny * 31.0;
+					this.oszczednosci[month - 1] = moc_kW_ * this.iGodziny * 31.0;
 					break;
 				case 2:
-					this.bez_wymiennika[month - 1] = heatLoss_kW * (double)this.iGodziny * 28.0;
-					this.oszczednosci[month - 1] = moc_kW_ * (double)this.iGodziny * 28.0;
+					this.bez_wymiennika[month - 1] = heatLoss_kW * this.iGodziny * 28.0;
+					this.oszczednosci[month - 1] = moc_kW_ * this.iGodziny * 28.0;
 					break;
 				case 3:
-					this.bez_wymiennika[month - 1] = heatLoss_kW * (double)this.iGodziny * 31.0;
-					this.oszczednosci[month - 1] = moc_kW_ * (double)this.iGodziny * 31.0;
+					this.bez_wymiennika[month - 1] = heatLoss_kW * this.iGodziny * 31.0;
+					this.oszczednosci[month - 1] = moc_kW_ * this.iGodziny * 31.0;
 					break;
 				case 4:
-					this.bez_wymiennika[month - 1] = heatLoss_kW * (double)this.iGodziny * 30.0;
-					this.oszczednosci[month - 1] = moc_kW_ * (double)this.iGodziny * 30.0;
+					this.bez_wymiennika[month - 1] = heatLoss_kW * this.iGodziny * 30.0;
+					this.oszczednosci[month - 1] = moc_kW_ * this.iGodziny * 30.0;
 					break;
 				case 5:
-					this.bez_wymiennika[month - 1] = heatLoss_kW * (double)this.iGodziny * 31.0;
-					this.oszczednosci[month - 1] = moc_kW_ * (double)this.iGodziny * 31.0;
+					this.bez_wymiennika[month - 1] = heatLoss_kW * this.iGodziny * 31.0;
+					this.oszczednosci[month - 1] = moc_kW_ * this.iGodziny * 31.0;
 					break;
 				case 6:
-					this.bez_wymiennika[month - 1] = heatLoss_kW * (double)this.iGodziny * 30.0;
-					this.oszczednosci[month - 1] = moc_kW_ * (double)this.iGodziny * 30.0;
+					this.bez_wymiennika[month - 1] = heatLoss_kW * this.iGodziny * 30.0;
+					this.oszczednosci[month - 1] = moc_kW_ * this.iGodziny * 30.0;
 					break;
 				case 7:
-					this.bez_wymiennika[month - 1] = heatLoss_kW * (double)this.iGodziny * 31.0;
-					this.oszczednosci[month - 1] = moc_kW_ * (double)this.iGodziny * 31.0;
+					this.bez_wymiennika[month - 1] = heatLoss_kW * this.iGodziny * 31.0;
+					this.oszczednosci[month - 1] = moc_kW_ * this.iGodziny * 31.0;
 					break;
 				case 8:
-					this.bez_wymiennika[month - 1] = heatLoss_kW * (double)this.iGodziny * 31.0;
-					this.oszczednosci[month - 1] = moc_kW_ * (double)this.iGodziny * 31.0;
+					this.bez_wymiennika[month - 1] = heatLoss_kW * this.iGodziny * 31.0;
+					this.oszczednosci[month - 1] = moc_kW_ * this.iGodziny * 31.0;
 					break;
 				case 9:
-					this.bez_wymiennika[month - 1] = heatLoss_kW * (double)this.iGodziny * 30.0;
-					this.oszczednosci[month - 1] = moc_kW_ * (double)this.iGodziny * 30.0;
+					this.bez_wymiennika[month - 1] = heatLoss_kW * this.iGodziny * 30.0;
+					this.oszczednosci[month - 1] = moc_kW_ * this.iGodziny * 30.0;
 					break;
 				case 10:
-					this.bez_wymiennika[month - 1] = heatLoss_kW * (double)this.iGodziny * 31.0;
-					this.oszczednosci[month - 1] = moc_kW_ * (double)this.iGodziny * 31.0;
+					this.bez_wymiennika[month - 1] = heatLoss_kW * this.iGodziny * 31.0;
+					this.oszczednosci[month - 1] = moc_kW_ * this.iGodziny * 31.0;
 					break;
 				case 11:
-					this.bez_wymiennika[month - 1] = heatLoss_kW * (double)this.iGodziny * 30.0;
-					this.oszczednosci[month - 1] = moc_kW_ * (double)this.iGodziny * 30.0;
+					this.bez_wymiennika[month - 1] = heatLoss_kW * this.iGodziny * 30.0;
+					this.oszczednosci[month - 1] = moc_kW_ * this.iGodziny * 30.0;
 					break;
 				case 12:
-					this.bez_wymiennika[month - 1] = heatLoss_kW * (double)this.iGodziny * 31.0;
-					this.oszczednosci[month - 1] = moc_kW_ * (double)this.iGodziny * 31.0;
+					this.bez_wymiennika[month - 1] = heatLoss_kW * this.iGodziny * 31.0;
+					this.oszczednosci[month - 1] = moc_kW_ * this.iGodziny * 31.0;
 					break;
 				}
 				this.sprawnosci[month - 1] = sprawnosc_;
@@ -722,7 +722,7 @@ namespace jalvivik
 			}
 			// The Vn/Vw limit is 1.15. This check is stricter than the 0.67..1.5 limit applied in
 			// rObliczTemp2.
-			if ((double)this.Vn / (double)this.Vw > 1.15 | (double)this.Vn / (double)this.Vw < 0.8694896095991653)
+			if ((double)this.Vn / this.Vw > 1.15 | (double)this.Vn / this.Vw < 0.8694896095991653)
 			{
 				throw new Exception("Przekroczony dozwolony stosunek strumieni powietrza / Air flow ratio beyond the limit");
 			}
@@ -763,21 +763,19 @@ namespace jalvivik
 					this.eta_w_dry = 100.0 * (1.0 - (1.0 - 0.01 * this.RR1.eta_w_dry) * (1.0 - 0.01 * this.RR1.eta_w_dry));
 					this._tn_out = this.tn_in + 0.01 * this.eta_n_dry * (this.tw_in - this.tn_in);
 					this._tw_out = this.tw_in + this.eta_w_dry * (this.tn_in - this.tw_in) / 100.0;
-					this.rMocDry_kW = 1.2 * (double)this.Vn * (this._tn_out - this.tn_in) / 3600.0;
+					this.rMocDry_kW = 1.2 * this.Vn * (this._tn_out - this.tn_in) / 3600.0;
 					double xnIn = cPowietrze.rPr2gkg(this.fin_in_pr, this.tn_in);
 					double xwIn = cPowietrze.rPr2gkg(this.fiw_in_pr, this.tw_in);
 					double xnOut = xnIn + 0.01 * this.eta_n_wet * (xwIn - xnIn);
-					xwOutBalance = xwIn - (xnOut - xnIn) * (double)this.Vn / (double)this.Vw;
+					xwOutBalance = xwIn - (xnOut - xnIn) * this.Vn / this.Vw;
 					double dhN = cPowietrze.rEntalpia_kJ_kg(this.tn_out, xnOut) - cPowietrze.rEntalpia_kJ_kg(this.tn_in, xnIn);
 					// Exhaust enthalpy after the supply side's gain is removed, scaled by the flow
 					// ratio. The outlet temperature is then taken from the saturation relation.
-					double hwOut = cPowietrze.rEntalpia_kJ_kg(this.tw_in, xwIn) - dhN * (double)this.Vn / (double)this.Vw;
+					double hwOut = cPowietrze.rEntalpia_kJ_kg(this.tw_in, xwIn) - dhN * this.Vn / this.Vw;
 					this._tw_out = cPowietrze.rEntalpia2_Tnas(hwOut);
-					double etaWWet = 0.0;
 					// Exhaust wet efficiency is worked back from the moisture balance,
 					// xwOutBalance, rather than from the per-wheel value.
-					etaWWet = 100.0 * (xwOutBalance - xwIn) / (xnIn - xwIn);
-					this.eta_w_wet = etaWWet;
+					this.eta_w_wet = 100.0 * (xwOutBalance - xwIn) / (xnIn - xwIn);
 					this._fin_out_pr = cPowietrze.rgkg2pr(xnOut, this.tn_out);
 					this._fiw_out_pr = cPowietrze.rgkg2pr(xwOutBalance, this.tw_out);
 					// Dry exhaust efficiency is recomputed from the balanced outlet temperature
@@ -793,11 +791,11 @@ namespace jalvivik
 					double xwIn = cPowietrze.rPr2gkg(this.fiw_in_pr, this.tw_in);
 					double xwOut = xwIn + 0.01 * this.eta_w_wet * (xnIn - xwIn);
 					this._fiw_out_pr = cPowietrze.rgkg2pr(xwOut, this._tw_out);
-					double xnOut = xnIn - (xwOut - xwIn) * (double)this.Vw / (double)this.Vn;
+					double xnOut = xnIn - (xwOut - xwIn) * this.Vw / this.Vn;
 					double hwIn = cPowietrze.rEntalpia_kJ_kg(this.tw_in, xwIn);
 					double dhW = cPowietrze.rEntalpia_kJ_kg(this._tw_out, xwOut) - hwIn;
 					// The supply enthalpy follows from the exhaust enthalpy change times Vw/Vn.
-					double hnOut = cPowietrze.rEntalpia_kJ_kg(this.tn_in, xnIn) - dhW * (double)this.Vw / (double)this.Vn;
+					double hnOut = cPowietrze.rEntalpia_kJ_kg(this.tn_in, xnIn) - dhW * this.Vw / this.Vn;
 					this._tn_out = cPowietrze.IH_grkg2_T(hnOut, xnOut);
 					this._fin_out_pr = cPowietrze.rgkg2pr(xnOut, this.tn_out);
 					this.eta_n_dry = 100.0 * (this.tn_out - this.tn_in) / (this.tw_in - this.tn_in);
@@ -818,8 +816,8 @@ namespace jalvivik
 					rr500.MaterialRotora = this.MaterialRotora;
 					rr500.SzerokoscRotora = this.SzerokoscRotora;
 					rr500.RRRozstawLamel = this.RRRozstawLamel;
-					rr500.Vn = (int)((double)this.Vn * Math.Pow(500.0 / (double)(int)this.SrednicaRotora, 2.0));
-					rr500.Vw = (int)((double)this.Vw * Math.Pow(500.0 / (double)(int)this.SrednicaRotora, 2.0));
+					rr500.Vn = (int)(this.Vn * Math.Pow(500.0 / (int)this.SrednicaRotora, 2.0));
+					rr500.Vw = (int)(this.Vw * Math.Pow(500.0 / (int)this.SrednicaRotora, 2.0));
 					rr500.B_mm = 700;
 					rr500.H_mm = 750;
 					rr500.tn_in = this.tn_in;
@@ -869,7 +867,7 @@ namespace jalvivik
 			double[,] etaWWet = new double[6, 7];
 			// The plane is fitted against r = Vw/Vn, so this range check is on the same ratio the
 			// table is indexed by.
-			double ratio = (double)this.Vw / (double)this.Vn;
+			double ratio = (double)this.Vw / this.Vn;
 			if (ratio > 1.5 || ratio < 0.67)
 			{
 				throw new Exception("Air volume ratio out of range/Przekroczony dopuszczalny stosunek Vn/Vw");
@@ -1337,7 +1335,7 @@ namespace jalvivik
 			etaWDryCalc = wspolczynnik * etaWDryCalc;
 			if (etaWDryCalc > 99.0)
 			{
-				etaWDryCalc = this.eta_n_dry * (double)this.Vn / (double)this.Vw;
+				etaWDryCalc = this.eta_n_dry * this.Vn / this.Vw;
 			}
 			if (etaWDryCalc > 99.0)
 			{
@@ -1424,7 +1422,7 @@ namespace jalvivik
 				this._tn_out = tnOut;
 				tnOut = _tn + this.eta_n_dry * (this.tw_in - _tn) / 100.0;
 				this._tw_out = this.tw_in + this.eta_w_dry * (_tn - this.tw_in) / 100.0;
-				this.rMocDry_kW = 1.2 * (double)this.Vn * (this._tn_out - this.tn_in) / 3600.0;
+				this.rMocDry_kW = 1.2 * this.Vn * (this._tn_out - this.tn_in) / 3600.0;
 				double xnOut = this.fi_n_gkg + this.eta_n_wet * (this.fi_w_gkg - this.fi_n_gkg) / 100.0;
 				double xwOut = this.fi_w_gkg + this.eta_w_wet * (this.fi_n_gkg - this.fi_w_gkg) / 100.0;
 				this._fin_out_pr = cPowietrze.rgkg2pr(xnOut, this._tn_out);
@@ -1441,7 +1439,7 @@ namespace jalvivik
 				}
 			}
 			conn.Close();
-			moc_kW_ = 1.2 * (double)this.Vn * (tnOut - _tn) / 3600.0;
+			moc_kW_ = 1.2 * this.Vn * (tnOut - _tn) / 3600.0;
 			Sprawnosc_ = etaDryCalc;
 			return tnOut;
 		}
@@ -1450,12 +1448,12 @@ namespace jalvivik
 		{
 			// D_mm, not SrednicaRotora, sets the mass. If D_mm is 0 the radius is 0, and the
 			// annulus term goes negative.
-			double radius = (double)this.D_mm / 2000.0;
+			double radius = this.D_mm / 2000.0;
 			double hubRadius = 0.075;
 			double pitch = 0.0019;
 			// The pitch is the spacing enum's integer value times 0.1 mm. The 0.0019 assigned
 			// above is always replaced.
-			pitch = 0.0001 * (double)(int)this.RRRozstawLamel;
+			pitch = 0.0001 * (int)this.RRRozstawLamel;
 			// Sheet length is the annulus area from the hub radius to the rim, divided by the
 			// pitch. The corrugated sheet is taken as 1.455 times longer.
 			double flatLength = Math.PI * (Math.Pow(radius, 2.0) - Math.Pow(hubRadius, 2.0)) / pitch;
@@ -1509,7 +1507,7 @@ namespace jalvivik
 			double part5 = 0.5;
 			double rotorMass = flatMass + corrugatedMass + rimMass + part1 + part2 + part3 + part4 + part5;
 			// Two plates of (B + 98) x (H + 98) mm, less a round opening of diameter D - 40 mm.
-			double platesMass = (double)(this.B_mm + 98) * (double)(this.H_mm + 98) / 1E+06 * 0.002 * 7850.0 * 2.0 - Math.Pow((double)(this.D_mm - 40) / 1000.0, 2.0) * 3.14 / 4.0 * 0.002 * 7850.0 * 2.0;
+			double platesMass = (double)(this.B_mm + 98) * (this.H_mm + 98) / 1E+06 * 0.002 * 7850.0 * 2.0 - Math.Pow((this.D_mm - 40) / 1000.0, 2.0) * 3.14 / 4.0 * 0.002 * 7850.0 * 2.0;
 			double profilesMass = (double)this.B_mm / 1000 * 1.5 * 2.65 * 2.0 + (double)this.B_mm / 1000 * 0.58 * 2.0;
 			double casingPart1 = 13.64;
 			if (this.D_mm > 1399)
@@ -1525,18 +1523,18 @@ namespace jalvivik
 			{
 				casingPart2 = 8.5;
 			}
-			double casingPart3 = 8.14 * (double)this.D_mm / 1000.0 * 0.08 * 1.12;
+			double casingPart3 = 8.14 * this.D_mm / 1000.0 * 0.08 * 1.12;
 			if (this.D_mm < 1100)
 			{
-				casingPart3 += 0.12566370614359174 * (double)this.D_mm / 1000.0 * 1.12;
+				casingPart3 += 0.12566370614359174 * this.D_mm / 1000.0 * 1.12;
 			}
 			else if (this.D_mm < 1800)
 			{
-				casingPart3 += 0.25132741228718347 * (double)this.D_mm / 1000.0 * 1.12;
+				casingPart3 += 0.25132741228718347 * this.D_mm / 1000.0 * 1.12;
 			}
 			else
 			{
-				casingPart3 += 0.25132741228718347 * (double)this.D_mm / 1000.0 * 1.12;
+				casingPart3 += 0.25132741228718347 * this.D_mm / 1000.0 * 1.12;
 			}
 			double casingMass = platesMass + profilesMass + casingPart1 + casingPart2 + casingPart3;
 			double factor = 1.0;
