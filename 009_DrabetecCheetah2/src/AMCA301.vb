@@ -104,7 +104,7 @@ Public Class AMCA301
         ' 1016 mm divide by 2 * 8 = 16.
         If Me.UseWOV = True Then
             DeterminationVolume = Fan.SelectionWideOpenVolume _
-                                    / (Fan.SelectionSpeed / 1000.0!) _
+                                    / (Fan.SelectionSpeed / GeneralSpeed) _
                                     / ((Fan.Diameter / GeneralDiameter) ^ 3.0!)
         Else
 
@@ -117,7 +117,7 @@ Public Class AMCA301
                                                         Constants.VolumeType.vtActual, _
                                                         Fan.SelectionInformation.Conditions, _
                                                         Fan.SelectionInformation.IsEurovent) _
-                                        / (Fan.SelectionSpeed / 1000.0!) _
+                                        / (Fan.SelectionSpeed / GeneralSpeed) _
                                         / ((Fan.Diameter / GeneralDiameter) ^ 3.0!))
         End If
 
@@ -126,7 +126,7 @@ Public Class AMCA301
                                                                       Fan.SelectionInformation.PressureUnit, _
                                                                       Constants.PressureUnit.puPa, _
                                                                       False) _
-                                       / (Fan.SelectionSpeed / 1000.0!) ^ 2.0! _
+                                       / (Fan.SelectionSpeed / GeneralSpeed) ^ 2.0! _
                                        / (Fan.Diameter / GeneralDiameter) ^ 2.0!)
 
         ' Pressure was scaled by p ~ n^2 * D^2 and is now brought to 1.204 kg/m3. Example: a
@@ -171,7 +171,7 @@ Public Class AMCA301
                 ' Lw - 40 * log10(n / 1000) - 70 * log10(D / 508). Example: 2000 1/min removes
                 ' 12.04 dB, and 1016 mm removes 21.07 dB.
                 SpDBs(J) = SpDBs(J) _
-                            - 40.0! * Math.Log10(Sp.Speed / 1000) _
+                            - 40.0! * Math.Log10(Sp.Speed / GeneralSpeed) _
                             - 70.0! * Math.Log10(Sp.Diameter / GeneralDiameter) _
                             - 10.0! * Math.Log10(DeterminationSpeed(J + 1))
 
@@ -179,16 +179,16 @@ Public Class AMCA301
 
             With Spectrum(I)
                 .dB = CType(SpDBs.Clone(), Double())
-                .Speed = 1000.0!
-                .Diameter = 508
+                .Speed = GeneralSpeed
+                .Diameter = GeneralDiameter
                 ' Uses the same fan laws as the fan's own volume and pressure, so both sides of
                 ' the bracket comparison share one scale.
                 .DeterminationVolume = Sp.DeterminationVolume _
-                                        / (Sp.Speed / 1000.0!) _
+                                        / (Sp.Speed / GeneralSpeed) _
                                         / ((Sp.Diameter / GeneralDiameter) ^ 3.0!)
 
                 .DeterminationPressure = Sp.DeterminationPressure _
-                                            / ((Sp.Speed / 1000) ^ 2) _
+                                            / ((Sp.Speed / GeneralSpeed) ^ 2) _
                                             / ((Sp.Diameter / GeneralDiameter) ^ 2)
 
 
@@ -359,7 +359,7 @@ Public Class AMCA301
         ' adds 6.45 dB, and 630 mm adds 6.54 dB.
         Dim CalculatedDBs(8) As Double
         For I As Integer = 1 To 8
-            CalculatedDBs(I) = InterpolatedDBs(I) + 40.0! * Math.Log10(Fan.SelectionSpeed / 1000.0!) _
+            CalculatedDBs(I) = InterpolatedDBs(I) + 40.0! * Math.Log10(Fan.SelectionSpeed / GeneralSpeed) _
                                                   + 70.0! * Math.Log10(Fan.Diameter / GeneralDiameter) _
                                                   + 10.0! * Math.Log10(DeterminationBladePassageFrequency(I))
         Next
@@ -438,7 +438,7 @@ Public Class AMCA301
         Dim DeterminationVolume As Double
         If Me.UseWOV = True Then
             DeterminationVolume = Fan.SelectionWideOpenVolume _
-                                    / (Fan.SelectionSpeed / 1000.0!) _
+                                    / (Fan.SelectionSpeed / GeneralSpeed) _
                                     / ((Fan.Diameter / GeneralDiameter) ^ 3.0!)
         Else
             DeterminationVolume = CDbl(ChangeVolumeUnit(Fan.SelectionVolume, _
@@ -448,7 +448,7 @@ Public Class AMCA301
                                                         Constants.VolumeType.vtActual, _
                                                         Fan.SelectionInformation.Conditions, _
                                                         Fan.SelectionInformation.IsEurovent) _
-                                        / (Fan.SelectionSpeed / 1000.0!) _
+                                        / (Fan.SelectionSpeed / GeneralSpeed) _
                                         / ((Fan.Diameter / GeneralDiameter) ^ 3.0!))
         End If
 
@@ -457,7 +457,7 @@ Public Class AMCA301
                                                                       Fan.SelectionInformation.PressureUnit, _
                                                                       Constants.PressureUnit.puPa, _
                                                                       False) _
-                                       / (Fan.SelectionSpeed / 1000.0!) ^ 2.0! _
+                                       / (Fan.SelectionSpeed / GeneralSpeed) ^ 2.0! _
                                        / (Fan.Diameter / GeneralDiameter) ^ 2.0!)
 
         ' Density is taken as stored, with no unit conversion, so it must already be in kg/m3 to
@@ -491,21 +491,21 @@ Public Class AMCA301
                 If Me.UseFirstStageER = True Then SpDBs(J) = SpDBs(J) + EndCorrectionData(J)
 
                 SpDBs(J) = SpDBs(J) _
-                            - 40.0! * Math.Log10(Sp.Speed / 1000) _
+                            - 40.0! * Math.Log10(Sp.Speed / GeneralSpeed) _
                             - 70.0! * Math.Log10(Sp.Diameter / GeneralDiameter)
 
             Next
 
             With Spectrum(I)
                 .dB = CType(SpDBs.Clone(), Double())
-                .Speed = 1000.0!
-                .Diameter = 508
+                .Speed = GeneralSpeed
+                .Diameter = GeneralDiameter
                 .DeterminationVolume = Sp.DeterminationVolume _
-                                        / (Sp.Speed / 1000.0!) _
+                                        / (Sp.Speed / GeneralSpeed) _
                                         / ((Sp.Diameter / GeneralDiameter) ^ 3.0!)
 
                 .DeterminationPressure = Sp.DeterminationPressure _
-                                            / ((Sp.Speed / 1000) ^ 2) _
+                                            / ((Sp.Speed / GeneralSpeed) ^ 2) _
                                             / ((Sp.Diameter / GeneralDiameter) ^ 2)
 
 
@@ -636,7 +636,7 @@ Public Class AMCA301
 
         Dim CalculatedDBs(8) As Double
         For I As Integer = 1 To 8
-            CalculatedDBs(I) = InterpolatedDBs(I) + 40.0! * Math.Log10(Fan.SelectionSpeed / 1000.0!) _
+            CalculatedDBs(I) = InterpolatedDBs(I) + 40.0! * Math.Log10(Fan.SelectionSpeed / GeneralSpeed) _
                                                   + 70.0! * Math.Log10(Fan.Diameter / GeneralDiameter) _
                                                   + 10.0! * Math.Log10(DeterminationBladePassageFrequency(I))
         Next
