@@ -1134,7 +1134,6 @@ Public Class AeroDynamicSelection
             .SelectionSpeed = Source.SelectionSpeed
             .SelectiondB = Source.SelectiondB
             .SelectionAmps = Source.SelectionAmps
-            ' - Step 10
             .SelectionKp = Source.SelectionKp
             .SelectionStageIdleLoss = Source.SelectionStageIdleLoss
             .RejectionText = Source.RejectionText
@@ -1182,7 +1181,6 @@ Public Class AeroDynamicSelection
             .SelectionSpeed = Source.SelectionSpeed
             .SelectiondB = Source.SelectiondB
             .SelectionAmps = Source.SelectionAmps
-            ' - Step 10
             .SelectionKp = Source.SelectionKp
             .SelectionStageIdleLoss = Source.SelectionStageIdleLoss
             .RejectionText = Source.RejectionText
@@ -2496,7 +2494,6 @@ Public Class AeroDynamicSelection
                     SpecificPower = selectionData.SelectionPeakPower
                 End If
 
-                ' Step 11
                 selectionData.SelectionSpecificFanPower = (SpecificPower / motorEfficiency) / selectionData.SelectionVolume
                 ' kW over m³/s equals W per l/s. Example: 5 kW, 0.9 and 4 m³/s give 1.389. At
                 ' 110% duty the regulated value is 5 / 1.1^2.5 / 0.9 / (4 / 1.1) ≈ 1.204.
