@@ -122,12 +122,9 @@ namespace jalvivik
         /// <returns>entalpia [kJ/kg]</returns>
         public static double rEntalpia_kJ_kg(double t_C, double X_g_kg)
     {
-      double h;
       // Dry air 0.24 and vapour 0.47 kcal/kg·K plus 595 kcal/kg latent heat, converted to kJ with
       // 4.186; e.g. 20 °C and 10 g/kg give about 45.4 kJ/kg.
-      h = (0.24 * t_C + 595 * X_g_kg / 1000 + 0.47 * t_C * X_g_kg / 1000) * 4.186;
-
-      return h;
+      return (0.24 * t_C + 595 * X_g_kg / 1000 + 0.47 * t_C * X_g_kg / 1000) * 4.186;
     }
     public static double rgkg2pr(double X, double rTemp)
     {
@@ -141,7 +138,7 @@ namespace jalvivik
       double rConcCisnienieNasycenia = rCisnienieParyNasyconej(rTemp);
       // Uses a fixed 1013 hPa and 622.2 rather than pA_hPa and 622, so it diverges from rXmax and
       // rPr2gkg when the pressure is changed.
-      double rConcCisnienieParyMolekuly = ((double)(X * 1013 / (622.2 + X)));
+      double rConcCisnienieParyMolekuly = X * 1013 / (622.2 + X);
       double rHi = 100 * rConcCisnienieParyMolekuly / rConcCisnienieNasycenia;
       // Capped at 100 %: supersaturated input reads as saturated.
       if (rHi > 100)
@@ -157,7 +154,7 @@ namespace jalvivik
     {
       double dPCisNas = cPowietrze.rCisnienieParyNasyconej(rTemp);
       double dPCast = Fi * dPCisNas / 100;
-      return (((double)622.2) * dPCast) / (pA_hPa - dPCast);
+      return (622.2 * dPCast) / (pA_hPa - dPCast);
     }
     #endregion
     #endregion
