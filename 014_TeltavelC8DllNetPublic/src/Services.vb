@@ -127,39 +127,39 @@ Namespace Global.Teltavel.Bl.CalculationServices.Services
             Return If(m >= 1 AndAlso m <= 6, m, 0)
         End Function
 
-        Public Function SetGeometricalData(ByVal a() As String, ByVal p As CoilsProject) As Boolean
-            p.Geometry = _geo.GetGeometryListByModality(p.Modality).FirstOrDefault(Function(x) x.Descrizione = a(0))
+        Public Function SetGeometricalData(ByVal inputArray() As String, ByVal p As CoilsProject) As Boolean
+            p.Geometry = _geo.GetGeometryListByModality(p.Modality).FirstOrDefault(Function(x) x.Descrizione = inputArray(0))
             Dim materials = _mat.GetMaterialsList()
-            p.TubeMaterial = materials.FirstOrDefault(Function(x) x.Description = a(2))
-            p.FinMaterial = materials.FirstOrDefault(Function(x) x.Description = a(3))
+            p.TubeMaterial = materials.FirstOrDefault(Function(x) x.Description = inputArray(2))
+            p.FinMaterial = materials.FirstOrDefault(Function(x) x.Description = inputArray(3))
             Dim manifolds = _man.GetManifoldList()
-            p.InletManifold = manifolds.FirstOrDefault(Function(x) x.Descrizione = a(12))
-            p.OutletManifold = manifolds.FirstOrDefault(Function(x) x.Descrizione = a(13))
-            p.TubeThickness = ValS(a(4)) : p.FinThickness = ValS(a(5))
-            p.Height = ValS(a(6)) : p.Length = ValS(a(7))
-            p.SkippedTubes = CInt(ValS(a(8))) : p.Circuits = CInt(ValS(a(9))) : p.Rows = CInt(ValS(a(10)))
-            p.FinPitch = ValS(a(11)) : p.ManifoldPosition = CInt(ValS(a(14)))
+            p.InletManifold = manifolds.FirstOrDefault(Function(x) x.Descrizione = inputArray(12))
+            p.OutletManifold = manifolds.FirstOrDefault(Function(x) x.Descrizione = inputArray(13))
+            p.TubeThickness = ValS(inputArray(4)) : p.FinThickness = ValS(inputArray(5))
+            p.Height = ValS(inputArray(6)) : p.Length = ValS(inputArray(7))
+            p.SkippedTubes = CInt(ValS(inputArray(8))) : p.Circuits = CInt(ValS(inputArray(9))) : p.Rows = CInt(ValS(inputArray(10)))
+            p.FinPitch = ValS(inputArray(11)) : p.ManifoldPosition = CInt(ValS(inputArray(14)))
             If p.Geometry Is Nothing Then p.CalculationData.ErrorCode = 1
             If p.TubeMaterial Is Nothing OrElse p.FinMaterial Is Nothing Then p.CalculationData.ErrorCode = 2
             Return p.CalculationData.ErrorCode = 0
         End Function
 
-        Public Function SetProjectData(ByVal a() As String, ByVal p As CoilsProject) As Boolean
-            p.Altitude = ValS(a(15))
-            p.AirFlow = ValS(a(17)) : p.AirInletDB = ValS(a(18)) : p.AirInletRH = ValS(a(19))
-            If p.AirInletRH = 0 Then p.AirInletRH = Psychro.RHFromWetBulb(p.AirInletDB, ValS(a(20)), Psychro.Pressure(p.Altitude))
-            Dim fluidType As EC6FluidTypes = CoilsDll_FixTipoFluidoConst(CType(CInt(ValS(a(16))), EC6FluidTypes))
+        Public Function SetProjectData(ByVal inputArray() As String, ByVal p As CoilsProject) As Boolean
+            p.Altitude = ValS(inputArray(15))
+            p.AirFlow = ValS(inputArray(17)) : p.AirInletDB = ValS(inputArray(18)) : p.AirInletRH = ValS(inputArray(19))
+            If p.AirInletRH = 0 Then p.AirInletRH = Psychro.RHFromWetBulb(p.AirInletDB, ValS(inputArray(20)), Psychro.Pressure(p.Altitude))
+            Dim fluidType As EC6FluidTypes = CoilsDll_FixTipoFluidoConst(CType(CInt(ValS(inputArray(16))), EC6FluidTypes))
             If fluidType = EC6FluidTypes.FT_Refrigerant Then
-                p.Refrigerant = _fluids.GetRefrigerantsList().FirstOrDefault(Function(x) x.ToFullDescription = a(26))
+                p.Refrigerant = _fluids.GetRefrigerantsList().FirstOrDefault(Function(x) x.ToFullDescription = inputArray(26))
             Else
-                p.Fluid = _fluids.GetFluidsList(fluidType).FirstOrDefault(Function(x) x.ToFullDescription = a(21))
+                p.Fluid = _fluids.GetFluidsList(fluidType).FirstOrDefault(Function(x) x.ToFullDescription = inputArray(21))
             End If
-            p.Concentration = ValS(a(22)) : p.FluidInlet = ValS(a(23)) : p.FluidOutlet = ValS(a(24)) : p.FluidFlow = ValS(a(25))
-            p.EvaporatingTemp = ValS(a(27)) : p.CondensingTemp = ValS(a(28)) : p.Superheat = ValS(a(29))
-            p.Subcooling = ValS(a(30)) : p.Recirculation = ValS(a(31))
+            p.Concentration = ValS(inputArray(22)) : p.FluidInlet = ValS(inputArray(23)) : p.FluidOutlet = ValS(inputArray(24)) : p.FluidFlow = ValS(inputArray(25))
+            p.EvaporatingTemp = ValS(inputArray(27)) : p.CondensingTemp = ValS(inputArray(28)) : p.Superheat = ValS(inputArray(29))
+            p.Subcooling = ValS(inputArray(30)) : p.Recirculation = ValS(inputArray(31))
             If p.Modality = 6 Then
-                p.SaturationTemp = If(Trim(a(32)) <> "", ValS(a(32)), _props.SteamSaturationTemperature(ValS(a(33))))
-                p.Superheat = ValS(a(34)) : p.Subcooling = ValS(a(35))
+                p.SaturationTemp = If(Trim(inputArray(32)) <> "", ValS(inputArray(32)), _props.SteamSaturationTemperature(ValS(inputArray(33))))
+                p.Superheat = ValS(inputArray(34)) : p.Subcooling = ValS(inputArray(35))
             End If
             If p.Fluid Is Nothing AndAlso p.Refrigerant Is Nothing Then p.CalculationData.ErrorCode = 3
             Return p.CalculationData.ErrorCode = 0
@@ -249,14 +249,14 @@ Namespace Global.Teltavel.Bl.CalculationServices.Services
             Return _coils.GetModality(sModality)
         End Function
 
-        Public Function SetProjectData(ByVal a() As String, ByVal p As HeatRecoveryProject) As Boolean
-            Dim exhaust() As String = CType(a.Clone(), String())
-            exhaust(17) = a(37) : exhaust(18) = a(38) : exhaust(19) = a(39)
-            Return _coils.SetProjectData(a, p.HeatingCoilProject) And _coils.SetProjectData(exhaust, p.CoolingCoilProject)
+        Public Function SetProjectData(ByVal inputArray() As String, ByVal p As HeatRecoveryProject) As Boolean
+            Dim exhaust() As String = CType(inputArray.Clone(), String())
+            exhaust(17) = inputArray(37) : exhaust(18) = inputArray(38) : exhaust(19) = inputArray(39)
+            Return _coils.SetProjectData(inputArray, p.HeatingCoilProject) And _coils.SetProjectData(exhaust, p.CoolingCoilProject)
         End Function
 
-        Public Function SetGeometricalData(ByVal a() As String, ByVal p As HeatRecoveryProject) As Boolean
-            Return _coils.SetGeometricalData(a, p.HeatingCoilProject) And _coils.SetGeometricalData(a, p.CoolingCoilProject)
+        Public Function SetGeometricalData(ByVal inputArray() As String, ByVal p As HeatRecoveryProject) As Boolean
+            Return _coils.SetGeometricalData(inputArray, p.HeatingCoilProject) And _coils.SetGeometricalData(inputArray, p.CoolingCoilProject)
         End Function
 
         Public Sub GetDllOutputEmbedded(ByRef sOutputArray() As String, ByVal p As HeatRecoveryProject)
