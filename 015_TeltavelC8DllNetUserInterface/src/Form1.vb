@@ -75,28 +75,28 @@ Partial Class Form1
 
     ''' <summary>The form's inputs as the engine's input array (layout in CoilsProjectInitializerService).</summary>
     Private Function InputArray() As String()
-        Dim a(39) As String
+        Dim inputs(39) As String
         Dim modality As Integer = cmbModality.SelectedIndex + 1
         Dim fluidType As EC6FluidTypes = CType(cmbFluidType.SelectedIndex, EC6FluidTypes)
         If modality >= 3 AndAlso modality <= 5 Then fluidType = EC6FluidTypes.FT_Refrigerant
         If modality = 6 Then fluidType = EC6FluidTypes.FT_Steam
-        a(0) = cmbGeometry.Text : a(1) = modality.ToString()
-        a(2) = cmbTubeMaterial.Text : a(3) = cmbFinMaterial.Text
-        a(4) = txtTubeThickness.Text : a(5) = txtFinThickness.Text : a(6) = txtCoilHeight.Text : a(7) = txtCoilLength.Text
-        a(8) = txtNrOfSkippedTubes.Text : a(9) = txtNrOfCircuits.Text : a(10) = txtNrOfRows.Text : a(11) = txtFinPitch.Text
-        a(12) = cmbInletManifold.Text : a(13) = cmbOutletManifold.Text : a(14) = Math.Max(0, cmbManifoldPos.SelectedIndex).ToString()
-        a(15) = txtAltitude.Text : a(16) = CInt(fluidType).ToString()
-        a(17) = (Num(txtAirFlow.Text) / 3600).ToString(CultureInfo.InvariantCulture)
-        a(18) = txtInletAirDB.Text : a(19) = txtInletAirRH.Text : a(20) = txtInletAirWB.Text
-        a(21) = If(fluidType = EC6FluidTypes.FT_Steam, FirstOf(DllMain.FluidsList(EC6FluidTypes.FT_Steam)), cmbFluid.Text)
-        a(22) = txtFluidConcentration.Text : a(23) = txtFluidInlet.Text : a(24) = txtFluidOutlet.Text : a(25) = txtFluidFlow.Text
-        a(26) = cmbRefrigerants.Text : a(27) = txtEvapTemp.Text : a(28) = txtCondTemp.Text
-        a(29) = txtOverheating.Text : a(30) = txtSubcooling.Text : a(31) = txtNrRecirculations.Text
-        a(32) = txtSaturationTemp.Text : a(33) = txtSaturationPress.Text : a(34) = txtSteamOverheating.Text : a(35) = txtSteamSubcooling.Text
+        inputs(0) = cmbGeometry.Text : inputs(1) = modality.ToString()
+        inputs(2) = cmbTubeMaterial.Text : inputs(3) = cmbFinMaterial.Text
+        inputs(4) = txtTubeThickness.Text : inputs(5) = txtFinThickness.Text : inputs(6) = txtCoilHeight.Text : inputs(7) = txtCoilLength.Text
+        inputs(8) = txtNrOfSkippedTubes.Text : inputs(9) = txtNrOfCircuits.Text : inputs(10) = txtNrOfRows.Text : inputs(11) = txtFinPitch.Text
+        inputs(12) = cmbInletManifold.Text : inputs(13) = cmbOutletManifold.Text : inputs(14) = Math.Max(0, cmbManifoldPos.SelectedIndex).ToString()
+        inputs(15) = txtAltitude.Text : inputs(16) = CInt(fluidType).ToString()
+        inputs(17) = (Num(txtAirFlow.Text) / 3600).ToString(CultureInfo.InvariantCulture)
+        inputs(18) = txtInletAirDB.Text : inputs(19) = txtInletAirRH.Text : inputs(20) = txtInletAirWB.Text
+        inputs(21) = If(fluidType = EC6FluidTypes.FT_Steam, FirstOf(DllMain.FluidsList(EC6FluidTypes.FT_Steam)), cmbFluid.Text)
+        inputs(22) = txtFluidConcentration.Text : inputs(23) = txtFluidInlet.Text : inputs(24) = txtFluidOutlet.Text : inputs(25) = txtFluidFlow.Text
+        inputs(26) = cmbRefrigerants.Text : inputs(27) = txtEvapTemp.Text : inputs(28) = txtCondTemp.Text
+        inputs(29) = txtOverheating.Text : inputs(30) = txtSubcooling.Text : inputs(31) = txtNrRecirculations.Text
+        inputs(32) = txtSaturationTemp.Text : inputs(33) = txtSaturationPress.Text : inputs(34) = txtSteamOverheating.Text : inputs(35) = txtSteamSubcooling.Text
         For i As Integer = 36 To 39
-            a(i) = ""
+            inputs(i) = ""
         Next
-        Return a
+        Return inputs
     End Function
 
     Private Shared Function FirstOf(items As List(Of String)) As String
