@@ -11,7 +11,7 @@ Public Enum EnumGraphType
 End Enum
 
 ''' <summary>
-''' ProductType table IDs that pick the ErP target formula, numbered as Form_Curve.6.vb compares them.
+''' ProductType table IDs that pick the ErP target formula, numbered as Form_Curve.ProductCurves.vb compares them.
 ''' </summary>
 Public Enum ProductTypeID
     TT = 8
