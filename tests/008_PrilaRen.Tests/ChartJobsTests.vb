@@ -2,7 +2,7 @@ Imports System.Windows.Forms.DataVisualization.Charting
 Imports Xunit
 
 ''' <summary>
-''' The chart screens of issue 15 as a user reaches them from the fan selection window: the product
+''' The chart screens as a user reaches them from the fan selection window: the product
 ''' detail (Form_Spec) and the curve analysis (Form_Curve), checked on what their charts drew.
 ''' </summary>
 Public Class ChartJobsTests

@@ -5,7 +5,7 @@ Imports System.Windows.Forms.DataVisualization.Charting
 Imports Xunit
 
 ''' <summary>
-''' The fan comparison of issue 15 as a user reaches it from the fan selection window: result rows
+''' The fan comparison as a user reaches it from the fan selection window: result rows
 ''' put on the compare list through the result list's context menu, Button_Compare opening
 ''' Form_FanCompare, its display options and its saved pictures, checked on what was drawn.
 ''' </summary>
