@@ -47,7 +47,7 @@ Partial Public Class Class_Function
         Dim j, i As Integer
         Dim result(n - 1) As Integer
         Dim RandomClass As New Random()
-        Dim flag As Boolean = False
+        Dim IsDrawnBefore As Boolean = False
         Dim iResult As Integer
 
         For j = 0 To n - 1
@@ -65,16 +65,16 @@ Partial Public Class Class_Function
                 ' The upper bound of Random.Next is exclusive, so NumMax + 1 makes NumMax itself
                 ' possible.
                 iResult = RandomClass.Next(NumMin, NumMax + 1)
-                flag = False
+                IsDrawnBefore = False
                 For j = 0 To i - 1
                     If result(j) = iResult Then
-                        flag = True
+                        IsDrawnBefore = True
                         Exit For
                     End If
                 Next
                 ' A duplicate skips the increment, so the same slot is drawn again until a new
                 ' value appears.
-                If flag = True Then
+                If IsDrawnBefore = True Then
                     Continue Do
                 Else
                     result(i) = iResult
@@ -135,15 +135,15 @@ Partial Public Class Class_Function
     End Function
 
     Public Shared Function isDirExist(ByVal strPath As String) As Boolean
-        Dim str1() As String
+        Dim PathParts() As String
         Dim i As Integer
-        str1 = strPath.Split("\")
+        PathParts = strPath.Split("\")
         strPath = String.Empty
         ' Empty segments are dropped and every kept segment gets a trailing "\", so
         ' "C:\\Data\\\\Fans" is checked as "C:\Data\Fans\"; a leading "\\" is dropped as well.
-        For i = 0 To str1.Length - 1
-            If str1(i) <> "" Then
-                strPath = strPath & str1(i) & "\"
+        For i = 0 To PathParts.Length - 1
+            If PathParts(i) <> "" Then
+                strPath = strPath & PathParts(i) & "\"
             End If
         Next
         isDirExist = Directory.Exists(strPath)

@@ -466,25 +466,25 @@ Partial Public Class Class_Function
     ''' Filepath is overwritten.
     ''' </summary>
     Public Shared Function WriteEmbeddedResourceToFile(ByVal resourcePath As String, ByVal Filepath As String) As Boolean
-        Dim b() As Byte
+        Dim Bytes() As Byte
         ' Write resource to disk.
-        Dim s1 As Stream = GetEmbeddedResource(resourcePath)
-        Dim r As New BinaryReader(s1)
+        Dim ResourceStream As Stream = GetEmbeddedResource(resourcePath)
+        Dim Reader As New BinaryReader(ResourceStream)
 
-        b = r.ReadBytes(s1.Length)
-        s1.Close()
-        s1.Dispose()
-        r.Close()
-        r.Dispose()
+        Bytes = Reader.ReadBytes(ResourceStream.Length)
+        ResourceStream.Close()
+        ResourceStream.Dispose()
+        Reader.Close()
+        Reader.Dispose()
         ' Write bytes to file.
-        Dim a As New FileStream(Filepath, FileMode.Create)
-        Dim w As New BinaryWriter(a)
-        w.Write(b)
-        w.Flush()
-        w.Close()
-        w.Dispose()
-        a.Close()
-        a.Dispose()
+        Dim OutFile As New FileStream(Filepath, FileMode.Create)
+        Dim Writer As New BinaryWriter(OutFile)
+        Writer.Write(Bytes)
+        Writer.Flush()
+        Writer.Close()
+        Writer.Dispose()
+        OutFile.Close()
+        OutFile.Dispose()
 
         Return True
     End Function
@@ -504,13 +504,13 @@ Partial Public Class Class_Function
     Private Function toAscii(ByVal sIn As String) As String
         Dim bs() As Byte
         Dim i As Integer
-        Dim tmp As String = Nothing
+        Dim Encoded As String = Nothing
         On Error Resume Next
         bs = System.Text.Encoding.Default.GetBytes(sIn)
         For i = LBound(bs) To UBound(bs)
-            tmp = tmp & "%" & Right("00" & Hex(bs(i)), 2)
+            Encoded = Encoded & "%" & Right("00" & Hex(bs(i)), 2)
         Next
-        Return tmp
+        Return Encoded
     End Function
     Public Shared Function ReadUTF8(ByVal sUTF8File As String) As String
         Dim oUTF8 As Object
