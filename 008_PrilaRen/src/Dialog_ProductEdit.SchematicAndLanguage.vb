@@ -231,23 +231,23 @@ Partial Public Class Dialog_ProductEdit
     Private Sub ListView_TestData_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListView_TestData.DoubleClick
         ' The first column of the list holds the test data ID used for the search.
         Dim myTestDataId As String = ListView_TestData.SelectedItems(0).SubItems(0).Text
-        Dim flag As Boolean = False
+        Dim Found As Boolean = False
         Dim myTestData As Class_MZProduct.TestData
         Dim tempstr As String = ""
         Dim i As Integer
         Dim j As Integer
 
-        ' Exit For inside the inner loop leaves only that loop, so flag stops the outer loop once
+        ' Exit For inside the inner loop leaves only that loop, so Found stops the outer loop once
         ' the entry has been found.
         For i = 0 To Me.m_TestInfoData.GetUpperBound(0)
-            If flag = True Then
+            If Found = True Then
                 Exit For
             End If
 
             For j = 0 To Me.m_TestInfoData(i).TestData.GetUpperBound(0)
                 If Me.m_TestInfoData(i).TestData(j).TestDataID = myTestDataId Then
                     myTestData = Me.m_TestInfoData(i).TestData(j)
-                    flag = True
+                    Found = True
 
                     Dim myDialog_TestDataEdit As New Dialog_TestDataEdit(myTestData)
 
