@@ -421,7 +421,7 @@ Partial Public Class Dialog_ProductEdit
             End If
             ProductInfo.BaseInfo.Controler = CInt(Split(ComboBox_Control.SelectedItem.ToString, ":")(0))
         Else
-            ProductInfo.BaseInfo.Controler = CInt(0)
+            ProductInfo.BaseInfo.Controler = 0
         End If
 
         '出线位置
@@ -435,7 +435,7 @@ Partial Public Class Dialog_ProductEdit
             End If
             ProductInfo.CableExit = CInt(Split(ComboBox_CableExit.SelectedItem.ToString, ":")(0))
         Else
-            ProductInfo.CableExit = CInt(0)
+            ProductInfo.CableExit = 0
         End If
 
         '风量参数
