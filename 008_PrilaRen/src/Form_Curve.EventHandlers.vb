@@ -296,16 +296,16 @@ Partial Public Class Form_Curve
     Private Sub RadioButton_AirDensity_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton_Density.CheckedChanged
         If RadioButton_Density.Checked = True Then
             Dim ds As Double = 1.2
-            Dim T As Double
-            Dim Al As Double
-            Dim Temp As Double
+            Dim Temperature As Double
+            Dim Altitude As Double
+            Dim AirDensity As Double
 
-            T = Val(TextBox_Temperature.Text)
-            Al = Val(TextBox_Altitude.Text)
+            Temperature = Val(TextBox_Temperature.Text)
+            Altitude = Val(TextBox_Altitude.Text)
             ' Density = 1.2 × 293.15 / (273.15 + T) × (1 − altitude / 10000), rounded to 2 places.
             ' Example: 20 °C and 1000 m give 1.2 × 1 × 0.9 = 1.08; −20 °C and 0 m give 1.39.
-            Temp = (Round(1.2 * (293.15 / (273.15 + T)) * (1.0 - Al / 10000.0), 2))
-            TextBox_Density.Text = Format(Temp, "0.00")
+            AirDensity = (Round(1.2 * (293.15 / (273.15 + Temperature)) * (1.0 - Altitude / 10000.0), 2))
+            TextBox_Density.Text = Format(AirDensity, "0.00")
             TextBox_Density.Enabled = True
             TextBox_Altitude.Enabled = False
             TextBox_Temperature.Enabled = False
@@ -320,16 +320,16 @@ Partial Public Class Form_Curve
     Private Sub RadioButton_Altitude_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton_Altitude.CheckedChanged
         If RadioButton_Altitude.Checked = True Then
             Dim ds As Double = 1.2
-            Dim T As Double
-            Dim Al As Double
-            Dim Temp As Double
+            Dim Temperature As Double
+            Dim Altitude As Double
+            Dim AirDensity As Double
 
-            T = Val(TextBox_Temperature.Text)
-            Al = Val(TextBox_Altitude.Text)
+            Temperature = Val(TextBox_Temperature.Text)
+            Altitude = Val(TextBox_Altitude.Text)
             ' Same formula as the density handler, so switching mode always refreshes the density
             ' box from altitude and temperature first.
-            Temp = (Round(1.2 * (293.15 / (273.15 + T)) * (1.0 - Al / 10000.0), 2))
-            TextBox_Density.Text = Format(Temp, "0.00")
+            AirDensity = (Round(1.2 * (293.15 / (273.15 + Temperature)) * (1.0 - Altitude / 10000.0), 2))
+            TextBox_Density.Text = Format(AirDensity, "0.00")
             TextBox_Density.Enabled = False
             TextBox_Altitude.Enabled = True
             TextBox_Temperature.Enabled = True
@@ -381,15 +381,15 @@ Partial Public Class Form_Curve
         Dim ds As Double = 1.2
         ' Integer locals round the Val result, so a pasted decimal is rounded before the formula.
         ' The key filter blocks "." when typing.
-        Dim T As Integer
-        Dim Al As Integer
-        Dim Temp As Double
+        Dim Temperature As Integer
+        Dim Altitude As Integer
+        Dim AirDensity As Double
 
-        T = Val(TextBox_Temperature.Text)
-        Al = Val(TextBox_Altitude.Text)
+        Temperature = Val(TextBox_Temperature.Text)
+        Altitude = Val(TextBox_Altitude.Text)
         ' At the limits, 60 °C and 4000 m give 1.2 × 0.880 × 0.6 = 0.63.
-        Temp = (Round(1.2 * (293.15 / (273.15 + T)) * (1.0 - Al / 10000.0), 2))
-        TextBox_Density.Text = Format(Temp, "0.00")
+        AirDensity = (Round(1.2 * (293.15 / (273.15 + Temperature)) * (1.0 - Altitude / 10000.0), 2))
+        TextBox_Density.Text = Format(AirDensity, "0.00")
 
     End Sub
 
