@@ -5,7 +5,7 @@ Imports Xunit
 Imports ZedGraph
 
 ''' <summary>
-''' CreateGraph for the chart types 005 sets (frmTechnical.4.vb ProcessFan): TPT_WOV (stored
+''' CreateGraph for the chart types 005 sets (frmTechnical.ProcessFan.vb): TPT_WOV (stored
 ''' setting 3, "Combined Chart"), STP_WOV (4, "Seperate Charts") and the multi-speed chart
 ''' (5, OEMEurope / MultiSpeedLine), with the options 005 gives them.
 ''' </summary>
