@@ -238,7 +238,7 @@ Partial Public Class Charting
                 Dim maxspeed As Double = Fan.MaximumSpeed
                 Dim minspeed As Double = Fan.MinimumSpeed
 
-                'Fix for TV-19233. In order to show the intersecting line 
+                'In order to show the intersecting line 
                 'when using OverrideMaximumSpeedToFactorOfSelectionSpeed 
                 'we need to draw the graph up to the override speed. 
                 If ChartOptionsv4.OverrideMaximumSpeedToFactorOfSelectionSpeed > 0 And
@@ -653,7 +653,6 @@ Partial Public Class Charting
             ' alone.
             If CInt(MasterPane.PaneList(I).Tag) = 0 Then
 
-                'TV-9641
                 ' Added a vertical and a horizontal lines
                 ' to represent the VolumeMaximumRange amd the PressureMaximumRange.
 
@@ -706,7 +705,7 @@ Partial Public Class Charting
                 End If
             End If
 
-            'TV-13809 Draw Horizontal and Vertical lines based on the Chart Options
+            'Draw Horizontal and Vertical lines based on the Chart Options
             If ChartOptionsv4.ShowHorizontalIntersect Then
                 ' Intersect lines use each pane's current axis bounds, so they are drawn after all
                 ' axis scaling above.
