@@ -21,7 +21,7 @@ Partial Public Class Charting
         If Fan.Curves.Count = 0 Then Return
         If Fan.Curves(0).PowerCurve = False And Fan.Curves(0).InputPowerCurve = False Then Return 'this is mandatory.
 
-        Dim cpy As Curve
+        Dim curve As Curve
         ' A separate list, so Fan.Curves itself is not changed by the loops below.
         Dim curves As New List(Of Curve)
         For i As Integer = 0 To Fan.Curves.Count - 1
@@ -31,46 +31,46 @@ Partial Public Class Charting
         'determine these values so that the slope at these values is a nice round number all the way from 90 to the outlet.
         Dim pitchAngleList() As Double = {90.0, 89.5, 89, 87, 85, 83, 80, 79, 78, 75, 70, 65, 60, 55, 50, 45, 40, 35, 30, 25, 20}
 
-        Dim i2, j As Integer
+        Dim spanIndex, j As Integer
         Dim x1, y1, w1, x2, y2, w2 As Double
         Dim p1 As Double
         Dim p2 As Double
         Dim p3, p4 As Double
         Dim ratioOfPointToTotalPressure As Double
 
-        For Each Val1 In pitchAngleList
+        For Each pitchAngle In pitchAngleList
             Dim newCurve As New Curve
 
             'iterate through each curve until we find the two points that span the requested value
             For i As Integer = 0 To curves.Count - 1
-                cpy = CType(curves(i), Curve)
+                curve = CType(curves(i), Curve)
 
                 'accomodate various fatal situations
-                If cpy.Volume.Count <> cpy.Pressure.Count Or cpy.Volume.Count <> cpy.Power.Count Then Exit For
+                If curve.Volume.Count <> curve.Pressure.Count Or curve.Volume.Count <> curve.Power.Count Then Exit For
 
                 'locate the points on either side of the requested value
-                i2 = -1 'set the failure condition
+                spanIndex = -1 'set the failure condition
                 ' Starting at Count-2 keeps j+1 in range. A curve with fewer than two points never
-                ' enters the loop and stays at i2 = -1.
-                For j = cpy.Volume.Count - 2 To 0 Step -1
-                    x1 = cpy.Volume(j) : y1 = cpy.Pressure(j) : w1 = cpy.Power(j)
+                ' enters the loop and stays at spanIndex = -1.
+                For j = curve.Volume.Count - 2 To 0 Step -1
+                    x1 = curve.Volume(j) : y1 = curve.Pressure(j) : w1 = curve.Power(j)
                     p1 = 0 : p2 = 0
-                    x2 = cpy.Volume(j + 1) : y2 = cpy.Pressure(j + 1) : w2 = cpy.Power(j + 1)
+                    x2 = curve.Volume(j + 1) : y2 = curve.Pressure(j + 1) : w2 = curve.Power(j + 1)
                     p3 = 0 : p4 = 0
                     ' The value computed for point j ends up in p1, and the value for point j+1 in
                     ' p3. Both are compared against the angle.
-                    ScalePerformance(Fan, cpy, x1, y1, w1, p1, p2, 1, 1, 1, cpy.Speed, cpy.Diameter, Fan.SelectionInformation.PressureType, Constants.PressureType.Static, False, False)
-                    ScalePerformance(Fan, cpy, x2, y2, w2, p3, p4, 1, 1, 1, cpy.Speed, cpy.Diameter, Fan.SelectionInformation.PressureType, Constants.PressureType.Static, False, False)
+                    ScalePerformance(Fan, curve, x1, y1, w1, p1, p2, 1, 1, 1, curve.Speed, curve.Diameter, Fan.SelectionInformation.PressureType, Constants.PressureType.Static, False, False)
+                    ScalePerformance(Fan, curve, x2, y2, w2, p3, p4, 1, 1, 1, curve.Speed, curve.Diameter, Fan.SelectionInformation.PressureType, Constants.PressureType.Static, False, False)
 
                     'rapidly progress through the curve until you reach the outlet or exceed the value
                     If p1 < p3 Then Exit For
                     ' A match needs the value at j at or above the angle and the value at j+1 at
                     ' or below it.
-                    If p1 >= Val1 And p3 <= Val1 Then i2 = j : Exit For
+                    If p1 >= pitchAngle And p3 <= pitchAngle Then spanIndex = j : Exit For
                 Next
 
                 'if above located a point pair, add the intermediary point to the contour calculator.
-                If i2 > -1 Then
+                If spanIndex > -1 Then
                     'add a point to the contours.
                     If newCurve.Volume Is Nothing Then
                         ' The arrays grow by one slot per matched curve. ReDim (0) gives the first
@@ -83,19 +83,19 @@ Partial Public Class Charting
                     End If
 
                     'step up one point so that the two bounding points for interpolation are defined.
-                    x1 = cpy.Volume(i2) : y1 = cpy.Pressure(i2) : w1 = cpy.Power(i2)
+                    x1 = curve.Volume(spanIndex) : y1 = curve.Pressure(spanIndex) : w1 = curve.Power(spanIndex)
                     p1 = 0 : p2 = 0
-                    x2 = cpy.Volume(i2 + 1) : y2 = cpy.Pressure(i2 + 1) : w2 = cpy.Power(i2 + 1)
+                    x2 = curve.Volume(spanIndex + 1) : y2 = curve.Pressure(spanIndex + 1) : w2 = curve.Power(spanIndex + 1)
                     p3 = 0 : p4 = 0
-                    ScalePerformance(Fan, cpy, x1, y1, w1, p1, p2, 1, 1, 1, cpy.Speed, cpy.Diameter, Fan.SelectionInformation.PressureType, Constants.PressureType.Static, False, False)
-                    ScalePerformance(Fan, cpy, x2, y2, w2, p3, p4, 1, 1, 1, cpy.Speed, cpy.Diameter, Fan.SelectionInformation.PressureType, Constants.PressureType.Static, False, False)
+                    ScalePerformance(Fan, curve, x1, y1, w1, p1, p2, 1, 1, 1, curve.Speed, curve.Diameter, Fan.SelectionInformation.PressureType, Constants.PressureType.Static, False, False)
+                    ScalePerformance(Fan, curve, x2, y2, w2, p3, p4, 1, 1, 1, curve.Speed, curve.Diameter, Fan.SelectionInformation.PressureType, Constants.PressureType.Static, False, False)
 
                     'interpolate between the two bounding points to determine the intermediary point.
                     'add it to the contour calculator.
-                    If i2 > 0 Then
+                    If spanIndex > 0 Then
                         ' Worked example: p1 = 85, p3 = 80, angle 83 gives a ratio of 3 / 5 = 0.6.
                         ' So the point sits 60% of the way from point j+1 toward point j.
-                        ratioOfPointToTotalPressure = (Val1 - p3) / (p1 - p3)
+                        ratioOfPointToTotalPressure = (pitchAngle - p3) / (p1 - p3)
                         newCurve.Volume(newCurve.Volume.Length - 1) = x2 + (x1 - x2) * ratioOfPointToTotalPressure
                         newCurve.Pressure(newCurve.Pressure.Length - 1) = y2 + (y1 - y2) * ratioOfPointToTotalPressure
                     Else
@@ -106,14 +106,14 @@ Partial Public Class Charting
                 End If
 
                 'if we are at a termination point or boundary, process the curve.
-                If i2 = -1 Or i = curves.Count - 1 Then
+                If spanIndex = -1 Or i = curves.Count - 1 Then
                     If Not newCurve.Volume Is Nothing Then
                         ' A single point is enough to pass this check. The right pass below needs
                         ' at least two.
                         If newCurve.Volume.Length > 0 Then 'this condition absolutely must hold for the bezier() processor to load AND not cause an overlap exception.
 
                             'assign the angle to the newCurve Structure and process
-                            newCurve.PitchAngle1 = Val1
+                            newCurve.PitchAngle1 = pitchAngle
                             ' Smoothing runs on the raw interpolated points. The angle is set
                             ' beforehand so it stays with the smoothed curve.
                             Dim Bz As New Bezier(newCurve.Volume, newCurve.Pressure, Bezier.eBezierMode.RosenbergXY)
@@ -140,29 +140,29 @@ Partial Public Class Charting
             ' Mirror of the left pass. A curve whose arrays differ in length ends the pass. Points
             ' already gathered for this angle in that pass are never added.
             For i As Integer = 0 To curves.Count - 1
-                cpy = CType(curves(i), Curve)
+                curve = CType(curves(i), Curve)
 
                 'accomodate various fatal situations
-                If cpy.Volume.Count <> cpy.Pressure.Count Or cpy.Volume.Count <> cpy.Power.Count Then Exit For
+                If curve.Volume.Count <> curve.Pressure.Count Or curve.Volume.Count <> curve.Power.Count Then Exit For
                 'locate the points on either side of the requested value
-                i2 = -1 'set the failure condition
+                spanIndex = -1 'set the failure condition
                 ' Starting at 1 keeps j-1 in range.
-                For j = 1 To cpy.Volume.Count - 1
-                    x1 = cpy.Volume(j) : y1 = cpy.Pressure(j) : w1 = cpy.Power(j)
+                For j = 1 To curve.Volume.Count - 1
+                    x1 = curve.Volume(j) : y1 = curve.Pressure(j) : w1 = curve.Power(j)
                     p1 = 0 : p2 = 0
-                    x2 = cpy.Volume(j - 1) : y2 = cpy.Pressure(j - 1) : w2 = cpy.Power(j - 1)
+                    x2 = curve.Volume(j - 1) : y2 = curve.Pressure(j - 1) : w2 = curve.Power(j - 1)
                     p3 = 0 : p4 = 0
-                    ScalePerformance(Fan, cpy, x1, y1, w1, p1, p2, 1, 1, 1, cpy.Speed, cpy.Diameter, Fan.SelectionInformation.PressureType, Constants.PressureType.Static, False, False)
-                    ScalePerformance(Fan, cpy, x2, y2, w2, p3, p4, 1, 1, 1, cpy.Speed, cpy.Diameter, Fan.SelectionInformation.PressureType, Constants.PressureType.Static, False, False)
+                    ScalePerformance(Fan, curve, x1, y1, w1, p1, p2, 1, 1, 1, curve.Speed, curve.Diameter, Fan.SelectionInformation.PressureType, Constants.PressureType.Static, False, False)
+                    ScalePerformance(Fan, curve, x2, y2, w2, p3, p4, 1, 1, 1, curve.Speed, curve.Diameter, Fan.SelectionInformation.PressureType, Constants.PressureType.Static, False, False)
 
                     'rapidly progress through the curve until you reach the outlet or exceed the value
                     If p1 < p3 Then Exit For
                     ' Same bracket test as the left pass, but point j-1 plays the role of j+1.
-                    If p1 >= Val1 And p3 <= Val1 Then i2 = j : Exit For
+                    If p1 >= pitchAngle And p3 <= pitchAngle Then spanIndex = j : Exit For
                 Next
 
                 'if above located a point pair, add the intermediary point to the contour calculator.
-                If i2 > -1 Then
+                If spanIndex > -1 Then
                     'add a point to the contours.
                     If newCurve.Volume Is Nothing Then
                         ReDim Preserve newCurve.Volume(0)
@@ -173,18 +173,18 @@ Partial Public Class Charting
                     End If
 
                     'step up one point so that the two bounding points for interpolation are defined.
-                    x1 = cpy.Volume(i2) : y1 = cpy.Pressure(i2) : w1 = cpy.Power(i2)
+                    x1 = curve.Volume(spanIndex) : y1 = curve.Pressure(spanIndex) : w1 = curve.Power(spanIndex)
                     p1 = 0 : p2 = 0
-                    x2 = cpy.Volume(i2 - 1) : y2 = cpy.Pressure(i2 - 1) : w2 = cpy.Power(i2 - 1)
+                    x2 = curve.Volume(spanIndex - 1) : y2 = curve.Pressure(spanIndex - 1) : w2 = curve.Power(spanIndex - 1)
                     p3 = 0 : p4 = 0
-                    ScalePerformance(Fan, cpy, x1, y1, w1, p1, p2, 1, 1, 1, cpy.Speed, cpy.Diameter, Fan.SelectionInformation.PressureType, Constants.PressureType.Static, False, False)
-                    ScalePerformance(Fan, cpy, x2, y2, w2, p3, p4, 1, 1, 1, cpy.Speed, cpy.Diameter, Fan.SelectionInformation.PressureType, Constants.PressureType.Static, False, False)
+                    ScalePerformance(Fan, curve, x1, y1, w1, p1, p2, 1, 1, 1, curve.Speed, curve.Diameter, Fan.SelectionInformation.PressureType, Constants.PressureType.Static, False, False)
+                    ScalePerformance(Fan, curve, x2, y2, w2, p3, p4, 1, 1, 1, curve.Speed, curve.Diameter, Fan.SelectionInformation.PressureType, Constants.PressureType.Static, False, False)
 
                     'interpolate between the two bounding points to determine the intermediary point.
                     'add it to the contour calculator.
-                    If i2 < cpy.Volume.Count - 1 Then
-                        ' Same ratio as the left pass, with x2 being the earlier point i2-1.
-                        ratioOfPointToTotalPressure = (Val1 - p3) / (p1 - p3)
+                    If spanIndex < curve.Volume.Count - 1 Then
+                        ' Same ratio as the left pass, with x2 being the earlier point spanIndex-1.
+                        ratioOfPointToTotalPressure = (pitchAngle - p3) / (p1 - p3)
                         newCurve.Volume(newCurve.Volume.Length - 1) = x2 + (x1 - x2) * ratioOfPointToTotalPressure
                         newCurve.Pressure(newCurve.Pressure.Length - 1) = y2 + (y1 - y2) * ratioOfPointToTotalPressure
                     Else
@@ -195,14 +195,14 @@ Partial Public Class Charting
                 End If
 
                 'if we are at a termination point or boundary, process the curve.
-                If i2 = -1 Or i = curves.Count - 1 Then
+                If spanIndex = -1 Or i = curves.Count - 1 Then
                     If Not newCurve.Volume Is Nothing Then
                         ' This pass needs at least two points before a segment is smoothed and
                         ' kept.
                         If newCurve.Volume.Length > 1 Then 'this condition absolutely must hold for the bezier() processor to load AND not cause an overlap exception.
 
                             'assign the angle to the newCurve Structure and process
-                            newCurve.PitchAngle1 = Val1
+                            newCurve.PitchAngle1 = pitchAngle
                             Dim Bz As New Bezier(newCurve.Volume, newCurve.Pressure, Bezier.eBezierMode.RosenbergXY)
                             Bz.Calculate(50)
 
