@@ -43,7 +43,7 @@ Partial Public Class Charting
 
             'iterate through each curve until we find the two points that span the requested value
             For i As Integer = 0 To curves.Count - 1
-                curve = CType(curves(i), Curve)
+                curve = curves(i)
 
                 'accomodate various fatal situations
                 If curve.Volume.Count <> curve.Pressure.Count Or curve.Volume.Count <> curve.Power.Count Then Exit For
@@ -140,7 +140,7 @@ Partial Public Class Charting
             ' Mirror of the left pass. A curve whose arrays differ in length ends the pass. Points
             ' already gathered for this angle in that pass are never added.
             For i As Integer = 0 To curves.Count - 1
-                curve = CType(curves(i), Curve)
+                curve = curves(i)
 
                 'accomodate various fatal situations
                 If curve.Volume.Count <> curve.Pressure.Count Or curve.Volume.Count <> curve.Power.Count Then Exit For
