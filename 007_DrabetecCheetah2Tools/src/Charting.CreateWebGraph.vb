@@ -13,15 +13,15 @@ Partial Public Class Charting
     ''' <param name="Fan">Fan object</param>
     ''' <param name="OverrideChartOptions">Use this override chart options</param>
     Public Shared Sub CreateWebGraph(ByVal MasterPane As MasterPane, ByVal g As Graphics, ByVal Fan As Fan, Optional ByVal OverrideChartOptions As ChartOptions = Nothing)
-        Dim ChartOptionsv4 As ChartOptions
+        Dim options As ChartOptions
         Dim n As Integer
 
 
         ' An override replaces the fan's options for this call only.
         If OverrideChartOptions Is Nothing Then
-            ChartOptionsv4 = Fan.ChartOptions
+            options = Fan.ChartOptions
         Else
-            ChartOptionsv4 = OverrideChartOptions
+            options = OverrideChartOptions
         End If
 
         MasterPane.PaneList.Clear()
@@ -30,16 +30,16 @@ Partial Public Class Charting
         ' MasterPane rather than a stale chart.
         If Fan.Curves.Count = 0 Then Exit Sub
 
-        MasterPane.Title.Text = ChartOptionsv4.Title
+        MasterPane.Title.Text = options.Title
         MasterPane.Title.IsVisible = True
         ' When ScaleChart is set, both fonts and pen widths scale with the pane size.
-        MasterPane.IsFontsScaled = ChartOptionsv4.ScaleChart
-        MasterPane.IsPenWidthScaled = ChartOptionsv4.ScaleChart
+        MasterPane.IsFontsScaled = options.ScaleChart
+        MasterPane.IsPenWidthScaled = options.ScaleChart
 
         MasterPane.Border.IsVisible = False
 
         'Configure master pane
-        Select Case ChartOptionsv4.ChartType
+        Select Case options.ChartType
 
             Case Constants.ChartType.Combined
 
@@ -48,29 +48,29 @@ Partial Public Class Charting
                 Dim EffPane As GraphPane
                 Dim CustomCombinedPane As GraphPane
 
-                If ChartOptionsv4.CustomCombinedPaneList.Count = 0 Then
+                If options.CustomCombinedPaneList.Count = 0 Then
 
                     PowerPane = New GraphPane
                     MasterPane.Add(PowerPane)
-                    DrawPane(PowerPane, Constants.ChartType.Power, Fan, ChartOptionsv4, Nothing)
-                    PowerPane.YAxis.MinSpace = ChartOptionsv4.MinSpace
-                    PowerPane.Y2Axis.MinSpace = ChartOptionsv4.MinSpaceRight
+                    DrawPane(PowerPane, Constants.ChartType.Power, Fan, options, Nothing)
+                    PowerPane.YAxis.MinSpace = options.MinSpace
+                    PowerPane.Y2Axis.MinSpace = options.MinSpaceRight
                     PowerPane.XAxis.Scale.IsVisible = False
                     PowerPane.XAxis.Title.IsVisible = False
 
                     PressurePane = New GraphPane
                     MasterPane.Add(PressurePane)
-                    DrawPane(PressurePane, Constants.ChartType.Pressure, Fan, ChartOptionsv4, Nothing)
-                    PressurePane.YAxis.MinSpace = ChartOptionsv4.MinSpace
+                    DrawPane(PressurePane, Constants.ChartType.Pressure, Fan, options, Nothing)
+                    PressurePane.YAxis.MinSpace = options.MinSpace
                     PressurePane.XAxis.Scale.IsVisible = False
                     PressurePane.XAxis.Title.IsVisible = False
-                    PressurePane.Y2Axis.MinSpace = ChartOptionsv4.MinSpaceRight
+                    PressurePane.Y2Axis.MinSpace = options.MinSpaceRight
 
                     EffPane = New GraphPane
                     MasterPane.Add(EffPane)
-                    DrawPane(EffPane, Constants.ChartType.Efficiency, Fan, ChartOptionsv4, Nothing)
-                    EffPane.YAxis.MinSpace = ChartOptionsv4.MinSpace
-                    EffPane.Y2Axis.MinSpace = ChartOptionsv4.MinSpaceRight
+                    DrawPane(EffPane, Constants.ChartType.Efficiency, Fan, options, Nothing)
+                    EffPane.YAxis.MinSpace = options.MinSpace
+                    EffPane.Y2Axis.MinSpace = options.MinSpaceRight
 
                     ' A negative gap pulls the stacked panes together, so they read as one chart
                     ' over the shared X axis.
@@ -88,10 +88,10 @@ Partial Public Class Charting
                     Dim LayoutRows(-1) As Integer
                     Dim LayoutWeightsVolume(-1) As Single
                     Dim volumecount As Integer = 0
-                    For i = 0 To ChartOptionsv4.CustomCombinedPaneList.Count - 1
+                    For i = 0 To options.CustomCombinedPaneList.Count - 1
 
                         'Skip Efficiency curves and Power curves for fans where they were not calculated.
-                        If ChartOptionsv4.CustomCombinedPaneList(i) = Constants.ChartType.Efficiency Or ChartOptionsv4.CustomCombinedPaneList(i) = Constants.ChartType.Power Or ChartOptionsv4.CustomCombinedPaneList(i) = Constants.ChartType.SPL Then
+                        If options.CustomCombinedPaneList(i) = Constants.ChartType.Efficiency Or options.CustomCombinedPaneList(i) = Constants.ChartType.Power Or options.CustomCombinedPaneList(i) = Constants.ChartType.SPL Then
                             ' Fan.Curves(0) is safe here because an empty curve list already
                             ' returned above. The check looks only at the first curve.
                             If Not Fan.Curves(0).PowerCurve And Not Fan.Curves(0).InputPowerCurve Then
@@ -106,9 +106,9 @@ Partial Public Class Charting
                         ReDim Preserve LayoutRows(0 To volumecount - 1)
 
                         CustomCombinedPane = New GraphPane
-                        DrawPane(CustomCombinedPane, ChartOptionsv4.CustomCombinedPaneList(i), Fan, ChartOptionsv4, Nothing)
-                        CustomCombinedPane.YAxis.MinSpace = ChartOptionsv4.MinSpace
-                        CustomCombinedPane.Y2Axis.MinSpace = ChartOptionsv4.MinSpaceRight
+                        DrawPane(CustomCombinedPane, options.CustomCombinedPaneList(i), Fan, options, Nothing)
+                        CustomCombinedPane.YAxis.MinSpace = options.MinSpace
+                        CustomCombinedPane.Y2Axis.MinSpace = options.MinSpaceRight
                         CustomCombinedPane.YAxis.Title.FontSpec.StringAlignment = StringAlignment.Center
                         CustomCombinedPane.XAxis.Title.IsVisible = False
                         CustomCombinedPane.XAxis.Scale.IsVisible = False
@@ -128,8 +128,8 @@ Partial Public Class Charting
                     MasterPane.InnerPaneGap = -5
                     ' Custom proportions replace the equal weights only when there is exactly one
                     ' value per pane added. Otherwise every row gets weight 1.
-                    If ChartOptionsv4.CustomCombinedProportions.Count = MasterPane.PaneList.Count Then
-                        LayoutWeightsVolume = ChartOptionsv4.CustomCombinedProportions.ToArray
+                    If options.CustomCombinedProportions.Count = MasterPane.PaneList.Count Then
+                        LayoutWeightsVolume = options.CustomCombinedProportions.ToArray
                     End If
                     ' With True, each entry in LayoutRows gives the number of columns in that row.
                     ' One column per row stacks the panes vertically, with row heights taken from
@@ -152,31 +152,31 @@ Partial Public Class Charting
 
                 PowerPane = New GraphPane
                 MasterPane.Add(PowerPane)
-                DrawPane(PowerPane, Constants.ChartType.Power, Fan, ChartOptionsv4, Nothing)
-                PowerPane.YAxis.MinSpace = ChartOptionsv4.MinSpace
-                PowerPane.Y2Axis.MinSpace = ChartOptionsv4.MinSpaceRight
+                DrawPane(PowerPane, Constants.ChartType.Power, Fan, options, Nothing)
+                PowerPane.YAxis.MinSpace = options.MinSpace
+                PowerPane.Y2Axis.MinSpace = options.MinSpaceRight
                 PowerPane.XAxis.Scale.IsVisible = False
                 PowerPane.XAxis.Title.IsVisible = False
 
                 PressurePane = New GraphPane
                 MasterPane.Add(PressurePane)
-                DrawPane(PressurePane, Constants.ChartType.Pressure, Fan, ChartOptionsv4, Nothing)
-                PressurePane.YAxis.MinSpace = ChartOptionsv4.MinSpace
+                DrawPane(PressurePane, Constants.ChartType.Pressure, Fan, options, Nothing)
+                PressurePane.YAxis.MinSpace = options.MinSpace
                 PressurePane.XAxis.Scale.IsVisible = False
                 PressurePane.XAxis.Title.IsVisible = False
-                PressurePane.Y2Axis.MinSpace = ChartOptionsv4.MinSpaceRight
+                PressurePane.Y2Axis.MinSpace = options.MinSpaceRight
 
                 EffPane = New GraphPane
                 MasterPane.Add(EffPane)
-                DrawPane(EffPane, Constants.ChartType.Efficiency, Fan, ChartOptionsv4, Nothing)
-                EffPane.YAxis.MinSpace = ChartOptionsv4.MinSpace
-                EffPane.Y2Axis.MinSpace = ChartOptionsv4.MinSpaceRight
+                DrawPane(EffPane, Constants.ChartType.Efficiency, Fan, options, Nothing)
+                EffPane.YAxis.MinSpace = options.MinSpace
+                EffPane.Y2Axis.MinSpace = options.MinSpaceRight
 
                 SplPane = New GraphPane
                 MasterPane.Add(SplPane)
-                DrawPane(SplPane, Constants.ChartType.SPL, Fan, ChartOptionsv4, Nothing)
-                SplPane.YAxis.MinSpace = ChartOptionsv4.MinSpace
-                SplPane.Y2Axis.MinSpace = ChartOptionsv4.MinSpaceRight
+                DrawPane(SplPane, Constants.ChartType.SPL, Fan, options, Nothing)
+                SplPane.YAxis.MinSpace = options.MinSpace
+                SplPane.Y2Axis.MinSpace = options.MinSpaceRight
 
                 MasterPane.InnerPaneGap = -5
                 ' In the 2 x 2 grid, Power and Pressure fill the top row, so only they hide their
@@ -189,10 +189,10 @@ Partial Public Class Charting
             Case Constants.ChartType.CombinedSinglePane
 
                 Dim newpane As New GraphPane
-                newpane.YAxis.MinSpace = ChartOptionsv4.MinSpace
+                newpane.YAxis.MinSpace = options.MinSpace
 
                 MasterPane.Add(newpane)
-                DrawPane(newpane, Constants.ChartType.CombinedSinglePane, Fan, ChartOptionsv4, Nothing)
+                DrawPane(newpane, Constants.ChartType.CombinedSinglePane, Fan, options, Nothing)
 
                 MasterPane.SetLayout(g, 1, 1)
 
@@ -201,7 +201,7 @@ Partial Public Class Charting
                 Dim newpane As New GraphPane
 
                 MasterPane.Add(newpane)
-                DrawPane(newpane, Constants.ChartType.Pressure, Fan, ChartOptionsv4, Nothing)
+                DrawPane(newpane, Constants.ChartType.Pressure, Fan, options, Nothing)
 
                 MasterPane.SetLayout(g, 1, 1)
 
@@ -209,14 +209,14 @@ Partial Public Class Charting
 
                 Dim newpane As New GraphPane
                 MasterPane.Add(newpane)
-                DrawPane(newpane, Constants.ChartType.Power, Fan, ChartOptionsv4, Nothing)
+                DrawPane(newpane, Constants.ChartType.Power, Fan, options, Nothing)
                 MasterPane.SetLayout(g, 1, 1)
 
             Case Constants.ChartType.Efficiency
 
                 Dim newpane As New GraphPane
                 MasterPane.Add(newpane)
-                DrawPane(newpane, Constants.ChartType.Efficiency, Fan, ChartOptionsv4, Nothing)
+                DrawPane(newpane, Constants.ChartType.Efficiency, Fan, options, Nothing)
                 MasterPane.SetLayout(g, 1, 1)
 
             Case Constants.ChartType.SpeedList
@@ -225,7 +225,7 @@ Partial Public Class Charting
                 MasterPane.Add(newpane)
 
                 'Range change
-                newpane.YAxis.MinSpace = ChartOptionsv4.MinSpace
+                newpane.YAxis.MinSpace = options.MinSpace
                 ' A Mag of 0 keeps the axis labels in plain units instead of scaling them by a
                 ' power of ten.
                 newpane.YAxis.Scale.Mag = 0
@@ -233,7 +233,7 @@ Partial Public Class Charting
                 ' The speed list is rebuilt on every call. Without an override these lists belong
                 ' to the fan's own chart options, so the values added here remain there after the
                 ' call.
-                ChartOptionsv4.SpeedList.Clear()
+                options.SpeedList.Clear()
 
                 Dim maxspeed As Double = Fan.MaximumSpeed
                 Dim minspeed As Double = Fan.MinimumSpeed
@@ -241,12 +241,12 @@ Partial Public Class Charting
                 'In order to show the intersecting line 
                 'when using OverrideMaximumSpeedToFactorOfSelectionSpeed 
                 'we need to draw the graph up to the override speed. 
-                If ChartOptionsv4.OverrideMaximumSpeedToFactorOfSelectionSpeed > 0 And
+                If options.OverrideMaximumSpeedToFactorOfSelectionSpeed > 0 And
                 Fan.SelectionSpeed > 0 And Fan.SelectionResult = Constants.SelectionResult.OK Then
                     ' For example, a selection speed of 1450 with a factor of 1.2 gives 1740. That
                     ' result is then capped at the fan's maximum speed whenever that maximum is
                     ' positive.
-                    maxspeed = Math.Round(Fan.SelectionSpeed * ChartOptionsv4.OverrideMaximumSpeedToFactorOfSelectionSpeed)
+                    maxspeed = Math.Round(Fan.SelectionSpeed * options.OverrideMaximumSpeedToFactorOfSelectionSpeed)
 
                     'Avoid the maxspeed to graph to exceed the max speed of the fan.
                     If maxspeed > Fan.MaximumSpeed And Fan.MaximumSpeed > 0 Then
@@ -273,73 +273,73 @@ Partial Public Class Charting
                 ' of 900 to 3600 with a step of 300 gives 9 steps.
                 Dim speedsteps As Integer = Math.Ceiling((maxspeed - minspeed) / stepsize)
 
-                ChartOptionsv4.SpeedList.Add(Math.Round(minspeed))
+                options.SpeedList.Add(Math.Round(minspeed))
                 For i = 1 To speedsteps
-                    ChartOptionsv4.SpeedList.Add(Math.Round(minspeed + stepsize * i))
+                    options.SpeedList.Add(Math.Round(minspeed + stepsize * i))
                 Next
 
                 ' One more speed line is added only when the fan's own maximum lies beyond the
                 ' last step. This compares against Fan.MaximumSpeed, not the possibly capped or
                 ' defaulted maxspeed.
                 If Fan.MaximumSpeed > minspeed + stepsize * speedsteps Then
-                    ChartOptionsv4.SpeedList.Add(Math.Round(minspeed + stepsize * (speedsteps + 1)))
+                    options.SpeedList.Add(Math.Round(minspeed + stepsize * (speedsteps + 1)))
                 End If
 
 
                 ' The defaults apply only when the list is empty, so lists supplied by the caller
                 ' are left untouched.
-                If ChartOptionsv4.EfficiencyList.Count = 0 Then
-                    ChartOptionsv4.EfficiencyList.Clear()
-                    ChartOptionsv4.EfficiencyList.Add(-20.0)
-                    ChartOptionsv4.EfficiencyList.Add(-30.0)
-                    ChartOptionsv4.EfficiencyList.Add(-40.0)
-                    ChartOptionsv4.EfficiencyList.Add(-50.0)
-                    ChartOptionsv4.EfficiencyList.Add(-60.0)
-                    ChartOptionsv4.EfficiencyList.Add(-70.0)
-                    ChartOptionsv4.EfficiencyList.Add(-80.0)
-                    ChartOptionsv4.EfficiencyList.Add(-90.0)
-                    ChartOptionsv4.EfficiencyList.Add(20.0)
-                    ChartOptionsv4.EfficiencyList.Add(30.0)
-                    ChartOptionsv4.EfficiencyList.Add(40.0)
-                    ChartOptionsv4.EfficiencyList.Add(50.0)
-                    ChartOptionsv4.EfficiencyList.Add(60.0)
-                    ChartOptionsv4.EfficiencyList.Add(70.0)
-                    ChartOptionsv4.EfficiencyList.Add(80.0)
+                If options.EfficiencyList.Count = 0 Then
+                    options.EfficiencyList.Clear()
+                    options.EfficiencyList.Add(-20.0)
+                    options.EfficiencyList.Add(-30.0)
+                    options.EfficiencyList.Add(-40.0)
+                    options.EfficiencyList.Add(-50.0)
+                    options.EfficiencyList.Add(-60.0)
+                    options.EfficiencyList.Add(-70.0)
+                    options.EfficiencyList.Add(-80.0)
+                    options.EfficiencyList.Add(-90.0)
+                    options.EfficiencyList.Add(20.0)
+                    options.EfficiencyList.Add(30.0)
+                    options.EfficiencyList.Add(40.0)
+                    options.EfficiencyList.Add(50.0)
+                    options.EfficiencyList.Add(60.0)
+                    options.EfficiencyList.Add(70.0)
+                    options.EfficiencyList.Add(80.0)
                 End If
 
                 ' The default power values are used only when no power list was supplied.
-                If ChartOptionsv4.PowerList.Count = 0 Then
-                    ChartOptionsv4.PowerList.Add(0.18)
-                    ChartOptionsv4.PowerList.Add(0.25)
-                    ChartOptionsv4.PowerList.Add(0.37)
-                    ChartOptionsv4.PowerList.Add(0.55)
-                    ChartOptionsv4.PowerList.Add(0.75)
-                    ChartOptionsv4.PowerList.Add(1.1)
-                    ChartOptionsv4.PowerList.Add(1.5)
-                    ChartOptionsv4.PowerList.Add(2.2)
-                    ChartOptionsv4.PowerList.Add(3)
-                    ChartOptionsv4.PowerList.Add(4)
-                    ChartOptionsv4.PowerList.Add(5.5)
-                    ChartOptionsv4.PowerList.Add(7.5)
-                    ChartOptionsv4.PowerList.Add(11)
-                    ChartOptionsv4.PowerList.Add(15)
-                    ChartOptionsv4.PowerList.Add(18.5)
-                    ChartOptionsv4.PowerList.Add(22)
-                    ChartOptionsv4.PowerList.Add(30)
-                    ChartOptionsv4.PowerList.Add(37)
-                    ChartOptionsv4.PowerList.Add(45)
-                    ChartOptionsv4.PowerList.Add(55)
-                    ChartOptionsv4.PowerList.Add(75)
-                    ChartOptionsv4.PowerList.Add(90)
-                    ChartOptionsv4.PowerList.Add(110)
-                    ChartOptionsv4.PowerList.Add(132)
-                    ChartOptionsv4.PowerList.Add(160)
-                    ChartOptionsv4.PowerList.Add(200)
-                    ChartOptionsv4.PowerList.Add(250)
-                    ChartOptionsv4.PowerList.Add(315)
+                If options.PowerList.Count = 0 Then
+                    options.PowerList.Add(0.18)
+                    options.PowerList.Add(0.25)
+                    options.PowerList.Add(0.37)
+                    options.PowerList.Add(0.55)
+                    options.PowerList.Add(0.75)
+                    options.PowerList.Add(1.1)
+                    options.PowerList.Add(1.5)
+                    options.PowerList.Add(2.2)
+                    options.PowerList.Add(3)
+                    options.PowerList.Add(4)
+                    options.PowerList.Add(5.5)
+                    options.PowerList.Add(7.5)
+                    options.PowerList.Add(11)
+                    options.PowerList.Add(15)
+                    options.PowerList.Add(18.5)
+                    options.PowerList.Add(22)
+                    options.PowerList.Add(30)
+                    options.PowerList.Add(37)
+                    options.PowerList.Add(45)
+                    options.PowerList.Add(55)
+                    options.PowerList.Add(75)
+                    options.PowerList.Add(90)
+                    options.PowerList.Add(110)
+                    options.PowerList.Add(132)
+                    options.PowerList.Add(160)
+                    options.PowerList.Add(200)
+                    options.PowerList.Add(250)
+                    options.PowerList.Add(315)
                 End If
 
-                DrawPane(newpane, Constants.ChartType.SpeedList, Fan, ChartOptionsv4, Nothing)
+                DrawPane(newpane, Constants.ChartType.SpeedList, Fan, options, Nothing)
 
                 MasterPane.SetLayout(g, 1, 1)
 
@@ -361,16 +361,16 @@ Partial Public Class Charting
 
                 Dim spectrumpane As GraphPane
 
-                For Each filter As SoundUnit In ChartOptionsv4.CustomSpectrumUnitList
+                For Each filter As SoundUnit In options.CustomSpectrumUnitList
                     spectrumcount += 1
 
                     ReDim Preserve LayoutWeights(0 To spectrumcount - 1)
                     ReDim Preserve LayoutRows(0 To spectrumcount - 1)
 
                     spectrumpane = New GraphPane
-                    spectrumpane.YAxis.MinSpace = ChartOptionsv4.MinSpace
+                    spectrumpane.YAxis.MinSpace = options.MinSpace
                     spectrumpane.YAxis.Title.FontSpec.StringAlignment = StringAlignment.Near
-                    spectrumpane.Y2Axis.MinSpace = ChartOptionsv4.MinSpaceRight
+                    spectrumpane.Y2Axis.MinSpace = options.MinSpaceRight
                     spectrumpane.XAxis.Title.IsVisible = False
                     spectrumpane.XAxis.Scale.IsVisible = False
                     MasterPane.Add(spectrumpane)
@@ -381,14 +381,14 @@ Partial Public Class Charting
                     ' -1 is passed where no spectrum type applies, so the pane is drawn from the
                     ' filter alone.
                     DrawSpectrumPane(spectrumpane,
-                                     ChartOptionsv4.ChartType, 'a spectrum filter
+                                     options.ChartType, 'a spectrum filter
                                      Fan, CType(-1, SoundType), 'filtered A, no spectrum type
-                                     filter, ChartOptionsv4, Nothing) 'use passed filter
+                                     filter, options, Nothing) 'use passed filter
 
                     ' Only the first spectrum pane may show a legend, depending on ShowLegendKeys.
                     ' The master legend stays hidden.
                     If firstspectrumpane Then
-                        spectrumpane.Legend.IsVisible = ChartOptionsv4.ShowLegendKeys
+                        spectrumpane.Legend.IsVisible = options.ShowLegendKeys
                         firstspectrumpane = False
                     Else
                         spectrumpane.Legend.IsVisible = False
@@ -424,7 +424,7 @@ Partial Public Class Charting
 
                 Dim spectrumpane As GraphPane
 
-                For Each spectrumtype As SoundType In ChartOptionsv4.CustomSpectrumTypeList
+                For Each spectrumtype As SoundType In options.CustomSpectrumTypeList
                     ' A spectrum type without data on the fan is skipped, so no empty pane is
                     ' created and the layout count stays correct.
                     If (spectrumtype = SoundType.Inlet And Fan.InletSpectrum Is Nothing) OrElse
@@ -436,9 +436,9 @@ Partial Public Class Charting
                     ReDim Preserve LayoutRows(0 To spectrumcount - 1)
 
                     spectrumpane = New GraphPane
-                    spectrumpane.YAxis.MinSpace = ChartOptionsv4.MinSpace
+                    spectrumpane.YAxis.MinSpace = options.MinSpace
                     spectrumpane.YAxis.Title.FontSpec.StringAlignment = StringAlignment.Near
-                    spectrumpane.Y2Axis.MinSpace = ChartOptionsv4.MinSpaceRight
+                    spectrumpane.Y2Axis.MinSpace = options.MinSpaceRight
                     spectrumpane.XAxis.Title.IsVisible = False
                     spectrumpane.XAxis.Scale.IsVisible = False
                     MasterPane.Add(spectrumpane)
@@ -449,12 +449,12 @@ Partial Public Class Charting
                     ' -1 is passed where no filter applies, so the pane is drawn from the spectrum
                     ' type alone.
                     DrawSpectrumPane(spectrumpane,
-                                     ChartOptionsv4.ChartType, 'draws a spectrumtype.
+                                     options.ChartType, 'draws a spectrumtype.
                                      Fan, spectrumtype, 'draw spectrumtpe no filter
-                                     CType(-1, SoundUnit), ChartOptionsv4, Nothing)
+                                     CType(-1, SoundUnit), options, Nothing)
 
                     If firstspectrumpane Then
-                        spectrumpane.Legend.IsVisible = ChartOptionsv4.ShowLegendKeys
+                        spectrumpane.Legend.IsVisible = options.ShowLegendKeys
                         firstspectrumpane = False
                     Else
                         spectrumpane.Legend.IsVisible = False
@@ -489,16 +489,16 @@ Partial Public Class Charting
                 'NB no support for showing the legend in this version
 
                 Dim spectrumpane As GraphPane
-                For Each spectrum As SoundSpectrum In ChartOptionsv4.CustomSoundSpectrums
+                For Each spectrum As SoundSpectrum In options.CustomSoundSpectrums
                     spectrumcount += 1
 
                     ReDim Preserve LayoutWeights(0 To spectrumcount - 1)
                     ReDim Preserve LayoutRows(0 To spectrumcount - 1)
 
                     spectrumpane = New GraphPane
-                    spectrumpane.YAxis.MinSpace = ChartOptionsv4.MinSpace
+                    spectrumpane.YAxis.MinSpace = options.MinSpace
                     spectrumpane.YAxis.Title.FontSpec.StringAlignment = StringAlignment.Near
-                    spectrumpane.Y2Axis.MinSpace = ChartOptionsv4.MinSpaceRight
+                    spectrumpane.Y2Axis.MinSpace = options.MinSpaceRight
                     spectrumpane.XAxis.Title.IsVisible = False
                     spectrumpane.XAxis.Scale.IsVisible = False
                     MasterPane.Add(spectrumpane)
@@ -507,9 +507,9 @@ Partial Public Class Charting
 
                     spectrumpane.YAxis.Scale.Mag = 0
                     DrawSpectrumPane(spectrumpane,
-                                     ChartOptionsv4.ChartType, 'draws a spectrumtype.
+                                     options.ChartType, 'draws a spectrumtype.
                                      Fan, spectrum.SoundSpectrumType, 'draw spectrumtpe no filter
-                                     CType(-1, SoundUnit), ChartOptionsv4, spectrum)
+                                     CType(-1, SoundUnit), options, spectrum)
 
                     spectrumpane.Legend.IsVisible = False
                 Next
@@ -538,13 +538,13 @@ Partial Public Class Charting
         ' the linear or log axes forced here, and the spectrum types from SpectrumFilter onward
         ' keep their own scales. A new chart type must be placed on the correct side of
         ' SpectrumFilter.
-        If ChartOptionsv4.ChartType < Constants.ChartType.SpectrumFilter Then
+        If options.ChartType < Constants.ChartType.SpectrumFilter Then
             'for all spectrum charts use the default log scale, because it does not
             'look good that way
 
             'Force x-axis to log or lin
             For Each pane As GraphPane In MasterPane.PaneList
-                If ChartOptionsv4.ScaleType = Constants.ScaleType.Normal Then
+                If options.ScaleType = Constants.ScaleType.Normal Then
                     'normal
                     pane.XAxis.Type = AxisType.Linear
                     pane.YAxis.Type = AxisType.Linear
@@ -582,7 +582,7 @@ Partial Public Class Charting
         End If
 
         'Sets scale
-        Dim isautoscale As Boolean = ChartOptionsv4.AllowPerformAutoScale
+        Dim isautoscale As Boolean = options.AllowPerformAutoScale
 
         'Scale X-axis for combined graph
         'Get max of combined axis
@@ -604,7 +604,7 @@ Partial Public Class Charting
         End If
 
         'Align all efficiency curves in combined pane.
-        If ChartOptionsv4.ChartType = Constants.ChartType.CombinedSinglePane Then
+        If options.ChartType = Constants.ChartType.CombinedSinglePane Then
             'Every pane will have efficiency axes from 0-100. If MajorStep of 10 results
             'into propper axes in first axes, all others will be fine. Take (2*steps)+1
             'values, so from 0 to the last full 10 (cut off)
@@ -637,9 +637,9 @@ Partial Public Class Charting
             ' This relies on each pane's Tag holding its chart type.
             Select Case CType(MasterPane.PaneList(I).Tag, Constants.ChartType)
                 Case Constants.ChartType.Efficiency
-                    If ChartOptionsv4.EfficiencyType = Constants.PressureType.Static Then
+                    If options.EfficiencyType = Constants.PressureType.Static Then
                         marker = Fan.SelectionStaticEfficiency
-                    ElseIf ChartOptionsv4.EfficiencyType = Constants.PressureType.Total Then
+                    ElseIf options.EfficiencyType = Constants.PressureType.Total Then
                         marker = Fan.SelectionTotalEfficiency
                     End If
                 Case Constants.ChartType.Pressure, Constants.ChartType.SpeedList
@@ -675,38 +675,38 @@ Partial Public Class Charting
                     End If
 
                     'Draw vertical line representing VolumeEnd
-                    Dim vline As New LineObj(ChartOptionsv4.ColorVolumePressureRangeLines, Fan.SelectionInformation.Volume, 0, Fan.SelectionInformation.Volume, tmpGraphPane.YAxis.Scale.Max)
+                    Dim vline As New LineObj(options.ColorVolumePressureRangeLines, Fan.SelectionInformation.Volume, 0, Fan.SelectionInformation.Volume, tmpGraphPane.YAxis.Scale.Max)
                     vline.Line.Style = System.Drawing.Drawing2D.DashStyle.Solid
                     MasterPane.PaneList(I).GraphObjList.Add(vline)
 
                     'Draw vertical line representing VolumeRangeMaximum
                     If Fan.SelectionInformation.VolumeRangeMaximum <> 0 Then
-                        vline = New LineObj(ChartOptionsv4.ColorVolumePressureRangeLines, Fan.SelectionInformation.VolumeRangeMaximum, 0, Fan.SelectionInformation.VolumeRangeMaximum, tmpGraphPane.YAxis.Scale.Max)
+                        vline = New LineObj(options.ColorVolumePressureRangeLines, Fan.SelectionInformation.VolumeRangeMaximum, 0, Fan.SelectionInformation.VolumeRangeMaximum, tmpGraphPane.YAxis.Scale.Max)
                         vline.Line.Style = System.Drawing.Drawing2D.DashStyle.Solid
                         MasterPane.PaneList(I).GraphObjList.Add(vline)
                     End If
 
                     'Draw horizontal line representing PressureEnd
-                    Dim hline As New LineObj(ChartOptionsv4.ColorVolumePressureRangeLines, 0, Fan.SelectionInformation.Pressure, tmpGraphPane.XAxis.Scale.Max, Fan.SelectionInformation.Pressure)
+                    Dim hline As New LineObj(options.ColorVolumePressureRangeLines, 0, Fan.SelectionInformation.Pressure, tmpGraphPane.XAxis.Scale.Max, Fan.SelectionInformation.Pressure)
                     hline.Line.Style = System.Drawing.Drawing2D.DashStyle.Solid
                     MasterPane.PaneList(I).GraphObjList.Add(hline)
 
                     'Draw horizontal line representing PressureRangeMaximum
-                    hline = New LineObj(ChartOptionsv4.ColorVolumePressureRangeLines, 0, Fan.SelectionInformation.PressureRangeMaximum, tmpGraphPane.XAxis.Scale.Max, Fan.SelectionInformation.PressureRangeMaximum)
+                    hline = New LineObj(options.ColorVolumePressureRangeLines, 0, Fan.SelectionInformation.PressureRangeMaximum, tmpGraphPane.XAxis.Scale.Max, Fan.SelectionInformation.PressureRangeMaximum)
                     hline.Line.Style = System.Drawing.Drawing2D.DashStyle.Solid
                     MasterPane.PaneList(I).GraphObjList.Add(hline)
 
                     If Fan.SelectionInformation.VolumeRangeMaximum <> 0 Then
                         'Draw a small box frame that highligths the VolumeEnd and PressureEnd
                         Dim box As New BoxObj(Fan.SelectionInformation.Volume, Fan.SelectionInformation.PressureRangeMaximum, Fan.SelectionInformation.VolumeRangeMaximum - Fan.SelectionInformation.Volume, Fan.SelectionInformation.PressureRangeMaximum - Fan.SelectionInformation.Pressure)
-                        box.Fill.Color = ChartOptionsv4.ColorVolumePressureRangeFill
+                        box.Fill.Color = options.ColorVolumePressureRangeFill
                         tmpGraphPane.GraphObjList.Add(box)
                     End If
                 End If
             End If
 
             'Draw Horizontal and Vertical lines based on the Chart Options
-            If ChartOptionsv4.ShowHorizontalIntersect Then
+            If options.ShowHorizontalIntersect Then
                 ' Intersect lines use each pane's current axis bounds, so they are drawn after all
                 ' axis scaling above.
                 Dim hline As New LineObj(Color.Gray, MasterPane.PaneList(I).XAxis.Scale.Min, marker, MasterPane.PaneList(I).XAxis.Scale.Max, marker)
@@ -714,7 +714,7 @@ Partial Public Class Charting
                 MasterPane.PaneList(I).GraphObjList.Add(hline)
             End If
 
-            If ChartOptionsv4.ShowVerticalIntersect Then
+            If options.ShowVerticalIntersect Then
                 Dim vline As New LineObj(Color.Gray, Fan.SelectionVolume, MasterPane.PaneList(I).YAxis.Scale.Min, Fan.SelectionVolume, MasterPane.PaneList(I).YAxis.Scale.Max)
                 vline.Line.Style = System.Drawing.Drawing2D.DashStyle.Solid
                 MasterPane.PaneList(I).GraphObjList.Add(vline)
@@ -722,10 +722,10 @@ Partial Public Class Charting
 
         Next
 
-        If ChartOptionsv4.CustomTextLabel <> String.Empty Then
+        If options.CustomTextLabel <> String.Empty Then
 
             'Set custom text label
-            Dim textlabel As New ZedGraph.TextObj(ChartOptionsv4.CustomTextLabel & "9u988", ChartOptionsv4.CustomTextHorizontalPosition / 2, ChartOptionsv4.CustomTextVerticalPosition / 2, CoordType.ChartFraction, ChartOptionsv4.CustomTextHorizontalPosition, ChartOptionsv4.CustomTextVerticalPosition)
+            Dim textlabel As New ZedGraph.TextObj(options.CustomTextLabel & "9u988", options.CustomTextHorizontalPosition / 2, options.CustomTextVerticalPosition / 2, CoordType.ChartFraction, options.CustomTextHorizontalPosition, options.CustomTextVerticalPosition)
             ' The label is drawn behind all other chart objects, so curves and markers stay
             ' readable over it.
             textlabel.ZOrder = ZOrder.H_BehindAll
