@@ -629,42 +629,42 @@ Partial Public Class Charting
                     End Select
                     If _Options.ShowHorizontalIntersect Then
 
-                        Dim ILineObject As LineObj
+                        Dim intersectLine As LineObj
                         ' The line spans the pane's final X range, so it must be added after the
                         ' scales are set and aligned.
-                        ILineObject = New LineObj(Color.Gray, Graph.MasterPane.PaneList(x).XAxis.Scale.Min, LineHorizontalValue, Graph.MasterPane.PaneList(x).XAxis.Scale.Max, LineHorizontalValue)
-                        ILineObject.Line.Style = DashStyle.Solid
-                        ILineObject.ZOrder = ZOrder.D_BehindAxis
-                        Graph.MasterPane.PaneList(x).GraphObjList.Add(ILineObject)
+                        intersectLine = New LineObj(Color.Gray, Graph.MasterPane.PaneList(x).XAxis.Scale.Min, LineHorizontalValue, Graph.MasterPane.PaneList(x).XAxis.Scale.Max, LineHorizontalValue)
+                        intersectLine.Line.Style = DashStyle.Solid
+                        intersectLine.ZOrder = ZOrder.D_BehindAxis
+                        Graph.MasterPane.PaneList(x).GraphObjList.Add(intersectLine)
                     End If
                     If _Options.ShowVerticalIntersect Then
 
-                        Dim ILineObject As LineObj
+                        Dim intersectLine As LineObj
                         ' The vertical line marks the selected volume in every pane, across that
                         ' pane's own Y range.
-                        ILineObject = New LineObj(Color.Gray, Fan.SelectionVolume, Graph.MasterPane.PaneList(x).YAxis.Scale.Min, Fan.SelectionVolume, Graph.MasterPane.PaneList(x).YAxis.Scale.Max)
-                        ILineObject.Line.Style = DashStyle.Solid
-                        ILineObject.ZOrder = ZOrder.D_BehindAxis
-                        Graph.MasterPane.PaneList(x).GraphObjList.Add(ILineObject)
+                        intersectLine = New LineObj(Color.Gray, Fan.SelectionVolume, Graph.MasterPane.PaneList(x).YAxis.Scale.Min, Fan.SelectionVolume, Graph.MasterPane.PaneList(x).YAxis.Scale.Max)
+                        intersectLine.Line.Style = DashStyle.Solid
+                        intersectLine.ZOrder = ZOrder.D_BehindAxis
+                        Graph.MasterPane.PaneList(x).GraphObjList.Add(intersectLine)
                     End If
                 Next
             End If
             If _Options.CustomTextLabel <> String.Empty Then
-                Dim ITextObj As TextObj
+                Dim customLabel As TextObj
                 ' In chart-fraction coordinates, halving the position turns 0, 1 and 2 into 0, 0.5
                 ' and 1. The same value serves as the alignment, Left/Center/Right or
                 ' Top/Center/Bottom, so the text stays inside the chart. Example: position 2 puts
                 ' the text at 1.0, aligned right.
-                ITextObj = New TextObj(_Options.CustomTextLabel & "666272", _Options.CustomTextHorizontalPosition / 2, _Options.CustomTextVerticalPosition / 2, CoordType.ChartFraction, _Options.CustomTextHorizontalPosition, _Options.CustomTextVerticalPosition)
-                ITextObj.ZOrder = ZOrder.H_BehindAll
-                ITextObj.FontSpec.Border.IsVisible = False
-                ITextObj.FontSpec.Fill.IsVisible = False
-                ITextObj.FontSpec.IsAntiAlias = False
-                ITextObj.FontSpec.Size = 10
+                customLabel = New TextObj(_Options.CustomTextLabel & "666272", _Options.CustomTextHorizontalPosition / 2, _Options.CustomTextVerticalPosition / 2, CoordType.ChartFraction, _Options.CustomTextHorizontalPosition, _Options.CustomTextVerticalPosition)
+                customLabel.ZOrder = ZOrder.H_BehindAll
+                customLabel.FontSpec.Border.IsVisible = False
+                customLabel.FontSpec.Fill.IsVisible = False
+                customLabel.FontSpec.IsAntiAlias = False
+                customLabel.FontSpec.Size = 10
                 ' The tag lets other code find this label among the pane's objects.
-                ITextObj.Tag = "CustomTextLabel"
+                customLabel.Tag = "CustomTextLabel"
                 ' The label is added only to the first pane.
-                Graph.MasterPane.PaneList(0).GraphObjList.Add(ITextObj)
+                Graph.MasterPane.PaneList(0).GraphObjList.Add(customLabel)
             End If
         End If
         ' Callers that draw several charts in a row can suppress the repaint and refresh once
