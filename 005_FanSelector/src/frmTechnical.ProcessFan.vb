@@ -6,31 +6,31 @@ Partial Public Class frmTechnical
     ''' column X + 1. If both are Nothing, an empty 14-pixel row is still added.
     ''' </summary>
     Private Sub AddRowArray(ByRef table As TableLayoutPanel, ByVal key As String, ByVal value() As String)
-        Dim C As System.Windows.Forms.Label
+        Dim cell As System.Windows.Forms.Label
 
         table.RowStyles.Add(New System.Windows.Forms.RowStyle(SizeType.Absolute, 14.0!))
 
         If Not (key Is Nothing) Then
-            C = New Label
-            C.Text = key
-            C.AutoSize = True
-            table.Controls.Add(C, 0, table.RowCount - 1)
+            cell = New Label
+            cell.Text = key
+            cell.AutoSize = True
+            table.Controls.Add(cell, 0, table.RowCount - 1)
 
             ' A key with no values is a heading. It spans every column and uses the smaller font.
             If value Is Nothing Then
-                C.Font = New System.Drawing.Font("Tahoma", 6.5!)
-                table.SetColumnSpan(C, table.ColumnCount)
+                cell.Font = New System.Drawing.Font("Tahoma", 6.5!)
+                table.SetColumnSpan(cell, table.ColumnCount)
             Else
-                C.Font = New System.Drawing.Font("Tahoma", 8.25!)
+                cell.Font = New System.Drawing.Font("Tahoma", 8.25!)
             End If
         End If
 
         If Not (value Is Nothing) Then
             For X As Integer = 0 To value.Length - 1
-                C = New Label
-                C.Text = value(X)
-                C.AutoSize = True
-                table.Controls.Add(C, X + 1, table.RowCount - 1)
+                cell = New Label
+                cell.Text = value(X)
+                cell.AutoSize = True
+                table.Controls.Add(cell, X + 1, table.RowCount - 1)
             Next
         End If
         ' The current row is always RowCount - 1. Incrementing here means the next call writes to
@@ -220,19 +220,19 @@ Partial Public Class frmTechnical
     Public Sub LayoutRangeVisible(ByVal StartRow As Integer, Optional ByVal EndRow As Integer = 0, Optional ByVal Visible As Boolean = False, Optional ByVal Height As Integer = 22)
         Try
             tblTechInfo.SuspendLayout()
-            Dim H As Integer = 0
-            If Visible Then H = Height
+            Dim rowHeight As Integer = 0
+            If Visible Then rowHeight = Height
             If EndRow = 0 Then EndRow = StartRow
             For X As Integer = StartRow To EndRow
                 ' A hidden row is collapsed to height 0 rather than removed, so the row indices of
                 ' every other row stay unchanged.
-                tblTechInfo.RowStyles(X).Height = H
-                Dim l As Control = tblTechInfo.GetControlFromPosition(0, X)
-                Dim o As Control = tblTechInfo.GetControlFromPosition(1, X)
+                tblTechInfo.RowStyles(X).Height = rowHeight
+                Dim keyCell As Control = tblTechInfo.GetControlFromPosition(0, X)
+                Dim valueCell As Control = tblTechInfo.GetControlFromPosition(1, X)
                 ' Only columns 0 and 1 are toggled. Controls in any further columns keep their
                 ' visibility.
-                If Not (l Is Nothing) Then l.Visible = Visible
-                If Not (o Is Nothing) Then o.Visible = Visible
+                If Not (keyCell Is Nothing) Then keyCell.Visible = Visible
+                If Not (valueCell Is Nothing) Then valueCell.Visible = Visible
             Next
         Finally
             ' Layout resumes even if a row index is out of range and throws.
