@@ -101,13 +101,13 @@ Partial Public Class frmFanCentrifugalSelect
     Private Sub CalculateAdvisedVelocity() Handles txtVolume.EditValueChanged, cmbVolumeUnit.EditValueChanged
         ' If the text does not parse, the volume stays 0, which gives the floor of 6.0 m/s and
         ' 21.6 Pa.
-        Dim intVolume As Double = 0
+        Dim metricVolume As Double = 0
         Dim strVolume As String = txtVolume.Text
         Dim AdvisedVelocity As Double
         Dim VelocityPressure As Double
         Dim Vol As Double = 0
         If Double.TryParse(strVolume, Vol) = True Then
-            intVolume = Conversion.ChangeVolumeUnit(txtVolume.Text, cmbVolumeUnit.EditValue, Constants.VolumeUnit.M3S, Constants.VolumeType.Free, Constants.VolumeType.Free, Nothing)
+            metricVolume = Conversion.ChangeVolumeUnit(txtVolume.Text, cmbVolumeUnit.EditValue, Constants.VolumeUnit.M3S, Constants.VolumeType.Free, Constants.VolumeType.Free, Nothing)
         End If
 
         AdvisedVelocity = 6.0
@@ -115,31 +115,31 @@ Partial Public Class frmFanCentrifugalSelect
         ' Each step below interpolates linearly in m³/s between breakpoints 0.8→6.0, 1.4→7.0,
         ' 2.1→7.8, 3.1→8.4, 4.5→9.2, 6.5→10.0, 10→11.2 and 23→13.4 m/s. The checks must stay in
         ' ascending order because each later one overwrites the earlier result.
-        If intVolume > 0.8 Then
-            AdvisedVelocity = 6.0 + (intVolume - 0.8) * 1.6666666666666667
+        If metricVolume > 0.8 Then
+            AdvisedVelocity = 6.0 + (metricVolume - 0.8) * 1.6666666666666667
         End If
-        If intVolume > 1.4 Then
-            AdvisedVelocity = 7.0 + (intVolume - 1.4) * 1.142857142857143
+        If metricVolume > 1.4 Then
+            AdvisedVelocity = 7.0 + (metricVolume - 1.4) * 1.142857142857143
         End If
-        If intVolume > 2.1 Then
-            AdvisedVelocity = 7.8 + (intVolume - 2.1) * 0.6
+        If metricVolume > 2.1 Then
+            AdvisedVelocity = 7.8 + (metricVolume - 2.1) * 0.6
         End If
-        If intVolume > 3.1 Then
-            AdvisedVelocity = 8.4 + (intVolume - 3.1) * 0.5714285714285715
+        If metricVolume > 3.1 Then
+            AdvisedVelocity = 8.4 + (metricVolume - 3.1) * 0.5714285714285715
         End If
-        If intVolume > 4.5 Then
-            AdvisedVelocity = 9.2 + (intVolume - 4.5) * 0.4
+        If metricVolume > 4.5 Then
+            AdvisedVelocity = 9.2 + (metricVolume - 4.5) * 0.4
         End If
-        If intVolume > 6.5 Then
-            AdvisedVelocity = 10.0 + (intVolume - 6.5) * 0.34285714285714286
+        If metricVolume > 6.5 Then
+            AdvisedVelocity = 10.0 + (metricVolume - 6.5) * 0.34285714285714286
         End If
-        If intVolume > 10.0 Then
-            AdvisedVelocity = 11.2 + (intVolume - 10.0) * 0.16923076923076924
+        If metricVolume > 10.0 Then
+            AdvisedVelocity = 11.2 + (metricVolume - 10.0) * 0.16923076923076924
         End If
-        If intVolume > 23.0 Then
-            AdvisedVelocity = 13.4 + (intVolume - 23.0) * 0.1111111111111111
+        If metricVolume > 23.0 Then
+            AdvisedVelocity = 13.4 + (metricVolume - 23.0) * 0.1111111111111111
         End If
-        If intVolume > 50.0 Then
+        If metricVolume > 50.0 Then
             AdvisedVelocity = 16.0
         End If
 
@@ -189,7 +189,7 @@ Partial Public Class frmFanCentrifugalSelect
             trAdapter.Fill(trConfig)
 
             grpFanStyles.Controls.Clear()
-            Dim intY0 As Integer = 0
+            Dim yOffset As Integer = 0
 
             For i As Integer = 0 To trConfig.Rows.Count - 1
                 Dim chkCheck As New CheckEdit
@@ -197,7 +197,7 @@ Partial Public Class frmFanCentrifugalSelect
                 ' A shared radio group index keeps only one style checked at a time.
                 chkCheck.Properties.RadioGroupIndex = 3
                 chkCheck.Text = trConfig(i).fFanStyle
-                chkCheck.Location = New System.Drawing.Point(6, 28 + intY0)
+                chkCheck.Location = New System.Drawing.Point(6, 28 + yOffset)
                 ' The handler is attached before the first button is checked, so checking it sets
                 ' MinStyle to the first style in fOrder order.
                 AddHandler chkCheck.CheckedChanged, AddressOf radStyle_CheckChanged
@@ -207,7 +207,7 @@ Partial Public Class frmFanCentrifugalSelect
                     chkCheck.Checked = True
                 End If
 
-                intY0 = intY0 + 25
+                yOffset = yOffset + 25
             Next
 
         End Using
