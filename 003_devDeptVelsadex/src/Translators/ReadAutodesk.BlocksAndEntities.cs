@@ -33,19 +33,19 @@ namespace devDept.Velsadex.Translators
             using (ViewportTableRecord viewport = (ViewportTableRecord)database.CurrentViewportTableRecordId.GetObject(OpenMode.ForRead, false, true))
             {
                 // The saved view direction is normalized before it is used to build the OCS axes.
-                logSink.ViewDirection = new Vector3D(viewport.ViewDirection.ToArray());
-                logSink.ViewDirection.Normalize();
+                savedView.ViewDirection = new Vector3D(viewport.ViewDirection.ToArray());
+                savedView.ViewDirection.Normalize();
 
                 Vector3D xAxis, yAxis;
-                Transformation.AutocadOCS(logSink.ViewDirection, out xAxis, out yAxis);
+                Transformation.AutocadOCS(savedView.ViewDirection, out xAxis, out yAxis);
 
                 Point3D target = new Point3D(viewport.Target.ToArray());
                 // The viewport centre is given in view coordinates, so it is mapped onto the OCS x
                 // and y axes and added to the target.
-                logSink.Target = target + viewport.CenterPoint.X * xAxis + viewport.CenterPoint.Y * yAxis;
-                logSink.UpDirection = new Vector3D(((Point2D)yAxis).ToArray());
-                logSink.Projection = viewport.PerspectiveEnabled ? projectionType.Perspective : projectionType.Orthographic;
-                logSink.ViewSize = new SizeF((float)viewport.Width, (float)viewport.Height);
+                savedView.Target = target + viewport.CenterPoint.X * xAxis + viewport.CenterPoint.Y * yAxis;
+                savedView.UpDirection = new Vector3D(((Point2D)yAxis).ToArray());
+                savedView.Projection = viewport.PerspectiveEnabled ? projectionType.Perspective : projectionType.Orthographic;
+                savedView.ViewSize = new SizeF((float)viewport.Width, (float)viewport.Height);
             }
         }
 

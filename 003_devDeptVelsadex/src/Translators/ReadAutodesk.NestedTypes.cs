@@ -153,7 +153,7 @@ namespace devDept.Velsadex.Translators
             /// Lost member, written again: applies the stored view to a camera. False when the
             /// file header held no active viewport.
             /// </summary>
-            public bool hi(Camera camera, System.Drawing.Size size)
+            public bool ApplyTo(Camera camera, System.Drawing.Size size)
             {
                 if (ViewDirection == null || Target == null) return false;
                 camera.Target = Target;

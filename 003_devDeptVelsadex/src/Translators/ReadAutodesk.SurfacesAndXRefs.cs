@@ -663,7 +663,7 @@ namespace devDept.Velsadex.Translators
         ///<include file='ReadAutodesk.xml' path='docs/doc[@for="ReadAutodesk.SetView"]/*' />
         public bool SetView(Viewport viewport)
         {
-            return logSink.hi(viewport.Camera, viewport.Size);
+            return savedView.ApplyTo(viewport.Camera, viewport.Size);
         }
 
         internal sealed partial class EntityAttributes

@@ -48,7 +48,7 @@ namespace devDept.Velsadex.Translators
 		private attributeReferenceVisibilityType visibilityModeValue;
 		private List<string> pendingFileNames;
 		private StreamWriter debugWriter;
-		private CameraState logSink;
+		private CameraState savedView;
 		private bool cancelledFlag;
 		private List<string> loadedFileNames;
 		private bool explodeDimensionsFlag;
