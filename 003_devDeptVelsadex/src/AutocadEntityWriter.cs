@@ -39,7 +39,7 @@ using Units = Teigha.GraphicsInterface.Units;
         internal static void DispatchEntity( Entity e, WriteContext translator, BackgroundWorker backgroundWorker, DoWorkEventArgs doWorkEventArgs )
 		{
 			// An entity on a layer that maps to a negative index is left out of the output.
-			if( translator.jd()[ e.LayerIndex ] < 0 ) return;
+			if( translator.LayerIndexMap()[ e.LayerIndex ] < 0 ) return;
 
 			// The order of these type tests matters because each entity goes to the first type
 			// that matches. Subclasses must be tested before their base types: EllipticalArc
@@ -100,7 +100,7 @@ using Units = Teigha.GraphicsInterface.Units;
         public static void WritePoint(Point e, WriteContext translator)
         {
             using( var tmp = new DBPoint(new Point3d(e.Vertices[0].ToArray())) ) {
-                translator.ja().AppendEntity( tmp );
+                translator.CurrentSpace().AppendEntity( tmp );
                 DimensionStyler.bq( e, tmp, translator );
             }
         }
@@ -108,7 +108,7 @@ using Units = Teigha.GraphicsInterface.Units;
         public static void WriteLine( Line e, WriteContext translator )
         {
             using( var tmp = new Teigha.DatabaseServices.Line(new Point3d(e.Vertices[ 0].ToArray()), new Point3d(e.Vertices[ 1].ToArray())) ) {
-                translator.ja().AppendEntity(tmp);
+                translator.CurrentSpace().AppendEntity(tmp);
                 DimensionStyler.bq(e, tmp, translator);
             }
         }
@@ -120,7 +120,7 @@ using Units = Teigha.GraphicsInterface.Units;
                 tmp.BasePoint = new Point3d( e.Vertices[ 0].ToArray() );
                 tmp.UnitDir = new Vector3d( e.Direction.ToArray() );
 
-                translator.ja().AppendEntity( tmp );
+                translator.CurrentSpace().AppendEntity( tmp );
                 DimensionStyler.bq(e, tmp, translator);
             }
         }
@@ -141,7 +141,7 @@ using Units = Teigha.GraphicsInterface.Units;
             using( var tmp = new Teigha.DatabaseServices.Arc( Teigha.Geometry.Point3d.Origin, e.Radius, e.Domain.t0, e.Domain.t1 ) ) {
                 tmp.TransformBy( new Matrix3d( DimensionStyler.bq( e ) ) );
 
-                translator.ja().AppendEntity( tmp );
+                translator.CurrentSpace().AppendEntity( tmp );
                 DimensionStyler.bq( e, tmp, translator );
             }
         }
@@ -152,7 +152,7 @@ using Units = Teigha.GraphicsInterface.Units;
 
                 tmp.TransformBy( new Matrix3d( DimensionStyler.bq( e ) ) );
 
-                translator.ja().AppendEntity( tmp );
+                translator.CurrentSpace().AppendEntity( tmp );
                 DimensionStyler.bq( e, tmp, translator );
             }
         }
@@ -184,7 +184,7 @@ using Units = Teigha.GraphicsInterface.Units;
 			if (ev0 - sv0 > 2*System.Math.PI || ev0 - sv0 < 0.001) ev0 = sv0 + 2*Math.PI;			
 
 			using ( var tmp = new Teigha.DatabaseServices.Ellipse( Teigha.Geometry.Point3d.Origin, new Vector3d(0, 0, 1), major, ratio, sv0, ev0 ) ) {
-                translator.ja().AppendEntity( tmp );
+                translator.CurrentSpace().AppendEntity( tmp );
                 tmp.TransformBy( new Matrix3d( DimensionStyler.bq( e ) ) );
                 DimensionStyler.bq( e, tmp, translator );
 			}
@@ -199,7 +199,7 @@ using Units = Teigha.GraphicsInterface.Units;
             ComputeEllipseFrame( e, out major, out ratio, out rot );
 
             using( var tmp = new Teigha.DatabaseServices.Ellipse( Teigha.Geometry.Point3d.Origin, new Vector3d( 0, 0, 1 ), major, ratio, 0, Math.PI * 2 ) ) {
-                translator.ja().AppendEntity( tmp );
+                translator.CurrentSpace().AppendEntity( tmp );
                 tmp.TransformBy( new Matrix3d( DimensionStyler.bq( e ) ) );
                 DimensionStyler.bq( e, tmp, translator );
             }
@@ -230,8 +230,8 @@ using Units = Teigha.GraphicsInterface.Units;
         public static void WriteAngularDim(AngularDim e, WriteContext translator)
 		{
             using ( var tmp = new Teigha.DatabaseServices.Point3AngularDimension() ) {
-                tmp.SetDatabaseDefaults( translator.jb() );
-                translator.ja().AppendEntity( tmp );
+                tmp.SetDatabaseDefaults( translator.Database() );
+                translator.CurrentSpace().AppendEntity( tmp );
                 DimensionStyler.bq( (IEntity)e, tmp, translator );
 
                 Point3D ext1, ext2, arcMid, textMid;
@@ -275,7 +275,7 @@ using Units = Teigha.GraphicsInterface.Units;
         {
             using ( Teigha.DatabaseServices.AttributeDefinition tmp = new Teigha.DatabaseServices.AttributeDefinition() ) {
 
-                translator.ja().AppendEntity( tmp );
+                translator.CurrentSpace().AppendEntity( tmp );
                 tmp.Position = Teigha.Geometry.Point3d.Origin;
                 tmp.Tag = e.Tag;
                 tmp.TextString = e.Value;
@@ -287,13 +287,13 @@ using Units = Teigha.GraphicsInterface.Units;
                 tmp.Preset = e.Preset;
                 tmp.IsMirroredInX = e.Backward;
                 tmp.IsMirroredInY = e.UpsideDown;
-                tmp.WidthFactor = GetWidthFactor( e.WidthFactor, e.Style, translator.jf() );
+                tmp.WidthFactor = GetWidthFactor( e.WidthFactor, e.Style, translator.TextStyles() );
                 tmp.Justify = WriteAutodesk.hr( e.Alignment );
 
                 tmp.TransformBy( new Matrix3d( DimensionStyler.bq( e ) ) );
                 DimensionStyler.bq( e, tmp, translator );
 
-                tmp.TextStyleId = translator.io[ string.IsNullOrEmpty( e.Style ) ? ResourceStrings.GetString( 417744411 ) : e.Style ];
+                tmp.TextStyleId = translator.TextStyleIds[ string.IsNullOrEmpty( e.Style ) ? ResourceStrings.GetString( 417744411 ) : e.Style ];
             }    
         }
 
@@ -308,14 +308,14 @@ using Units = Teigha.GraphicsInterface.Units;
             // transformation.
             var basicTrans = (Transformation)e.Transformation.Clone();
 
-            var full = e.GetFullTransformation<Block>( translator.je() );
+            var full = e.GetFullTransformation<Block>( translator.Blocks() );
             double scx = e.ScaleFactorX, scy = e.ScaleFactorY, scz = e.ScaleFactorZ;
 
 
-            var blockId = WriteAutodesk.hr( translator.jb(), e.BlockName.Trim() );
+            var blockId = WriteAutodesk.hr( translator.Database(), e.BlockName.Trim() );
 
             using( var tmp = new Teigha.DatabaseServices.BlockReference( Teigha.Geometry.Point3d.Origin, blockId ) ) {
-                translator.ja().AppendEntity( tmp );
+                translator.CurrentSpace().AppendEntity( tmp );
 
                 // The scale goes on the native reference as separate factors. The matrix columns
                 // are then divided by the same factors, so the scale is not applied twice. For
@@ -345,11 +345,11 @@ using Units = Teigha.GraphicsInterface.Units;
 
                 // if it is an xref, we have to set the blocktablerecord after the
                 // initial saving.
-                var blk = translator.je()[ e.BlockName ];
+                var blk = translator.Blocks()[ e.BlockName ];
                 // References to external-reference blocks are pointed at their own block record
                 // after the reference has been appended to the database.
                 if( blk is BlockEx && ( (BlockEx)blk ).ExportMode != blockExportType.Normal )
-                    tmp.BlockTableRecord = translator.iz()[ e.BlockName ].ji;
+                    tmp.BlockTableRecord = translator.BlockRecords()[ e.BlockName ].ObjectId;
             }
         }
 
@@ -359,7 +359,7 @@ using Units = Teigha.GraphicsInterface.Units;
                 foreach( KeyValuePair<string, devDept.Velsadex.AttributeReference> kp in e.Attributes ) {
                     devDept.Velsadex.AttributeReference attEnt = kp.Value;
                     using( var tmp = new Teigha.DatabaseServices.AttributeReference() ) {
-                        tmp.SetDatabaseDefaults( translator.jb() );
+                        tmp.SetDatabaseDefaults( translator.Database() );
                         bl.AttributeCollection.AppendAttribute( tmp );
                         var tag = kp.Key;
                         // Only the part of the key before the separator is used as the attribute
@@ -378,7 +378,7 @@ using Units = Teigha.GraphicsInterface.Units;
                         tmp.Invisible = attEnt.Invisible;
                         tmp.IsMirroredInX = attEnt.Backward;
                         tmp.IsMirroredInY = attEnt.UpsideDown;
-                        var wf = GetWidthFactor( attEnt.WidthFactor, attEnt.Style, translator.jf() );
+                        var wf = GetWidthFactor( attEnt.WidthFactor, attEnt.Style, translator.TextStyles() );
 
                         tmp.WidthFactor = wf * scx / scy;
                         tmp.Justify = WriteAutodesk.hr( attEnt.Alignment );
@@ -398,7 +398,7 @@ using Units = Teigha.GraphicsInterface.Units;
 
                         tmp.TransformBy( new Matrix3d( attadj.MatrixAsVectorByRow ) );
                         DimensionStyler.bq( attEnt, tmp, translator );
-                        tmp.TextStyleId = translator.io[ string.IsNullOrEmpty( attEnt.Style ) ?
+                        tmp.TextStyleId = translator.TextStyleIds[ string.IsNullOrEmpty( attEnt.Style ) ?
                                                              ResourceStrings.GetString( 417744411 ) : attEnt.Style ];
                     }
                 }
@@ -441,7 +441,7 @@ using Units = Teigha.GraphicsInterface.Units;
                 // A polyline with N segments has N+1 vertices: the first start point, then each
                 // segment's end point. This assumes the segments are connected end to start.
                 using( var polyline = new Teigha.DatabaseServices.Polyline( e.CurveList.Count + 1 ) ) {
-                    translator.ja().AppendEntity( polyline );
+                    translator.CurrentSpace().AppendEntity( polyline );
                     var pt = trans * e.CurveList[ 0 ].StartPoint;
                     polyline.AddVertexAt( 0, new Teigha.Geometry.Point2d( pt[ 0 ], pt[ 1 ] ), 0, 0, 0 );
 
@@ -492,8 +492,8 @@ using Units = Teigha.GraphicsInterface.Units;
         public static void WriteDiametricDim(DiametricDim e, WriteContext translator)
 		{
             using ( var tmp = new Teigha.DatabaseServices.DiametricDimension() ) {
-                tmp.SetDatabaseDefaults( translator.jb() );
-                translator.ja().AppendEntity( tmp );
+                tmp.SetDatabaseDefaults( translator.Database() );
+                translator.CurrentSpace().AppendEntity( tmp );
                 DimensionStyler.bq( (IEntity)e, tmp, translator );
 
                 Point3D textmid, chord2;
@@ -518,8 +518,8 @@ using Units = Teigha.GraphicsInterface.Units;
         public static void WriteLinearDim(LinearDim e, WriteContext translator)
 		{
             using ( var tmp = new Teigha.DatabaseServices.RotatedDimension() ) {
-                tmp.SetDatabaseDefaults( translator.jb() );
-                translator.ja().AppendEntity( tmp );
+                tmp.SetDatabaseDefaults( translator.Database() );
+                translator.CurrentSpace().AppendEntity( tmp );
                 DimensionStyler.bq( (IEntity)e, tmp, translator );
 
                 tmp.Rotation = 0;
@@ -569,8 +569,8 @@ using Units = Teigha.GraphicsInterface.Units;
         public static void WriteOrdinateDim(OrdinateDim e, WriteContext translator)
         {
             using ( var tmp = new Teigha.DatabaseServices.OrdinateDimension() ) {
-                tmp.SetDatabaseDefaults( translator.jb() );
-                translator.ja().AppendEntity( tmp );
+                tmp.SetDatabaseDefaults( translator.Database() );
+                translator.CurrentSpace().AppendEntity( tmp );
                 DimensionStyler.bq( (IEntity)e, tmp, translator );
 
                 // The X-axis flag is set directly from IsVertical.
@@ -614,8 +614,8 @@ using Units = Teigha.GraphicsInterface.Units;
         public static void WriteLeader(Leader e, WriteContext translator)
 		{
             using ( var tmp = new Teigha.DatabaseServices.Leader() ) {
-                tmp.SetDatabaseDefaults( translator.jb() );
-                translator.ja().AppendEntity( tmp );
+                tmp.SetDatabaseDefaults( translator.Database() );
+                translator.CurrentSpace().AppendEntity( tmp );
                 DimensionStyler.bq( e, tmp, translator );
 
                 if( e.Vertices == null ) e.Regen( 0 );
@@ -653,7 +653,7 @@ using Units = Teigha.GraphicsInterface.Units;
             // and an elevation. Non-planar paths become a 3D polyline.
             if( e.IsPlanar( 1e-6, out plane ) ) {
                 using( var polyline = new Teigha.DatabaseServices.Polyline( e.Vertices.Length ) ) {
-                    translator.ja().AppendEntity( polyline );
+                    translator.CurrentSpace().AppendEntity( polyline );
                     polyline.Normal = new Vector3d( plane.AxisZ.X, plane.AxisZ.Y, plane.AxisZ.Z );
                     // The elevation is the plane offset along the normal, which is the negated D
                     // term of the plane equation ax+by+cz+D = 0.
@@ -670,7 +670,7 @@ using Units = Teigha.GraphicsInterface.Units;
             }
             else {
                 using( var polyline = new Teigha.DatabaseServices.Polyline3d() ) {
-                    translator.ja().AppendEntity( polyline );
+                    translator.CurrentSpace().AppendEntity( polyline );
                     polyline.PolyType = Poly3dType.SimplePoly;
 
                     for( int i = 0; i < e.Vertices.Length; i++ ) {
@@ -692,9 +692,9 @@ using Units = Teigha.GraphicsInterface.Units;
         public static void WriteMultilineText(MultilineText e, WriteContext translator)
 		{
             using ( var tmp = new Teigha.DatabaseServices.MText() ) {
-                translator.ja().AppendEntity( tmp );
+                translator.CurrentSpace().AppendEntity( tmp );
 
-                tmp.Contents = WorkContents( e.TextString, e.WidthFactors, translator.iw( e.Style ).WidthFactor );
+                tmp.Contents = WorkContents( e.TextString, e.WidthFactors, translator.GetTextStyle( e.Style ).WidthFactor );
 
                 // The line spacing is expressed as a factor of the nominal 5/3 text-height line
                 // pitch, and it must stay between 0.25 and 4.00, otherwise the export is aborted.
@@ -713,7 +713,7 @@ using Units = Teigha.GraphicsInterface.Units;
 
                 DimensionStyler.bq( e, tmp, translator );
 
-                tmp.TextStyleId = translator.io[ string.IsNullOrEmpty( e.Style ) ? ResourceStrings.GetString( 417744411 ) : e.Style ];
+                tmp.TextStyleId = translator.TextStyleIds[ string.IsNullOrEmpty( e.Style ) ? ResourceStrings.GetString( 417744411 ) : e.Style ];
                 tmp.Attachment = WriteAutodesk.hr( e.Alignment );
             }
         }
@@ -784,7 +784,7 @@ using Units = Teigha.GraphicsInterface.Units;
         public static void WritePicture(Picture e, WriteContext translator)
 		{
 			// save the image as a temp file
-			string tempPicturePath = string.Concat( translator.iy(), translator.hz++, ResourceStrings.GetString( 417743111 ) );
+			string tempPicturePath = string.Concat( translator.TempFolder(), translator.pictureCounter++, ResourceStrings.GetString( 417743111 ) );
 			// Failures to save the image are ignored. The image definition is still created and
 			// points at the path, even if no file was written there.
 			try
@@ -803,7 +803,7 @@ using Units = Teigha.GraphicsInterface.Units;
 			{
 			}
            
-			using ( var dict = (DBDictionary)translator.iv().GetObject( OpenMode.ForWrite ) ) {
+			using ( var dict = (DBDictionary)translator.ImageDictionaryId().GetObject( OpenMode.ForWrite ) ) {
                 using ( var imgDef = new RasterImageDef() ) {
                     var fileName = Path.GetFileName( tempPicturePath );
                     ObjectId imgDefId = dict.SetAt( fileName, imgDef );
@@ -815,8 +815,8 @@ using Units = Teigha.GraphicsInterface.Units;
                         imgDef.SetImage( gpr.UnmanagedObject, IntPtr.Zero, true );
 
                         using ( var tmp = new RasterImage() ) {
-                            tmp.SetDatabaseDefaults( translator.jb() );
-                            translator.ja().AppendEntity( tmp );
+                            tmp.SetDatabaseDefaults( translator.Database() );
+                            translator.CurrentSpace().AppendEntity( tmp );
 
                             tmp.ImageDefId = imgDefId;
                             tmp.Orientation = 
@@ -846,7 +846,7 @@ using Units = Teigha.GraphicsInterface.Units;
             string newName= ResourceStrings.GetString( 417743114 )+q;
 
             //check if the name is used
-            using (BlockTable bt=(BlockTable)translator.jb().BlockTableId.GetObject(OpenMode.ForWrite))
+            using (BlockTable bt=(BlockTable)translator.Database().BlockTableId.GetObject(OpenMode.ForWrite))
             {
                 // Probes names made of the prefix plus 0, 1, 2, … until one is not used by any
                 // existing block, so every point cloud gets a new block.
@@ -888,7 +888,7 @@ using Units = Teigha.GraphicsInterface.Units;
                     }
 
                     using ( var block_ref = new Teigha.DatabaseServices.BlockReference( new Teigha.Geometry.Point3d( e.Vertices[ 0 ].ToArray() ), block.ObjectId ) ) {
-                        translator.ja().AppendEntity( block_ref );
+                        translator.CurrentSpace().AppendEntity( block_ref );
                         DimensionStyler.bq( e, block_ref, translator );
                     }
                 }
@@ -899,7 +899,7 @@ using Units = Teigha.GraphicsInterface.Units;
         public static void WriteQuad(Quad e, WriteContext translator)
         {
             using( var tmp = new Teigha.DatabaseServices.Face( new Teigha.Geometry.Point3d( e.Vertices[ 0 ].ToArray() ), new Teigha.Geometry.Point3d( e.Vertices[ 1 ].ToArray() ), new Teigha.Geometry.Point3d( e.Vertices[ 2 ].ToArray() ), new Teigha.Geometry.Point3d( e.Vertices[ 3 ].ToArray() ), ( e.VisibleEdgeFlag & 1 ) != 0, ( e.VisibleEdgeFlag & 2 ) != 0, ( e.VisibleEdgeFlag & 4 ) != 0, ( e.VisibleEdgeFlag & 8 ) != 0 ) ) {
-                translator.ja().AppendEntity( tmp );
+                translator.CurrentSpace().AppendEntity( tmp );
 
                 DimensionStyler.bq( e, tmp, translator );
             }
@@ -908,8 +908,8 @@ using Units = Teigha.GraphicsInterface.Units;
         public static void WriteRadialDim(RadialDim e, WriteContext translator)
         {
             using( var tmp = new Teigha.DatabaseServices.RadialDimension() ) {
-                tmp.SetDatabaseDefaults( translator.jb() );
-                translator.ja().AppendEntity( tmp );
+                tmp.SetDatabaseDefaults( translator.Database() );
+                translator.CurrentSpace().AppendEntity( tmp );
                 DimensionStyler.bq( (IEntity)e, tmp, translator );
 
                 Point3D p1, textmid;
@@ -962,11 +962,11 @@ using Units = Teigha.GraphicsInterface.Units;
         public static void WriteText(Text e, WriteContext translator)
         {
             using( var tmp = new Teigha.DatabaseServices.DBText() ) {
-                translator.ja().AppendEntity( tmp );
+                translator.CurrentSpace().AppendEntity( tmp );
 
                 tmp.TextString = e.TextString;
                 tmp.Position = Teigha.Geometry.Point3d.Origin;
-                tmp.WidthFactor = GetWidthFactor( e.WidthFactor, e.Style, translator.jf() );
+                tmp.WidthFactor = GetWidthFactor( e.WidthFactor, e.Style, translator.TextStyles() );
                 tmp.Height = e.Height;
                 
                 tmp.Justify = WriteAutodesk.hr( e.Alignment );
@@ -976,7 +976,7 @@ using Units = Teigha.GraphicsInterface.Units;
 
                 DimensionStyler.bq( e, tmp, translator );
 
-                tmp.TextStyleId = translator.io[ string.IsNullOrEmpty( e.Style ) ? ResourceStrings.GetString( 417744411 ) : e.Style ];
+                tmp.TextStyleId = translator.TextStyleIds[ string.IsNullOrEmpty( e.Style ) ? ResourceStrings.GetString( 417744411 ) : e.Style ];
             }
 		}
 
@@ -985,7 +985,7 @@ using Units = Teigha.GraphicsInterface.Units;
             // A triangle is written as a four-corner face with the third vertex repeated, and the
             // third edge flag is reused for the degenerate fourth edge.
             using( var tmp = new Teigha.DatabaseServices.Face( new Teigha.Geometry.Point3d( e.Vertices[ 0 ].ToArray() ), new Teigha.Geometry.Point3d( e.Vertices[ 1 ].ToArray() ), new Teigha.Geometry.Point3d( e.Vertices[ 2 ].ToArray() ), new Teigha.Geometry.Point3d( e.Vertices[ 2 ].ToArray() ), ( e.VisibleEdgeFlag & 1 ) != 0, ( e.VisibleEdgeFlag & 2 ) != 0, ( e.VisibleEdgeFlag & 4 ) != 0, ( e.VisibleEdgeFlag & 4 ) != 0 ) ) {
-                translator.ja().AppendEntity( tmp );
+                translator.CurrentSpace().AppendEntity( tmp );
                 DimensionStyler.bq( e, tmp, translator );
             }
         }
@@ -1020,7 +1020,7 @@ using Units = Teigha.GraphicsInterface.Units;
 
             using( var spline = new Teigha.DatabaseServices.Spline( e.Degree, e.IsRational, e.IsClosed, false, controlPoints, knots, controlWeights, 1e-9, 1e-9 ) ) {
                 DimensionStyler.bq( e, spline, translator );
-                translator.ja().AppendEntity( spline );
+                translator.CurrentSpace().AppendEntity( spline );
             }
         }
 
@@ -1129,8 +1129,8 @@ using Units = Teigha.GraphicsInterface.Units;
                 // surface.
                 if( newSurface != null )
                 {
-                    newSurface.SetDatabaseDefaults( translator.jb() );
-                    translator.ja().AppendEntity( newSurface );
+                    newSurface.SetDatabaseDefaults( translator.Database() );
+                    translator.CurrentSpace().AppendEntity( newSurface );
                     DimensionStyler.bq( e, newSurface, translator );
                 }
             }
@@ -1313,7 +1313,7 @@ using Units = Teigha.GraphicsInterface.Units;
 
         public static void WriteHatchRegion(HatchRegion e, WriteContext translator) {
             using ( var tmp = new Teigha.DatabaseServices.Hatch() ) {
-                tmp.SetDatabaseDefaults( translator.jb() );
+                tmp.SetDatabaseDefaults( translator.Database() );
                 tmp.Associative = false;
 
                 if( string.IsNullOrEmpty( e.HatchName ) )
@@ -1385,7 +1385,7 @@ using Units = Teigha.GraphicsInterface.Units;
                 }
                 // The loops are built in the flattened XY frame. The hatch is appended and then
                 // placed back into the region's plane.
-                translator.ja().AppendEntity( tmp );
+                translator.CurrentSpace().AppendEntity( tmp );
                 tmp.TransformBy( new Matrix3d( DimensionStyler.bq( e ) ) );
 
                 DimensionStyler.bq( e, tmp, translator );

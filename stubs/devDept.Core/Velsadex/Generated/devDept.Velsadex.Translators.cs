@@ -192,17 +192,17 @@ namespace devDept.Velsadex.Translators
         public WriteAutodesk(object p0, string fileName, global::devDept.Velsadex.Translators.WriteAutodesk.versionType loadedVersion, string fileCodePage, double velsadexVersion, bool createLayerOnXref, bool p6, global::devDept.Velsadex.Translators.lineWeightUnitsType milliMeter, bool p8) {  }
         public partial class WriteContext
         {
-            public dynamic jd() {  return global::Nothing.Value; }
-            public dynamic ja() {  return global::Nothing.Value; }
-            public dynamic jb() {  return null; }
-            public global::System.Collections.Generic.IDictionary<string, global::devDept.Velsadex.TextStyle> jf() {  return default(global::System.Collections.Generic.IDictionary<string, global::devDept.Velsadex.TextStyle>); }
-            public dynamic io = global::Nothing.Value;
-            public dynamic je() {  return global::Nothing.Value; }
-            public dynamic iz() {  return global::Nothing.Value; }
-            public dynamic iw(string style) {  return global::Nothing.Value; }
-            public dynamic iy() {  return global::Nothing.Value; }
-            public dynamic hz = global::Nothing.Value;
-            public dynamic iv() {  return global::Nothing.Value; }
+            public dynamic LayerIndexMap() {  return global::Nothing.Value; }
+            public dynamic CurrentSpace() {  return global::Nothing.Value; }
+            public dynamic Database() {  return null; }
+            public global::System.Collections.Generic.IDictionary<string, global::devDept.Velsadex.TextStyle> TextStyles() {  return default(global::System.Collections.Generic.IDictionary<string, global::devDept.Velsadex.TextStyle>); }
+            public dynamic TextStyleIds = global::Nothing.Value;
+            public dynamic Blocks() {  return global::Nothing.Value; }
+            public dynamic BlockRecords() {  return global::Nothing.Value; }
+            public dynamic GetTextStyle(string style) {  return global::Nothing.Value; }
+            public dynamic TempFolder() {  return global::Nothing.Value; }
+            public dynamic pictureCounter = global::Nothing.Value;
+            public dynamic ImageDictionaryId() {  return global::Nothing.Value; }
             public object it() {  return null; }
         }
         public enum blockExportType
