@@ -101,7 +101,7 @@ using Units = Teigha.GraphicsInterface.Units;
         {
             using( var tmp = new DBPoint(new Point3d(e.Vertices[0].ToArray())) ) {
                 translator.CurrentSpace().AppendEntity( tmp );
-                DimensionStyler.bq( e, tmp, translator );
+                DimensionStyler.CopyProperties( e, tmp, translator );
             }
         }
 
@@ -109,7 +109,7 @@ using Units = Teigha.GraphicsInterface.Units;
         {
             using( var tmp = new Teigha.DatabaseServices.Line(new Point3d(e.Vertices[ 0].ToArray()), new Point3d(e.Vertices[ 1].ToArray())) ) {
                 translator.CurrentSpace().AppendEntity(tmp);
-                DimensionStyler.bq(e, tmp, translator);
+                DimensionStyler.CopyProperties(e, tmp, translator);
             }
         }
 
@@ -121,7 +121,7 @@ using Units = Teigha.GraphicsInterface.Units;
                 tmp.UnitDir = new Vector3d( e.Direction.ToArray() );
 
                 translator.CurrentSpace().AppendEntity( tmp );
-                DimensionStyler.bq(e, tmp, translator);
+                DimensionStyler.CopyProperties(e, tmp, translator);
             }
         }
 
@@ -139,10 +139,10 @@ using Units = Teigha.GraphicsInterface.Units;
             // The arc is built at the origin in the XY plane and then placed by the entity's own
             // transformation. The domain values are passed as the start and end angles.
             using( var tmp = new Teigha.DatabaseServices.Arc( Teigha.Geometry.Point3d.Origin, e.Radius, e.Domain.t0, e.Domain.t1 ) ) {
-                tmp.TransformBy( new Matrix3d( DimensionStyler.bq( e ) ) );
+                tmp.TransformBy( new Matrix3d( DimensionStyler.PlaneMatrix( e ) ) );
 
                 translator.CurrentSpace().AppendEntity( tmp );
-                DimensionStyler.bq( e, tmp, translator );
+                DimensionStyler.CopyProperties( e, tmp, translator );
             }
         }
 
@@ -150,10 +150,10 @@ using Units = Teigha.GraphicsInterface.Units;
         {
             using( var tmp = new Teigha.DatabaseServices.Circle( Teigha.Geometry.Point3d.Origin, new Vector3d(0, 0, 1), e.Radius ) ) {
 
-                tmp.TransformBy( new Matrix3d( DimensionStyler.bq( e ) ) );
+                tmp.TransformBy( new Matrix3d( DimensionStyler.PlaneMatrix( e ) ) );
 
                 translator.CurrentSpace().AppendEntity( tmp );
-                DimensionStyler.bq( e, tmp, translator );
+                DimensionStyler.CopyProperties( e, tmp, translator );
             }
         }
 
@@ -185,8 +185,8 @@ using Units = Teigha.GraphicsInterface.Units;
 
 			using ( var tmp = new Teigha.DatabaseServices.Ellipse( Teigha.Geometry.Point3d.Origin, new Vector3d(0, 0, 1), major, ratio, sv0, ev0 ) ) {
                 translator.CurrentSpace().AppendEntity( tmp );
-                tmp.TransformBy( new Matrix3d( DimensionStyler.bq( e ) ) );
-                DimensionStyler.bq( e, tmp, translator );
+                tmp.TransformBy( new Matrix3d( DimensionStyler.PlaneMatrix( e ) ) );
+                DimensionStyler.CopyProperties( e, tmp, translator );
 			}
         }
 
@@ -200,8 +200,8 @@ using Units = Teigha.GraphicsInterface.Units;
 
             using( var tmp = new Teigha.DatabaseServices.Ellipse( Teigha.Geometry.Point3d.Origin, new Vector3d( 0, 0, 1 ), major, ratio, 0, Math.PI * 2 ) ) {
                 translator.CurrentSpace().AppendEntity( tmp );
-                tmp.TransformBy( new Matrix3d( DimensionStyler.bq( e ) ) );
-                DimensionStyler.bq( e, tmp, translator );
+                tmp.TransformBy( new Matrix3d( DimensionStyler.PlaneMatrix( e ) ) );
+                DimensionStyler.CopyProperties( e, tmp, translator );
             }
         }
 
@@ -232,7 +232,7 @@ using Units = Teigha.GraphicsInterface.Units;
             using ( var tmp = new Teigha.DatabaseServices.Point3AngularDimension() ) {
                 tmp.SetDatabaseDefaults( translator.Database() );
                 translator.CurrentSpace().AppendEntity( tmp );
-                DimensionStyler.bq( (IEntity)e, tmp, translator );
+                DimensionStyler.CopyProperties( (IEntity)e, tmp, translator );
 
                 Point3D ext1, ext2, arcMid, textMid;
                 ComputeAngularDimPoints( e, out ext1, out ext2, out arcMid, out textMid );
@@ -247,9 +247,9 @@ using Units = Teigha.GraphicsInterface.Units;
                 tmp.Dimexo = e.ExtLineOffset;
                 tmp.Dimexe = e.ExtLineExt;
 
-                DimensionStyler.bq( tmp, e.LeftArrowhead, e.RightArrowhead );
+                DimensionStyler.SetArrowheads( tmp, e.LeftArrowhead, e.RightArrowhead );
 
-                DimensionStyler.bq( e, tmp, translator ); 
+                DimensionStyler.CopyProperties( e, tmp, translator ); 
             }
         }
 
@@ -290,8 +290,8 @@ using Units = Teigha.GraphicsInterface.Units;
                 tmp.WidthFactor = GetWidthFactor( e.WidthFactor, e.Style, translator.TextStyles() );
                 tmp.Justify = WriteAutodesk.hr( e.Alignment );
 
-                tmp.TransformBy( new Matrix3d( DimensionStyler.bq( e ) ) );
-                DimensionStyler.bq( e, tmp, translator );
+                tmp.TransformBy( new Matrix3d( DimensionStyler.PlaneMatrix( e ) ) );
+                DimensionStyler.CopyProperties( e, tmp, translator );
 
                 tmp.TextStyleId = translator.TextStyleIds[ string.IsNullOrEmpty( e.Style ) ? ResourceStrings.GetString( 417744411 ) : e.Style ];
             }    
@@ -341,7 +341,7 @@ using Units = Teigha.GraphicsInterface.Units;
 
                 AttributeReferencesExport( e, translator, tmp, full, scx, scy, scz );
 
-                DimensionStyler.bq( e, tmp, translator );
+                DimensionStyler.CopyProperties( e, tmp, translator );
 
                 // if it is an xref, we have to set the blocktablerecord after the
                 // initial saving.
@@ -397,7 +397,7 @@ using Units = Teigha.GraphicsInterface.Units;
                         attadj[ 0, 2 ] /= scz; attadj[ 1, 2 ] /= scz; attadj[ 2, 2 ] /= scz;
 
                         tmp.TransformBy( new Matrix3d( attadj.MatrixAsVectorByRow ) );
-                        DimensionStyler.bq( attEnt, tmp, translator );
+                        DimensionStyler.CopyProperties( attEnt, tmp, translator );
                         tmp.TextStyleId = translator.TextStyleIds[ string.IsNullOrEmpty( attEnt.Style ) ?
                                                              ResourceStrings.GetString( 417744411 ) : attEnt.Style ];
                     }
@@ -471,7 +471,7 @@ using Units = Teigha.GraphicsInterface.Units;
                     Transformation planeFlat = new Transformation( plane.Origin, plane.AxisX, plane.AxisY, plane.AxisZ );
                     planeFlat.Transpose();
                     polyline.TransformBy( new Matrix3d( planeFlat.MatrixAsVectorByColumn ) );
-                    DimensionStyler.bq( e, polyline, translator );
+                    DimensionStyler.CopyProperties( e, polyline, translator );
                 }
             }
             else
@@ -494,7 +494,7 @@ using Units = Teigha.GraphicsInterface.Units;
             using ( var tmp = new Teigha.DatabaseServices.DiametricDimension() ) {
                 tmp.SetDatabaseDefaults( translator.Database() );
                 translator.CurrentSpace().AppendEntity( tmp );
-                DimensionStyler.bq( (IEntity)e, tmp, translator );
+                DimensionStyler.CopyProperties( (IEntity)e, tmp, translator );
 
                 Point3D textmid, chord2;
                 ComputeRadialDimPoints( e, true, out chord2, out textmid );
@@ -505,8 +505,8 @@ using Units = Teigha.GraphicsInterface.Units;
                 tmp.TextPosition = new Teigha.Geometry.Point3d( textmid.X, textmid.Y, 0 );
                 tmp.Dimcen = e.CenterMarkSize;
                 tmp.DimensionText = e.TextOverride;
-                DimensionStyler.bq( tmp, e.LeftArrowhead, e.RightArrowhead );
-                DimensionStyler.bq( e, tmp, translator );
+                DimensionStyler.SetArrowheads( tmp, e.LeftArrowhead, e.RightArrowhead );
+                DimensionStyler.CopyProperties( e, tmp, translator );
             }
         }
 
@@ -520,7 +520,7 @@ using Units = Teigha.GraphicsInterface.Units;
             using ( var tmp = new Teigha.DatabaseServices.RotatedDimension() ) {
                 tmp.SetDatabaseDefaults( translator.Database() );
                 translator.CurrentSpace().AppendEntity( tmp );
-                DimensionStyler.bq( (IEntity)e, tmp, translator );
+                DimensionStyler.CopyProperties( (IEntity)e, tmp, translator );
 
                 tmp.Rotation = 0;
 
@@ -540,11 +540,11 @@ using Units = Teigha.GraphicsInterface.Units;
                 tmp.Dimse1 = !e.ShowExtLine1;
                 tmp.Dimse2 = !e.ShowExtLine2;
 
-                DimensionStyler.bq( tmp, e.LeftArrowhead, e.RightArrowhead );
-                DimensionStyler.bq( e, tmp, translator );
+                DimensionStyler.SetArrowheads( tmp, e.LeftArrowhead, e.RightArrowhead );
+                DimensionStyler.CopyProperties( e, tmp, translator );
 
-                tmp.Dimtol = DimensionStyler.bq( e );
-                tmp.Dimlim = DimensionStyler.br( e );
+                tmp.Dimtol = DimensionStyler.GetDimtol( e );
+                tmp.Dimlim = DimensionStyler.GetDimlim( e );
                 tmp.Dimtp = e.UpperValue;
                 tmp.Dimtm = e.LowerValue;
             }
@@ -571,7 +571,7 @@ using Units = Teigha.GraphicsInterface.Units;
             using ( var tmp = new Teigha.DatabaseServices.OrdinateDimension() ) {
                 tmp.SetDatabaseDefaults( translator.Database() );
                 translator.CurrentSpace().AppendEntity( tmp );
-                DimensionStyler.bq( (IEntity)e, tmp, translator );
+                DimensionStyler.CopyProperties( (IEntity)e, tmp, translator );
 
                 // The X-axis flag is set directly from IsVertical.
                 tmp.UsingXAxis = e.IsVertical;
@@ -594,7 +594,7 @@ using Units = Teigha.GraphicsInterface.Units;
                 double rotationZ = Vector3D.AngleBetween( new Plane( Point3D.Origin, zAxis, xAxis ).AxisX, e.Plane.AxisX );
                 tmp.HorizontalRotation = rotationZ;
 
-                DimensionStyler.bq( e, tmp, translator );
+                DimensionStyler.CopyProperties( e, tmp, translator );
             }
         }
 
@@ -616,7 +616,7 @@ using Units = Teigha.GraphicsInterface.Units;
             using ( var tmp = new Teigha.DatabaseServices.Leader() ) {
                 tmp.SetDatabaseDefaults( translator.Database() );
                 translator.CurrentSpace().AppendEntity( tmp );
-                DimensionStyler.bq( e, tmp, translator );
+                DimensionStyler.CopyProperties( e, tmp, translator );
 
                 if( e.Vertices == null ) e.Regen( 0 );
 
@@ -640,7 +640,7 @@ using Units = Teigha.GraphicsInterface.Units;
                 }
 
                 tmp.Dimldrblk = left;
-                tmp.TransformBy( new Matrix3d( DimensionStyler.bq( e ) ) );
+                tmp.TransformBy( new Matrix3d( DimensionStyler.PlaneMatrix( e ) ) );
                 tmp.Dimscale = e.Scale;
                 tmp.Dimasz = e.ArrowheadSize;
             }
@@ -665,7 +665,7 @@ using Units = Teigha.GraphicsInterface.Units;
                         var pt = new Teigha.Geometry.Point2d( matPlane.Project( e.Vertices[ i ] ).ToArray() );
                         polyline.AddVertexAt( i, pt, 0, 0, 0 );
                     }
-                    DimensionStyler.bq( e, polyline, translator );
+                    DimensionStyler.CopyProperties( e, polyline, translator );
                 }
             }
             else {
@@ -679,7 +679,7 @@ using Units = Teigha.GraphicsInterface.Units;
                             polyline.AppendVertex( node );
                         }
                     }
-                    DimensionStyler.bq( e, polyline, translator );
+                    DimensionStyler.CopyProperties( e, polyline, translator );
                 }
             }
         }
@@ -709,9 +709,9 @@ using Units = Teigha.GraphicsInterface.Units;
                 tmp.Width = e.Width;
                 tmp.Location = Teigha.Geometry.Point3d.Origin;
 
-                tmp.TransformBy( new Matrix3d( DimensionStyler.bq( e ) ) );
+                tmp.TransformBy( new Matrix3d( DimensionStyler.PlaneMatrix( e ) ) );
 
-                DimensionStyler.bq( e, tmp, translator );
+                DimensionStyler.CopyProperties( e, tmp, translator );
 
                 tmp.TextStyleId = translator.TextStyleIds[ string.IsNullOrEmpty( e.Style ) ? ResourceStrings.GetString( 417744411 ) : e.Style ];
                 tmp.Attachment = WriteAutodesk.hr( e.Alignment );
@@ -830,7 +830,7 @@ using Units = Teigha.GraphicsInterface.Units;
                                 ImageDisplayOptions.ShowWhenNotAligned |
                                 ImageDisplayOptions.Transparency;
 
-                            DimensionStyler.bq( e, tmp, translator );
+                            DimensionStyler.CopyProperties( e, tmp, translator );
                         }
                     }
                 }
@@ -881,7 +881,7 @@ using Units = Teigha.GraphicsInterface.Units;
                                 tmp.Color = Teigha.Colors.Color.FromColorIndex( Teigha.Colors.ColorMethod.ByBlock, 0 );
                                 break;
                             case PointCloud.natureType.Colored:
-                                tmp.Color = DimensionStyler.bq( ( (PointRGB)p ).R, ( (PointRGB)p ).G, ( (PointRGB)p ).B, translator.it() );
+                                tmp.Color = DimensionStyler.ColorFromRgb( ( (PointRGB)p ).R, ( (PointRGB)p ).G, ( (PointRGB)p ).B, translator.it() );
                                 break;
                             }
                         }
@@ -889,7 +889,7 @@ using Units = Teigha.GraphicsInterface.Units;
 
                     using ( var block_ref = new Teigha.DatabaseServices.BlockReference( new Teigha.Geometry.Point3d( e.Vertices[ 0 ].ToArray() ), block.ObjectId ) ) {
                         translator.CurrentSpace().AppendEntity( block_ref );
-                        DimensionStyler.bq( e, block_ref, translator );
+                        DimensionStyler.CopyProperties( e, block_ref, translator );
                     }
                 }
             }
@@ -901,7 +901,7 @@ using Units = Teigha.GraphicsInterface.Units;
             using( var tmp = new Teigha.DatabaseServices.Face( new Teigha.Geometry.Point3d( e.Vertices[ 0 ].ToArray() ), new Teigha.Geometry.Point3d( e.Vertices[ 1 ].ToArray() ), new Teigha.Geometry.Point3d( e.Vertices[ 2 ].ToArray() ), new Teigha.Geometry.Point3d( e.Vertices[ 3 ].ToArray() ), ( e.VisibleEdgeFlag & 1 ) != 0, ( e.VisibleEdgeFlag & 2 ) != 0, ( e.VisibleEdgeFlag & 4 ) != 0, ( e.VisibleEdgeFlag & 8 ) != 0 ) ) {
                 translator.CurrentSpace().AppendEntity( tmp );
 
-                DimensionStyler.bq( e, tmp, translator );
+                DimensionStyler.CopyProperties( e, tmp, translator );
             }
         }
 
@@ -910,7 +910,7 @@ using Units = Teigha.GraphicsInterface.Units;
             using( var tmp = new Teigha.DatabaseServices.RadialDimension() ) {
                 tmp.SetDatabaseDefaults( translator.Database() );
                 translator.CurrentSpace().AppendEntity( tmp );
-                DimensionStyler.bq( (IEntity)e, tmp, translator );
+                DimensionStyler.CopyProperties( (IEntity)e, tmp, translator );
 
                 Point3D p1, textmid;
                 ComputeRadialDimPoints( e, false, out p1, out textmid );
@@ -921,9 +921,9 @@ using Units = Teigha.GraphicsInterface.Units;
                 tmp.TextPosition = new Teigha.Geometry.Point3d( textmid.X, textmid.Y, 0 );
                 tmp.Dimcen = e.CenterMarkSize;
                 tmp.DimensionText = e.TextOverride;
-                DimensionStyler.bq( tmp, e.Arrowhead, e.Arrowhead );
+                DimensionStyler.SetArrowheads( tmp, e.Arrowhead, e.Arrowhead );
 
-                DimensionStyler.bq( e, tmp, translator );
+                DimensionStyler.CopyProperties( e, tmp, translator );
             }
         }
 
@@ -970,11 +970,11 @@ using Units = Teigha.GraphicsInterface.Units;
                 tmp.Height = e.Height;
                 
                 tmp.Justify = WriteAutodesk.hr( e.Alignment );
-                tmp.TransformBy( new Matrix3d( DimensionStyler.bq( e ) ) );
+                tmp.TransformBy( new Matrix3d( DimensionStyler.PlaneMatrix( e ) ) );
                 tmp.IsMirroredInX = e.Backward;
                 tmp.IsMirroredInY = e.UpsideDown;
 
-                DimensionStyler.bq( e, tmp, translator );
+                DimensionStyler.CopyProperties( e, tmp, translator );
 
                 tmp.TextStyleId = translator.TextStyleIds[ string.IsNullOrEmpty( e.Style ) ? ResourceStrings.GetString( 417744411 ) : e.Style ];
             }
@@ -986,7 +986,7 @@ using Units = Teigha.GraphicsInterface.Units;
             // third edge flag is reused for the degenerate fourth edge.
             using( var tmp = new Teigha.DatabaseServices.Face( new Teigha.Geometry.Point3d( e.Vertices[ 0 ].ToArray() ), new Teigha.Geometry.Point3d( e.Vertices[ 1 ].ToArray() ), new Teigha.Geometry.Point3d( e.Vertices[ 2 ].ToArray() ), new Teigha.Geometry.Point3d( e.Vertices[ 2 ].ToArray() ), ( e.VisibleEdgeFlag & 1 ) != 0, ( e.VisibleEdgeFlag & 2 ) != 0, ( e.VisibleEdgeFlag & 4 ) != 0, ( e.VisibleEdgeFlag & 4 ) != 0 ) ) {
                 translator.CurrentSpace().AppendEntity( tmp );
-                DimensionStyler.bq( e, tmp, translator );
+                DimensionStyler.CopyProperties( e, tmp, translator );
             }
         }
 
@@ -1019,7 +1019,7 @@ using Units = Teigha.GraphicsInterface.Units;
             var knots = new Teigha.Geometry.DoubleCollection( e.KnotVector );
 
             using( var spline = new Teigha.DatabaseServices.Spline( e.Degree, e.IsRational, e.IsClosed, false, controlPoints, knots, controlWeights, 1e-9, 1e-9 ) ) {
-                DimensionStyler.bq( e, spline, translator );
+                DimensionStyler.CopyProperties( e, spline, translator );
                 translator.CurrentSpace().AppendEntity( spline );
             }
         }
@@ -1131,7 +1131,7 @@ using Units = Teigha.GraphicsInterface.Units;
                 {
                     newSurface.SetDatabaseDefaults( translator.Database() );
                     translator.CurrentSpace().AppendEntity( newSurface );
-                    DimensionStyler.bq( e, newSurface, translator );
+                    DimensionStyler.CopyProperties( e, newSurface, translator );
                 }
             }
 		}
@@ -1386,9 +1386,9 @@ using Units = Teigha.GraphicsInterface.Units;
                 // The loops are built in the flattened XY frame. The hatch is appended and then
                 // placed back into the region's plane.
                 translator.CurrentSpace().AppendEntity( tmp );
-                tmp.TransformBy( new Matrix3d( DimensionStyler.bq( e ) ) );
+                tmp.TransformBy( new Matrix3d( DimensionStyler.PlaneMatrix( e ) ) );
 
-                DimensionStyler.bq( e, tmp, translator );
+                DimensionStyler.CopyProperties( e, tmp, translator );
             }
         }
 

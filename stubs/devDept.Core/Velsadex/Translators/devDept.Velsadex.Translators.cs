@@ -32,46 +32,46 @@ namespace devDept.Velsadex.Translators
 {
     internal static class DimensionStyler
     {
-        public static void bq(object tmp, object leftArrowhead, object rightArrowhead) { }
-        public static void bq(global::devDept.Velsadex.Entities.Point e, object tmp, object translator) { }
-        public static void bq(global::devDept.Velsadex.Entities.Line e, object tmp, object translator) { }
-        public static void bq(global::devDept.Velsadex.Xline e, object tmp, object translator) { }
-        public static void bq(global::devDept.Velsadex.Entities.Arc e, object tmp, object translator) { }
-        public static void bq(global::devDept.Velsadex.Entities.Circle e, object tmp, object translator) { }
-        public static void bq(global::devDept.Velsadex.Entities.EllipticalArc e, object tmp, object translator) { }
-        public static void bq(global::devDept.Velsadex.Entities.Ellipse e, object tmp, object translator) { }
-        public static void bq(global::devDept.Velsadex.Entities.IEntity p0, object tmp, object translator) { }
-        public static void bq(global::devDept.Velsadex.Entities.AngularDim e, object tmp, object translator) { }
-        public static void bq(global::devDept.Velsadex.Entities.Attribute e, object tmp, object translator) { }
-        public static void bq(global::devDept.Velsadex.Entities.BlockReference e, object tmp, object translator) { }
-        public static void bq(global::devDept.Velsadex.AttributeReference attEnt, object tmp, object translator) { }
-        public static void bq(global::devDept.Velsadex.Entities.CompositeCurve e, object polyline, object translator) { }
-        public static void bq(global::devDept.Velsadex.Entities.DiametricDim e, object tmp, object translator) { }
-        public static void bq(global::devDept.Velsadex.Entities.LinearDim e, object tmp, object translator) { }
-        public static void bq(global::devDept.Velsadex.Entities.OrdinateDim e, object tmp, object translator) { }
-        public static void bq(global::devDept.Velsadex.Entities.Leader e, object tmp, object translator) { }
-        public static void bq(global::devDept.Velsadex.Entities.LinearPath e, object polyline, object translator) { }
-        public static void bq(global::devDept.Velsadex.Entities.MultilineText e, object tmp, object translator) { }
-        public static void bq(global::devDept.Velsadex.Entities.Picture e, object tmp, object translator) { }
-        public static void bq(global::devDept.Velsadex.Entities.PointCloud e, object block_ref, object translator) { }
-        public static void bq(global::devDept.Geometry.Quad e, object tmp, object translator) { }
-        public static void bq(global::devDept.Velsadex.Entities.RadialDim e, object tmp, object translator) { }
-        public static void bq(global::devDept.Velsadex.Entities.Text e, object tmp, object translator) { }
-        public static void bq(global::devDept.Geometry.Triangle e, object tmp, object translator) { }
-        public static void bq(global::devDept.Velsadex.Entities.Curve e, object spline, object translator) { }
-        public static void bq(global::devDept.Velsadex.Entities.Surface e, dynamic newSurface, object translator) { }
-        public static object bq(global::devDept.Velsadex.Entities.Arc e) {  return null; }
-        public static object bq(global::devDept.Velsadex.Entities.Circle e) {  return null; }
-        public static object bq(global::devDept.Velsadex.Entities.EllipticalArc e) {  return null; }
-        public static object bq(global::devDept.Velsadex.Entities.Ellipse e) {  return null; }
-        public static object bq(global::devDept.Velsadex.Entities.Attribute e) {  return null; }
-        public static dynamic bq(global::devDept.Velsadex.Entities.LinearDim e) {  return global::Nothing.Value; }
-        public static object bq(global::devDept.Velsadex.Entities.Leader e) {  return null; }
-        public static object bq(global::devDept.Velsadex.Entities.MultilineText e) {  return null; }
-        public static object bq(global::devDept.Velsadex.Entities.Text e) {  return null; }
-        public static object bq(object e) {  return null; }
-        public static dynamic br(global::devDept.Velsadex.Entities.LinearDim e) {  return global::Nothing.Value; }
-        public static dynamic bq(byte r, byte g, byte b, object p3) {  return global::Nothing.Value; }
+        public static void SetArrowheads(object tmp, object leftArrowhead, object rightArrowhead) { }
+        public static void CopyProperties(global::devDept.Velsadex.Entities.Point e, object tmp, object translator) { }
+        public static void CopyProperties(global::devDept.Velsadex.Entities.Line e, object tmp, object translator) { }
+        public static void CopyProperties(global::devDept.Velsadex.Xline e, object tmp, object translator) { }
+        public static void CopyProperties(global::devDept.Velsadex.Entities.Arc e, object tmp, object translator) { }
+        public static void CopyProperties(global::devDept.Velsadex.Entities.Circle e, object tmp, object translator) { }
+        public static void CopyProperties(global::devDept.Velsadex.Entities.EllipticalArc e, object tmp, object translator) { }
+        public static void CopyProperties(global::devDept.Velsadex.Entities.Ellipse e, object tmp, object translator) { }
+        public static void CopyProperties(global::devDept.Velsadex.Entities.IEntity p0, object tmp, object translator) { }
+        public static void CopyProperties(global::devDept.Velsadex.Entities.AngularDim e, object tmp, object translator) { }
+        public static void CopyProperties(global::devDept.Velsadex.Entities.Attribute e, object tmp, object translator) { }
+        public static void CopyProperties(global::devDept.Velsadex.Entities.BlockReference e, object tmp, object translator) { }
+        public static void CopyProperties(global::devDept.Velsadex.AttributeReference attEnt, object tmp, object translator) { }
+        public static void CopyProperties(global::devDept.Velsadex.Entities.CompositeCurve e, object polyline, object translator) { }
+        public static void CopyProperties(global::devDept.Velsadex.Entities.DiametricDim e, object tmp, object translator) { }
+        public static void CopyProperties(global::devDept.Velsadex.Entities.LinearDim e, object tmp, object translator) { }
+        public static void CopyProperties(global::devDept.Velsadex.Entities.OrdinateDim e, object tmp, object translator) { }
+        public static void CopyProperties(global::devDept.Velsadex.Entities.Leader e, object tmp, object translator) { }
+        public static void CopyProperties(global::devDept.Velsadex.Entities.LinearPath e, object polyline, object translator) { }
+        public static void CopyProperties(global::devDept.Velsadex.Entities.MultilineText e, object tmp, object translator) { }
+        public static void CopyProperties(global::devDept.Velsadex.Entities.Picture e, object tmp, object translator) { }
+        public static void CopyProperties(global::devDept.Velsadex.Entities.PointCloud e, object block_ref, object translator) { }
+        public static void CopyProperties(global::devDept.Geometry.Quad e, object tmp, object translator) { }
+        public static void CopyProperties(global::devDept.Velsadex.Entities.RadialDim e, object tmp, object translator) { }
+        public static void CopyProperties(global::devDept.Velsadex.Entities.Text e, object tmp, object translator) { }
+        public static void CopyProperties(global::devDept.Geometry.Triangle e, object tmp, object translator) { }
+        public static void CopyProperties(global::devDept.Velsadex.Entities.Curve e, object spline, object translator) { }
+        public static void CopyProperties(global::devDept.Velsadex.Entities.Surface e, dynamic newSurface, object translator) { }
+        public static object PlaneMatrix(global::devDept.Velsadex.Entities.Arc e) {  return null; }
+        public static object PlaneMatrix(global::devDept.Velsadex.Entities.Circle e) {  return null; }
+        public static object PlaneMatrix(global::devDept.Velsadex.Entities.EllipticalArc e) {  return null; }
+        public static object PlaneMatrix(global::devDept.Velsadex.Entities.Ellipse e) {  return null; }
+        public static object PlaneMatrix(global::devDept.Velsadex.Entities.Attribute e) {  return null; }
+        public static dynamic GetDimtol(global::devDept.Velsadex.Entities.LinearDim e) {  return global::Nothing.Value; }
+        public static object PlaneMatrix(global::devDept.Velsadex.Entities.Leader e) {  return null; }
+        public static object PlaneMatrix(global::devDept.Velsadex.Entities.MultilineText e) {  return null; }
+        public static object PlaneMatrix(global::devDept.Velsadex.Entities.Text e) {  return null; }
+        public static object PlaneMatrix(object e) {  return null; }
+        public static dynamic GetDimlim(global::devDept.Velsadex.Entities.LinearDim e) {  return global::Nothing.Value; }
+        public static dynamic ColorFromRgb(byte r, byte g, byte b, object p3) {  return global::Nothing.Value; }
     }
 
 }
