@@ -11,18 +11,18 @@ namespace devDept.Graphics
         {
             // Each 0..255 byte channel is mapped to a float in 0..1. For example, 128 becomes
             // about 0.502.
-            return new Color4D((float)((double)color.R / 255.0), (float)((double)color.G / 255.0), (float)((double)color.B / 255.0), (float)((double)color.A / 255.0));
+            return new Color4D((float)(color.R / 255.0), (float)(color.G / 255.0), (float)(color.B / 255.0), (float)(color.A / 255.0));
         }
 
         internal static Color4D ToColor4D(byte r, byte g, byte b)
         {
             // Alpha is fixed at fully opaque.
-            return new Color4D((float)((double)r / 255.0), (float)((double)g / 255.0), (float)((double)b / 255.0), 1f);
+            return new Color4D((float)(r / 255.0), (float)(g / 255.0), (float)(b / 255.0), 1f);
         }
 
         internal static Color4D ToColor4D(byte r, byte g, byte b, byte alpha)
         {
-            return new Color4D((float)((double)r / 255.0), (float)((double)g / 255.0), (float)((double)b / 255.0), (float)((double)alpha / 255.0));
+            return new Color4D((float)(r / 255.0), (float)(g / 255.0), (float)(b / 255.0), (float)(alpha / 255.0));
         }
 
         internal static float[] GetVertexData(IList<Point2D> points)
@@ -177,7 +177,7 @@ namespace devDept.Graphics
                     for (int i = 0; i < triangles.Count; i++)
                     {
                         RichSmoothTriangle richSmoothTriangle2 = (RichSmoothTriangle)(object)triangles[i];
-                        AddTriangleData(array, vertices[((IndexLine)richSmoothTriangle2).V1], vertices[((IndexLine)richSmoothTriangle2).V2], vertices[((IndexTriangle)richSmoothTriangle2).V3], normals[((SmoothTriangle)richSmoothTriangle2).N1], normals[((SmoothTriangle)richSmoothTriangle2).N2], normals[((SmoothTriangle)richSmoothTriangle2).N3], texCoords[richSmoothTriangle2.T1], texCoords[richSmoothTriangle2.T2], texCoords[richSmoothTriangle2.T3], ref offset);
+                        AddTriangleData(array, vertices[richSmoothTriangle2.V1], vertices[richSmoothTriangle2.V2], vertices[richSmoothTriangle2.V3], normals[richSmoothTriangle2.N1], normals[richSmoothTriangle2.N2], normals[richSmoothTriangle2.N3], texCoords[richSmoothTriangle2.T1], texCoords[richSmoothTriangle2.T2], texCoords[richSmoothTriangle2.T3], ref offset);
                     }
                 }
                 else
@@ -186,7 +186,7 @@ namespace devDept.Graphics
                     for (int j = 0; j < triangles.Count; j++)
                     {
                         RichSmoothTriangle richSmoothTriangle3 = (RichSmoothTriangle)(object)triangles[j];
-                        AddTriangleData(array, vertices[((IndexLine)richSmoothTriangle3).V1], vertices[((IndexLine)richSmoothTriangle3).V2], vertices[((IndexTriangle)richSmoothTriangle3).V3], normals[((SmoothTriangle)richSmoothTriangle3).N1], normals[((SmoothTriangle)richSmoothTriangle3).N2], normals[((SmoothTriangle)richSmoothTriangle3).N3], ref offset);
+                        AddTriangleData(array, vertices[richSmoothTriangle3.V1], vertices[richSmoothTriangle3.V2], vertices[richSmoothTriangle3.V3], normals[richSmoothTriangle3.N1], normals[richSmoothTriangle3.N2], normals[richSmoothTriangle3.N3], ref offset);
                     }
                 }
             }
@@ -202,16 +202,16 @@ namespace devDept.Graphics
             for (int i = 0; i < count; i++)
             {
                 IndexTriangle indexTriangle = triangles[i];
-                PointNormalUv pointNormalUv = (PointNormalUv)(object)vertices[((IndexLine)indexTriangle).V1];
+                PointNormalUv pointNormalUv = (PointNormalUv)(object)vertices[indexTriangle.V1];
                 // The texture coordinate is offset plus stored UV times scale. For example, U =
                 // 0.5 with scaleU = 2 and offsetU = 0.1 gives 1.1. Only the V value is flipped
                 // later, in Append(PointF).
-                PointF p = new PointF(offsetU + (float)((PointU)pointNormalUv).U * scaleU, offsetV + (float)((PointUv)pointNormalUv).V * scaleV);
-                PointNormalUv pointNormalUv2 = (PointNormalUv)(object)vertices[((IndexLine)indexTriangle).V2];
-                PointF p2 = new PointF(offsetU + (float)((PointU)pointNormalUv2).U * scaleU, offsetV + (float)((PointUv)pointNormalUv2).V * scaleV);
+                PointF p = new PointF(offsetU + (float)pointNormalUv.U * scaleU, offsetV + (float)pointNormalUv.V * scaleV);
+                PointNormalUv pointNormalUv2 = (PointNormalUv)(object)vertices[indexTriangle.V2];
+                PointF p2 = new PointF(offsetU + (float)pointNormalUv2.U * scaleU, offsetV + (float)pointNormalUv2.V * scaleV);
                 PointNormalUv pointNormalUv3 = (PointNormalUv)(object)vertices[indexTriangle.V3];
-                PointF p3 = new PointF(offsetU + (float)((PointU)pointNormalUv3).U * scaleU, offsetV + (float)((PointUv)pointNormalUv3).V * scaleV);
-                AddTriangleData(array, (Point3D)pointNormalUv, (Point3D)pointNormalUv2, (Point3D)pointNormalUv3, pointNormalUv.Normal, pointNormalUv2.Normal, pointNormalUv3.Normal, p, p2, p3, ref offset);
+                PointF p3 = new PointF(offsetU + (float)pointNormalUv3.U * scaleU, offsetV + (float)pointNormalUv3.V * scaleV);
+                AddTriangleData(array, pointNormalUv, pointNormalUv2, pointNormalUv3, pointNormalUv.Normal, pointNormalUv2.Normal, pointNormalUv3.Normal, p, p2, p3, ref offset);
             }
 
             return array;
@@ -233,16 +233,16 @@ namespace devDept.Graphics
                 for (int i = 0; i < triangles.Count; i++)
                 {
                     IndexTriangle indexTriangle = triangles[i];
-                    pointNormalUv = (PointNormalUv)(object)vertices[((IndexLine)indexTriangle).V1];
-                    PointF p = new PointF(offsetU + (float)((PointU)pointNormalUv).U * scaleU, offsetV + (float)((PointUv)pointNormalUv).V * scaleV);
-                    pointNormalUv2 = (PointNormalUv)(object)vertices[((IndexLine)indexTriangle).V2];
-                    PointF p2 = new PointF(offsetU + (float)((PointU)pointNormalUv2).U * scaleU, offsetV + (float)((PointUv)pointNormalUv2).V * scaleV);
+                    pointNormalUv = (PointNormalUv)(object)vertices[indexTriangle.V1];
+                    PointF p = new PointF(offsetU + (float)pointNormalUv.U * scaleU, offsetV + (float)pointNormalUv.V * scaleV);
+                    pointNormalUv2 = (PointNormalUv)(object)vertices[indexTriangle.V2];
+                    PointF p2 = new PointF(offsetU + (float)pointNormalUv2.U * scaleU, offsetV + (float)pointNormalUv2.V * scaleV);
                     pointNormalUv3 = (PointNormalUv)(object)vertices[indexTriangle.V3];
-                    PointF p3 = new PointF(offsetU + (float)((PointU)pointNormalUv3).U * scaleU, offsetV + (float)((PointUv)pointNormalUv3).V * scaleV);
+                    PointF p3 = new PointF(offsetU + (float)pointNormalUv3.U * scaleU, offsetV + (float)pointNormalUv3.V * scaleV);
                     // Vertices 2 and 3 swap places, together with their normals and texture
                     // coordinates, so the triangle's winding reverses and its back face is the one
                     // drawn. The matching GetRichSmoothTriangleData keeps the V1, V2, V3 order.
-                    AddTriangleData(array, (Point3D)pointNormalUv, (Point3D)pointNormalUv3, (Point3D)pointNormalUv2, pointNormalUv.Normal, pointNormalUv3.Normal, pointNormalUv2.Normal, p, p3, p2, ref offset);
+                    AddTriangleData(array, pointNormalUv, pointNormalUv3, pointNormalUv2, pointNormalUv.Normal, pointNormalUv3.Normal, pointNormalUv2.Normal, p, p3, p2, ref offset);
                 }
             }
 
@@ -277,7 +277,7 @@ namespace devDept.Graphics
                         // triangle's position in the list, not by a normal index stored on the
                         // triangle.
                         normal = normals[i];
-                        AddTriangleData(array, vertices[((IndexLine)richTriangle).V1], vertices[((IndexLine)richTriangle).V2], vertices[((IndexTriangle)richTriangle).V3], normal, texCoords[richTriangle.T1], texCoords[richTriangle.T2], texCoords[richTriangle.T3], ref offset);
+                        AddTriangleData(array, vertices[richTriangle.V1], vertices[richTriangle.V2], vertices[richTriangle.V3], normal, texCoords[richTriangle.T1], texCoords[richTriangle.T2], texCoords[richTriangle.T3], ref offset);
                     }
                 }
                 else
@@ -287,7 +287,7 @@ namespace devDept.Graphics
                     {
                         RichTriangle richTriangle3 = (RichTriangle)(object)triangles[j];
                         normal = normals[j];
-                        AddTriangleData(array, vertices[((IndexLine)richTriangle3).V1], vertices[((IndexLine)richTriangle3).V2], vertices[((IndexTriangle)richTriangle3).V3], normal, ref offset);
+                        AddTriangleData(array, vertices[richTriangle3.V1], vertices[richTriangle3.V2], vertices[richTriangle3.V3], normal, ref offset);
                     }
                 }
             }
@@ -306,7 +306,7 @@ namespace devDept.Graphics
                 SmoothTriangle smoothTriangle = (SmoothTriangle)(object)triangles[i];
                 // Vertex colours come from the PointRGB vertices, while the alpha argument is the
                 // same for the whole mesh.
-                AddTriangleDataRGB(array, (PointRGB)(object)vertices[((IndexLine)smoothTriangle).V1], (PointRGB)(object)vertices[((IndexLine)smoothTriangle).V2], (PointRGB)(object)vertices[((IndexTriangle)smoothTriangle).V3], normals[smoothTriangle.N1], normals[smoothTriangle.N2], normals[smoothTriangle.N3], ref offset, alpha);
+                AddTriangleDataRGB(array, (PointRGB)(object)vertices[smoothTriangle.V1], (PointRGB)(object)vertices[smoothTriangle.V2], (PointRGB)(object)vertices[smoothTriangle.V3], normals[smoothTriangle.N1], normals[smoothTriangle.N2], normals[smoothTriangle.N3], ref offset, alpha);
             }
 
             return array;
@@ -319,7 +319,7 @@ namespace devDept.Graphics
             for (int i = 0; i < triangles.Count; i++)
             {
                 IndexTriangle indexTriangle = triangles[i];
-                AddTriangleDataRGB(array, (PointNormalUv)(object)vertices[((IndexLine)indexTriangle).V1], (PointNormalUv)(object)vertices[((IndexLine)indexTriangle).V2], (PointNormalUv)(object)vertices[indexTriangle.V3], colorMap, ref offset);
+                AddTriangleDataRGB(array, (PointNormalUv)(object)vertices[indexTriangle.V1], (PointNormalUv)(object)vertices[indexTriangle.V2], (PointNormalUv)(object)vertices[indexTriangle.V3], colorMap, ref offset);
             }
 
             return array;
@@ -334,7 +334,7 @@ namespace devDept.Graphics
                 IndexTriangle indexTriangle = triangles[i];
                 // Passing V3 before V2 reverses the winding compared with
                 // GetCurvatureMapTriangleData. The normals themselves are left as they are.
-                AddTriangleDataRGB(array, (PointNormalUv)(object)vertices[((IndexLine)indexTriangle).V1], (PointNormalUv)(object)vertices[indexTriangle.V3], (PointNormalUv)(object)vertices[((IndexLine)indexTriangle).V2], colorMap, ref offset);
+                AddTriangleDataRGB(array, (PointNormalUv)(object)vertices[indexTriangle.V1], (PointNormalUv)(object)vertices[indexTriangle.V3], (PointNormalUv)(object)vertices[indexTriangle.V2], colorMap, ref offset);
             }
 
             return array;
@@ -349,7 +349,7 @@ namespace devDept.Graphics
                 IndexTriangle indexTriangle = triangles[i];
                 // The face normal comes from normals[i], so normals must line up one-to-one with
                 // triangles.
-                AddTriangleDataRGB(array, (PointRGB)(object)vertices[((IndexLine)indexTriangle).V1], (PointRGB)(object)vertices[((IndexLine)indexTriangle).V2], (PointRGB)(object)vertices[indexTriangle.V3], normals[i], ref offset, alpha);
+                AddTriangleDataRGB(array, (PointRGB)(object)vertices[indexTriangle.V1], (PointRGB)(object)vertices[indexTriangle.V2], (PointRGB)(object)vertices[indexTriangle.V3], normals[i], ref offset, alpha);
             }
 
             return array;
@@ -363,7 +363,7 @@ namespace devDept.Graphics
             // colour per face is repeated on all three vertices.
             foreach (ColorSmoothTriangle item in triangles)
             {
-                AddTriangleData(array, vertices[((IndexLine)item).V1], vertices[((IndexLine)item).V2], vertices[((IndexTriangle)item).V3], normals[((SmoothTriangle)item).N1], normals[((SmoothTriangle)item).N2], normals[((SmoothTriangle)item).N3], item.R, item.G, item.B, ref offset);
+                AddTriangleData(array, vertices[item.V1], vertices[item.V2], vertices[item.V3], normals[item.N1], normals[item.N2], normals[item.N3], item.R, item.G, item.B, ref offset);
             }
 
             return array;
@@ -376,7 +376,7 @@ namespace devDept.Graphics
             for (int i = 0; i < triangles.Count; i++)
             {
                 ColorTriangle colorTriangle = (ColorTriangle)(object)triangles[i];
-                AddTriangleData(array, vertices[((IndexLine)colorTriangle).V1], vertices[((IndexLine)colorTriangle).V2], vertices[((IndexTriangle)colorTriangle).V3], normals[i], colorTriangle.R, colorTriangle.G, colorTriangle.B, ref offset);
+                AddTriangleData(array, vertices[colorTriangle.V1], vertices[colorTriangle.V2], vertices[colorTriangle.V3], normals[i], colorTriangle.R, colorTriangle.G, colorTriangle.B, ref offset);
             }
 
             return array;
@@ -390,7 +390,7 @@ namespace devDept.Graphics
             float[] array = new float[(triangles.Count * 3) * 6];
             foreach (SmoothTriangle item in triangles)
             {
-                AddTriangleData(array, vertices[((IndexLine)item).V1], vertices[((IndexLine)item).V2], vertices[((IndexTriangle)item).V3], normals[item.N1], normals[item.N2], normals[item.N3], ref offset);
+                AddTriangleData(array, vertices[item.V1], vertices[item.V2], vertices[item.V3], normals[item.N1], normals[item.N2], normals[item.N3], ref offset);
             }
 
             return array;
@@ -407,8 +407,8 @@ namespace devDept.Graphics
             int offset = 0;
             foreach (IndexTriangle triangle in triangles)
             {
-                pointNormalUv = (PointNormalUv)(object)vertices[((IndexLine)triangle).V1];
-                pointNormalUv2 = (PointNormalUv)(object)vertices[((IndexLine)triangle).V2];
+                pointNormalUv = (PointNormalUv)(object)vertices[triangle.V1];
+                pointNormalUv2 = (PointNormalUv)(object)vertices[triangle.V2];
                 pointNormalUv3 = (PointNormalUv)(object)vertices[triangle.V3];
                 AddTriangleData(array, pointNormalUv, pointNormalUv2, pointNormalUv3, ref offset);
             }
@@ -425,8 +425,8 @@ namespace devDept.Graphics
             int offset = 0;
             foreach (IndexTriangle triangle in triangles)
             {
-                pointNormalUv = (PointNormalUv)(object)vertices[((IndexLine)triangle).V1];
-                pointNormalUv2 = (PointNormalUv)(object)vertices[((IndexLine)triangle).V2];
+                pointNormalUv = (PointNormalUv)(object)vertices[triangle.V1];
+                pointNormalUv2 = (PointNormalUv)(object)vertices[triangle.V2];
                 pointNormalUv3 = (PointNormalUv)(object)vertices[triangle.V3];
                 AddTriangleInvData(array, pointNormalUv, pointNormalUv2, pointNormalUv3, ref offset);
             }
@@ -446,7 +446,7 @@ namespace devDept.Graphics
             for (int i = 0; i < count; i++)
             {
                 indexTriangle = triangles[i];
-                AddTriangleData(array, vertices[((IndexLine)indexTriangle).V1], vertices[((IndexLine)indexTriangle).V2], vertices[indexTriangle.V3], normals[i], ref offset);
+                AddTriangleData(array, vertices[indexTriangle.V1], vertices[indexTriangle.V2], vertices[indexTriangle.V3], normals[i], ref offset);
             }
 
             return array;
@@ -611,23 +611,23 @@ namespace devDept.Graphics
         /// </summary>
         internal static void Append(int[] data, IndexTriangle triangle, ref int count)
         {
-            data[count++] = ((IndexLine)triangle).V1;
-            data[count++] = ((IndexLine)triangle).V2;
+            data[count++] = triangle.V1;
+            data[count++] = triangle.V2;
             data[count++] = triangle.V3;
         }
 
         internal static void Append(float[] data, Point3D point, ref int count)
         {
-            data[count++] = (float)((Point2D)point).X;
-            data[count++] = (float)((Point2D)point).Y;
+            data[count++] = (float)point.X;
+            data[count++] = (float)point.Y;
             data[count++] = (float)point.Z;
         }
 
         internal static void Append(float[] data, PointRGB point, ref int count)
         {
-            data[count++] = (float)((Point2D)point).X;
-            data[count++] = (float)((Point2D)point).Y;
-            data[count++] = (float)((Point3D)point).Z;
+            data[count++] = (float)point.X;
+            data[count++] = (float)point.Y;
+            data[count++] = (float)point.Z;
             // The colour is normalised to 0..1 and alpha is always 1, which gives the 7-float
             // PointRGB layout.
             data[count++] = point.R / 255f;
@@ -653,9 +653,9 @@ namespace devDept.Graphics
 
         internal static void Append(float[] data, Vector3D vector, ref int count)
         {
-            data[count++] = (float)((Point2D)vector).X;
-            data[count++] = (float)((Point2D)vector).Y;
-            data[count++] = (float)((Point3D)vector).Z;
+            data[count++] = (float)vector.X;
+            data[count++] = (float)vector.Y;
+            data[count++] = (float)vector.Z;
         }
 
         internal static void Append(float[] data, double x, double y, double z, ref int count)
@@ -727,12 +727,12 @@ namespace devDept.Graphics
             for (i = 0; i < lines.Count; i++)
             {
                 point3D = vertices[lines[i].V1];
-                array[offset++] = (float)((Point2D)point3D).X;
-                array[offset++] = (float)((Point2D)point3D).Y;
+                array[offset++] = (float)point3D.X;
+                array[offset++] = (float)point3D.Y;
                 array[offset++] = (float)point3D.Z;
                 point3D = vertices[lines[i].V2];
-                array[offset++] = (float)((Point2D)point3D).X;
-                array[offset++] = (float)((Point2D)point3D).Y;
+                array[offset++] = (float)point3D.X;
+                array[offset++] = (float)point3D.Y;
                 array[offset++] = (float)point3D.Z;
             }
 
@@ -809,9 +809,9 @@ namespace devDept.Graphics
                 array[offset++] = pointWithDisplacement.DisplacementY(amplification);
                 array[offset++] = pointWithDisplacement.DisplacementZ(amplification);
                 Vector3D vector3D = normals[i];
-                array[offset++] = (float)((Point2D)vector3D).X;
-                array[offset++] = (float)((Point2D)vector3D).Y;
-                array[offset++] = (float)((Point3D)vector3D).Z;
+                array[offset++] = (float)vector3D.X;
+                array[offset++] = (float)vector3D.Y;
+                array[offset++] = (float)vector3D.Z;
                 array[offset++] = color4D.R;
                 array[offset++] = color4D.G;
                 array[offset++] = color4D.B;
@@ -838,9 +838,9 @@ namespace devDept.Graphics
                 array[offset++] = pointWithDisplacement.DisplacementY(amplification);
                 array[offset++] = pointWithDisplacement.DisplacementZ(amplification);
                 Vector3D vector3D = normals[i];
-                array[offset++] = (float)((Point2D)vector3D).X;
-                array[offset++] = (float)((Point2D)vector3D).Y;
-                array[offset++] = (float)((Point3D)vector3D).Z;
+                array[offset++] = (float)vector3D.X;
+                array[offset++] = (float)vector3D.Y;
+                array[offset++] = (float)vector3D.Z;
                 array[offset++] = color4D.R;
                 array[offset++] = color4D.G;
                 array[offset++] = color4D.B;
@@ -865,9 +865,9 @@ namespace devDept.Graphics
                 array[offset++] = pointWithDisplacement.DisplacementY(amplification);
                 array[offset++] = pointWithDisplacement.DisplacementZ(amplification);
                 Vector3D vector3D = normals[i];
-                array[offset++] = (float)((Point2D)vector3D).X;
-                array[offset++] = (float)((Point2D)vector3D).Y;
-                array[offset++] = (float)((Point3D)vector3D).Z;
+                array[offset++] = (float)vector3D.X;
+                array[offset++] = (float)vector3D.Y;
+                array[offset++] = (float)vector3D.Z;
             }
 
             vertexCount = points.Length;
@@ -889,9 +889,9 @@ namespace devDept.Graphics
                 array[offset++] = pointWithDisplacement.DisplacementY(amplification);
                 array[offset++] = pointWithDisplacement.DisplacementZ(amplification);
                 Vector3D vector3D = normals[i];
-                array[offset++] = (float)((Point2D)vector3D).X;
-                array[offset++] = (float)((Point2D)vector3D).Y;
-                array[offset++] = (float)((Point3D)vector3D).Z;
+                array[offset++] = (float)vector3D.X;
+                array[offset++] = (float)vector3D.Y;
+                array[offset++] = (float)vector3D.Z;
                 array[offset++] = values[i];
             }
 
