@@ -288,7 +288,7 @@ using Units = Teigha.GraphicsInterface.Units;
                 tmp.IsMirroredInX = e.Backward;
                 tmp.IsMirroredInY = e.UpsideDown;
                 tmp.WidthFactor = GetWidthFactor( e.WidthFactor, e.Style, translator.TextStyles() );
-                tmp.Justify = WriteAutodesk.hr( e.Alignment );
+                tmp.Justify = WriteAutodesk.ToAttachmentPoint( e.Alignment );
 
                 tmp.TransformBy( new Matrix3d( DimensionStyler.PlaneMatrix( e ) ) );
                 DimensionStyler.CopyProperties( e, tmp, translator );
@@ -299,7 +299,7 @@ using Units = Teigha.GraphicsInterface.Units;
 
         public static void WriteBar(Bar e, WriteContext translator)
         {
-            WriteAutodesk.hr( e, e.Vertices, e.Triangles, translator );
+            WriteAutodesk.WriteTriangles( e, e.Vertices, e.Triangles, translator );
         }
 
         public static void WriteBlockReference(BlockReference e, WriteContext translator)
@@ -312,7 +312,7 @@ using Units = Teigha.GraphicsInterface.Units;
             double scx = e.ScaleFactorX, scy = e.ScaleFactorY, scz = e.ScaleFactorZ;
 
 
-            var blockId = WriteAutodesk.hr( translator.Database(), e.BlockName.Trim() );
+            var blockId = WriteAutodesk.GetBlockId( translator.Database(), e.BlockName.Trim() );
 
             using( var tmp = new Teigha.DatabaseServices.BlockReference( Teigha.Geometry.Point3d.Origin, blockId ) ) {
                 translator.CurrentSpace().AppendEntity( tmp );
@@ -381,7 +381,7 @@ using Units = Teigha.GraphicsInterface.Units;
                         var wf = GetWidthFactor( attEnt.WidthFactor, attEnt.Style, translator.TextStyles() );
 
                         tmp.WidthFactor = wf * scx / scy;
-                        tmp.Justify = WriteAutodesk.hr( attEnt.Alignment );
+                        tmp.Justify = WriteAutodesk.ToAttachmentPoint( attEnt.Alignment );
 
 
                         Plane plane = attEnt.Plane;
@@ -512,7 +512,7 @@ using Units = Teigha.GraphicsInterface.Units;
 
         public static void WriteJoint(Joint e, WriteContext translator)
         {
-            WriteAutodesk.hr( e, e.Vertices, e.Triangles, translator );
+            WriteAutodesk.WriteTriangles( e, e.Vertices, e.Triangles, translator );
         }
 
         public static void WriteLinearDim(LinearDim e, WriteContext translator)
@@ -714,7 +714,7 @@ using Units = Teigha.GraphicsInterface.Units;
                 DimensionStyler.CopyProperties( e, tmp, translator );
 
                 tmp.TextStyleId = translator.TextStyleIds[ string.IsNullOrEmpty( e.Style ) ? ResourceStrings.GetString( 417744411 ) : e.Style ];
-                tmp.Attachment = WriteAutodesk.hr( e.Alignment );
+                tmp.Attachment = WriteAutodesk.ToAttachmentPoint( e.Alignment );
             }
         }
 
@@ -956,7 +956,7 @@ using Units = Teigha.GraphicsInterface.Units;
 
         public static void WriteRegion(Region e, WriteContext translator)
         {
-            WriteAutodesk.hr( e, e.Vertices, e.Triangles, translator );
+            WriteAutodesk.WriteTriangles( e, e.Vertices, e.Triangles, translator );
         }
 
         public static void WriteText(Text e, WriteContext translator)
@@ -969,7 +969,7 @@ using Units = Teigha.GraphicsInterface.Units;
                 tmp.WidthFactor = GetWidthFactor( e.WidthFactor, e.Style, translator.TextStyles() );
                 tmp.Height = e.Height;
                 
-                tmp.Justify = WriteAutodesk.hr( e.Alignment );
+                tmp.Justify = WriteAutodesk.ToAttachmentPoint( e.Alignment );
                 tmp.TransformBy( new Matrix3d( DimensionStyler.PlaneMatrix( e ) ) );
                 tmp.IsMirroredInX = e.Backward;
                 tmp.IsMirroredInY = e.UpsideDown;
@@ -998,7 +998,7 @@ using Units = Teigha.GraphicsInterface.Units;
 
         public static void WriteMesh(Mesh e, WriteContext translator)
         {
-            WriteAutodesk.hr( e, e.Vertices, e.Triangles, translator );
+            WriteAutodesk.WriteTriangles( e, e.Vertices, e.Triangles, translator );
         }
 
         public static void WriteSpline(Curve e, WriteContext translator)

@@ -166,13 +166,13 @@ namespace devDept.Velsadex.Translators
         public dynamic DimensionStyler = global::Nothing.Value;
         public void WriteDatabase(string fileName, global::System.Collections.Generic.List<global::devDept.Velsadex.Entities.Entity> entities, global::System.ComponentModel.BackgroundWorker worker, global::System.ComponentModel.DoWorkEventArgs doWorkEventArgs, object dwg, global::devDept.Velsadex.Translators.LayerListWithMapping layersToSave, global::System.Collections.Generic.Dictionary<int, int> indexMap, global::System.Collections.Generic.IDictionary<string, global::devDept.Velsadex.Block> blockDict, global::System.Collections.Generic.Dictionary<string, string> nameMap, global::System.Collections.Generic.IDictionary<string, global::devDept.Velsadex.TextStyle> textStyleDict, global::System.Collections.Generic.IDictionary<string, global::devDept.Velsadex.LinePattern> lineTypeDict, object attributeReferenceVisibilityMode, bool p12) { }
         public dynamic AttributeReferenceVisibilityMode = global::Nothing.Value;
-        public static object hr(object alignment) {  return null; }
+        public static object ToAttachmentPoint(object alignment) {  return null; }
         public static global::System.Collections.Generic.Dictionary<string, global::devDept.Velsadex.Block> hr(global::devDept.Velsadex.Block e, string file_name, global::System.Collections.Generic.IDictionary<string, global::devDept.Velsadex.Block> blocks, global::devDept.Velsadex.Entities.EntityList entities) {  return null; }
-        public static void hr(global::devDept.Velsadex.Entities.Mesh e, global::devDept.Geometry.Point3D[] vertices, global::devDept.Geometry.IndexTriangle[] triangles, object translator) { }
-        public static void hr(global::devDept.Velsadex.Entities.Region e, global::devDept.Geometry.Point3D[] vertices, object triangles, object translator) { }
-        public static void hr(global::devDept.Velsadex.Entities.Bar e, object vertices, object triangles, object translator) { }
-        public static void hr(global::devDept.Velsadex.Entities.Joint e, object vertices, object triangles, object translator) { }
-        public static dynamic hr(object p0, string p1) {  return global::Nothing.Value; }
+        public static void WriteTriangles(global::devDept.Velsadex.Entities.Mesh e, global::devDept.Geometry.Point3D[] vertices, global::devDept.Geometry.IndexTriangle[] triangles, object translator) { }
+        public static void WriteTriangles(global::devDept.Velsadex.Entities.Region e, global::devDept.Geometry.Point3D[] vertices, object triangles, object translator) { }
+        public static void WriteTriangles(global::devDept.Velsadex.Entities.Bar e, object vertices, object triangles, object translator) { }
+        public static void WriteTriangles(global::devDept.Velsadex.Entities.Joint e, object vertices, object triangles, object translator) { }
+        public static dynamic GetBlockId(object database, string blockName) {  return global::Nothing.Value; }
         public static dynamic ConvertUnits(object units) { return global::Nothing.Value; }
         public static dynamic ConvertAttachment(object attachment) { return global::Nothing.Value; }
         public static dynamic ConvTextAlignType(object justify) { return global::Nothing.Value; }
