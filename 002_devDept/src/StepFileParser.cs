@@ -725,26 +725,26 @@ internal sealed class StepFileParser
 	}
 
 	/// <summary>
-	/// Reads an instance number: for "#12 = LINE(...)" A_1 becomes 12 and A_0 becomes " LINE(...)".
-	/// On any failure A_1 is 0, A_0 is unchanged and false is returned.
+	/// Reads an instance number: for "#12 = LINE(...)" id becomes 12 and line becomes " LINE(...)".
+	/// On any failure id is 0, line is unchanged and false is returned.
 	/// </summary>
-	private bool TryParseId(ref string A_0, ref int A_1)
+	private bool TryParseId(ref string line, ref int id)
 	{
-		A_1 = 0;
-		string a0;
-		a0 = A_0;
+		id = 0;
+		string rest;
+		rest = line;
 		bool flag = false;
-		if (a0.Length > 0 && a0[0] == '#')
+		if (rest.Length > 0 && rest[0] == '#')
 		{
-			a0 = a0.Remove(0, 1);
-			int num = a0.IndexOf('=');
+			rest = rest.Remove(0, 1);
+			int num = rest.IndexOf('=');
 			if (num > -1)
 			{
-				string str = a0.Substring(0, num).Trim();
-				a0 = a0.Remove(0, num + 1);
-				if (int.TryParse(str, out A_1))
+				string str = rest.Substring(0, num).Trim();
+				rest = rest.Remove(0, num + 1);
+				if (int.TryParse(str, out id))
 				{
-					A_0 = a0;
+					line = rest;
 					flag = true;
 				}
 			}
@@ -753,18 +753,18 @@ internal sealed class StepFileParser
 	}
 
 	/// <summary>
-	/// Builds one statement from the line list starting at A_1, joining trimmed lines until a
-	/// semicolon ends it. A_1 is left on the line after the last one used. If the list runs out
+	/// Builds one statement from the line list starting at lineIndex, joining trimmed lines until a
+	/// semicolon ends it. lineIndex is left on the line after the last one used. If the list runs out
 	/// first, whatever was gathered is returned without a terminator.
 	/// </summary>
-	private string ReadStatement(StringCollection A_0, ref int A_1)
+	private string ReadStatement(StringCollection lines, ref int lineIndex)
 	{
 		string str;
 		int num;
 		string str1 = string.Empty;
-		while (A_1 < A_0.Count)
+		while (lineIndex < lines.Count)
 		{
-			str = A_0[A_1].Trim();
+			str = lines[lineIndex].Trim();
 			num = str.IndexOf(';');
 			// No semicolon, or one as the first character: append, then test the joined text
 			// instead. "LINE(#1" followed by ";" gives "LINE(#1;" and then "LINE(#1", but a lone
@@ -780,7 +780,7 @@ internal sealed class StepFileParser
 				}
 				else
 				{
-					A_1++;
+					lineIndex++;
 				}
 			}
 			else
@@ -814,7 +814,7 @@ internal sealed class StepFileParser
 			num4 = str1.IndexOf(StringLookup.fiz(1484107446));
 		}
 		// Steps past the line that ended the statement, so the next call starts on a fresh line.
-		A_1++;
+		lineIndex++;
 		return str1;
 	}
 
@@ -980,7 +980,7 @@ internal sealed class StepReferencePair : StepEntity
 
 	internal StepBrepSet brepRef;
 
-	internal StepReferencePair(int A_0, string A_1, string A_2, System.Collections.Hashtable A_3) : base(A_0, A_1, A_2, A_3)
+	internal StepReferencePair(int id, string name, string parameters, System.Collections.Hashtable table) : base(id, name, parameters, table)
 	{
 		this.firstId = -1;
 		this.secondId = -1;
@@ -1111,19 +1111,19 @@ public sealed class Record : ExtraEntity, EdgeLink
 		return this.itemCount;
 	}
 
-	public Node2 GetBoundary(int A_0)
+	public Node2 GetBoundary(int index)
 	{
-		return this.boundaryArray[A_0];
+		return this.boundaryArray[index];
 	}
 
 	/// <summary>
-	/// A_0 is 0 or 1. A face whose EntityId is -1 is returned as null.
+	/// index is 0 or 1. A face whose EntityId is -1 is returned as null.
 	/// </summary>
-	public EntityBase GetValidLoop(int A_0)
+	public EntityBase GetValidLoop(int index)
 	{
-		if (this.faceArray[A_0].Face.EntityId != -1)
+		if (this.faceArray[index].Face.EntityId != -1)
 		{
-			return this.faceArray[A_0].Face;
+			return this.faceArray[index].Face;
 		}
 		else
 		{
@@ -1141,16 +1141,16 @@ internal sealed class Placement : IgesEntity
 	private double[,] matrix;
 
 	/// <summary>
-	/// Copies all sixteen values, so later changes to A_0 do not reach this entity.
+	/// Copies all sixteen values, so later changes to transform do not reach this entity.
 	/// </summary>
-	internal Placement(devDept.Geometry.Transformation A_0) : base(StringLookup.fiz(1484092852), colorMethodType.byEntity, 0, System.Drawing.Color.Black)
+	internal Placement(devDept.Geometry.Transformation transform) : base(StringLookup.fiz(1484092852), colorMethodType.byEntity, 0, System.Drawing.Color.Black)
 	{
 		this.matrix = new double[4, 4];
 		for (int i = 0; i < 4; i++)
 		{
 			for (int j = 0; j < 4; j++)
 			{
-				this.matrix[i, j] = A_0.Matrix[i, j];
+				this.matrix[i, j] = transform.Matrix[i, j];
 			}
 		}
 		// 124 is the IGES transformation matrix entity type.
@@ -1158,15 +1158,15 @@ internal sealed class Placement : IgesEntity
 		this.erv = StringLookup.fiz(1484014885);
 	}
 
-	public Placement(double[,] A_0) : base(StringLookup.fiz(1484092852), colorMethodType.byEntity, 0, System.Drawing.Color.Black)
+	public Placement(double[,] matrix) : base(StringLookup.fiz(1484092852), colorMethodType.byEntity, 0, System.Drawing.Color.Black)
 	{
 		// Keeps the caller's array itself, not a copy.
-		this.matrix = A_0;
+		this.matrix = matrix;
 		this.eru = 124;
 		this.erv = StringLookup.fiz(1484014885);
 	}
 
-	internal Placement(int A_0, int A_1, int A_2, int A_3, bool A_4, bool A_5, int A_6) : base(A_0, A_1, A_2, A_3, A_4, A_5, A_6)
+	internal Placement(int dirEntry, int strings, int parent, int color, bool independent, bool blank, int responsive) : base(dirEntry, strings, parent, color, independent, blank, responsive)
 	{
 	}
 
@@ -1174,9 +1174,9 @@ internal sealed class Placement : IgesEntity
 	/// Writes the top three rows in row order, twelve values, the last one ending with ';'. The
 	/// bottom row is not written.
 	/// </summary>
-	public override void WriteMatrix(Dictionary<string, int> A_0)
+	public override void WriteMatrix(Dictionary<string, int> blockIds)
 	{
-		base.WriteMatrix(A_0);
+		base.WriteMatrix(blockIds);
 		this.esg(this.matrix[0, 0], ',');
 		this.esg(this.matrix[0, 1], ',');
 		this.esg(this.matrix[0, 2], ',');
@@ -1190,11 +1190,11 @@ internal sealed class Placement : IgesEntity
 		this.esg(this.matrix[2, 2], ',');
 		this.esg(this.matrix[2, 3], ';');
 	}
-	internal override void ReadMatrix(string A_0, List<IgesEntity> A_1)
+	internal override void ReadMatrix(string parameters, List<IgesEntity> entities)
 	{
 		// Field 0 is skipped; fields 1 to 12 fill the top three rows in row order. The bottom row
 		// becomes 0 0 0 1.
-		string[] strArrays = IgesEntity.esl(A_0);
+		string[] strArrays = IgesEntity.esl(parameters);
 		this.matrix = new double[4, 4];
 		this.matrix[0, 0] = Utility.DoubleParse(strArrays[1]);
 		this.matrix[0, 1] = Utility.DoubleParse(strArrays[2]);
@@ -1224,36 +1224,36 @@ internal sealed class Placement : IgesEntity
 	}
 	/// <summary>
 	/// Returns a copy with the 3x3 part divided by the X scale factor, which is also given back in
-	/// A_0; translation is left as is. For a uniform scale of 2, A_0 is 2 and a diagonal of 2
+	/// scale; translation is left as is. For a uniform scale of 2, scale is 2 and a diagonal of 2
 	/// becomes 1. A factor within 0.000001 of 1 leaves the values untouched. The same X factor is
 	/// used for all three rows.
 	/// </summary>
-	public Placement UnscaledCopy(out double A_0)
+	public Placement UnscaledCopy(out double scale)
 	{
 		devDept.Geometry.Transformation transformation = new devDept.Geometry.Transformation(this.matrix);
 		// Scaling works on a clone, so this entity's matrix stays unchanged.
 		devDept.Geometry.Transformation transformation1 = (devDept.Geometry.Transformation)transformation.Clone();
-		A_0 = transformation.ScaleFactorX;
-		if (Utility.Compare(0.000001, A_0, 1) != 0)
+		scale = transformation.ScaleFactorX;
+		if (Utility.Compare(0.000001, scale, 1) != 0)
 		{
 			devDept.Geometry.Transformation item = transformation1;
-			item[0, 0] = item[0, 0] / A_0;
+			item[0, 0] = item[0, 0] / scale;
 			item = transformation1;
-			item[0, 1] = item[0, 1] / A_0;
+			item[0, 1] = item[0, 1] / scale;
 			item = transformation1;
-			item[0, 2] = item[0, 2] / A_0;
+			item[0, 2] = item[0, 2] / scale;
 			item = transformation1;
-			item[1, 0] = item[1, 0] / A_0;
+			item[1, 0] = item[1, 0] / scale;
 			item = transformation1;
-			item[1, 1] = item[1, 1] / A_0;
+			item[1, 1] = item[1, 1] / scale;
 			item = transformation1;
-			item[1, 2] = item[1, 2] / A_0;
+			item[1, 2] = item[1, 2] / scale;
 			item = transformation1;
-			item[2, 0] = item[2, 0] / A_0;
+			item[2, 0] = item[2, 0] / scale;
 			item = transformation1;
-			item[2, 1] = item[2, 1] / A_0;
+			item[2, 1] = item[2, 1] / scale;
 			item = transformation1;
-			item[2, 2] = item[2, 2] / A_0;
+			item[2, 2] = item[2, 2] / scale;
 		}
 		return new Placement(transformation1);
 	}
@@ -1270,7 +1270,7 @@ internal sealed class RgbNirField : ReadOperation
 	/// BitConverter uses on this machine. Fewer than eight bytes from one Read throws
 	/// EndOfStreamException.
 	/// </summary>
-	public override void Visit(BinaryBuffer A_0)
+	public override void Visit(BinaryBuffer data)
 	{
 		byte[] buffer = new byte[8];
 		if (this.stream.Read(buffer, 0, 8) != 8)
@@ -1279,10 +1279,10 @@ internal sealed class RgbNirField : ReadOperation
 		}
 		else
 		{
-			A_0.axj[0] = BitConverter.ToUInt16(buffer, 0);
-			A_0.axj[1] = BitConverter.ToUInt16(buffer, 2);
-			A_0.axj[2] = BitConverter.ToUInt16(buffer, 4);
-			A_0.axj[3] = BitConverter.ToUInt16(buffer, 6);
+			data.axj[0] = BitConverter.ToUInt16(buffer, 0);
+			data.axj[1] = BitConverter.ToUInt16(buffer, 2);
+			data.axj[2] = BitConverter.ToUInt16(buffer, 4);
+			data.axj[3] = BitConverter.ToUInt16(buffer, 6);
 			return;
 		}
 	}

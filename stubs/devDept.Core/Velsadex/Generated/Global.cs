@@ -322,8 +322,8 @@ public partial class IgesEntity
     internal virtual Entity Build( List<IgesEntity> a, Dictionary<string, Block> b, bool c) { return default(Entity); }
     public virtual void AssignDirectoryPointers(ref int pDir) { }
     internal virtual void __nd14c62869dd840d956c0a53a( string parameters, List<IgesEntity> entities ) { }
-    public virtual void WriteMatrix(Dictionary<string, int> A_0) { }
-    internal virtual void ReadMatrix(string A_0, List<IgesEntity> A_1) { }
+    public virtual void WriteMatrix(Dictionary<string, int> blockIds) { }
+    internal virtual void ReadMatrix(string parameters, List<IgesEntity> entities) { }
     internal virtual Entity BuildSurface(List<IgesEntity> entities, Dictionary<string, Block> blocks, bool flag) { return default(Entity); }
     public static string[] esl(string line) {  return default(string[]); }
     public int eru;
