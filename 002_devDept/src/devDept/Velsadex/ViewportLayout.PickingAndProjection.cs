@@ -20,48 +20,48 @@ namespace devDept.Velsadex
 		/// hidden or is a block reference. This keeps color ids in step with list positions. Labels
 		/// never advance it.
 		/// </summary>
-		private void DrawEntitiesForSelection2<T>(DrawForSelectionParams<T> a) where T : Entity
+		private void DrawEntitiesForSelection2<T>(DrawForSelectionParams<T> drawParams) where T : Entity
 		{
 			// The attributes are cloned once before the loop. Each entity restores them in
 			// DrawEntityForSelection, so layer and line weight settings from one entity do not
 			// carry over to the next.
-			var b = (GfxAttributesWire)a.GfxParams.Attributes.Clone(); // Conversion needed to allow _GfxAttributesBase.Assign() silent cast.
+			var baseAttributes = (GfxAttributesWire)drawParams.GfxParams.Attributes.Clone(); // Conversion needed to allow _GfxAttributesBase.Assign() silent cast.
 
-			var c = (GfxDrawForSelectionParams)a.GfxParams;
+			var selectionParams = (GfxDrawForSelectionParams)drawParams.GfxParams;
 
-			for (var d = 0; d < a.entList.Count; d++)
+			for (var i = 0; i < drawParams.entList.Count; i++)
 			{
-				var e = a.entList[d];
+				var entity = drawParams.entList[i];
 				// && binds tighter than ||. With SelectableOnly false every entity is tested.
 				// Otherwise the entity must be Selectable and its entry in lng must not be Locked.
-				if (a.SelectableOnly == false || e.Selectable && lng[e.LayerIndex].Locked == false)
+				if (drawParams.SelectableOnly == false || entity.Selectable && lng[entity.LayerIndex].Locked == false)
 				{
-					if (e.IsVisibleAndInFrustum(a.GfxParams.Parents, Layers, AttributeReferenceVisibilityMode))
+					if (entity.IsVisibleAndInFrustum(drawParams.GfxParams.Parents, Layers, AttributeReferenceVisibilityMode))
 					{
 						// Block references draw their own contents recursively, with this method
 						// as the callback, and return false. The selection callback therefore runs
 						// only for plain entities.
-						if (!this.DrawEntityForSelection<T>(a, e, b, DrawEntitiesForSelection2))
+						if (!this.DrawEntityForSelection<T>(drawParams, entity, baseAttributes, DrawEntitiesForSelection2))
 							continue;
 
-						a.SelectionCallback(e, c);
+						drawParams.SelectionCallback(entity, selectionParams);
 					}
 				}
 				else
 				{
 					// An entity left out because it is not selectable or its layer is locked marks
 					// the camera's selection cache dirty.
-					c.Viewport.Camera.GetSelectionCache().Dirty = true;
+					selectionParams.Viewport.Camera.GetSelectionCache().Dirty = true;
 				}
 
 				// Counting stays outside the visibility and selectable checks so that skipping an
 				// entity does not shift the ids of the ones after it.
-				if (!c.InternalSelection)
+				if (!selectionParams.InternalSelection)
 				{
-					if (a.GfxParams.Parents.Count == 0 || c.LeafSelection)
+					if (drawParams.GfxParams.Parents.Count == 0 || selectionParams.LeafSelection)
 					{
-						if (!(e is LabelEntity)) // indicator doesn't count
-							c.FalseColorIndex++;
+						if (!(entity is LabelEntity)) // indicator doesn't count
+							selectionParams.FalseColorIndex++;
 					}
 				}
 			}
@@ -75,53 +75,53 @@ namespace devDept.Velsadex
 		/// entity is selectable at this nesting level. Returns false for block references, which
 		/// have already drawn their children; returns true once layer and line weight are applied.
 		/// </summary>
-		private bool DrawEntityForSelection<T>(DrawForSelectionParams<T> a, Entity b, GfxAttributesWire c, drawForSelectionCallback<T> d) where T : Entity
+		private bool DrawEntityForSelection<T>(DrawForSelectionParams<T> drawParams, Entity entity, GfxAttributesWire baseAttributes, drawForSelectionCallback<T> callback) where T : Entity
 		{
-			a.GfxParams.Attributes.Assign(c);
+			drawParams.GfxParams.Attributes.Assign(baseAttributes);
 
-			if (b.UsesSimpleShader())
+			if (entity.UsesSimpleShader())
 				renderContext.SetShader(shaderType.Simple, null, false);
 			else
-				switch (b.GetShaderPrimitiveType())
+				switch (entity.GetShaderPrimitiveType())
 				{
 					case shaderPrimitiveType.Dots: { renderContext.SetShader(shaderType.Simple, null, false); break; }
 					case shaderPrimitiveType.Triangles: { renderContext.SetShader(shaderType.Shaded, null, false); break; }
 					default: { renderContext.SetShader(shaderType.PrimitiveRestart, null, false); break; }
 				}
 
-			var g = (GfxDrawForSelectionParams)a.GfxParams; // Conversion needed to access 'InternalSelection'.
+			var selectionParams = (GfxDrawForSelectionParams)drawParams.GfxParams; // Conversion needed to access 'InternalSelection'.
 
-			if (a.InternalSelectionFlag)
+			if (drawParams.InternalSelectionFlag)
 			{
 				// For an internal selection an id is given only once the selection is resolved. In
 				// non-leaf mode the nesting depth must equal blockReferenceStack.Count; in leaf
 				// mode the entity must not be a block reference.
-				if (a.SelectionResolved && (!g.LeafSelection && a.GfxParams.Parents.Count == blockReferenceStack.Count || g.LeafSelection && !(b is BlockReference)))
-					SetColorDrawForSelectionAndUpdateIdItemsMap<SelectedItem>(g, b, -1, -1);
+				if (drawParams.SelectionResolved && (!selectionParams.LeafSelection && drawParams.GfxParams.Parents.Count == blockReferenceStack.Count || selectionParams.LeafSelection && !(entity is BlockReference)))
+					SetColorDrawForSelectionAndUpdateIdItemsMap<SelectedItem>(selectionParams, entity, -1, -1);
 			}
 			else
 			{
-				if (!g.InternalSelection)
+				if (!selectionParams.InternalSelection)
 				{
 					// Outside leaf mode only top-level entities (no parents) get an id, so nested
 					// entities share their root's color. In leaf mode every non-block entity gets
 					// its own id, and block references get none.
-					if (!g.LeafSelection && a.GfxParams.Parents.Count == 0 ||
-						g.LeafSelection && !(b is BlockReference))
-						SetColorDrawForSelectionAndUpdateIdItemsMap<SelectedItem>(g, b, -1, -1);
+					if (!selectionParams.LeafSelection && drawParams.GfxParams.Parents.Count == 0 ||
+						selectionParams.LeafSelection && !(entity is BlockReference))
+						SetColorDrawForSelectionAndUpdateIdItemsMap<SelectedItem>(selectionParams, entity, -1, -1);
 				}
 			}
 
-			if (b is BlockReference)
+			if (entity is BlockReference)
 			{
-				((BlockReference)b).DrawForSelection(a, d);
+				((BlockReference)entity).DrawForSelection(drawParams, callback);
 				return false;
 			}
 			else
 			{
-				a.GfxParams.Attributes.ApplyLayer(b, Layers[b.LayerIndex], MaterialMap);
+				drawParams.GfxParams.Attributes.ApplyLayer(entity, Layers[entity.LayerIndex], MaterialMap);
 
-				b.SetLineWeight(renderContext, ((GfxAttributesWire)((object)a.GfxParams.Attributes)).LineWeight);
+				entity.SetLineWeight(renderContext, ((GfxAttributesWire)((object)drawParams.GfxParams.Attributes)).LineWeight);
 
 				return true;
 			}
@@ -132,40 +132,40 @@ namespace devDept.Velsadex
 		/// from both, so the handler sees only the net change. Each added entry cancels at most one
 		/// removed entry. The event args are changed in place, and only when a handler is attached.
 		/// </summary>
-		internal void OnSelectionChanged(SelectionChangedEventArgs a)
+		internal void OnSelectionChanged(SelectionChangedEventArgs args)
 		{
 			isBoundingBoxVisible = true;
 
 			if (selectionChangedHandler != null)
 			{
-				for (int b = 0; b < a.AddedItems.Count; b++)
+				for (int addedIndex = 0; addedIndex < args.AddedItems.Count; addedIndex++)
 				{
-					bool c = false;
+					bool matched = false;
 
-					for (int d = 0; d < a.RemovedItems.Count; d++)
+					for (int removedIndex = 0; removedIndex < args.RemovedItems.Count; removedIndex++)
 					{
-						if (a.AddedItems[b].Equals(a.RemovedItems[d]))
+						if (args.AddedItems[addedIndex].Equals(args.RemovedItems[removedIndex]))
 						{
-							a.RemovedItems.RemoveAt(d);
+							args.RemovedItems.RemoveAt(removedIndex);
 
-							d--;
+							removedIndex--;
 
-							c = true;
+							matched = true;
 
 							break;
 						}
 					}
 
-					if (c)
+					if (matched)
 					{
-						a.AddedItems.RemoveAt(b);
+						args.AddedItems.RemoveAt(addedIndex);
 
-						// Steps back so the item shifted into slot b is checked next.
-						b--;
+						// Steps back so the item shifted into slot addedIndex is checked next.
+						addedIndex--;
 					}
 				}
 
-				selectionChangedHandler(this, a);
+				selectionChangedHandler(this, args);
 			}
 		}
 
@@ -674,19 +674,19 @@ namespace devDept.Velsadex
 			return ((IFace)item.Item).FindClosestTriangle(t, pc);
 		}
 
-		private bool ValidateItem(SelectedItem a)
+		private bool ValidateItem(SelectedItem item)
 		{
-			if (a.Parents.Count == 0)
+			if (item.Parents.Count == 0)
 			{
 				for (var i = 0; i < Entities.Count; i++)
 				{
-					if (Entities[i] == a.Item)
+					if (Entities[i] == item.Item)
 						return true;
 				}
 			}
 			else
 			{
-				var be = a.Parents.Last();
+				var be = item.Parents.Last();
 
 				for (var i = 0; i < Entities.Count; i++)
 				{
@@ -702,10 +702,10 @@ namespace devDept.Velsadex
 		/// Never returns false; throws when the entity is missing, so callers can use it as a
 		/// guard.
 		/// </summary>
-		private bool ContainsEntity(Entity a)
+		private bool ContainsEntity(Entity entity)
 		{
 			for (var i = 0; i < Entities.Count; i++)
-				if (Entities[i] == a)
+				if (Entities[i] == entity)
 					return true;
 
 			throw new VelsadexException("Entity not found.");
@@ -825,24 +825,24 @@ namespace devDept.Velsadex
 			return new int[0];
 		}
 
-		private int[] GetEntityIndicesAtPoint(Point a, SelectionPass b, bool c)
+		private int[] GetEntityIndicesAtPoint(Point mousePos, SelectionPass pass, bool selectableOnly)
 		{
 			renderContext.MakeCurrent();
 
 			// Always uses PickBoxSize, even for the passes that PickEntities narrows to 2 pixels.
-			Rectangle d = new Rectangle(a.X - PickBoxSize / 2, a.Y - PickBoxSize / 2, PickBoxSize, PickBoxSize);
+			Rectangle pickBox = new Rectangle(mousePos.X - PickBoxSize / 2, mousePos.Y - PickBoxSize / 2, PickBoxSize, PickBoxSize);
 
 			// returnIfOneEntityFound is false, so every id in the box is returned.
-			return GetVisibleIndices(viewportCollection[ActiveViewport], d, false, Entities.GetEntities(), b, c, false, AssemblySelectionMode == assemblySelectionType.Leaf);
+			return GetVisibleIndices(viewportCollection[ActiveViewport], pickBox, false, Entities.GetEntities(), pass, selectableOnly, false, AssemblySelectionMode == assemblySelectionType.Leaf);
 		}
 
-		private SelectedItem[] GetItemsAtPoint(Point a, SelectionPass b, bool c)
+		private SelectedItem[] GetItemsAtPoint(Point mousePos, SelectionPass pass, bool selectableOnly)
 		{
 			renderContext.MakeCurrent();
 
-			Rectangle d = new Rectangle(a.X - PickBoxSize / 2, a.Y - PickBoxSize / 2, PickBoxSize, PickBoxSize);
+			Rectangle pickBox = new Rectangle(mousePos.X - PickBoxSize / 2, mousePos.Y - PickBoxSize / 2, PickBoxSize, PickBoxSize);
 
-			return GetVisibleItems(viewportCollection[ActiveViewport], d, false, Entities.GetEntities(), b, c, false, AssemblySelectionMode == assemblySelectionType.Leaf);
+			return GetVisibleItems(viewportCollection[ActiveViewport], pickBox, false, Entities.GetEntities(), pass, selectableOnly, false, AssemblySelectionMode == assemblySelectionType.Leaf);
 		}
 
 		/// <summary>Returns indexes of visible entities inside selectionBox.</summary>
@@ -882,9 +882,9 @@ namespace devDept.Velsadex
 		/// Triangle, point and label passes never use the cached image; GetSelectionIndices redraws
 		/// them every time.
 		/// </summary>
-		private bool RequiresPickBuffer(SelectionPass a)
+		private bool RequiresPickBuffer(SelectionPass pass)
 		{
-			return a == SelectionPass.VisibleTriangles || a == SelectionPass.VisiblePoints || a == SelectionPass.VisibleLabels;
+			return pass == SelectionPass.VisibleTriangles || pass == SelectionPass.VisiblePoints || pass == SelectionPass.VisibleLabels;
 		}
 
 		private int[] GetVisibleIndices<T>(Viewport viewport, Rectangle selectionBox, bool returnIfOneEntityFound, IList<T> entList,
@@ -1002,17 +1002,17 @@ namespace devDept.Velsadex
 		/// With a null map the list is empty even if ids were given. An id missing from a non-null
 		/// map throws KeyNotFoundException.
 		/// </summary>
-		private List<SelectedItem> MapIdsToItems(int[] a, Dictionary<int, SelectedItem> b)
+		private List<SelectedItem> MapIdsToItems(int[] ids, Dictionary<int, SelectedItem> idItemsMap)
 		{
-			List<SelectedItem> c = new List<SelectedItem>(a.Length);
+			List<SelectedItem> items = new List<SelectedItem>(ids.Length);
 
-			if (b != null)
+			if (idItemsMap != null)
 			{
-				for (int d = 0; d < a.Length; d++)
-					c.Add(b[a[d]]);
+				for (int i = 0; i < ids.Length; i++)
+					items.Add(idItemsMap[ids[i]]);
 			}
 
-			return c;
+			return items;
 		}
 
 		/// <summary>Allows to get all entities visible within a selection box.</summary>
@@ -1046,26 +1046,26 @@ namespace devDept.Velsadex
 		/// Location.X + Width. With a viewport at 0, width 800, and a box at X 797 of width 5, the
 		/// width becomes 3.
 		/// </summary>
-		private void ClampSelectionBox(Viewport a, ref Rectangle b)
+		private void ClampSelectionBox(Viewport viewport, ref Rectangle selectionBox)
 		{
 			// Preserve selection box, otherwise a wider box can be selected after moving mouse out of control            
-			if (b.X < 0)
+			if (selectionBox.X < 0)
 			{
-				b.Width = PickBoxSize + b.X;
-				b.X = 0;
+				selectionBox.Width = PickBoxSize + selectionBox.X;
+				selectionBox.X = 0;
 			}
-			else if (b.Right > a.Location.X + a.Size.Width - 1)
+			else if (selectionBox.Right > viewport.Location.X + viewport.Size.Width - 1)
 			{
-				b.Width = a.Location.X + a.Size.Width - b.X;
+				selectionBox.Width = viewport.Location.X + viewport.Size.Width - selectionBox.X;
 			}
-			if (b.Y < 0)
+			if (selectionBox.Y < 0)
 			{
-				b.Height = PickBoxSize + b.Y;
-				b.Y = 0;
+				selectionBox.Height = PickBoxSize + selectionBox.Y;
+				selectionBox.Y = 0;
 			}
-			else if (b.Bottom > a.Location.Y + a.Size.Height - 1)
+			else if (selectionBox.Bottom > viewport.Location.Y + viewport.Size.Height - 1)
 			{
-				b.Height = a.Location.Y + a.Size.Height - b.Y;
+				selectionBox.Height = viewport.Location.Y + viewport.Size.Height - selectionBox.Y;
 			}
 		}
 

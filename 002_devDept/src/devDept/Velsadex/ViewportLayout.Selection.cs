@@ -783,16 +783,16 @@ namespace devDept.Velsadex
         /// Width and height are clamped to at least 1, so a click with no drag, where down and up
         /// fall on the same point, gives a 1x1 box.
         /// </summary>
-        private void GetSelectionBounds(out Point a, out Point b, out Size c)
+        private void GetSelectionBounds(out Point topLeft, out Point bottomRight, out Size size)
         {
-            a = new Point(lastMousePosition.X, lastMousePosition.Y);
-            b = new Point(mouseDownPosition.X, mouseDownPosition.Y);
-            OrderCorners(ref a, ref b);
-            c = new Size(b.X - a.X, b.Y - a.Y);
-            if (c.Width < 1)
-                c.Width = 1;
-            if (c.Height < 1)
-                c.Height = 1;
+            topLeft = new Point(lastMousePosition.X, lastMousePosition.Y);
+            bottomRight = new Point(mouseDownPosition.X, mouseDownPosition.Y);
+            OrderCorners(ref topLeft, ref bottomRight);
+            size = new Size(bottomRight.X - topLeft.X, bottomRight.Y - topLeft.Y);
+            if (size.Width < 1)
+                size.Width = 1;
+            if (size.Height < 1)
+                size.Height = 1;
         }
         #endregion
 
