@@ -307,9 +307,9 @@ namespace devDept.Velsadex
         /// Clears hover, active and cancelling state and returns the button to Normal, ready for
         /// the next operation.
         /// </summary>
-        internal void ResetInteraction(ViewportLayout a)
+        internal void ResetInteraction(ViewportLayout viewportLayout)
         {
-            cursorManager.mac(a, false);
+            cursorManager.mac(viewportLayout, false);
             SetActive(false);
             SetCancelling(false);
             CancelButton.kpe(ToolBarButton.ToolBarButtonState.Normal);
@@ -344,9 +344,9 @@ namespace devDept.Velsadex
             return active;
         }
 
-        internal void SetActive(bool a)
+        internal void SetActive(bool active)
         {
-            this.active = a;
+            this.active = active;
         }
 
         #region Color
@@ -447,9 +447,9 @@ namespace devDept.Velsadex
 
         #endregion
 
-        internal void SetCancelAction(CancelCallback a, Font b)
+        internal void SetCancelAction(CancelCallback action, Font font)
 		{
-			cancelAction = a;
+			cancelAction = action;
         }
 
 		internal void MarkBoundsDirty()
@@ -671,38 +671,38 @@ namespace devDept.Velsadex
 		}
 
 		/// <summary>
-		/// Places the cancel button in a viewport corner not taken by the toolbar: d is the X and e
-		/// the Y of the button, b is the pixel gap. Positions not listed leave d and e unchanged.
+		/// Places the cancel button in a viewport corner not taken by the toolbar: x is the X and y
+		/// the Y of the button, gap is the pixel gap. Positions not listed leave x and y unchanged.
 		/// </summary>
-		private static void GetCancelButtonPosition(Viewport a, int b, ViewportLayout c, ref double d, ref double e)
+		private static void GetCancelButtonPosition(Viewport viewport, int gap, ViewportLayout viewportLayout, ref double x, ref double y)
 		{
-			int g = b + c.ButtonStyle.Size;
+			int inset = gap + viewportLayout.ButtonStyle.Size;
 			
-            switch(a.lio().Position)
+            switch(viewport.lio().Position)
             {
                 case ToolBar.positionType.VerticalTopRight:
                 case ToolBar.positionType.VerticalMiddleRight:
                 case ToolBar.positionType.HorizontalBottomCenter:
                 case ToolBar.positionType.HorizontalBottomLeft:
-                    d = a.Size.Width - g;
-                    e = a.Size.Height - g;
+                    x = viewport.Size.Width - inset;
+                    y = viewport.Size.Height - inset;
                     break;
                 case ToolBar.positionType.HorizontalBottomRight:
                 case ToolBar.positionType.VerticalMiddleLeft:
                 case ToolBar.positionType.VerticalTopLeft:
-                    d = 1;
-                    e = a.Size.Height - g;
+                    x = 1;
+                    y = viewport.Size.Height - inset;
                     break;
                 case ToolBar.positionType.HorizontalTopRight:
                 case ToolBar.positionType.VerticalBottomLeft:
-                    d = 1;
-                    e = 0;
+                    x = 1;
+                    y = 0;
                     break;
                 case ToolBar.positionType.HorizontalTopLeft:
                 case ToolBar.positionType.HorizontalTopCenter:
                 case ToolBar.positionType.VerticalBottomRight:
-                    d = a.Size.Width - g;
-                    e = 0;
+                    x = viewport.Size.Width - inset;
+                    y = 0;
                     break;
             }
 		}
@@ -991,12 +991,12 @@ namespace devDept.Velsadex
                 (int)(max.X - min.X), (int)(max.Y - min.Y));            
         }
 
-		private void RecomputeBounds(Viewport a)
+		private void RecomputeBounds(Viewport viewport)
         {
             var myParams = new ViewportLayout.DrawSceneParams()
             {
-                Viewport = a,
-                RenderContext = a.lgg.renderContext
+                Viewport = viewport,
+                RenderContext = viewport.lgg.renderContext
             };
 
             Draw(myParams);
@@ -1017,11 +1017,11 @@ namespace devDept.Velsadex
             get => viewportIndex;
 		}
 
-		internal void SetViewportIndex(int a)
+		internal void SetViewportIndex(int index)
 		{
-			if (a != viewportIndex)
+			if (index != viewportIndex)
 			{
-				viewportIndex = a;
+				viewportIndex = index;
 			}
 		}
 
@@ -1035,7 +1035,7 @@ namespace devDept.Velsadex
 			return new ProgressBar(this);
 		}
 
-        internal override bool HandleMouseMove(ViewportLayout a, MouseEventArgs b)
+        internal override bool HandleMouseMove(ViewportLayout viewportLayout, MouseEventArgs e)
         {
             if (IsCancelButtonUnavailable())
                 return false;
@@ -1043,12 +1043,12 @@ namespace devDept.Velsadex
             bool notHandled = false;
 
             // Contains already requires the bar to be visible, active and have a usable button.
-            bool inbounds = Contains(b.Location);
-			cursorManager.mac(a, inbounds, out _);
+            bool inbounds = Contains(e.Location);
+			cursorManager.mac(viewportLayout, inbounds, out _);
 
 			if (inbounds)
             {
-                Hover(a, CancelButton);
+                Hover(viewportLayout, CancelButton);
                 notHandled = true;
             }
             else if (CancelButton.kpm() == ToolBarButton.ToolBarButtonState.Hovered)
@@ -1057,11 +1057,11 @@ namespace devDept.Velsadex
                 notHandled = true;
             }
 
-            cursorManager.mac(a, inbounds);
+            cursorManager.mac(viewportLayout, inbounds);
 
             // Repaints only when hover state changed and no bounding box is being shown.
-            if (! a.isBoundingBoxVisible & notHandled)
-                Repaint(a);
+            if (! viewportLayout.isBoundingBoxVisible & notHandled)
+                Repaint(viewportLayout);
 
             return inbounds;
         }
@@ -1071,24 +1071,24 @@ namespace devDept.Velsadex
             return Visible && IsActive() && !IsCancelButtonUnavailable() && CancelButton.Contains(mousePos);
         }
 
-        internal bool HandleMouseDown(ViewportLayout a, MouseEventArgs b)
+        internal bool HandleMouseDown(ViewportLayout viewportLayout, MouseEventArgs e)
         {
-            if (b.Button != MouseButtons.Left)
+            if (e.Button != MouseButtons.Left)
                 return false;
 
-            // Mouse-down is ignored entirely when a.lwv() is true, before the base handler runs.
-            if (a.lwv())
+            // Mouse-down is ignored entirely when viewportLayout.lwv() is true, before the base handler runs.
+            if (viewportLayout.lwv())
                 return false;
 
-			OnMouseDown( a, b );
+			OnMouseDown( viewportLayout, e );
 
             if (IsCancelButtonUnavailable())
                 return false;
 
-            if (Contains(b.Location))
+            if (Contains(e.Location))
             {
                 CancelButton.kpv();
-                Repaint(a);
+                Repaint(viewportLayout);
                 return true;
             }
             else
@@ -1107,14 +1107,14 @@ namespace devDept.Velsadex
             return showCancel;
         }
 
-        internal void SetCancelling(bool a)
+        internal void SetCancelling(bool cancelling)
         {
-            showCancel = a;
+            showCancel = cancelling;
         }
         
-        internal bool HandleMouseUp(ViewportLayout a, MouseEventArgs b)
+        internal bool HandleMouseUp(ViewportLayout viewportLayout, MouseEventArgs e)
         {
-            if (b.Button != MouseButtons.Left)
+            if (e.Button != MouseButtons.Left)
                 return false;
 
             if (IsCancelButtonUnavailable())
@@ -1122,13 +1122,13 @@ namespace devDept.Velsadex
 
 			// Cancel fires only when the press started on the button and the release is also on
 			// it; releasing elsewhere resets the button instead.
-			if ( CancelButton.kpm() == ToolBarButton.ToolBarButtonState.Pushed && Contains(b.Location))
+			if ( CancelButton.kpm() == ToolBarButton.ToolBarButtonState.Pushed && Contains(e.Location))
             {
                 // cancelAction is not null-checked here, so a pushed button with no callback
                 // throws.
                 cancelAction();
                 SetCancelling(true);
-                Repaint(a);
+                Repaint(viewportLayout);
                 return true;
             }
             else
@@ -1138,12 +1138,12 @@ namespace devDept.Velsadex
             }
         }
 
-        internal override void UpdateTextures(ViewportLayout a, Viewport b)
+        internal override void UpdateTextures(ViewportLayout viewportLayout, Viewport viewport)
         {
-            if (a.renderContext == null)
+            if (viewportLayout.renderContext == null)
                 return;
 
-            var val = a.ButtonStyle;
+            var val = viewportLayout.ButtonStyle;
 			
             CancelButton.kpu();
             var width = val.Size;
@@ -1151,8 +1151,8 @@ namespace devDept.Velsadex
             
             // Texture sizes are rounded up to a power of two; the path fills the whole texture,
             // while the button keeps its nominal size.
-            TextureBase.MakePowerOfTwoBigger(a.renderContext, ref width);
-            TextureBase.MakePowerOfTwoBigger(a.renderContext, ref height);
+            TextureBase.MakePowerOfTwoBigger(viewportLayout.renderContext, ref width);
+            TextureBase.MakePowerOfTwoBigger(viewportLayout.renderContext, ref height);
             
             System.Drawing.Drawing2D.GraphicsPath path;
             // The circular style gets a round button; every other style gets a rounded rectangle.
@@ -1165,16 +1165,16 @@ namespace devDept.Velsadex
                 path = ToolBar.knq(new RectangleF(0, 0, width, height), (float)val.CornerRadius,
                     (float)val.CornerRadius, (float)val.CornerRadius, (float)val.CornerRadius);
 
-            CancelButton.CreateTextures(a.renderContext, a, path, null, val.Size, val.Size,
+            CancelButton.CreateTextures(viewportLayout.renderContext, viewportLayout, path, null, val.Size, val.Size,
                 width, height, RenderContextUtility.ConvertColor(val.HighlightColor));
         }
 
 		#region Collision detection for context menu
 
-		private Point2D[] GetCornerPoints(Rectangle a)
+		private Point2D[] GetCornerPoints(Rectangle rectangle)
 		{
 			// Two opposite corners are enough, because GetBounds only takes the min and max.
-			return new[]{new Point2D(a.Left, a.Bottom), new Point2D(a.Right, a.Top)};
+			return new[]{new Point2D(rectangle.Left, rectangle.Bottom), new Point2D(rectangle.Right, rectangle.Top)};
 		}
 		#endregion
 	}
