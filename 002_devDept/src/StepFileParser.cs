@@ -1236,24 +1236,15 @@ internal sealed class Placement : IgesEntity
 		scale = transformation.ScaleFactorX;
 		if (Utility.Compare(0.000001, scale, 1) != 0)
 		{
-			devDept.Geometry.Transformation item = transformation1;
-			item[0, 0] = item[0, 0] / scale;
-			item = transformation1;
-			item[0, 1] = item[0, 1] / scale;
-			item = transformation1;
-			item[0, 2] = item[0, 2] / scale;
-			item = transformation1;
-			item[1, 0] = item[1, 0] / scale;
-			item = transformation1;
-			item[1, 1] = item[1, 1] / scale;
-			item = transformation1;
-			item[1, 2] = item[1, 2] / scale;
-			item = transformation1;
-			item[2, 0] = item[2, 0] / scale;
-			item = transformation1;
-			item[2, 1] = item[2, 1] / scale;
-			item = transformation1;
-			item[2, 2] = item[2, 2] / scale;
+			transformation1[0, 0] = transformation1[0, 0] / scale;
+			transformation1[0, 1] = transformation1[0, 1] / scale;
+			transformation1[0, 2] = transformation1[0, 2] / scale;
+			transformation1[1, 0] = transformation1[1, 0] / scale;
+			transformation1[1, 1] = transformation1[1, 1] / scale;
+			transformation1[1, 2] = transformation1[1, 2] / scale;
+			transformation1[2, 0] = transformation1[2, 0] / scale;
+			transformation1[2, 1] = transformation1[2, 1] / scale;
+			transformation1[2, 2] = transformation1[2, 2] / scale;
 		}
 		return new Placement(transformation1);
 	}
