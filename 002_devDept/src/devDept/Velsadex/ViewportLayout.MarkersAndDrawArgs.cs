@@ -150,9 +150,9 @@ namespace devDept.Velsadex
 			private string materialName;
 
 			public MaterialNamedGfxAttributes() { }
-			protected MaterialNamedGfxAttributes(MaterialNamedGfxAttributes v): base(v) { }
-			public MaterialNamedGfxAttributes(Color c, Color wc, string mn, LayerList l): base(c, wc, l) {
-				materialName = mn;
+			protected MaterialNamedGfxAttributes(MaterialNamedGfxAttributes other): base(other) { }
+			public MaterialNamedGfxAttributes(Color color, Color wireColor, string matName, LayerList layers): base(color, wireColor, layers) {
+				materialName = matName;
 			}
 
 			internal override void ApplyLayer(Entity entity, Layer layer, IDictionary<string, Material> matlib) {
@@ -245,8 +245,8 @@ namespace devDept.Velsadex
 			#region Constructor
 
 			public ColorSyncWireAttributes() { }
-			protected ColorSyncWireAttributes(ColorSyncWireAttributes v): base(v) { }
-			public ColorSyncWireAttributes(Color c, Color wc, string mn, LayerList l): base(c, wc, mn, l) { }
+			protected ColorSyncWireAttributes(ColorSyncWireAttributes other): base(other) { }
+			public ColorSyncWireAttributes(Color color, Color wireColor, string matName, LayerList layers): base(color, wireColor, matName, layers) { }
 
 			internal override void ApplyLayer(Entity entity, Layer layer, IDictionary<string, Material> matlib) {
 				base.ApplyLayer(entity, layer, matlib);
@@ -290,8 +290,8 @@ namespace devDept.Velsadex
 			#region Constructor
 
 			public LineTypeWireAttributes() { }
-			protected LineTypeWireAttributes(LineTypeWireAttributes m): base(m) { }
-			public LineTypeWireAttributes(Color c, Color wc, LayerList l): base(c, wc, l) { }
+			protected LineTypeWireAttributes(LineTypeWireAttributes other): base(other) { }
+			public LineTypeWireAttributes(Color color, Color wireColor, LayerList layers): base(color, wireColor, layers) { }
 
 			/// <summary>
 			/// The base is not called, so only the line type is resolved. For other methods
@@ -443,11 +443,11 @@ namespace devDept.Velsadex
 				CopyFrom(other);
 			}
 
-			public MaterialEnvironmentAttributes(Color c, LayerList l, ViewportLayout vpl): base(c, l) {
-				// WireColor starts as the colour set by the base constructor. A null vpl leaves
+			public MaterialEnvironmentAttributes(Color color, LayerList layers, ViewportLayout viewportLayout): base(color, layers) {
+				// WireColor starts as the colour set by the base constructor. A null viewportLayout leaves
 				// EnvironmentSource null.
 				WireColor = Color;
-				EnvironmentSource = vpl != null ? vpl.environment : null;
+				EnvironmentSource = viewportLayout != null ? viewportLayout.environment : null;
 			}
 
 			[Obsolete("Use the constructor with the default color instead.")]
@@ -517,7 +517,7 @@ namespace devDept.Velsadex
 		internal sealed class MaterialColorAttributes: GfxAttributesColor {
 			public MaterialColorAttributes() { }
 			protected MaterialColorAttributes(GfxAttributesColor other): base(other) { }
-			public MaterialColorAttributes(Color c, LayerList l): base(c, l) { }
+			public MaterialColorAttributes(Color color, LayerList layers): base(color, layers) { }
 
 			[Obsolete("Use the constructor with the default color instead.")]
 			public MaterialColorAttributes(LayerList l): this(System.Drawing.Color.Black, l) { }
@@ -566,8 +566,8 @@ namespace devDept.Velsadex
 			#region Constructor
 
 			public LineTypeColorAttributes() { }
-			protected LineTypeColorAttributes(LineTypeColorAttributes v): base(v) { }
-			public LineTypeColorAttributes(Color c, Color wc, LayerList l): base(c, wc, l) { }
+			protected LineTypeColorAttributes(LineTypeColorAttributes other): base(other) { }
+			public LineTypeColorAttributes(Color color, Color wireColor, LayerList layers): base(color, wireColor, layers) { }
 
 			internal override void ApplyLayer(Entity entity, Layer layer, IDictionary<string, Material> matlib) {
 				base.ApplyLayer(entity, layer, matlib);
@@ -609,10 +609,10 @@ namespace devDept.Velsadex
 				CopyFrom(other);
 			}
 
-			public HiddenLinesAttributes(Color c, Color wc, LayerList l) {
+			public HiddenLinesAttributes(Color color, Color wireColor, LayerList layers) {
 				// The base constructor with arguments is not chained; InitColors sets colour,
 				// layers and the wire colour instead.
-				InitColors(c, wc, l);
+				InitColors(color, wireColor, layers);
 			}
 
 			/// <summary>
@@ -626,9 +626,9 @@ namespace devDept.Velsadex
 				BaseWireColor = other.BaseWireColor;
 			}
 
-			internal void InitColors(Color c, Color wc, LayerList l) {
-				base.Init(c, l);
-				BaseWireColor = wc;
+			internal void InitColors(Color color, Color wireColor, LayerList layers) {
+				base.Init(color, layers);
+				BaseWireColor = wireColor;
 			}
 
 			public override object Clone() {
@@ -704,8 +704,8 @@ namespace devDept.Velsadex
 			#region Constructor
 
 			public ColorEntityWireAttributes() { }
-			protected ColorEntityWireAttributes(ColorEntityWireAttributes m): base(m) { }
-			public ColorEntityWireAttributes(Color c, Color wc, LayerList l): base(c, wc, l) { }
+			protected ColorEntityWireAttributes(ColorEntityWireAttributes other): base(other) { }
+			public ColorEntityWireAttributes(Color color, Color wireColor, LayerList layers): base(color, wireColor, layers) { }
 
 			internal override void ApplyLayer(Entity entity, Layer layer, IDictionary<string, Material> matlib) {
 				base.ApplyLayer(entity, layer, matlib);
