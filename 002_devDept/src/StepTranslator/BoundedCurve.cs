@@ -761,10 +761,10 @@ namespace StepTranslator
                 tempKnotC.Add(s.Steps);
             }
             string tempSp = string.Empty;
-            StepTextParser.cvk(tempKnotC, ref tempSp);
+            StepTextParser.FormatList(tempKnotC, ref tempSp);
             knotsStr += tempSp;
             tempSp = string.Empty;
-            StepTextParser.cvk(tempKnot, ref tempSp);
+            StepTextParser.FormatList(tempKnot, ref tempSp);
             knotsStr = knotsStr + StringLookup.fiz(1484093741) + tempSp;
             knotsStr += StringLookup.fiz(1484106339);
         }
@@ -812,7 +812,7 @@ namespace StepTranslator
             foreach (double s in weights)
                 allW.Add(s);
             string tempSp = string.Empty;
-            StepTextParser.cvk(allW, ref tempSp);
+            StepTextParser.FormatList(allW, ref tempSp);
             knotsStr += tempSp;
         }
 

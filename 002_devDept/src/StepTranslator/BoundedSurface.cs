@@ -652,7 +652,7 @@ namespace StepTranslator
                 pointsId.Add(line);
             }
             string lineelem = string.Empty;
-            StepTextParser.cvk(pointsId, ref lineelem);
+            StepTextParser.FormatList(pointsId, ref lineelem);
             cmnt += lineelem;
 
             backTemp = StringLookup.fiz(1484106123);
@@ -725,7 +725,7 @@ namespace StepTranslator
             }
 
             m = string.Empty;
-            StepTextParser.cvk(mlpCount1, ref m);
+            StepTextParser.FormatList(mlpCount1, ref m);
             m += StepTextParser.cvf;
             valueString += m;
 
@@ -741,17 +741,17 @@ namespace StepTranslator
             }
 
             n = string.Empty;
-            StepTextParser.cvk(mlpCount2, ref n);
+            StepTextParser.FormatList(mlpCount2, ref n);
             n += StepTextParser.cvf;
             valueString += n;
 
             o = string.Empty;
-            StepTextParser.cvk(knots1, ref o);
+            StepTextParser.FormatList(knots1, ref o);
             o += StepTextParser.cvf;
             valueString += o;
 
             string p = string.Empty;
-            StepTextParser.cvk(knots2, ref p);
+            StepTextParser.FormatList(knots2, ref p);
             valueString += p;
             valueString += StringLookup.fiz(1484106339);
         }
@@ -851,7 +851,7 @@ namespace StepTranslator
                     cd.Add(val);
                 }
                 string temp0 = string.Empty;
-                StepTextParser.cvk(cd, ref temp0);
+                StepTextParser.FormatList(cd, ref temp0);
                 if (this.weights.Count > i)
                 {
                     temp0 = temp0 + StepTextParser.cvf;

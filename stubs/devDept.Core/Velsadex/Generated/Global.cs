@@ -665,9 +665,9 @@ public partial class StepTextParser
     public static string LineEnd;
     public static void ReadToken(ref string cutStr, ref string tmpString) { }
     public static void cvk(ref string list, ref string token) { }
-    public static void cvk(global::System.Collections.Generic.List<int> tempKnotC, ref string tempSp) { }
-    public static void cvk(global::System.Collections.Generic.List<double> tempKnot, ref string tempSp) { }
-    public static void cvk(global::System.Collections.Generic.List<global::System.Collections.Generic.List<int>> pointsId, ref string lineelem) { }
+    public static void FormatList(global::System.Collections.Generic.List<int> tempKnotC, ref string tempSp) { }
+    public static void FormatList(global::System.Collections.Generic.List<double> tempKnot, ref string tempSp) { }
+    public static void FormatList(global::System.Collections.Generic.List<global::System.Collections.Generic.List<int>> pointsId, ref string lineelem) { }
     public static void cvk(ref string name) { }
     public static string cvk(string nums) {  return default(string); }
     public static void cvn(ref string remaining, ref string text) { }
