@@ -70,18 +70,18 @@ internal sealed partial class ConicEntity : ss
 	public override void WriteFields(Dictionary<string, int> map)
 	{
 		base.WriteFields(map);
-		this.esg(this.coefficientA, ',');
-		this.esg(this.coefficientB, ',');
-		this.esg(this.coefficientC, ',');
-		this.esg(this.coefficientD, ',');
-		this.esg(this.coefficientE, ',');
-		this.esg(this.coefficientF, ',');
+		this.AddParameter(this.coefficientA, ',');
+		this.AddParameter(this.coefficientB, ',');
+		this.AddParameter(this.coefficientC, ',');
+		this.AddParameter(this.coefficientD, ',');
+		this.AddParameter(this.coefficientE, ',');
+		this.AddParameter(this.coefficientF, ',');
 		// The Z depth is always written as zero, even when one was parsed.
-		this.esg(0.0, ',');
-		this.esg(this.startX, ',');
-		this.esg(this.startY, ',');
-		this.esg(this.endX, ',');
-		this.esg(this.endY, ';');
+		this.AddParameter(0.0, ',');
+		this.AddParameter(this.startX, ',');
+		this.AddParameter(this.startY, ',');
+		this.AddParameter(this.endX, ',');
+		this.AddParameter(this.endY, ';');
 	}
 
 	/// <summary>

@@ -21,10 +21,10 @@ internal sealed class DirectionEntity : IgesEntity
     public override void WriteParameters(Dictionary<string, int> indexMap)
     {
         base.WriteParameters(indexMap);
-        esg(direction.X, ',');
-        esg(direction.Y, ',');
+        AddParameter(direction.X, ',');
+        AddParameter(direction.Y, ',');
         // The last parameter ends with ';' to close the record; the ones before it use ','.
-        esg(direction.Z, ';');
+        AddParameter(direction.Z, ';');
     }
 
     //IGES Reading

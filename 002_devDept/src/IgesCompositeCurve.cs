@@ -48,12 +48,12 @@ internal sealed class IgesCompositeCurve : IgesEntity
 	public override void WriteText(Dictionary<string, int> blockIds)
 	{
 		base.WriteText(blockIds);
-		base.esg(this.curves.Count, ',');
+		base.AddParameter(this.curves.Count, ',');
 		for (int i = 0; i < this.CurveIndices.Length - 1; i++)
 		{
-			base.esg(this.CurveIndices[i], ',');
+			base.AddParameter(this.CurveIndices[i], ',');
 		}
-		base.esg(this.CurveIndices[this.CurveIndices.Length - 1], ';');
+		base.AddParameter(this.CurveIndices[this.CurveIndices.Length - 1], ';');
 	}
 
 	public override void AssignIds(ref int identStart)

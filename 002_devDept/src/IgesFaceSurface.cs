@@ -100,15 +100,15 @@ internal sealed class IgesFaceSurface : IgesEntity
 	public override void WriteText(Dictionary<string, int> blockIds)
 	{
 		base.WriteText(blockIds);
-		base.esg(this.surfaceId, ',');
+		base.AddParameter(this.surfaceId, ',');
 		int length = this.face.Loops.Length;
-		base.esg(length, ',');
-		base.esg(1, ',');
+		base.AddParameter(length, ',');
+		base.AddParameter(1, ',');
 		for (int i = 0; i < (length - 1); i++)
 		{
-			base.esg(this.LoopIndices[i], ',');
+			base.AddParameter(this.LoopIndices[i], ',');
 		}
-		base.esg(this.LoopIndices[length - 1], ';');
+		base.AddParameter(this.LoopIndices[length - 1], ';');
 	}
 
 	internal override void ReadText(string text, List<IgesEntity> entities)

@@ -25,36 +25,36 @@ internal class IgesParameterEntity : IgesEntity
 	public override void WriteFields(Dictionary<string, int> map)
 	{
 		base.WriteFields(map);
-		this.esg(this.Values.Length, ',');
+		this.AddParameter(this.Values.Length, ',');
 		// Every value except the last ends with a comma and the last ends with a semicolon. An
 		// empty array throws here.
 		for (int i = 0; i < this.Values.Length - 1; i++)
 		{
 			if (this.Values[i] is string)
 			{
-				this.esg((string)this.Values[i], ',');
+				this.AddParameter((string)this.Values[i], ',');
 			}
 			else if (this.Values[i] is double)
 			{
-				this.esg((double)this.Values[i], ',');
+				this.AddParameter((double)this.Values[i], ',');
 			}
 			else
 			{
-				this.esg((int)this.Values[i], ',');
+				this.AddParameter((int)this.Values[i], ',');
 			}
 		}
 		int last = this.Values.Length - 1;
 		if (this.Values[last] is string)
 		{
-			this.esg((string)this.Values[last], ';');
+			this.AddParameter((string)this.Values[last], ';');
 			return;
 		}
 		if (this.Values[last] is double)
 		{
-			this.esg((double)this.Values[last], ';');
+			this.AddParameter((double)this.Values[last], ';');
 			return;
 		}
-		this.esg((int)this.Values[last], ';');
+		this.AddParameter((int)this.Values[last], ';');
 	}
 
 	internal override void ParseFields(string line, List<IgesEntity> entities)

@@ -31,7 +31,7 @@ internal sealed class LoopEntity : IgesEntity
         base.WriteParameters(indexMap);
 
         int cAmount = edges.Length;
-        esg(cAmount, ',');
+        AddParameter(cAmount, ',');
 
         int n;
         nz c;
@@ -40,19 +40,19 @@ internal sealed class LoopEntity : IgesEntity
         for (n = 0; n < (cAmount - 1); n++)
         {
             c = edges[n];
-            esg(c.dew, ',');
-            esg(c.dex, ',');
-            esg(c.dey, ',');
-            esg(c.dez, ',');
-            esg(0, ',');
+            AddParameter(c.dew, ',');
+            AddParameter(c.dex, ',');
+            AddParameter(c.dey, ',');
+            AddParameter(c.dez, ',');
+            AddParameter(0, ',');
         }
 
         c = edges[(cAmount - 1)];
-        esg(c.dew, ',');
-        esg(c.dex, ',');
-        esg(c.dey, ',');
-        esg(c.dez, ',');
-        esg(0, ';');
+        AddParameter(c.dew, ',');
+        AddParameter(c.dex, ',');
+        AddParameter(c.dey, ',');
+        AddParameter(c.dez, ',');
+        AddParameter(0, ';');
     }
 
     //IGES Reading

@@ -71,10 +71,10 @@ internal sealed class PlanarSurfaceEntity : IgesEntity
     {
         base.WriteParameters(p1);
 
-        esg(this.originPointer, ',');
-        esg(this.normalPointer, ',');
+        AddParameter(this.originPointer, ',');
+        AddParameter(this.normalPointer, ',');
         // The last parameter ends with ';', which closes the parameter record.
-        esg(this.xAxisPointer, ';');
+        AddParameter(this.xAxisPointer, ';');
     }
 
     internal override void ReadParameters(String parameters, List<IgesEntity> p2)

@@ -81,10 +81,10 @@ internal sealed class RevolutionSurfaceEntity : IgesEntity
   public override void WriteParameters(Dictionary<string, int> a)
   {
     base.WriteParameters(a);
-    this.esg(this.axisId, ',');
-    this.esg(this.generatrixId, ',');
-    this.esg(this.startAngle, ',');
-    this.esg(this.endAngle, ';');
+    this.AddParameter(this.axisId, ',');
+    this.AddParameter(this.generatrixId, ',');
+    this.AddParameter(this.startAngle, ',');
+    this.AddParameter(this.endAngle, ';');
   }
 
   internal override Entity Build(

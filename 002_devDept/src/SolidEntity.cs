@@ -41,16 +41,16 @@ internal sealed class SolidEntity : IgesEntity
         // An empty face list would index -1 below and throw, so at least one face is needed. Faces
         // are written as index and flag pairs, and the last pair closes with ';'.
         int PD = faceIndices.Length;
-        esg(PD, ',');
+        AddParameter(PD, ',');
 
         for (int i = 0; i < PD - 1; i++)
         {
-            esg(faceIndices[i], ',');
-            esg(faceFlags[i], ',');
+            AddParameter(faceIndices[i], ',');
+            AddParameter(faceFlags[i], ',');
         }
 
-        esg(faceIndices[PD - 1], ',');
-        esg(faceFlags[PD - 1], ';');
+        AddParameter(faceIndices[PD - 1], ',');
+        AddParameter(faceFlags[PD - 1], ';');
     }
 
     internal override void ReadParameters(string parameters, List<IgesEntity> p2)

@@ -1177,18 +1177,18 @@ internal sealed class Placement : IgesEntity
 	public override void WriteMatrix(Dictionary<string, int> blockIds)
 	{
 		base.WriteMatrix(blockIds);
-		this.esg(this.matrix[0, 0], ',');
-		this.esg(this.matrix[0, 1], ',');
-		this.esg(this.matrix[0, 2], ',');
-		this.esg(this.matrix[0, 3], ',');
-		this.esg(this.matrix[1, 0], ',');
-		this.esg(this.matrix[1, 1], ',');
-		this.esg(this.matrix[1, 2], ',');
-		this.esg(this.matrix[1, 3], ',');
-		this.esg(this.matrix[2, 0], ',');
-		this.esg(this.matrix[2, 1], ',');
-		this.esg(this.matrix[2, 2], ',');
-		this.esg(this.matrix[2, 3], ';');
+		this.AddParameter(this.matrix[0, 0], ',');
+		this.AddParameter(this.matrix[0, 1], ',');
+		this.AddParameter(this.matrix[0, 2], ',');
+		this.AddParameter(this.matrix[0, 3], ',');
+		this.AddParameter(this.matrix[1, 0], ',');
+		this.AddParameter(this.matrix[1, 1], ',');
+		this.AddParameter(this.matrix[1, 2], ',');
+		this.AddParameter(this.matrix[1, 3], ',');
+		this.AddParameter(this.matrix[2, 0], ',');
+		this.AddParameter(this.matrix[2, 1], ',');
+		this.AddParameter(this.matrix[2, 2], ',');
+		this.AddParameter(this.matrix[2, 3], ';');
 	}
 	internal override void ReadMatrix(string parameters, List<IgesEntity> entities)
 	{

@@ -48,11 +48,11 @@ internal sealed class SubfigureInstance : ss{
 		base.__nd14c62869dd840d956c0a53a( blockIds );
 		// blockName must be a key in blockIds. The insertion point is written as the origin; the
 		// position goes in the referenced Placement.
-		this.esg( blockIds[ this.blockName ], ',' );
-		this.esg( 0.0, ',' );
-		this.esg( 0.0, ',' );
-		this.esg( 0.0, ',' );
-		this.esg( this.scale, ';' );
+		this.AddParameter( blockIds[ this.blockName ], ',' );
+		this.AddParameter( 0.0, ',' );
+		this.AddParameter( 0.0, ',' );
+		this.AddParameter( 0.0, ',' );
+		this.AddParameter( this.scale, ';' );
 	}
 	internal override void __nd14c62869dd840d956c0a53a( string parameters, List<IgesEntity> entities ) {
 		string[] fields = IgesEntity.esl( parameters );

@@ -31,17 +31,17 @@ internal sealed class VertexList : IgesEntity{
 		base.__nd14c62869dd840d956c0a53a( blockIds );
 		// At least one vertex is required; the last triple ends with ';' instead of ','.
 		int count = this.Vertices.Length;
-		this.esg( count, ',' );
+		this.AddParameter( count, ',' );
 		for( int i = 0; i < count - 1; i++ ) {
 			Point3D vertex = this.Vertices[ i ];
-			this.esg( vertex.X, ',' );
-			this.esg( vertex.Y, ',' );
-			this.esg( vertex.Z, ',' );
+			this.AddParameter( vertex.X, ',' );
+			this.AddParameter( vertex.Y, ',' );
+			this.AddParameter( vertex.Z, ',' );
 		}
 		Point3D last = this.Vertices[ count - 1 ];
-		this.esg( last.X, ',' );
-		this.esg( last.Y, ',' );
-		this.esg( last.Z, ';' );
+		this.AddParameter( last.X, ',' );
+		this.AddParameter( last.Y, ',' );
+		this.AddParameter( last.Z, ';' );
 	}
 	internal override void __nd14c62869dd840d956c0a53a( string parameters, List<IgesEntity> entities ) {
 		string[] fields = IgesEntity.esl( parameters );

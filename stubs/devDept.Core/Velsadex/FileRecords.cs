@@ -71,19 +71,19 @@ public partial class IgesEntity
     public virtual void __nd14c62869dd840d956c0a53a(Dictionary<string, int> blockIds)
     {
         fields.Clear();
-        esg(eru, ',');
+        AddParameter(eru, ',');
         WriteParameters(blockIds);
         WriteFields(blockIds);
         WriteText(blockIds);
         WriteMatrix(blockIds);
     }
 
-    public void esg(int value, char delimiter) { fields.Add(value.ToString(CultureInfo.InvariantCulture) + delimiter); }
+    public void AddParameter(int value, char delimiter) { fields.Add(value.ToString(CultureInfo.InvariantCulture) + delimiter); }
 
-    public void esg(double value, char delimiter) { fields.Add(value.ToString("0.0##############", CultureInfo.InvariantCulture) + delimiter); }
+    public void AddParameter(double value, char delimiter) { fields.Add(value.ToString("0.0##############", CultureInfo.InvariantCulture) + delimiter); }
 
     /// <summary>A string as Hollerith text (its length, H, the text); an empty one as an empty field.</summary>
-    public void esg(string value, char delimiter) { fields.Add((string.IsNullOrEmpty(value) ? "" : value.Length + "H" + value) + delimiter); }
+    public void AddParameter(string value, char delimiter) { fields.Add((string.IsNullOrEmpty(value) ? "" : value.Length + "H" + value) + delimiter); }
 
     /// <summary>Gives the entity its first parameter line and packs its parameters into lines of 64 columns.</summary>
     public void esk(ref int sequence)
@@ -235,14 +235,14 @@ namespace devDept.Velsadex
 
         public override void WriteParameters(Dictionary<string, int> blockIds)
         {
-            esg(2, ',');
-            esg(points.Length + 1, ',');
+            AddParameter(2, ',');
+            AddParameter(points.Length + 1, ',');
             for (int i = 0; i <= points.Length; i++)
             {
                 Point3D point = points[i % points.Length];
-                esg(point.X, ',');
-                esg(point.Y, ',');
-                esg(point.Z, i == points.Length ? ';' : ',');
+                AddParameter(point.X, ',');
+                AddParameter(point.Y, ',');
+                AddParameter(point.Z, i == points.Length ? ';' : ',');
             }
         }
     }
@@ -275,15 +275,15 @@ namespace devDept.Velsadex.Translators
         public override void WriteParameters(Dictionary<string, int> blockIds)
         {
             var normal = new Vector3D(corners[0], corners[1], corners[2]);
-            esg(normal.X, ',');
-            esg(normal.Y, ',');
-            esg(normal.Z, ',');
-            esg(Vector3D.Dot(normal, new Vector3D(corners[0])), ',');
-            esg(boundaryPointer, ',');
-            esg(0.0, ',');
-            esg(0.0, ',');
-            esg(0.0, ',');
-            esg(0.0, ';');
+            AddParameter(normal.X, ',');
+            AddParameter(normal.Y, ',');
+            AddParameter(normal.Z, ',');
+            AddParameter(Vector3D.Dot(normal, new Vector3D(corners[0])), ',');
+            AddParameter(boundaryPointer, ',');
+            AddParameter(0.0, ',');
+            AddParameter(0.0, ',');
+            AddParameter(0.0, ',');
+            AddParameter(0.0, ';');
         }
     }
 }

@@ -1732,8 +1732,8 @@ namespace devDept.Velsadex
         public dynamic erv = global::Nothing.Value;
         public int esa;
         public ss(int first, int second, int third, int fourth, bool firstFlag, bool secondFlag, int fifth) {  }
-        public void esg(double coefficientA, char p1) { }
-        public void esg(int p0, char p1) { }
+        public void AddParameter(double coefficientA, char p1) { }
+        public void AddParameter(int p0, char p1) { }
         public int ers;
         public dynamic dyj = global::Nothing.Value;
         public global::devDept.Velsadex.Entities.colorMethodType esb;

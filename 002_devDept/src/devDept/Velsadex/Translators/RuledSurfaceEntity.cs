@@ -35,11 +35,11 @@ namespace devDept.Velsadex.Translators
         public override void WriteParameters(System.Collections.Generic.Dictionary<string, int> pointers)
         {
             base.WriteParameters(pointers);
-            this.esg(firstCurveIndex, ',');
-            this.esg(secondCurveIndex, ',');
-            this.esg(directionFlag, ',');
+            this.AddParameter(firstCurveIndex, ',');
+            this.AddParameter(secondCurveIndex, ',');
+            this.AddParameter(directionFlag, ',');
             // The last parameter ends with ';' to close the record, and the others end with ','.
-            this.esg(developableFlag, ';');
+            this.AddParameter(developableFlag, ';');
         }
 
         internal override void ReadParameters(string line, List<IgesEntity> entities)
