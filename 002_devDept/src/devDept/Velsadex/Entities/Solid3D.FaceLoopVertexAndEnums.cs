@@ -654,7 +654,7 @@ namespace devDept.Velsadex.Entities
 			#endregion
 
 			/// <summary>Adds an edge to the parents (once).</summary>
-			internal void jbx(int edgeIndex)
+			internal void AddParent(int edgeIndex)
 			{
 				if (Parents == null)
 					Parents = new[] { edgeIndex };
@@ -672,7 +672,7 @@ namespace devDept.Velsadex.Entities
 			}
 
 			/// <summary>True when edge i is one of the parents.</summary>
-			internal bool jbx(Edge[] edges, int i)
+			internal bool HasParent(Edge[] edges, int i)
 			{
 				return Parents != null && Array.IndexOf(Parents, i) >= 0;
 			}

@@ -460,8 +460,8 @@ namespace devDept.Velsadex.Entities
                 hasFused++;
 
                 // Mark vertices
-                ((Vertex)this.vertices[curve1.StartPointIndex]).jbx(edgeIndex);
-                ((Vertex)this.vertices[curve1.EndPointIndex]).jbx(edgeIndex);
+                ((Vertex)this.vertices[curve1.StartPointIndex]).AddParent(edgeIndex);
+                ((Vertex)this.vertices[curve1.EndPointIndex]).AddParent(edgeIndex);
 
                 int surf1 = curve1.Parents[0];
                 // Parents[1] is the face that will be deleted; its boundary is folded into surf1.
@@ -540,8 +540,8 @@ namespace devDept.Velsadex.Entities
                                         visitedEdge[orient.CurveIndex] = true;
 
                                         // Mark vertices
-                                        ((Vertex)this.vertices[edgeArray[orient.CurveIndex].StartPointIndex]).jbx(orient.CurveIndex);
-                                        ((Vertex)this.vertices[edgeArray[orient.CurveIndex].EndPointIndex]).jbx(orient.CurveIndex);
+                                        ((Vertex)this.vertices[edgeArray[orient.CurveIndex].StartPointIndex]).AddParent(orient.CurveIndex);
+                                        ((Vertex)this.vertices[edgeArray[orient.CurveIndex].EndPointIndex]).AddParent(orient.CurveIndex);
 
                                         start = orient.CurveIndex;
                                         // Find first edge
@@ -650,8 +650,8 @@ namespace devDept.Velsadex.Entities
                                         visitedEdge[orient.CurveIndex] = true;
 
                                         // Mark vertices
-                                        ((Vertex)this.vertices[edgeArray[orient.CurveIndex].StartPointIndex]).jbx(orient.CurveIndex);
-                                        ((Vertex)this.vertices[edgeArray[orient.CurveIndex].EndPointIndex]).jbx(orient.CurveIndex);
+                                        ((Vertex)this.vertices[edgeArray[orient.CurveIndex].StartPointIndex]).AddParent(orient.CurveIndex);
+                                        ((Vertex)this.vertices[edgeArray[orient.CurveIndex].EndPointIndex]).AddParent(orient.CurveIndex);
 
                                         endEdge = orient.CurveIndex;
                                         break;
@@ -843,7 +843,7 @@ namespace devDept.Velsadex.Entities
             for (int i = 0; i < this.vertices.Length; i++)
             {
                 Vertex aVert = (Vertex)this.vertices[i];
-                if (aVert.jbx(edgeArray, i))
+                if (aVert.HasParent(edgeArray, i))
                 {
                     // We have a vertex with only two edges
                     int edge1 = aVert.Parents[0];
