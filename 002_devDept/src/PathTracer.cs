@@ -40,7 +40,7 @@ internal sealed class PathTracer {
 		apex = edge.Vertex();
 		while( true ) {
 			// An exact coordinate match with the apex ends the walk on that vertex.
-			if( apex.dsd == point.dsh() && apex.dse == point.dsi() ) {
+			if( apex.dsd == point.GetX() && apex.dse == point.GetY() ) {
 				edge.MovePrevCorner();
 				return aau.OnBoundary;
 			}
@@ -48,7 +48,7 @@ internal sealed class PathTracer {
 			rightSide = abu.ftv( apex, right, point );
 			if( leftSide > 0 ) {
 				if( rightSide > 0 )
-					moveLeft = ( apex.dsd - point.dsh() ) * ( right.dsd - left.dsd ) + ( apex.dse - point.dsi() ) * ( right.dse - left.dse ) > 0;
+					moveLeft = ( apex.dsd - point.GetX() ) * ( right.dsd - left.dsd ) + ( apex.dse - point.GetY() ) * ( right.dse - left.dse ) > 0;
 				else
 					moveLeft = true;
 			} else {
@@ -109,14 +109,14 @@ internal sealed class PathTracer {
 		LinkEntry candidate;
 		candidate = new LinkEntry();
 		vertex = edge.VertexNext();
-		best = ( point.dsh() - vertex.dsd ) * ( point.dsh() - vertex.dsd ) + ( point.dsi() - vertex.dse ) * ( point.dsi() - vertex.dse );
+		best = ( point.GetX() - vertex.dsd ) * ( point.GetX() - vertex.dsd ) + ( point.GetY() - vertex.dse ) * ( point.GetY() - vertex.dse );
 		if( this.cursor.Face != null && !LinkEntry.IsBoundary( this.cursor.Face ) ) {
 			vertex = this.cursor.VertexNext();
-			if( vertex.dsd == point.dsh() && vertex.dse == point.dsi() ) {
+			if( vertex.dsd == point.GetX() && vertex.dse == point.GetY() ) {
 				this.cursor.CopyTo( ref edge );
 				return aau.OnBoundary;
 			}
-			distance = ( point.dsh() - vertex.dsd ) * ( point.dsh() - vertex.dsd ) + ( point.dsi() - vertex.dse ) * ( point.dsi() - vertex.dse );
+			distance = ( point.GetX() - vertex.dsd ) * ( point.GetX() - vertex.dsd ) + ( point.GetY() - vertex.dse ) * ( point.GetY() - vertex.dse );
 			if( distance < best ) {
 				this.cursor.CopyTo( ref edge );
 				best = distance;
@@ -128,7 +128,7 @@ internal sealed class PathTracer {
 			candidate.Face = this.model.fnm[ index ];
 			if( !LinkEntry.IsBoundary( candidate.Face ) ) {
 				vertex = candidate.VertexNext();
-				distance = ( point.dsh() - vertex.dsd ) * ( point.dsh() - vertex.dsd ) + ( point.dsi() - vertex.dse ) * ( point.dsi() - vertex.dse );
+				distance = ( point.GetX() - vertex.dsd ) * ( point.GetX() - vertex.dsd ) + ( point.GetY() - vertex.dse ) * ( point.GetY() - vertex.dse );
 				if( distance < best ) {
 					candidate.CopyTo( ref edge );
 					best = distance;
@@ -137,9 +137,9 @@ internal sealed class PathTracer {
 		}
 		vertex = edge.VertexNext();
 		other = edge.VertexPrev();
-		if( vertex.dsd == point.dsh() && vertex.dse == point.dsi() )
+		if( vertex.dsd == point.GetX() && vertex.dse == point.GetY() )
 			return aau.OnBoundary;
-		if( other.dsd == point.dsh() && other.dse == point.dsi() ) {
+		if( other.dsd == point.GetX() && other.dse == point.GetY() ) {
 			edge.MoveNextCorner();
 			return aau.OnBoundary;
 		}
@@ -147,7 +147,7 @@ internal sealed class PathTracer {
 		// On the negative side the edge is flipped to its opposite half before walking.
 		if( side < 0 ) {
 			edge.CrossEdge();
-		} else if( side == 0 && vertex.dsd < point.dsh() == point.dsh() < other.dsd && vertex.dse < point.dsi() == point.dsi() < other.dse ) {
+		} else if( side == 0 && vertex.dsd < point.GetX() == point.GetX() < other.dsd && vertex.dse < point.GetY() == point.GetY() < other.dse ) {
 			return aau.AlmostOnBoundary;
 		}
 		// The walk runs without constraint checks.

@@ -131,7 +131,7 @@ internal static class ResultsWriter
             index = 0;
             writer.WriteLine(StringLookup.fiz(1484127747), log.__n70c45c1c51bfb703fbe9c54b().Count);
             foreach (ComponentBase hole in log.__n70c45c1c51bfb703fbe9c54b())
-                writer.WriteLine(StringLookup.fiz(1484126739), index++, hole.dsh().ToString(numberFormat), hole.dsi().ToString(numberFormat));
+                writer.WriteLine(StringLookup.fiz(1484126739), index++, hole.GetX().ToString(numberFormat), hole.GetY().ToString(numberFormat));
 
             // The region block is omitted entirely when empty, unlike the hole block, which always
             // writes its count line even when zero.
@@ -141,7 +141,7 @@ internal static class ResultsWriter
                 writer.WriteLine(StringLookup.fiz(1484127747), log.__n2f1f2b5928e62d29622ec2f8().Count);
                 foreach (ca region in log.__n2f1f2b5928e62d29622ec2f8())
                 {
-                    writer.WriteLine(StringLookup.fiz(1484127797), index, region.awn.dsh().ToString(numberFormat), region.awn.dsi().ToString(numberFormat), region.awo);
+                    writer.WriteLine(StringLookup.fiz(1484127797), index, region.awn.GetX().ToString(numberFormat), region.awn.GetY().ToString(numberFormat), region.awo);
                     index++;
                 }
             }
@@ -185,7 +185,7 @@ internal static class ResultsWriter
             index = 0;
             writer.WriteLine(StringLookup.fiz(1484127747), model.fns.Count);
             foreach (ComponentBase hole in model.fns)
-                writer.WriteLine(StringLookup.fiz(1484126739), index++, hole.dsh().ToString(numberFormat), hole.dsi().ToString(numberFormat));
+                writer.WriteLine(StringLookup.fiz(1484126739), index++, hole.GetX().ToString(numberFormat), hole.GetY().ToString(numberFormat));
 
             // As in ExportModel, no region header is written when there are no regions.
             if (model.fnt.Count > 0)
@@ -194,7 +194,7 @@ internal static class ResultsWriter
                 writer.WriteLine(StringLookup.fiz(1484127747), model.fnt.Count);
                 foreach (ca region in model.fnt)
                 {
-                    writer.WriteLine(StringLookup.fiz(1484127797), index, region.awn.dsh().ToString(numberFormat), region.awn.dsi().ToString(numberFormat), region.awo);
+                    writer.WriteLine(StringLookup.fiz(1484127797), index, region.awn.GetX().ToString(numberFormat), region.awn.GetY().ToString(numberFormat), region.awo);
                     index++;
                 }
             }
@@ -304,7 +304,7 @@ internal static class ResultsWriter
                 Node2 second = entry.aps();
                 Node2 third = entry.apt();
                 ComponentBase center = abu.ftv(first, second, third, ref xi, ref eta);
-                writer.Write(StringLookup.fiz(1484126739), index, center.dsh().ToString(numberFormat), center.dsi().ToString(numberFormat));
+                writer.Write(StringLookup.fiz(1484126739), index, center.GetX().ToString(numberFormat), center.GetY().ToString(numberFormat));
                 for (int i = 0; i < model.fob; i++)
                     writer.Write(StringLookup.fiz(1484126946));
                 writer.WriteLine();

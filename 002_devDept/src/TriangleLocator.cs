@@ -54,11 +54,11 @@ internal sealed partial class TriangleLocator
     // Barycentric coordinates on triangles
     internal static bool IsPointInTriangle(ComponentBase point, ComponentBase first, ComponentBase second, ComponentBase third)
     {
-        var edge1 = new ComponentBase(second.dsh() - first.dsh(), second.dsi() - first.dsi());
-        var edge2 = new ComponentBase(third.dsh() - first.dsh(), third.dsi() - first.dsi());
-        var offset = new ComponentBase(point.dsh() - first.dsh(), point.dsi() - first.dsi());
-        var normal1 = new ComponentBase(-edge1.dsi(), edge1.dsh()); // perpendicular
-        var normal2 = new ComponentBase(-edge2.dsi(), edge2.dsh()); // perpendicular
+        var edge1 = new ComponentBase(second.GetX() - first.GetX(), second.GetY() - first.GetY());
+        var edge2 = new ComponentBase(third.GetX() - first.GetX(), third.GetY() - first.GetY());
+        var offset = new ComponentBase(point.GetX() - first.GetX(), point.GetY() - first.GetY());
+        var normal1 = new ComponentBase(-edge1.GetY(), edge1.GetX()); // perpendicular
+        var normal2 = new ComponentBase(-edge2.GetY(), edge2.GetX()); // perpendicular
 
         // u and v are the weights of the point along edge1 and edge2. Point (0.25,0.25) in the
         // unit triangle gives u = v = 0.25, which is inside. A degenerate triangle divides by
@@ -71,7 +71,7 @@ internal sealed partial class TriangleLocator
     
     internal static double Dot(ComponentBase first, ComponentBase second)
     {
-        return first.dsh() * second.dsh() + first.dsi() * second.dsi();
+        return first.GetX() * second.GetX() + first.GetY() * second.GetY();
     }
 
     /// <summary>

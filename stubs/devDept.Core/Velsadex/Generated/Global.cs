@@ -137,8 +137,8 @@ public partial class ComponentBase
     public int dsc;
     public int dsg() {  return default(int); }
     public ComponentBase(double x, double y) {  }
-    public double dsh() {  return default(double); }
-    public double dsi() {  return default(double); }
+    public double GetX() {  return default(double); }
+    public double GetY() {  return default(double); }
 }
 
 public enum ConfigScope

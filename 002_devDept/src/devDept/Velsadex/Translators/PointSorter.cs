@@ -13,7 +13,7 @@ namespace devDept.Velsadex.Translators
         // For random number generator
         private static System.Random random = new System.Random(57113);
         /// <summary>
-        /// Sorts in place, ascending by dsh and then by dsi for ties; an empty array gives Sort(0,
+        /// Sorts in place, ascending by GetX and then by GetY for ties; an empty array gives Sort(0,
         /// -1), which returns at once.
         /// </summary>
         public void Sort(ComponentBase[] array)
@@ -39,7 +39,7 @@ namespace devDept.Velsadex.Translators
                 for (j = low + 1; j <= high; j++)
                 {
                     ComponentBase current = items[j];
-                    for (i = j - 1; (i >= low) && ((items[i].dsh() > current.dsh()) || ((items[i].dsh() == current.dsh()) && (items[i].dsi() > current.dsi()))); i--)
+                    for (i = j - 1; (i >= low) && ((items[i].GetX() > current.GetX()) || ((items[i].GetX() == current.GetX()) && (items[i].GetY() > current.GetY()))); i--)
                     {
                         items[i + 1] = items[i];
                     }
@@ -52,8 +52,8 @@ namespace devDept.Velsadex.Translators
 
             // Pick a random index in the array to use as partitioning element
             int pivotIndex = random.Next(low, high);
-            double pivotPrimary = items[pivotIndex].dsh();
-            double pivotSecondary = items[pivotIndex].dsi();
+            double pivotPrimary = items[pivotIndex].GetX();
+            double pivotSecondary = items[pivotIndex].GetY();
             // Indices that will be used to scan through the array
             --low;
             ++high;
@@ -63,13 +63,13 @@ namespace devDept.Velsadex.Translators
                 {
                     low++;
                 }
-                while (low <= high && (items[low].dsh() < pivotPrimary || items[low].dsh() == pivotPrimary && items[low].dsi() < pivotSecondary));
+                while (low <= high && (items[low].GetX() < pivotPrimary || items[low].GetX() == pivotPrimary && items[low].GetY() < pivotSecondary));
 
                 do
                 {
                     high--;
                 }
-                while (low <= high && (items[high].dsh() > pivotPrimary || items[high].dsh() == pivotPrimary && items[high].dsi() > pivotSecondary));
+                while (low <= high && (items[high].GetX() > pivotPrimary || items[high].GetX() == pivotPrimary && items[high].GetY() > pivotSecondary));
 
                 if (low < high)
                 {
