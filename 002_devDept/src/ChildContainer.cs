@@ -32,8 +32,8 @@ internal sealed class ChildContainer : StepEntity
         if (tmp_SKR_PROPERTY != null)
         {
             // Field 1 is the value and field 0 the name.
-            propertyValue = tmp_SKR_PROPERTY.asr(1);
-            propertyName = tmp_SKR_PROPERTY.asr(0);
+            propertyValue = tmp_SKR_PROPERTY.GetString(1);
+            propertyName = tmp_SKR_PROPERTY.GetString(0);
         }
     }
 

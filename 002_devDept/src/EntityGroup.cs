@@ -23,11 +23,11 @@ internal sealed class EntityGroup : StepEntity
     internal EntityGroup(StepRecord data, Hashtable stepListHTable) : base(data.asl, data.ask, string.Empty, stepListHTable)
     {
         // Field 0 is read twice, once as the layer name and again below as the list of linked ids.
-        LayerName = data.asr(0);
-        DefinitionName = data.asr(1);
+        LayerName = data.GetString(0);
+        DefinitionName = data.GetString(1);
         EntityIds = new List<int>();
         // link entity
-        data.asr(0, ref EntityIds);
+        data.GetIdList(0, ref EntityIds);
 
         ResolveValue();
     }

@@ -9,6 +9,6 @@ internal sealed class StepRealList : StepEntity
   internal StepRealList(StepRecord a, Hashtable b)
     : base(a.asl, a.ask, string.Empty, b)
   {
-    a.asr(0, ref this.values);
+    a.GetRealList(0, ref this.values);
   }
 }

@@ -1,5 +1,5 @@
 /// <summary>
-/// Label comes from asr(0); the coordinates are the three components of the record's first
+/// Label comes from GetString(0); the coordinates are the three components of the record's first
 /// parameter.
 /// </summary>
 internal sealed class VertexPoint : StepTranslator.StepEntity {
@@ -9,9 +9,9 @@ internal sealed class VertexPoint : StepTranslator.StepEntity {
 	
 	internal VertexPoint( StepRecord record, System.Collections.Hashtable entities )
 		: base( record.asl, record.ask, string.Empty, entities ) {
-		this.Label = record.asr( 0 );
-		this.CoordX = record.asr( 0, 0 );
-		this.CoordY = record.asr( 0, 1 );
-		this.CoordZ = record.asr( 0, 2 );
+		this.Label = record.GetString( 0 );
+		this.CoordX = record.GetRealListItem( 0, 0 );
+		this.CoordY = record.GetRealListItem( 0, 1 );
+		this.CoordZ = record.GetRealListItem( 0, 2 );
 	}
 }

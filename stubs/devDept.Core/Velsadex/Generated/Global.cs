@@ -622,12 +622,12 @@ public partial class StepRecord
     public int asl;
     public string ask;
     public global::System.Collections.Generic.List<global::StepRecord> asm = new global::System.Collections.Generic.List<global::StepRecord>();
-    public string asr(int p0) {  return default(string); }
+    public string GetString(int p0) {  return default(string); }
     public void asr(string line) { }
     public int ass(int p0, int p1) {  return default(int); }
-    public void asr(int p0, ref global::System.Collections.Generic.List<int> entityIds) { }
-    public void asr(int p0, ref global::System.Collections.Generic.List<double> values) { }
-    public double asr(int p0, int p1) {  return default(double); }
+    public void GetIdList(int p0, ref global::System.Collections.Generic.List<int> entityIds) { }
+    public void GetRealList(int p0, ref global::System.Collections.Generic.List<double> values) { }
+    public double GetRealListItem(int p0, int p1) {  return default(double); }
     public StepRecord(string name) {  }
     public void ass(string line) { }
 }
