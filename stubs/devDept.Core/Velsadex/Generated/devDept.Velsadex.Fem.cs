@@ -153,12 +153,12 @@ namespace devDept.Velsadex.Fem
         public global::System.Collections.Generic.List<global::devDept.Geometry.IndexTriangle> GetFace6(int elIndex, int p1, global::devDept.Geometry.Point3D[] vertices, double ampFactor, global::System.Collections.Generic.List<global::devDept.Geometry.Point3D> centroids) {  return default(global::System.Collections.Generic.List<global::devDept.Geometry.IndexTriangle>); }
         public global::System.Collections.Generic.List<global::devDept.Geometry.IndexTriangle> GetFace8(int elIndex, int j, global::devDept.Geometry.Point3D[] vertices, double ampFactor, global::System.Collections.Generic.List<global::devDept.Geometry.Point3D> centroids) {  return default(global::System.Collections.Generic.List<global::devDept.Geometry.IndexTriangle>); }
         public double[] distLoad;
-        public static void jir(double[] distLoadPressureBlock, global::devDept.Geometry.Vector3D dir, object indices) { }
+        public static void RotateFaceLoad(double[] distLoadPressureBlock, global::devDept.Geometry.Vector3D dir, object indices) { }
         public void jis(double r, double s, double t, out double[] n, out double[] jt) { n = default(double[]); jt = default(double[]); }
         public void jir(double[] n, double[] xs, double[] jt, double[,] x, int[] indices, double wg) { }
         public void jis(double r, double s, out double[] n, out double[] jt) { n = default(double[]); jt = default(double[]); }
         public void jit(double[] n, double[] xs, double[] jt, double[,] x, int[] indices) { }
-        public void jir(double b, double c, double p2, double[,] tempstr, double[] stress) { }
+        public void ExtrapolateStress(double b, double c, double p2, double[,] tempstr, double[] stress) { }
         public bool VerticesOfElementAreStrictlyContainedInSpecifiedHalfSpace(global::devDept.Geometry.Plane clippingPlane, object connection, global::devDept.Geometry.Point3D[] vertices) {  return default(bool); }
         public dynamic Faces = global::Nothing.Value;
         public Element3D() {  }

@@ -280,30 +280,30 @@ namespace devDept.Velsadex.Fem
 			// stress is reused for every corner, so each result is copied into stres before the
 			// next call. The loops of 6 rely on six stress components per node.
 			stress = new double[6];
-			jir(b, c, b, tempstr, stress);
+			ExtrapolateStress(b, c, b, tempstr, stress);
 
 			for (l = 0; l < 6; l++)
 				stres[l, 0] = stress[l];
 
-			jir(b, b, b, tempstr, stress);
+			ExtrapolateStress(b, b, b, tempstr, stress);
 			for (m = 0; m < 6; m++)
 				stres[m, 2] = stress[m];
-			jir(c, b, b, tempstr, stress);
+			ExtrapolateStress(c, b, b, tempstr, stress);
 			for (n = 0; n < 6; n++)
 				stres[n, 4] = stress[n];
-			jir(c, c, b, tempstr, stress);
+			ExtrapolateStress(c, c, b, tempstr, stress);
 			for (o = 0; o < 6; o++)
 				stres[o, 6] = stress[o];
-			jir(b, c, c, tempstr, stress);
+			ExtrapolateStress(b, c, c, tempstr, stress);
 			for (p = 0; p < 6; p++)
 				stres[p, 12] = stress[p];
-			jir(b, b, c, tempstr, stress);
+			ExtrapolateStress(b, b, c, tempstr, stress);
 			for (q = 0; q < 6; q++)
 				stres[q, 14] = stress[q];
-			jir(c, b, c, tempstr, stress);
+			ExtrapolateStress(c, b, c, tempstr, stress);
 			for (r = 0; r < 6; r++)
 				stres[r, 16] = stress[r];
-			jir(c, c, c, tempstr, stress);
+			ExtrapolateStress(c, c, c, tempstr, stress);
 			
 			for (int s = 0; s < 6; s++)
 				stres[s, 18] = stress[s];
@@ -492,7 +492,7 @@ namespace devDept.Velsadex.Fem
 					diffLoad[i] = tempLoad[i] - distLoad[i];
 				}
 				
-				Element3D.jir(diffLoad, auxPressure, elFaces[faceIndex].indices);
+				Element3D.RotateFaceLoad(diffLoad, auxPressure, elFaces[faceIndex].indices);
 				
 				for (j = 0; j < l; j++)
 				{
@@ -501,7 +501,7 @@ namespace devDept.Velsadex.Fem
 			}
 			else
 			{
-				Element3D.jir(distLoad, auxPressure, elFaces[faceIndex].indices);
+				Element3D.RotateFaceLoad(distLoad, auxPressure, elFaces[faceIndex].indices);
 			}
 			
 			base.SetPressure(faceIndex, pressure, nodes);

@@ -559,7 +559,7 @@ namespace devDept.Velsadex.Fem
 			else return;
 
 			// The face load is integrated with magnitude only, as a z component, and then rotated
-			// into dir by jir. The vector overload passes +mod, while the scalar overload below
+			// into dir by RotateFaceLoad. The vector overload passes +mod, while the scalar overload below
 			// passes -pressure.
 			Vector3D pressureOneComp = new Vector3D(0, 0, mod);
 
@@ -583,7 +583,7 @@ namespace devDept.Velsadex.Fem
 					distLoadPressureBlock[i] = backUpDistLoad[i] - distLoad[i];
 				}
 
-				Element3D.jir(distLoadPressureBlock, dir, elFaces[faceIndex].indices);
+				Element3D.RotateFaceLoad(distLoadPressureBlock, dir, elFaces[faceIndex].indices);
 
 				for (int i = 0; i < length; i++)
 				{
@@ -591,7 +591,7 @@ namespace devDept.Velsadex.Fem
 				}
 			}
 			else
-				Element3D.jir(distLoad, dir, elFaces[faceIndex].indices);
+				Element3D.RotateFaceLoad(distLoad, dir, elFaces[faceIndex].indices);
 
 			base.SetPressure(faceIndex, pressure, nodes);
 		}
