@@ -517,9 +517,9 @@ namespace devDept.Velsadex
 						textPos = new Point((int)(viewport.Size.Width - marginDist - 2), tickY);
 						DrawLinear(myParams.RenderContext, viewport.Size.Width, (int)marginDist, totalBarHeight, viewport);
 						if (!_lighting)
-							vp.lus(textPos.X, textPos.Y, IsCancelling() ? CancellingText : Text, font, viewport.Background.GetContrastColor(), viewport.Background.GetContrastColorInverted(), 1.0f, ContentAlignment.BottomRight, out textBounds);
+							vp.DrawTextWithBounds(textPos.X, textPos.Y, IsCancelling() ? CancellingText : Text, font, viewport.Background.GetContrastColor(), viewport.Background.GetContrastColorInverted(), 1.0f, ContentAlignment.BottomRight, out textBounds);
 						else
-							vp.lus(textPos.X, textPos.Y, IsCancelling() ? CancellingText : Text, font,
+							vp.DrawTextWithBounds(textPos.X, textPos.Y, IsCancelling() ? CancellingText : Text, font,
 								RenderContextUtility.ConvertColor(TextColor), RenderContextUtility.ConvertColor(TextBackgroundColor), ContentAlignment.BottomRight, RotateFlipType.Rotate180FlipX, out textBounds);
 						break;
 					case styleType.Circular:
@@ -545,9 +545,9 @@ namespace devDept.Velsadex
 						textPos = new Point(textX, tickY);
 						DrawCircular(myParams.RenderContext, new Point2D(viewport.Size.Width - horRightMargin, vertDWinStdMargin), innerRadius, outerRadius, viewport);
 						if (!_lighting)
-							vp.lus(textPos.X, textPos.Y, IsCancelling() ? CancellingText : Text, font, viewport.Background.GetContrastColor(), viewport.Background.GetContrastColorInverted(), 1.0f, ContentAlignment.BottomRight, out textBounds);
+							vp.DrawTextWithBounds(textPos.X, textPos.Y, IsCancelling() ? CancellingText : Text, font, viewport.Background.GetContrastColor(), viewport.Background.GetContrastColorInverted(), 1.0f, ContentAlignment.BottomRight, out textBounds);
 						else
-							vp.lus(textPos.X, textPos.Y, IsCancelling() ? CancellingText : Text, font,
+							vp.DrawTextWithBounds(textPos.X, textPos.Y, IsCancelling() ? CancellingText : Text, font,
 								RenderContextUtility.ConvertColor(TextColor), RenderContextUtility.ConvertColor(TextBackgroundColor), ContentAlignment.BottomRight, RotateFlipType.Rotate180FlipX, out textBounds);
 						break;
 					case styleType.Docked:
@@ -555,9 +555,9 @@ namespace devDept.Velsadex
 						textPos = new Point(viewport.Size.Width / 2, tickY);
 						DrawDocked(myParams.RenderContext, viewport.Size.Width, 0, viewport);
 	                    if (!_lighting)
-	                        vp.lus(textPos.X, textPos.Y, IsCancelling() ? CancellingText : Text, font, viewport.Background.GetContrastColor(), viewport.Background.GetContrastColorInverted(), 1.0f, ContentAlignment.BottomCenter, out textBounds);
+	                        vp.DrawTextWithBounds(textPos.X, textPos.Y, IsCancelling() ? CancellingText : Text, font, viewport.Background.GetContrastColor(), viewport.Background.GetContrastColorInverted(), 1.0f, ContentAlignment.BottomCenter, out textBounds);
 	                    else
-	                        vp.lus(textPos.X, textPos.Y, IsCancelling() ? CancellingText : Text, font,
+	                        vp.DrawTextWithBounds(textPos.X, textPos.Y, IsCancelling() ? CancellingText : Text, font,
 								RenderContextUtility.ConvertColor(TextColor), RenderContextUtility.ConvertColor(TextBackgroundColor), ContentAlignment.BottomCenter,
 	                            RotateFlipType.Rotate180FlipX, out textBounds);
 
@@ -587,7 +587,7 @@ namespace devDept.Velsadex
 	                    using (var font0 = new Font(vp.Font.FontFamily, (float)(3d * maxRadius / 5d),
 							FontStyle.Regular, GraphicsUnit.Pixel))
 						{
-							vp.lus((int)xCenter, (int)yCenter, _value + ResourceStrings.fiz(1484014432), font0, strokeColor,
+							vp.DrawTextWithBounds((int)xCenter, (int)yCenter, _value + ResourceStrings.fiz(1484014432), font0, strokeColor,
 								fillColor, ContentAlignment.MiddleCenter, RotateFlipType.Rotate180FlipX, out textBounds);
 						}
 					
@@ -599,7 +599,7 @@ namespace devDept.Velsadex
 
 						using (var font2 = new Font(vp.Font.FontFamily, textHeight2, FontStyle.Regular, GraphicsUnit.Pixel))
 						{
-							vp.lus(textPos.X, textPos.Y, IsCancelling() ? CancellingText : Text, font2, strokeColor,
+							vp.DrawTextWithBounds(textPos.X, textPos.Y, IsCancelling() ? CancellingText : Text, font2, strokeColor,
 								fillColor, ContentAlignment.MiddleCenter, RotateFlipType.Rotate180FlipX, out textBounds);
 						}
 					

@@ -1227,8 +1227,8 @@ namespace devDept.Velsadex
         public bool IsAnimationRunning;
         public dynamic lvf() {  return global::Nothing.Value; }
         public ButtonSettings ButtonStyle;
-        public void lus(int x, int y, string p2, global::System.Drawing.Font font2, global::System.Drawing.Color strokeColor, global::System.Drawing.Color fillColor, global::System.Drawing.ContentAlignment middleCenter, global::System.Drawing.RotateFlipType rotate180FlipX, out global::System.Drawing.Rectangle textBounds) { textBounds = default(global::System.Drawing.Rectangle); }
-        public void lus(int x, int y, string p2, global::System.Drawing.Font font, object p4, object p5, float p6, global::System.Drawing.ContentAlignment bottomRight, out global::System.Drawing.Rectangle textBounds) { textBounds = default(global::System.Drawing.Rectangle); }
+        public void DrawTextWithBounds(int x, int y, string p2, global::System.Drawing.Font font2, global::System.Drawing.Color strokeColor, global::System.Drawing.Color fillColor, global::System.Drawing.ContentAlignment middleCenter, global::System.Drawing.RotateFlipType rotate180FlipX, out global::System.Drawing.Rectangle textBounds) { textBounds = default(global::System.Drawing.Rectangle); }
+        public void DrawTextWithBounds(int x, int y, string p2, global::System.Drawing.Font font, object p4, object p5, float p6, global::System.Drawing.ContentAlignment bottomRight, out global::System.Drawing.Rectangle textBounds) { textBounds = default(global::System.Drawing.Rectangle); }
         public dynamic InvGetProjectionMatrix() {  return global::Nothing.Value; }
         public dynamic InvGetModelViewMatrix() {  return global::Nothing.Value; }
         public dynamic GetCurrentViewport() {  return global::Nothing.Value; }
