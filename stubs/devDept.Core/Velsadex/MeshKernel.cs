@@ -131,7 +131,7 @@ namespace devDept.Velsadex.Entities
                 for (int j = 0; j < sides; j++)
                 {
                     int index = i * sides + j;
-                    UtilityEx.mhc(Nature, majorRadius, minorRadius, index, Math.Cos(ring), Math.Sin(ring), Math.Cos(2 * Math.PI * j / sides), Math.Sin(2 * Math.PI * j / sides), smooth, vertices, CachedNormals);
+                    UtilityEx.SetTorusVertex(Nature, majorRadius, minorRadius, index, Math.Cos(ring), Math.Sin(ring), Math.Cos(2 * Math.PI * j / sides), Math.Sin(2 * Math.PI * j / sides), smooth, vertices, CachedNormals);
                     vertices[index].Z += rise;
                 }
             }
@@ -340,7 +340,7 @@ namespace devDept.Geometry
         /// A UV sphere about the origin: a pole at each end and stacks - 1 rings of slices vertices
         /// between them; 2 * slices * (stacks - 1) triangles. Normals (one per vertex) when asked.
         /// </summary>
-        public static void mhc(Mesh.natureType nature, double radius, int slices, int stacks, bool createNormals, bool invertNormals,
+        public static void ComputeSphere(Mesh.natureType nature, double radius, int slices, int stacks, bool createNormals, bool invertNormals,
             out Point3D[] vertices, out IndexTriangle[] triangles, out Vector3D[] normals, out System.Drawing.PointF[] textureCoordinates)
         {
             int ringCount = stacks - 1;
@@ -506,7 +506,7 @@ namespace devDept.Geometry
         /// Vertex (and normal, when smooth) number index of a torus about the Z axis: the ring's and
         /// the side's angles given by their cosines and sines.
         /// </summary>
-        public static void mhc(Mesh.natureType nature, double majorRadius, double minorRadius, int index, double ringCos, double ringSin, double sideCos, double sideSin, bool smooth, IList<Point3D> vertices, IList<Vector3D> normals)
+        public static void SetTorusVertex(Mesh.natureType nature, double majorRadius, double minorRadius, int index, double ringCos, double ringSin, double sideCos, double sideSin, bool smooth, IList<Point3D> vertices, IList<Vector3D> normals)
         {
             double r = majorRadius + minorRadius * sideCos;
             vertices[index] = CreateVertex(nature, r * ringCos, r * ringSin, minorRadius * sideSin);

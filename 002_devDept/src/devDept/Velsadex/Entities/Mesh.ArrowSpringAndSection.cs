@@ -113,11 +113,11 @@ namespace devDept.Velsadex.Entities
 			if (b0)
 			{
 				//tapa
-				UtilityEx.mhc(Nature, cF, 0, multiply, 1, 0, 0, 1, false, vertices, CachedNormals);
+				UtilityEx.SetTorusVertex(Nature, cF, 0, multiply, 1, 0, 0, 1, false, vertices, CachedNormals);
 
 				// The second cap point follows the final angle d2 and is lifted to dzF, so it
 				// lines up with the last ring.
-				UtilityEx.mhc(Nature, cF, 0, multiply + 1, Math.Cos(d2), Math.Sin(d2), 0, 1, false, vertices, CachedNormals);
+				UtilityEx.SetTorusVertex(Nature, cF, 0, multiply + 1, Math.Cos(d2), Math.Sin(d2), 0, 1, false, vertices, CachedNormals);
 				vertices[multiply + 1].Z = dzF;
 				if (b1)
 				{

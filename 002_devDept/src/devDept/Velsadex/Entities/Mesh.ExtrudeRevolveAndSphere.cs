@@ -734,7 +734,7 @@ namespace devDept.Velsadex.Entities
 
 			System.Drawing.PointF[] textureCoordinates;
 			
-			UtilityEx.mhc(Nature, radius, slices, stacks, createNormals, false, out this.vertices, out TriangleIndices, out CachedNormals, out textureCoordinates);
+			UtilityEx.ComputeSphere(Nature, radius, slices, stacks, createNormals, false, out this.vertices, out TriangleIndices, out CachedNormals, out textureCoordinates);
 
 			if (!createNormals)
 			{

@@ -739,7 +739,7 @@ namespace devDept.Velsadex.Entities
             for (int i = 0; i < ringsToBuild; i++)
             {
                 for (int j = 0; j < sides; j++, index++)
-                    UtilityEx.mhc(Nature, majorRadius, minorRadius, index, ringCos[i % rings], ringSin[i % rings], sideCos[j], sideSin[j], smooth, (IList<Point3D>)this.vertices, (IList<Vector3D>)CachedNormals);
+                    UtilityEx.SetTorusVertex(Nature, majorRadius, minorRadius, index, ringCos[i % rings], ringSin[i % rings], sideCos[j], sideSin[j], smooth, (IList<Point3D>)this.vertices, (IList<Vector3D>)CachedNormals);
             }
 
             if (startAngle != 0d)
