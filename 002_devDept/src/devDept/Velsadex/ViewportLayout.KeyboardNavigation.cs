@@ -1041,12 +1041,12 @@ namespace devDept.Velsadex
             IndexTriangle[] triangles1;
             Vector3D[] normals1;
 
-            UtilityEx.mhc(0.01, 2, 5, 16, 1, out lower1, out triangles1, out normals1);
+            UtilityEx.ComputeCone(0.01, 2, 5, 16, 1, out lower1, out triangles1, out normals1);
             
             Point3D[] lower2;
             IndexTriangle[] triangles2;
             Vector3D[] normals2;
-            UtilityEx.mhc(0.75, 0.75, 4, 16, 1, out lower2, out triangles2, out normals2);
+            UtilityEx.ComputeCone(0.75, 0.75, 4, 16, 1, out lower2, out triangles2, out normals2);
             
             double dz = 5;
             // Point3D and IndexTriangle must be reference types for these foreach loops to modify
@@ -1063,7 +1063,7 @@ namespace devDept.Velsadex
             Point3D[] bottom;
             IndexTriangle[] triangles3;
             Vector3D[] normals3;
-            UtilityEx.mhc(2, 2, 1, 16, 1, out bottom, out triangles3, out normals3);
+            UtilityEx.ComputeCone(2, 2, 1, 16, 1, out bottom, out triangles3, out normals3);
 
             dz += 4;
             foreach (var point in bottom)
@@ -1099,12 +1099,12 @@ namespace devDept.Velsadex
             IndexTriangle[] triangles1;
             Vector3D[] normals1;
 
-            UtilityEx.mhc(.01, 2, 5, 16, 1, out lower1, out triangles1, out normals1);
+            UtilityEx.ComputeCone(.01, 2, 5, 16, 1, out lower1, out triangles1, out normals1);
 
             Point3D[] lower2;
             IndexTriangle[] triangles2;
             Vector3D[] normals2;
-            UtilityEx.mhc(.75, .75, 4, 16, 1, out lower2, out triangles2, out normals2);
+            UtilityEx.ComputeCone(.75, .75, 4, 16, 1, out lower2, out triangles2, out normals2);
 
             double dz = 5d;
             foreach (var point in lower2)
@@ -1139,12 +1139,12 @@ namespace devDept.Velsadex
             IndexTriangle[] triangles1;
             Vector3D[] normals1;
 
-            UtilityEx.mhc(0.01, 0.75, 5, 16, 1, out lower1, out triangles1, out normals1);
+            UtilityEx.ComputeCone(0.01, 0.75, 5, 16, 1, out lower1, out triangles1, out normals1);
 
             Point3D[] lower2;
             IndexTriangle[] triangles2;
             Vector3D[] normals2;
-            UtilityEx.mhc(0.75, 0.75, 4, 16, 1, out lower2, out triangles2, out normals2);
+            UtilityEx.ComputeCone(0.75, 0.75, 4, 16, 1, out lower2, out triangles2, out normals2);
 
             double dz = 5;
             foreach (var point in lower2)
@@ -1155,7 +1155,7 @@ namespace devDept.Velsadex
             Point3D[] bottom;
             IndexTriangle[] triangles3;
             Vector3D[] normals3;
-            UtilityEx.mhc(2, 2, 1, 16, 1, out bottom, out triangles3, out normals3);
+            UtilityEx.ComputeCone(2, 2, 1, 16, 1, out bottom, out triangles3, out normals3);
 
             dz += 4;
             foreach (var point in bottom)

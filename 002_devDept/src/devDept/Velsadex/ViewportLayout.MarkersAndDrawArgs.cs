@@ -10,10 +10,10 @@ namespace devDept.Velsadex
 {
 	public partial class ViewportLayout: ViewportLayoutBase {
 		private void DrawStackedMeshes(RenderContextBase rc) {
-			UtilityEx.mhc(0.01, 2, 5, 16, 1, out Point3D[] bottomCircle, out IndexTriangle[] bottomCircleFaces, out Vector3D[] bottomCircleNormals);
-			UtilityEx.mhc(0.75, 0.75, 10, 16, 1, out Point3D[] coneBase, out IndexTriangle[] coneIndices, out Vector3D[] coneNormals);
+			UtilityEx.ComputeCone(0.01, 2, 5, 16, 1, out Point3D[] bottomCircle, out IndexTriangle[] bottomCircleFaces, out Vector3D[] bottomCircleNormals);
+			UtilityEx.ComputeCone(0.75, 0.75, 10, 16, 1, out Point3D[] coneBase, out IndexTriangle[] coneIndices, out Vector3D[] coneNormals);
 
-			// This equals the third argument of the first mhc call, 5.
+			// This equals the third argument of the first ComputeCone call, 5.
 			const double coneDisplacementZ = 5;
 			foreach (Point3D p in coneBase) {
 				p.Z += coneDisplacementZ;
@@ -44,8 +44,8 @@ namespace devDept.Velsadex
 		}
 
 		private void DrawLayeredMeshes(RenderContextBase rc) {
-			UtilityEx.mhc(0.01, 0.75, 5, 16, 1, out Point3D[] bottomCircle, out IndexTriangle[] bottomCircleFaces, out Vector3D[] bottomCircleNormals);
-			UtilityEx.mhc(0.75, 0.75, 10, 16, 1, out Point3D[] coneBase, out IndexTriangle[] coneIndices, out Vector3D[] coneNormals);
+			UtilityEx.ComputeCone(0.01, 0.75, 5, 16, 1, out Point3D[] bottomCircle, out IndexTriangle[] bottomCircleFaces, out Vector3D[] bottomCircleNormals);
+			UtilityEx.ComputeCone(0.75, 0.75, 10, 16, 1, out Point3D[] coneBase, out IndexTriangle[] coneIndices, out Vector3D[] coneNormals);
 
 			const double coneDisplacementZ = 5;
 			foreach (Point3D p in coneBase) {
@@ -56,7 +56,7 @@ namespace devDept.Velsadex
 
 			// 5 + 10 = 15, the cone offset plus the third argument of the cone call.
 			const double bottomCircleZ = coneDisplacementZ + 10;
-			UtilityEx.mhc(2, 2, 1, 16, 1, out Point3D[] bottomCircleY, out IndexTriangle[] bottomCircleYFaces, out Vector3D[] bottomCircleYNormals);
+			UtilityEx.ComputeCone(2, 2, 1, 16, 1, out Point3D[] bottomCircleY, out IndexTriangle[] bottomCircleYFaces, out Vector3D[] bottomCircleYNormals);
 
 			foreach (Point3D p in bottomCircleY) {
 				p.Z += bottomCircleZ;
@@ -86,7 +86,7 @@ namespace devDept.Velsadex
 		}
 
 		private void DrawSpinningMarker(RenderContextBase rc) {
-			UtilityEx.mhc(1.75, 16, 16, true, out Point3D[] sphere, out IndexTriangle[] sphereIndices, out Vector3D[] sphereNormals, out System.Drawing.PointF[] sphereTextureCoords);
+			UtilityEx.ComputeSphere(1.75, 16, 16, true, out Point3D[] sphere, out IndexTriangle[] sphereIndices, out Vector3D[] sphereNormals, out System.Drawing.PointF[] sphereTextureCoords);
 
 			rc.DrawTriangles(sphere, sphereNormals, sphereIndices, null);
 
@@ -106,7 +106,7 @@ namespace devDept.Velsadex
 		/// rotated.
 		/// </summary>
 		private void DrawTransformedPair(RenderContextBase rc, Transformation rotation) {
-			UtilityEx.mhc(1, 1, 8, 16, 1, out Point3D[] bottomCircle, out IndexTriangle[] bottomCircleFaces, out Vector3D[] bottomCircleNormals);
+			UtilityEx.ComputeCone(1, 1, 8, 16, 1, out Point3D[] bottomCircle, out IndexTriangle[] bottomCircleFaces, out Vector3D[] bottomCircleNormals);
 			if (rotation != null) {
 				for (int i = 0; i < bottomCircle.Length; i++) {
 					bottomCircle[i] = rotation * bottomCircle[i];
@@ -116,7 +116,7 @@ namespace devDept.Velsadex
 			rc.DrawTriangles(bottomCircle, bottomCircleNormals, bottomCircleFaces, null);
 
 			// The first part has already been drawn, so its arrays can be overwritten here.
-			UtilityEx.mhc(1, 0.01, 2, 16, 1, out bottomCircle, out bottomCircleFaces, out bottomCircleNormals);
+			UtilityEx.ComputeCone(1, 0.01, 2, 16, 1, out bottomCircle, out bottomCircleFaces, out bottomCircleNormals);
 
 			// The Z lift comes before the rotation, so the second part moves along the rotated
 			// axis and stays attached to the first. Point3D is a class, so changing p changes the
