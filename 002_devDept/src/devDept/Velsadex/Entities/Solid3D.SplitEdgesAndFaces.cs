@@ -143,8 +143,8 @@ namespace devDept.Velsadex.Entities
 			edgePieces = new List<ICurve>();
 			trimPieces = new List<ICurve>();
 			//drop打断3d曲线
-			UtilityEx.mhc(trim.Edge, os, edgePieces);
-			UtilityEx.mhc(trim, oe, trimPieces);
+			UtilityEx.SplitAtParameters(trim.Edge, os, edgePieces);
+			UtilityEx.SplitAtParameters(trim, oe, trimPieces);
 
 			// The 3D pieces and the trim pieces are paired by index, so both breaks must give the
 			// same number of pieces.
