@@ -53,7 +53,7 @@ namespace devDept.Velsadex.Entities
 				{
 					if (mustFlip)
 					{
-						UtilityEx.mhc((IList<IndexTriangle>)meshObj.TriangleIndices);
+						UtilityEx.FlipTriangles((IList<IndexTriangle>)meshObj.TriangleIndices);
 					}
 					// From public callers the planar face is extruded into a closed solid with
 					// caps; internal callers get just the side walls.
@@ -66,7 +66,7 @@ namespace devDept.Velsadex.Entities
 
 				if (mustFlip)
 				{
-					UtilityEx.mhc((IList<IndexTriangle>)meshObj.TriangleIndices);
+					UtilityEx.FlipTriangles((IList<IndexTriangle>)meshObj.TriangleIndices);
 				}
 			}
 
@@ -398,7 +398,7 @@ namespace devDept.Velsadex.Entities
 				{
 					if (mustFlip)
 					{
-						UtilityEx.mhc((IList<IndexTriangle>)meshObj.TriangleIndices);
+						UtilityEx.FlipTriangles((IList<IndexTriangle>)meshObj.TriangleIndices);
 					}
 					meshObj.RevolveInPlace(meshObj.vertices, startAngle, deltaAngle, axis, center, slices, calledByPublic, meshNature);
 					meshObj.RegenMode = regenType.RegenAndCompile;
@@ -410,7 +410,7 @@ namespace devDept.Velsadex.Entities
 
 				if (mustFlip)
 				{
-					UtilityEx.mhc((IList<IndexTriangle>)meshObj.TriangleIndices);
+					UtilityEx.FlipTriangles((IList<IndexTriangle>)meshObj.TriangleIndices);
 				}
 			}
 
@@ -857,7 +857,7 @@ namespace devDept.Velsadex.Entities
 					tanEnd.Negate();
 					if (UtilityEx.mhc((IList<IndexTriangle>)lastPolygon.Triangles, (IList<Point3D>)lastPolygon.vertices, tanEnd))
 					{
-						UtilityEx.mhc((IList<IndexTriangle>)lastPolygon.TriangleIndices);
+						UtilityEx.FlipTriangles((IList<IndexTriangle>)lastPolygon.TriangleIndices);
 					}
 					meshes[curveSegments.Length + 1] = lastPolygon;
 				}

@@ -98,7 +98,7 @@ namespace devDept.Velsadex.Entities
                 // The start cap's orientation against the path start tangent decides whether the
                 // sweep's triangles are processed again.
                 if (startCap != null && !UtilityEx.mhc((IList<IndexTriangle>)startCap.TriangleIndices, (IList<Point3D>)startCap.vertices, path[index].StartTangent))
-                    UtilityEx.mhc((IList<IndexTriangle>)result.TriangleIndices);
+                    UtilityEx.FlipTriangles((IList<IndexTriangle>)result.TriangleIndices);
             }
 
             return result;
