@@ -214,9 +214,9 @@ namespace devDept.Velsadex.Entities
             if (index > 0 || index == 0 && closedPath)
             {
                 if (index > 0)
-                    adjacent = UtilityEx.mhc(path[index - 1], true);
+                    adjacent = UtilityEx.GetTangent(path[index - 1], true);
                 else
-                    adjacent = UtilityEx.mhc(path[path.Length - 1], true);
+                    adjacent = UtilityEx.GetTangent(path[path.Length - 1], true);
 
                 Vector3D cutDirection;
                 // The start offset runs back along the tangent, extending the piece past the joint
@@ -237,9 +237,9 @@ namespace devDept.Velsadex.Entities
             {
                 tangent = curve.EndTangent;
                 if (closedPath && index == path.Length - 1)
-                    adjacent = UtilityEx.mhc(path[0], false);
+                    adjacent = UtilityEx.GetTangent(path[0], false);
                 else
-                    adjacent = UtilityEx.mhc(path[index + 1], false);
+                    adjacent = UtilityEx.GetTangent(path[index + 1], false);
 
                 Vector3D cutDirection;
                 if (Utility.GetCutPlane(tangent, adjacent, curve.EndPoint, false, out endPlane, out cutDirection))
@@ -367,7 +367,7 @@ namespace devDept.Velsadex.Entities
             // handled after the end branch.
             if (index > 0)
             {
-                adjacent = UtilityEx.mhc(path[index - 1], true);
+                adjacent = UtilityEx.GetTangent(path[index - 1], true);
                 Vector3D cutDirection;
                 if (Utility.GetCutPlane(tangent, adjacent, line.StartPoint, true, out startPlane, out cutDirection))
                 {
@@ -391,9 +391,9 @@ namespace devDept.Velsadex.Entities
             if (index < path.Length - 1 || index == path.Length - 1 && closedPath)
             {
                 if (closedPath && index == path.Length - 1)
-                    adjacent = UtilityEx.mhc(path[0], false);
+                    adjacent = UtilityEx.GetTangent(path[0], false);
                 else
-                    adjacent = UtilityEx.mhc(path[index + 1], false);
+                    adjacent = UtilityEx.GetTangent(path[index + 1], false);
 
                 Vector3D cutDirection;
                 if (Utility.GetCutPlane(tangent, adjacent, line.EndPoint, false, out endPlane, out cutDirection))
@@ -404,7 +404,7 @@ namespace devDept.Velsadex.Entities
             // above.
             if (index == 0 && closedPath)
             {
-                adjacent = UtilityEx.mhc(path[path.Length - 1], true);
+                adjacent = UtilityEx.GetTangent(path[path.Length - 1], true);
                 Vector3D cutDirection;
                 if (Utility.GetCutPlane(tangent, adjacent, line.StartPoint, true, out startPlane, out cutDirection))
                     Utility.OffsetPoint(line.EndPoint, line.StartPoint, offset, out start);
@@ -492,7 +492,7 @@ namespace devDept.Velsadex.Entities
 
             if (index > 0)
             {
-                adjacent = UtilityEx.mhc(path[index - 1], true);
+                adjacent = UtilityEx.GetTangent(path[index - 1], true);
                 Vector3D cutDirection;
                 if (Utility.GetCutPlane(tangent, adjacent, arc.StartPoint, true, out startPlane, out cutDirection))
                 {
@@ -509,9 +509,9 @@ namespace devDept.Velsadex.Entities
             if (index < path.Length - 1 || index == path.Length - 1 && closedPath)
             {
                 if (closedPath && index == path.Length - 1)
-                    adjacent = UtilityEx.mhc(path[0], false);
+                    adjacent = UtilityEx.GetTangent(path[0], false);
                 else
-                    adjacent = UtilityEx.mhc(path[index + 1], false);
+                    adjacent = UtilityEx.GetTangent(path[index + 1], false);
 
                 tangent = arc.TangentAt(arc.Domain.t1);
                 Vector3D cutDirection;
@@ -533,7 +533,7 @@ namespace devDept.Velsadex.Entities
 
             if (index == 0 && closedPath)
             {
-                adjacent = UtilityEx.mhc(path[path.Length - 1], true);
+                adjacent = UtilityEx.GetTangent(path[path.Length - 1], true);
                 tangent = arc.TangentAt(arc.Domain.Low);
                 Vector3D cutDirection;
                 if (Utility.GetCutPlane(tangent, adjacent, arc.StartPoint, true, out startPlane, out cutDirection))
