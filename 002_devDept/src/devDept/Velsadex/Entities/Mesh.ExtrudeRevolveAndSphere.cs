@@ -750,17 +750,17 @@ namespace devDept.Velsadex.Entities
 		internal static T CreateSweep<T>(ICurve path3D, ICurve points2D, IList<ICurve> subsetRegions, double chordLenRatio, bool clockwise, sweepMethodType sweepMethod, natureType meshNature) where T : Mesh, new()
 		{						
 			// Fixing orientation for profile curves
-			UtilityEx.mhc(points2D, path3D, chordLenRatio, clockwise, false);
+			UtilityEx.FixProfileOrientation(points2D, path3D, chordLenRatio, clockwise, false);
 			if (subsetRegions != null)
 			{
 				foreach (ICurve curve in subsetRegions)
 				{
-					UtilityEx.mhc(curve, path3D, chordLenRatio, clockwise, false);
+					UtilityEx.FixProfileOrientation(curve, path3D, chordLenRatio, clockwise, false);
 				}
 			}
 
 			ICurve[] curveSegments;
-			UtilityEx.mhc(path3D, chordLenRatio, true, out curveSegments);
+			UtilityEx.GetSegments(path3D, chordLenRatio, true, out curveSegments);
 
 			Point3D lastCurveStartPoint = curveSegments[0].StartPoint;
 			Point3D lastCurveEndPoint = curveSegments[curveSegments.Length-1].EndPoint;

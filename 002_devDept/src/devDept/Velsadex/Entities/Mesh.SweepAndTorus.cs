@@ -25,7 +25,7 @@ namespace devDept.Velsadex.Entities
         {
             Entity profileCopy = (Entity)((Entity)profile).Clone();
             profileCopy.Regen(chordalErr);
-            Plane[] frames = UtilityEx.mhc((Curve)path[index], (Plane)null, method);
+            Plane[] frames = UtilityEx.GetSweepFrames((Curve)path[index], (Plane)null, method);
             // Must match the count SampleSweepVertices uses, or the triangle indices will not line
             // up with the vertex rows.
             int profileCount = ((ICurve)profileCopy).IsClosed ? profileCopy.vertices.Length + 1 : profileCopy.vertices.Length;

@@ -180,17 +180,17 @@ namespace devDept.Velsadex.Entities
 
         internal static Solid3D SweepProfile(ICurve rail, ICurve contour, IList<ICurve> innerContours, double tolerance, bool capEnds, sweepMethodType sweepMethod)
         {
-            UtilityEx.mhc(contour, rail, tolerance, capEnds, true);
+            UtilityEx.FixProfileOrientation(contour, rail, tolerance, capEnds, true);
             if (innerContours != null)
             {
                 foreach (ICurve innerContour in innerContours)
                 {
-                    UtilityEx.mhc(innerContour, rail, tolerance, capEnds, true);
+                    UtilityEx.FixProfileOrientation(innerContour, rail, tolerance, capEnds, true);
                 }
             }
 
             ICurve[] railCurves;
-            UtilityEx.mhc(rail, tolerance, true, out railCurves);
+            UtilityEx.GetSegments(rail, tolerance, true, out railCurves);
             ICurve profile = (ICurve) ((Entity) contour).Clone();
             List<ICurve> holes = new List<ICurve>();
             if (innerContours != null)
@@ -560,7 +560,7 @@ namespace devDept.Velsadex.Entities
             Point3D point;
             int faceIndex;
             ICurve[] curves;
-            UtilityEx.mhc(contour, 0d, false, out curves);
+            UtilityEx.GetSegments(contour, 0d, false, out curves);
             curveCount = curves.Length;
             // A closed contour has one vertex per curve in each ring and three edges per curve. An
             // open one adds a vertex per ring and a vertical edge at the free end: 3 curves give 8
