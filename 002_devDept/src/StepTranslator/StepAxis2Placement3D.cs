@@ -194,7 +194,7 @@ namespace StepTranslator
             double axis_X = axisValue[0];
             double axis_Y = axisValue[1];
             double axis_Z = axisValue[2];
-            axisId = ReportWriter.bsk();
+            axisId = ReportWriter.NextRecordId();
             string axisString = string.Format(StringLookup.fiz(1484113455), new object[] { axisId, axis_X.ToString(StringLookup.fiz(1484117195), System.Globalization.CultureInfo.InvariantCulture.NumberFormat), axis_Y.ToString(StringLookup.fiz(1484117195), System.Globalization.CultureInfo.InvariantCulture.NumberFormat), axis_Z.ToString(StringLookup.fiz(1484117195), System.Globalization.CultureInfo.InvariantCulture.NumberFormat) });
 
             ReportWriter.bsm().WriteLine(axisString);

@@ -318,9 +318,9 @@ namespace StepTranslator
 				num3 /= num4;
 			}
 
-			// The direction entry takes its number from bsk and is written before the vector
+			// The direction entry takes its number from NextRecordId and is written before the vector
 			// entry, which refers to it by that number.
-			int num5 = ReportWriter.bsk();
+			int num5 = ReportWriter.NextRecordId();
 
 			string pointStr, entityStr;
 			pointStr = string.Format(StringLookup.fiz(1484113455), num5, num.ToString(StringLookup.fiz(1484117195), CultureInfo.InvariantCulture.NumberFormat), num2.ToString(StringLookup.fiz(1484117195), CultureInfo.InvariantCulture.NumberFormat), num3.ToString(StringLookup.fiz(1484117195), CultureInfo.InvariantCulture.NumberFormat));
@@ -355,7 +355,7 @@ namespace StepTranslator
 
 			// Unlike WriteNormalized, the components are written as given and the magnitude comes
 			// from the caller, so a non-unit v is written unchanged.
-			int num5 = ReportWriter.bsk();
+			int num5 = ReportWriter.NextRecordId();
 			string pointStr, entityStr;
 			pointStr = string.Format(StringLookup.fiz(1484113455), num5, num.ToString(StringLookup.fiz(1484117195), CultureInfo.InvariantCulture.NumberFormat), num2.ToString(StringLookup.fiz(1484117195), CultureInfo.InvariantCulture.NumberFormat), num3.ToString(StringLookup.fiz(1484117195), CultureInfo.InvariantCulture.NumberFormat));
 
@@ -388,7 +388,7 @@ namespace StepTranslator
 			double num2s = this.orientation.Components[1];
 			double num3 = this.orientation.Components[2];
 
-			num2 = ReportWriter.bsk();
+			num2 = ReportWriter.NextRecordId();
 			pointStr = string.Format(StringLookup.fiz(1484113455), num2, num.ToString(StringLookup.fiz(1484117195), CultureInfo.InvariantCulture.NumberFormat), num2s.ToString(StringLookup.fiz(1484117195), CultureInfo.InvariantCulture.NumberFormat), num3.ToString(StringLookup.fiz(1484117195), CultureInfo.InvariantCulture.NumberFormat));
 
 			streamWriter = ReportWriter.bsm();

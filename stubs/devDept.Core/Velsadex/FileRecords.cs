@@ -142,7 +142,7 @@ public partial class ReportWriter
     public static int NewEntity(object type, ref string line) { return bsh((string)type, ref line); }
 
     /// <summary>The next record number, for a record its caller writes whole.</summary>
-    public static int bsk() { return ++lastId; }
+    public static int NextRecordId() { return ++lastId; }
 
     /// <summary>The writer the records go to.</summary>
     public static StreamWriter bsm() { return writer; }
