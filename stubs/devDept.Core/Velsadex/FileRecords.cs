@@ -86,7 +86,7 @@ public partial class IgesEntity
     public void AddParameter(string value, char delimiter) { fields.Add((string.IsNullOrEmpty(value) ? "" : value.Length + "H" + value) + delimiter); }
 
     /// <summary>Gives the entity its first parameter line and packs its parameters into lines of 64 columns.</summary>
-    public void esk(ref int sequence)
+    public void AssignParameterLines(ref int sequence)
     {
         parameterPointer = sequence;
         parameterLines.Clear();

@@ -379,7 +379,7 @@ namespace devDept.Velsadex.Translators
                 sequence = 1;
                 foreach (var globalEntity in globalEntities)
                 {
-                    globalEntity.esk(ref sequence);
+                    globalEntity.AssignParameterLines(ref sequence);
                 }
 
 
