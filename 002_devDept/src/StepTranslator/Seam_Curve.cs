@@ -131,7 +131,7 @@ namespace StepTranslator
             // line refers to it; an unknown type leaves id at -1.
             if (baseCurve is ArcEntity)
             {
-                id = ((ArcEntity)baseCurve).ebp();
+                id = ((ArcEntity)baseCurve).WriteEntity();
             }
             else if (baseCurve is BoundedCurve)
             {
@@ -143,7 +143,7 @@ namespace StepTranslator
             }
             else if (baseCurve is CompositeCurve2)
             {
-                id = ((CompositeCurve2)baseCurve).gkz();
+                id = ((CompositeCurve2)baseCurve).WriteEntity();
             }
             else if (baseCurve is AxisDirectionEntity)
             {
@@ -151,11 +151,11 @@ namespace StepTranslator
             }
             else if (baseCurve is ConeEntity)
             {
-                id = ((ConeEntity)baseCurve).dzm();
+                id = ((ConeEntity)baseCurve).WriteEntity();
             }
             else if (baseCurve is CurveEntity2)
             {
-                id = ((CurveEntity2)baseCurve).cnb();
+                id = ((CurveEntity2)baseCurve).WriteEntity();
             }
             else if (baseCurve is StepPlaneDefinition)
             {
@@ -193,7 +193,7 @@ namespace StepTranslator
                 // decides which writer runs.
                 if (entity is ArcEntity)
                 {
-                     int Id = ((ArcEntity)entity).ebp();
+                     int Id = ((ArcEntity)entity).WriteEntity();
                      idlist.Add(Id);
                 }
                 else if (entity is BSplineSurface)
@@ -238,7 +238,7 @@ namespace StepTranslator
                 }
                 else if (entity is CompositeCurve2)
                 {
-                     int Id = ((CompositeCurve2)entity).gkz();
+                     int Id = ((CompositeCurve2)entity).WriteEntity();
                      idlist.Add(Id);
                 }
                 else if (entity is Trimmed_Curve)
@@ -248,12 +248,12 @@ namespace StepTranslator
                 }
                 else if (entity is ConeEntity)
                 {
-                     int Id = ((ConeEntity)entity).dzm();
+                     int Id = ((ConeEntity)entity).WriteEntity();
                      idlist.Add(Id);
                 }
                 else if (entity is CurveEntity2)
                 {
-                     int Id = ((CurveEntity2)entity).cnb();
+                     int Id = ((CurveEntity2)entity).WriteEntity();
                      idlist.Add(Id);
                 }
                 else if (entity is StepPlaneDefinition)

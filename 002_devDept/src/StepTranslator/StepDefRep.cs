@@ -133,7 +133,7 @@ namespace StepTranslator
             // match wins. If FirstEntity matches none, shpId stays -1 and is written out as is.
             if (FirstEntity is ArcEntity)
             {
-                shpId = ((ArcEntity)FirstEntity).ebp();
+                shpId = ((ArcEntity)FirstEntity).WriteEntity();
              
             }
             else if (FirstEntity is BSplineSurface)
@@ -177,7 +177,7 @@ namespace StepTranslator
             }
             else if (FirstEntity is CompositeCurve2)
             {
-                shpId = ((CompositeCurve2)FirstEntity).gkz();
+                shpId = ((CompositeCurve2)FirstEntity).WriteEntity();
               
             }
             else if (FirstEntity is Trimmed_Curve)
@@ -187,12 +187,12 @@ namespace StepTranslator
             }
             else if (FirstEntity is ConeEntity)
             {
-                shpId = ((ConeEntity)FirstEntity).dzm();
+                shpId = ((ConeEntity)FirstEntity).WriteEntity();
                
             }
             else if (FirstEntity is CurveEntity2)
             {
-                shpId = ((CurveEntity2)FirstEntity).cnb();
+                shpId = ((CurveEntity2)FirstEntity).WriteEntity();
              
             }
             else if (FirstEntity is StepPlaneDefinition)

@@ -508,7 +508,7 @@ namespace StepTranslator
 			// id -1.
 			if(this.SweptCurve is ArcEntity)
 			{
-				sweptCurveId = (this.SweptCurve as ArcEntity).ebp();
+				sweptCurveId = (this.SweptCurve as ArcEntity).WriteEntity();
 			}
 			else if(this.SweptCurve is BoundedCurve)
 			{
@@ -520,7 +520,7 @@ namespace StepTranslator
 			}
 			else if(this.SweptCurve is CompositeCurve2)
 			{
-				sweptCurveId = (this.SweptCurve as CompositeCurve2).gkz();
+				sweptCurveId = (this.SweptCurve as CompositeCurve2).WriteEntity();
 			}
 			else if(this.SweptCurve is AxisDirectionEntity)
 			{
@@ -528,11 +528,11 @@ namespace StepTranslator
 			}
 			else if(this.SweptCurve is ConeEntity)
 			{
-				sweptCurveId = (this.SweptCurve as ConeEntity).dzm();
+				sweptCurveId = (this.SweptCurve as ConeEntity).WriteEntity();
 			}
 			else if(this.SweptCurve is CurveEntity2)
 			{
-				sweptCurveId = (this.SweptCurve as CurveEntity2).cnb();
+				sweptCurveId = (this.SweptCurve as CurveEntity2).WriteEntity();
 			}
 			else if(this.SweptCurve is StepPlaneDefinition)
 			{
@@ -688,7 +688,7 @@ namespace StepTranslator
 
 			if(this.SweptCurve is ArcEntity)
 			{
-				profileCurveId = (this.SweptCurve as ArcEntity).ebp();
+				profileCurveId = (this.SweptCurve as ArcEntity).WriteEntity();
 			}
 			else if(this.SweptCurve is BoundedCurve)
 			{
@@ -700,7 +700,7 @@ namespace StepTranslator
 			}
 			else if(this.SweptCurve is CompositeCurve2)
 			{
-				profileCurveId = (this.SweptCurve as CompositeCurve2).gkz();
+				profileCurveId = (this.SweptCurve as CompositeCurve2).WriteEntity();
 			}
 			else if(this.SweptCurve is AxisDirectionEntity)
 			{
@@ -708,11 +708,11 @@ namespace StepTranslator
 			}
 			else if(this.SweptCurve is ConeEntity)
 			{
-				profileCurveId = (this.SweptCurve as ConeEntity).dzm();
+				profileCurveId = (this.SweptCurve as ConeEntity).WriteEntity();
 			}
 			else if(this.SweptCurve is CurveEntity2)
 			{
-				profileCurveId = (this.SweptCurve as CurveEntity2).cnb();
+				profileCurveId = (this.SweptCurve as CurveEntity2).WriteEntity();
 			}
 			else if(this.SweptCurve is StepPlaneDefinition)
 			{
@@ -888,7 +888,7 @@ namespace StepTranslator
 			// numbers than the curve entry that refers to them.
 			if(this.Curve is ArcEntity)
 			{
-				s3dcurveId = (this.Curve as ArcEntity).ebp();
+				s3dcurveId = (this.Curve as ArcEntity).WriteEntity();
 			}
 			else if(this.Curve is BoundedCurve)
 			{
@@ -900,7 +900,7 @@ namespace StepTranslator
 			}
 			else if(this.Curve is CompositeCurve2)
 			{
-				s3dcurveId = (this.Curve as CompositeCurve2).gkz();
+				s3dcurveId = (this.Curve as CompositeCurve2).WriteEntity();
 			}
 			else if(this.Curve is AxisDirectionEntity)
 			{
@@ -908,11 +908,11 @@ namespace StepTranslator
 			}
 			else if(this.Curve is ConeEntity)
 			{
-				s3dcurveId = (this.Curve as ConeEntity).dzm();
+				s3dcurveId = (this.Curve as ConeEntity).WriteEntity();
 			}
 			else if(this.Curve is CurveEntity2)
 			{
-				s3dcurveId = (this.Curve as CurveEntity2).cnb();
+				s3dcurveId = (this.Curve as CurveEntity2).WriteEntity();
 			}
 			else if(this.Curve is StepPlaneDefinition)
 			{
@@ -957,7 +957,7 @@ namespace StepTranslator
 				// type is written once per match and adds one id per match.
 				if(entity is ArcEntity)
 				{
-					newTrimmingAssociateCurveIndex = (entity as ArcEntity).ebp();
+					newTrimmingAssociateCurveIndex = (entity as ArcEntity).WriteEntity();
 					newTrimmingIndexList.Add(newTrimmingAssociateCurveIndex);
 				}
 
@@ -1011,7 +1011,7 @@ namespace StepTranslator
 
 				if(entity is CompositeCurve2)
 				{
-					newTrimmingAssociateCurveIndex = (entity as CompositeCurve2).gkz();
+					newTrimmingAssociateCurveIndex = (entity as CompositeCurve2).WriteEntity();
 					newTrimmingIndexList.Add(newTrimmingAssociateCurveIndex);
 				}
 
@@ -1023,13 +1023,13 @@ namespace StepTranslator
 
 				if(entity is ConeEntity)
 				{
-					newTrimmingAssociateCurveIndex = (entity as ConeEntity).dzm();
+					newTrimmingAssociateCurveIndex = (entity as ConeEntity).WriteEntity();
 					newTrimmingIndexList.Add(newTrimmingAssociateCurveIndex);
 				}
 
 				if(entity is CurveEntity2)
 				{
-					newTrimmingAssociateCurveIndex = (entity as CurveEntity2).cnb();
+					newTrimmingAssociateCurveIndex = (entity as CurveEntity2).WriteEntity();
 					newTrimmingIndexList.Add(newTrimmingAssociateCurveIndex);
 				}
 

@@ -156,7 +156,7 @@ public partial class CurveEntity2 : StepEntity
     public string cna() {  return default(string); }
     public CurveEntity2(int id, string name, string parameters, global::System.Collections.Hashtable table) {  }
     public int ConvertWriteString() {  return default(int); }
-    public int cnb() {  return default(int); }
+    public int WriteEntity() {  return default(int); }
 }
 
 public partial class DiagnosticsFormatter

@@ -34,7 +34,7 @@ namespace StepTranslator
         public string ebl() {  return default(string); }
         public ArcEntity(int id, string name, string parameters, global::System.Collections.Hashtable table) {  }
         public int ConvertWriteString() {  return default(int); }
-        public int ebp() {  return default(int); }
+        public int WriteEntity() {  return default(int); }
     }
 
     public partial class AssemblyShapeEntity : StepEntity
@@ -59,7 +59,7 @@ namespace StepTranslator
         public CompositeCurve2() { }
         public CompositeCurve2(int id, string name, string parameters, global::System.Collections.Hashtable table) {  }
         public int ConvertWriteString() {  return default(int); }
-        public int gkz() {  return default(int); }
+        public int WriteEntity() {  return default(int); }
     }
 
     public partial class Cone2 : StepEntity
@@ -80,7 +80,7 @@ namespace StepTranslator
         public string dzl() {  return default(string); }
         public ConeEntity(int id, string name, string parameters, global::System.Collections.Hashtable table) {  }
         public int ConvertWriteString() {  return default(int); }
-        public int dzm() {  return default(int); }
+        public int WriteEntity() {  return default(int); }
     }
 
     public enum CurveGeomType
