@@ -9,13 +9,13 @@ namespace devDept.Velsadex.Entities
 		public partial class Face
 		{
 			/// <summary>Renumbers the edges of the face's loops through the map (old index to new).</summary>
-			internal void jbq(Dictionary<int, int> edgeMap, double tolerance)
+			internal void RenumberEdges(Dictionary<int, int> edgeMap, double tolerance)
 			{
 				UpdateEdgeIndices(edgeMap, tolerance);
 			}
 
 			/// <summary>Replaces edge index oldIndex with newIndex in the face's loops.</summary>
-			internal void jbq(int oldIndex, int newIndex)
+			internal void RenumberEdges(int oldIndex, int newIndex)
 			{
 				UpdateEdgeIndices(new Dictionary<int, int> { { oldIndex, newIndex } }, 0);
 			}

@@ -376,7 +376,7 @@ namespace devDept.Velsadex.Entities
                         try
                         {
                             if (aFace.Parametric != null)
-                                aFace.jbq(newEdgeDictionary, aSolid.Tolerance);
+                                aFace.RenumberEdges(newEdgeDictionary, aSolid.Tolerance);
                         }
                         catch (Exception exep)
                         {
@@ -791,7 +791,7 @@ namespace devDept.Velsadex.Entities
                             sortedCurves[edgeCount].Parents[s] = surfaceCorrespondence[sortedCurves[edgeCount].Parents[s]];
 
                         int ib = edgeArray[ed].Parents[s];
-                        faceArray[ib].jbq(ed, edgeCount);
+                        faceArray[ib].RenumberEdges(ed, edgeCount);
                     }
                 }
             }
@@ -812,7 +812,7 @@ namespace devDept.Velsadex.Entities
                                 sortedCurves[faceArray[surfDel].Loops[j].Segments[i].CurveIndex].ReplaceParent(surfDel, surfaceCount);
                     }
 
-                    sortedFaces[surfaceCount].jbq(newIndicesEdgesDictionary, Tolerance);
+                    sortedFaces[surfaceCount].RenumberEdges(newIndicesEdgesDictionary, Tolerance);
                     surfaceCount++;
                 }
             // The arrays are swapped only after every index has been remapped.
