@@ -415,7 +415,7 @@ namespace devDept.Velsadex.Fem
 		{
 			for (int i = 0; i < 6; i++)
 			{
-				if (elFaces[i].visible) jii(renderContext, i, vertices, min, max, ampFactor, false, colorTable);
+				if (elFaces[i].visible) DrawFaceElement8(renderContext, i, vertices, min, max, ampFactor, false, colorTable);
 			}
 		}
 
@@ -431,7 +431,7 @@ namespace devDept.Velsadex.Fem
 		{
 			for (int i = 0; i < 6; i++)
 			{
-				if (elFaces[i].visible) jii(renderContext, i, vertices, min, max, ampFactor, true, colorTable);
+				if (elFaces[i].visible) DrawFaceElement8(renderContext, i, vertices, min, max, ampFactor, true, colorTable);
 			}
 		}
 

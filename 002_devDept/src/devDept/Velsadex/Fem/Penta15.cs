@@ -487,7 +487,7 @@ namespace devDept.Velsadex.Fem
 
 			for (int j = 1; j < 4; j++)
 			{
-				if (elFaces[j].visible) jii(context, j, vertices, min, max, ampFactor, false, colorTable);
+				if (elFaces[j].visible) DrawFaceElement8(context, j, vertices, min, max, ampFactor, false, colorTable);
 			}
 
 			if (elFaces[4].visible) DrawFaceElement6(context, 4, vertices, min, max, ampFactor, false, colorTable);
@@ -517,7 +517,7 @@ namespace devDept.Velsadex.Fem
 
 			for (int j = 1; j < 4; j++)
 			{
-				if (elFaces[j].visible) jii(context, j, vertices, min, max, ampFactor, true, colorTable);
+				if (elFaces[j].visible) DrawFaceElement8(context, j, vertices, min, max, ampFactor, true, colorTable);
 			}
 
 			if (elFaces[4].visible) DrawFaceElement6(context, 4, vertices, min, max, ampFactor, true, colorTable);
