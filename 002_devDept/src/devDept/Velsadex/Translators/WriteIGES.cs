@@ -172,15 +172,15 @@ namespace devDept.Velsadex.Translators
                 var child = 0;
                 var maxDepth = GetMaxConnectionDepth(blockEntities, blocks, ref child);
                 var item = new BlockSortItem();
-                item.kvm(maxDepth);
-                item.kvm(keyValue);
+                item.SetDepth(maxDepth);
+                item.SetEntry(keyValue);
                 sortedBlocks.Add(item);
             }
 
             // The comparison delegate is created once and cached in a static field, so later
             // exports reuse it. Blocks are sorted by nesting depth so that, when written in this
             // order, a block's nested blocks can be written before the blocks that reference them.
-            sortedBlocks.Sort(BlockOrder.comparison ?? (BlockOrder.comparison = BlockOrder.Instance.kvj));
+            sortedBlocks.Sort(BlockOrder.comparison ?? (BlockOrder.comparison = BlockOrder.Instance.CompareByDepth));
 
             ExportEntities(worker, doWorkEventArgs);
         }
@@ -340,7 +340,7 @@ namespace devDept.Velsadex.Translators
                 for (var i = 0; i < sortedBlocks.Count; i++)
                 {
                     var blockInfo = sortedBlocks[i];
-                    var keyValue = blockInfo.kvn();
+                    var keyValue = blockInfo.GetEntry();
                     // The entry recorded for a block is sequence - 2, which is the value of the
                     // sequence counter after writing that block, minus 2. Later references are
                     // resolved through this map, so the block name keys must be unique or Add
@@ -464,7 +464,7 @@ namespace devDept.Velsadex.Translators
             public static readonly BlockOrder Instance = new BlockOrder();
 
             // The sort comparison (lost; written from its caller): shallower nesting first.
-            internal int kvj(BlockSortItem a, BlockSortItem b)
+            internal int CompareByDepth(BlockSortItem a, BlockSortItem b)
             {
                 return a.Depth.CompareTo(b.Depth);
             }
@@ -477,9 +477,9 @@ namespace devDept.Velsadex.Translators
             KeyValuePair<string, Block> entry;
 
             internal int Depth { get { return depth; } }
-            internal void kvm(int maxDepth) { depth = maxDepth; }
-            internal void kvm(KeyValuePair<string, Block> keyValue) { entry = keyValue; }
-            internal KeyValuePair<string, Block> kvn() { return entry; }
+            internal void SetDepth(int maxDepth) { depth = maxDepth; }
+            internal void SetEntry(KeyValuePair<string, Block> keyValue) { entry = keyValue; }
+            internal KeyValuePair<string, Block> GetEntry() { return entry; }
         }
     }
 }
