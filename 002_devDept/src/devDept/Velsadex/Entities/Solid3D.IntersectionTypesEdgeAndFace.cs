@@ -553,7 +553,7 @@ namespace devDept.Velsadex.Entities
 
 			// Predicate of the new-vertex search (lost; written from the caller): a point within
 			// Value of the owner's vertex Index.
-			internal bool jax(Point3D p)
+			internal bool Matches(Point3D p)
 			{
 				return Point3D.Distance(p, Owner.Vertices[Index]) <= Value;
 			}

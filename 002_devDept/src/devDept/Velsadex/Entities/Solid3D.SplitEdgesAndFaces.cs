@@ -424,7 +424,7 @@ namespace devDept.Velsadex.Entities
 			// from vertexMap.
 			if (!((Vertex)this.Vertices[of.Index]).Visited)
 			{
-				result = newVertices.FindIndex(new Predicate<Point3D>(of.jax));
+				result = newVertices.FindIndex(new Predicate<Point3D>(of.Matches));
 				if (result == -1)
 				{
 					result = newVertices.Count;
