@@ -66,7 +66,7 @@ internal sealed class IgesCompositeCurve : IgesEntity
 			{
 				child.AssignIds(ref identStart);
 				this.CurveIndices[i] = identStart;
-				child.esg(ref identStart);
+				child.AssignSequenceNumber(ref identStart);
 				child.esg(StringLookup.fiz(1484013241));
 				base.ery.Add(child);
 			}

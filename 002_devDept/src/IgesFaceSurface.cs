@@ -68,7 +68,7 @@ internal sealed class IgesFaceSurface : IgesEntity
 		}
 		body.AssignIds(ref identStart);
 		this.surfaceId = identStart;
-		body.esg(ref identStart);
+		body.AssignSequenceNumber(ref identStart);
 		body.esg(StringLookup.fiz(1484013241));
 		base.ery.Add(body);
 		int length = this.face.Loops.Length;
@@ -88,7 +88,7 @@ internal sealed class IgesFaceSurface : IgesEntity
 				Array.Reverse(loopEntity.edges);
 			}
 			this.LoopIndices[i] = identStart;
-			loopEntity.esg(ref identStart);
+			loopEntity.AssignSequenceNumber(ref identStart);
 			loopEntity.esg(StringLookup.fiz(1484013241));
 			base.ery.Add(loopEntity);
 		}

@@ -43,14 +43,14 @@ internal sealed class PlanarSurfaceEntity : IgesEntity
     }
 
     /// <summary>
-    /// Each child takes the current pointer value before esg advances it, so the stored pointers
+    /// Each child takes the current pointer value before AssignSequenceNumber advances it, so the stored pointers
     /// match the order the children are added: origin, normal, X axis.
     /// </summary>
     public override void AssignIds(ref int a)
     {
         IgesEntity p1 = new Point2(this.plane.Origin, devDept.Velsadex.Entities.colorMethodType.byEntity, 0, System.Drawing.Color.Black);
         this.originPointer = a;
-        p1.esg(ref a);
+        p1.AssignSequenceNumber(ref a);
         // The origin point is written with fixed zero parameters.
         p1.esg("0,0,0;");
 
@@ -58,12 +58,12 @@ internal sealed class PlanarSurfaceEntity : IgesEntity
 
         IgesEntity p2 = new DirectionEntity(this.plane.AxisZ);
         this.normalPointer = a;
-        p2.esg(ref a);
+        p2.AssignSequenceNumber(ref a);
         ery.Add(p2);
 
         IgesEntity p3 = new DirectionEntity(this.plane.AxisX);
         this.xAxisPointer = a;
-        p3.esg(ref a);
+        p3.AssignSequenceNumber(ref a);
         ery.Add(p3);
     }
 

@@ -67,13 +67,13 @@ internal sealed class RevolutionSurfaceEntity : IgesEntity
     IgesEntity a1 = this.axis.__na8980738c67fc0ecfd0969ad()[0];
     a1.AssignIds(ref a);
     this.axisId = a;
-    a1.esg(ref a);
+    a1.AssignSequenceNumber(ref a);
     a1.esg("\"");
     this.ery.Add(a1);
     IgesEntity a2 = (this.generatrix as Entity).__na8980738c67fc0ecfd0969ad()[0];
     a2.AssignIds(ref a);
     this.generatrixId = a;
-    a2.esg(ref a);
+    a2.AssignSequenceNumber(ref a);
     a2.esg("\"");
     this.ery.Add(a2);
   }

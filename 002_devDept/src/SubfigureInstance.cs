@@ -41,7 +41,7 @@ internal sealed class SubfigureInstance : ss{
 		Placement placement = new Placement( this.transform ).bqh( out this.scale );
 		placement.__n2927c204363d29dd6b89ef01( ref index );
 		this.ers = index;
-		placement.esg( ref index );
+		placement.AssignSequenceNumber( ref index );
 		this.ery.Add( placement );
 	}
 	public override void __nd14c62869dd840d956c0a53a( Dictionary<string, int> blockIds ) {

@@ -47,13 +47,13 @@ public partial class IgesEntity
     public void CalculateNormal(ref int index) { __n2927c204363d29dd6b89ef01(ref index); }
 
     /// <summary>Gives the entity the next directory number (an entry takes two lines).</summary>
-    public void esg(ref int sequence)
+    public void AssignSequenceNumber(ref int sequence)
     {
         directoryPointer = sequence;
         sequence += 2;
     }
 
-    public void Serialize(ref int sequence) { esg(ref sequence); }
+    public void Serialize(ref int sequence) { AssignSequenceNumber(ref sequence); }
 
     public void esg(string status) { this.status = status; }
 
@@ -267,7 +267,7 @@ namespace devDept.Velsadex.Translators
         {
             var outline = new CopiousData(corners);
             boundaryPointer = identStart;
-            outline.esg(ref identStart);
+            outline.AssignSequenceNumber(ref identStart);
             ery.Add(outline);
         }
 
