@@ -652,7 +652,7 @@ namespace StepTranslator
                         int curveId = 0;
                         if (curve != null)
                         {
-                            curveId = curve.bfy();
+                            curveId = curve.WriteEntity();
                             curve_IDS.Add(curveId);
                         }
                     }

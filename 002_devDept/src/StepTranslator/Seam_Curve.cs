@@ -268,17 +268,17 @@ namespace StepTranslator
                 }
                 else if (entity is AxisEntity)
                 {
-                     int Id = ((AxisEntity)entity).gcf();
+                     int Id = ((AxisEntity)entity).WriteEntity();
                      idlist.Add(Id);
                 }
                 else if (entity is Cone2)
                 {
-                     int Id = ((Cone2)entity).bar();
+                     int Id = ((Cone2)entity).WriteEntity();
                      idlist.Add(Id);
                 }
                 else if (entity is Curve3D)
                 {
-                     int Id = ((Curve3D)entity).bfy();
+                     int Id = ((Curve3D)entity).WriteEntity();
                      idlist.Add(Id);
                 }
             }

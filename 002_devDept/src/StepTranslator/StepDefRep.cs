@@ -207,12 +207,12 @@ namespace StepTranslator
             }
             else if (FirstEntity is AxisEntity)
             {
-                shpId = ((AxisEntity)FirstEntity).gcf();
+                shpId = ((AxisEntity)FirstEntity).WriteEntity();
 
             }
             else if (FirstEntity is Cone2)
             {
-                shpId = ((Cone2)FirstEntity).bar();
+                shpId = ((Cone2)FirstEntity).WriteEntity();
             }
 
 

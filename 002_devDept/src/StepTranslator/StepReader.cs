@@ -924,7 +924,7 @@ namespace StepTranslator
 			}
 			else if(this.Curve is Curve3D)
 			{
-                s3dcurveId = (this.Curve as Curve3D).bfy();
+                s3dcurveId = (this.Curve as Curve3D).WriteEntity();
 			}
 
 			string indexStr;
@@ -1047,19 +1047,19 @@ namespace StepTranslator
 
 				if(entity is AxisEntity)
 				{
-					newTrimmingAssociateCurveIndex = (entity as AxisEntity).gcf();
+					newTrimmingAssociateCurveIndex = (entity as AxisEntity).WriteEntity();
 					newTrimmingIndexList.Add(newTrimmingAssociateCurveIndex);
 				}
 
 				if(entity is Cone2)
 				{
-					newTrimmingAssociateCurveIndex = (entity as Cone2).bar();
+					newTrimmingAssociateCurveIndex = (entity as Cone2).WriteEntity();
 					newTrimmingIndexList.Add(newTrimmingAssociateCurveIndex);
 				}
 
 				if(entity is Curve3D)
 				{
-					newTrimmingAssociateCurveIndex = (entity as Curve3D).bfy();
+					newTrimmingAssociateCurveIndex = (entity as Curve3D).WriteEntity();
 					newTrimmingIndexList.Add(newTrimmingAssociateCurveIndex);
 				}
 			}

@@ -51,7 +51,7 @@ namespace StepTranslator
         public dynamic Placement = global::Nothing.Value;
         public double Radius;
         public int Write() {  return default(int); }
-        public int gcf() {  return default(int); }
+        public int WriteEntity() {  return default(int); }
     }
 
     public partial class CompositeCurve2 : StepEntity
@@ -71,7 +71,7 @@ namespace StepTranslator
         public double Radius;
         public double SemiAngle;
         public int Write() {  return default(int); }
-        public int bar() {  return default(int); }
+        public int WriteEntity() {  return default(int); }
     }
 
     public partial class ConeEntity : StepEntity

@@ -57,7 +57,7 @@ namespace devDept.Geometry
     {
         public Curve3D() { }
         public Curve3D(int id, string name, string parameters, global::System.Collections.Hashtable table) {  }
-        public int bfy() {  return default(int); }
+        public int WriteEntity() {  return default(int); }
     }
 
     public enum CutMode
