@@ -42,9 +42,9 @@ internal sealed class StepEdgeEntity : StepEntity
 			string text = string.Empty;
 			int num = -1;
 			// The first string argument is read and discarded, and the second becomes the label.
-			StepTextParser.cvn(ref remaining, ref text);
+			StepTextParser.ReadStringArgument(ref remaining, ref text);
 			string name = string.Empty;
-			StepTextParser.cvn(ref remaining, ref name);
+			StepTextParser.ReadStringArgument(ref remaining, ref name);
 			this.SetLabel(name);
 			StepTextParser.cvk(ref remaining, ref text);
 			text = text.Trim();

@@ -88,7 +88,7 @@ namespace StepTranslator
                 {
                     string TempStr02 = string.Empty;
 
-                    StepTextParser.cvn(ref tempStr, ref TempStr02);
+                    StepTextParser.ReadStringArgument(ref tempStr, ref TempStr02);
                     Label = TempStr02;
                     valueStr = tempStr;
                 }

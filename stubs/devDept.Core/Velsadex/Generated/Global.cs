@@ -670,7 +670,7 @@ public partial class StepTextParser
     public static void FormatList(global::System.Collections.Generic.List<global::System.Collections.Generic.List<int>> pointsId, ref string lineelem) { }
     public static void cvk(ref string name) { }
     public static string cvk(string nums) {  return default(string); }
-    public static void cvn(ref string remaining, ref string text) { }
+    public static void ReadStringArgument(ref string remaining, ref string text) { }
     public static void Split_1(ref string tmp1, ref string line) { }
     public static void toWrite(global::System.Collections.Generic.List<int> idPoints, ref string value_cs) { }
     public static bool cvi;

@@ -46,7 +46,7 @@ namespace devDept.Velsadex.Translators
                         token = string.Empty;
                         int firstId = -1;
                         int secondId = -1;
-                        StepTextParser.cvn(ref text, ref token);
+                        StepTextParser.ReadStringArgument(ref text, ref token);
                         StepTextParser.cvk(ref text, ref token);
                         token = token.Trim();
                         // Drops the first character of the token before parsing; if TryParse
