@@ -104,6 +104,10 @@ namespace jalvivik
                 }
             }
         }
+        // Column swaps reordered the unknowns; put the solution back in the original order.
+        double[] sol = new double[no];
+        for (int j = 0; j < no; j++) { sol[Order[j]] = Mtrx[j, no]; }
+        for (int j = 0; j < no; j++) { Mtrx[j, no] = sol[j]; }
         return Mtrx;
     }
   }

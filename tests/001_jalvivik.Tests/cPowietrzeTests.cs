@@ -52,6 +52,15 @@ namespace jalvivik.Tests
         }
 
         [Fact]
+        public void GaussJordanReturnsTheUnknownsInTheirOrderAfterAZeroPivot()
+        {
+            // y = 2, x = 3: the zero on the diagonal makes the solver swap the first two columns
+            var m = Matematyka.Gauss_Jordan(new double[,] { { 0, 1, 2 }, { 1, 0, 3 } }, 2);
+            Assert.Equal(3, m[0, 2], 9);
+            Assert.Equal(2, m[1, 2], 9);
+        }
+
+        [Fact]
         public void GaussJordanRejectsASingularSystem()
         {
             var ex = Assert.Throws<Exception>(() => Matematyka.Gauss_Jordan(new double[,] { { 0, 0, 1 }, { 0, 0, 1 } }, 2));
