@@ -12,14 +12,14 @@ internal sealed class AxisAngleChecker : NormalCone
 
     /// <summary>
     /// Builds a unit vector from Origin to otherNormal and compares its dot product with Direction
-    /// against the sine of angle, which is in radians.
+    /// against the cosine of angle, which is in radians.
     /// </summary>
     public bool IsWithinAngle(Point3D otherNormal, double angle)
     {
         Vector3D a = Vector3D.Subtract(otherNormal, Origin);
         // If otherNormal equals Origin, the vector has zero length before this step.
         a.Normalize();
-        if (Direction * a < Math.Sin(angle))
+        if (Direction * a >= Math.Cos(angle))
         {
             return true;
         }
