@@ -79,10 +79,16 @@ sealed class AxisPlacementEntity : StepTranslator.StepEntity
                 break;
             case ParseState.da_trovare:
 
-                // The casts yield null when the found entity is missing or of another type; solved
-                // stays false in this state.
+                // The casts yield null when the found entity is missing or of another type; the
+                // entity is marked resolved once both are found.
                 Axis = this.FindEntity(shellID, stepListHTable) as LinkTarget;
                 RefDirection = this.FindEntity(axisID, stepListHTable) as StepTranslator.StepAxis2Placement3D;
+
+                if(Axis != null && RefDirection != null)
+                {
+                    solved = true;
+                    State = ParseState.risolto;
+                }
 
                 break;
             case ParseState.risolto:
