@@ -98,7 +98,7 @@ internal sealed class CameraSettings
 	public void SetTiltAngle(double dAngle)
 	{
 		this.tiltAngle = dAngle;
-		this.Recompute();
+		if (this.active) this.Recompute();
 	}
 
 	public double GetBaseAngle()
@@ -109,7 +109,7 @@ internal sealed class CameraSettings
 	public void SetBaseAngle(double dConstraintAngle)
 	{
 		this.baseAngle = dConstraintAngle;
-        this.Recompute();
+        if (this.active) this.Recompute();
 	}
 
 	public double GetThreshold()
