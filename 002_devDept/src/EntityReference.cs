@@ -66,7 +66,7 @@ sealed class EntityReference : StepEntity
                 {
                     itemId = this.referenceIds[i];
                     StepEntity item = FindEntity(itemId, base.stepListHTable);
-                    this.Entities.Add(item);
+                    if (item != null) this.Entities.Add(item);
                 }
                 // An empty id list never counts as solved, so such a reference stays in ListParsed
                 // and is looked up again on each call.
