@@ -84,7 +84,7 @@ internal class IgesParameterEntity : IgesEntity
 		{
 			result = null;
 		}
-		else if (this.erp != 0 && entities[-this.erp / 2] is ColorDefinition)
+		else if (this.erp < 0 && entities[-this.erp / 2] is ColorDefinition)
 		{
 			ColorDefinition colorDefinition = (ColorDefinition)entities[-this.erp / 2];
 			// The second value is used as the layer name, so at least two values are required.
