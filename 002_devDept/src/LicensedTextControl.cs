@@ -100,7 +100,7 @@ internal sealed class LicensedTextControl : Control
   if (printPending){
    if (showsMessage == true){
     System.IntPtr hdc = e.Graphics.GetHdc();
-    NativeMethods.SendMessage(messageView.Handle, 791u, System.IntPtr.Zero, (System.IntPtr) 22);
+    NativeMethods.SendMessage(messageView.Handle, 791u, hdc, (System.IntPtr) 22);
     e.Graphics.ReleaseHdc(hdc);
    }
    printPending = false;
