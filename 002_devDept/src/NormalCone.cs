@@ -47,7 +47,7 @@ internal class NormalCone
 
     public bool ContainsDirection(Vector3D direction)
     {
-        if (Vector3D.AngleBetween(this.Direction, direction) - Math.PI < this.Angle)
+        if (Vector3D.AngleBetween(this.Direction, direction) < this.Angle || Math.PI - Vector3D.AngleBetween(this.Direction, direction) < this.Angle)
             return true;
         else
             return false;
