@@ -351,6 +351,9 @@ sealed class ObservableStringDictionary : StringDictionary, ISerializable, IDict
                         // past the element's content.
                         if (value == null || value.Length == 0)
                             continue;
+
+                        Add(key, value);
+                        continue;
                     }
 
                     Add(key, value);
