@@ -101,7 +101,7 @@ internal sealed class PendingReferenceEntity : StepEntity
                         relatedCurves.Add(curveEntity);
                     }
                 }
-                if (surfaceEntity != null || curveEntity != null)
+                if (surfaceEntity != null || curveEntity != null || relatedCurves.Count > 0)
                 {
                     solved = true;
                     State = ParseState.Resolved;
