@@ -67,8 +67,9 @@ internal sealed class RandomSampler
         if (this.itemCount != c || b)
         {
             this.itemCount = c;
-            // Steps only ever grow here; Reset is the only way back to 1. With 1000 items: 11*4^3
+            // Steps are recomputed from 1 on each rebuild. With 1000 items: 11*4^3
             // = 704 < 1000, 11*5^3 = 1375, so 5 steps.
+            this.steps = 1;
             while (11 * this.steps * this.steps * this.steps < c)
             {
                 this.steps++;
