@@ -117,8 +117,20 @@ internal sealed class ShapeConverter
 					if (penDown)
 					{
 						Point3D start = new Point3D(x, y);
-						Arc arc = new Arc(start, start + chord / 2.0 + normal * bulge / 2.0, new Point3D(nextX, nextY), false);
-						list.Add(arc);
+						try
+						{
+							Arc arc = new Arc(start, start + chord / 2.0 + normal * bulge / 2.0, new Point3D(nextX, nextY), false);
+							list.Add(arc);
+						}
+						catch (Exception)
+						{
+							list.Add(new LinearPath(new Point3D[]
+							{
+								start,
+								start + chord / 2.0 + normal * bulge / 2.0,
+								new Point3D(nextX, nextY)
+							}));
+						}
 					}
 					x = nextX;
 					y = nextY;
@@ -213,7 +225,7 @@ internal sealed class ShapeConverter
 					int direction = spec < 0 ? -1 : 1;
 					byte startOctant = (byte)((spec & 112) >> 4);
 					byte octantCount = (byte)(spec & 15);
-					double startAngle = direction * 45.0 * startOctant;
+					double startAngle = 45.0 * startOctant;
 					int octants = octantCount;
 					if (endOffset != 0.0)
 					{
@@ -244,10 +256,10 @@ internal sealed class ShapeConverter
 			}
 		}
 		entities = list;
-		// This returns the target of the last displacement, not the arc end or popped position. It
+		// This returns the final pen position, including an arc end or popped position. It
 		// equals the origin if nothing moved.
-		endX = nextX;
-		endY = nextY;
+		endX = x;
+		endY = y;
 		// The bounds use only curve endpoints, so arc bulges beyond them are not included.
 		if (list.Count > 0)
 		{
