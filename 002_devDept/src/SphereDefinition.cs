@@ -98,7 +98,7 @@ sealed class SphereDefinition : IgesEntity {
 			return new SphericalSurf(location.GetPoint(),extDir.direction,correctionVector.direction,_geoSurfaceRadius,Accuracy);
 		}
 
-		// Only form 1 yields a surface.
-		return null;
+		// Form 0 uses the default axis and reference direction.
+		return new SphericalSurf(location.GetPoint(),Vector3D.AxisZ,Vector3D.AxisX,_geoSurfaceRadius,Accuracy);
 	}
 }
