@@ -116,7 +116,7 @@ internal sealed class StepCompositeCurve : StepEntity
       intList.Add(iD);
     }
     string line = string.Empty;
-    int entityId = ReportWriter.bsh("TRIMMED_CURVE", ref line);
+    int entityId = ReportWriter.bsh("COMPOSITE_CURVE", ref line);
     string ids = string.Empty;
     StepTextParser.cvl(intList, ref ids);
     line = line + ids + "'UNKNOWN',.T.";
