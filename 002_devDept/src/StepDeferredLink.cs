@@ -18,6 +18,8 @@ internal sealed class StepDeferredLink : StepEntity
     if (stepEntity == null)
       return;
     this.Target = stepEntity as StepLinkTarget;
+    if (this.Target == null)
+      return;
     this.Target.ResolveValue();
   }
 }
