@@ -79,7 +79,7 @@ internal sealed class StepLoopEntity : StepEntity
 				Curve3D item = this.FindEntity(memberId, this.stepListHTable) as Curve3D;
 				this.members.Add(item);
 			}
-			if (this.owner != null && this.members.Count > 0)
+			if (this.owner != null && this.members.Exists(m => m != null))
 			{
 				this.solved = true;
 				this.State = ParseState.Resolved;
