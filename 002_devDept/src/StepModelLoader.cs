@@ -199,15 +199,14 @@ internal sealed class StepModelLoader
     }
 
     /// <summary>
-    /// Assigning the parameter does not change the caller's list. When solids are cached, the
-    /// caller gets nothing. Otherwise one entry is appended per surface model, including models
-    /// without a shell.
+    /// When solids are cached, they are appended to the caller's list. Otherwise one entry is
+    /// appended per surface model, including models without a shell.
     /// </summary>
     public void getSolids(List<solidData> solids_result)
     {
         if (solidList != null)
         {
-            solids_result = solidList;
+            solids_result.AddRange(solidList);
             return;
         }
 
@@ -1148,13 +1147,14 @@ internal sealed class StepModelLoader
                             cr.ProductID = DproductID;
                             cr.PartName = cgorel.Label;
 
-                            // An empty label is passed to registration unchanged. Registration
-                            // then goes to the uniqueness path, which throws when the name stays
-                            // empty.
+                            // An empty label falls back to the target block name, and the name
+                            // is then registered.
                             if (cr.PartName.Trim() == string.Empty)
                             {
-                                cr.PartName = this.RegisterPartName(ref cr);
+                                cr.PartName = cr.DesBlockName;
                             }
+
+                            cr.PartName = this.RegisterPartName(ref cr);
 
                             double[] tr = cgop.RefDirection.location.Coordinates;
                             double[] i0r = cgop.RefDirection.axis.Components;
@@ -1187,7 +1187,7 @@ internal sealed class StepModelLoader
     /// order the sides swap, and source and target placements are passed to SetData the other way
     /// round. Every child that is found is marked as a reference, so SetDesignatedBlock later skips
     /// it when picking the top block. Any exception, such as a block name missing from blockIds,
-    /// ends the whole pass silently, with only the references added so far kept.
+    /// ends the pass and is passed on to the caller.
     /// </summary>
     private void AddRelationBlockRefs(ref List<RepresentationRelation> decRepsent_items, ref List<StepBlock> shapes, ref List<StepBlockRef> relations, ref List<ShapeLinkEntity> pshaps)
     {
@@ -1298,6 +1298,7 @@ internal sealed class StepModelLoader
         }
         catch (Exception)
         {
+            throw;
         }
     }
 
@@ -1924,14 +1925,14 @@ internal sealed class StepModelLoader
                 return;
 
             // The units are read from the third child of the context when there are more than two
-            // children, otherwise from the second. A context with fewer than two children throws
-            // here.
+            // children, otherwise from the second. A context with fewer than two children is
+            // skipped.
             List<StepEntity> contexts = container.Children;
             if (contexts != null)
             {
                 if (contexts.Count > 2)
                     this.ReadContextUnits(contexts[2]);
-                else
+                else if (contexts.Count > 1)
                     this.ReadContextUnits(contexts[1]);
             }
         }
@@ -1950,8 +1951,8 @@ internal sealed class StepModelLoader
             {
                 units = new List<UnitEntity>();
                 bs.GetUnits(ref units);
+                this.ApplyUnits();
             }
-            this.ApplyUnits();
         }
     }
 
@@ -2039,7 +2040,7 @@ internal sealed class StepModelLoader
         }
         catch (Exception)
         {
-
+            throw;
         }
 
     }
