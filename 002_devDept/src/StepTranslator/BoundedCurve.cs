@@ -457,6 +457,7 @@ namespace StepTranslator
                     controlPoints = new List<CartesianPoint>();
                     if (controlPointIds != null)
                     {
+                        bool allFound = true;
                         for (int i = 0; i < controlPointIds.Count; i++)
                         {
                             ind = controlPointIds[i];
@@ -464,13 +465,14 @@ namespace StepTranslator
                             // The null is still added, so point i keeps matching weight i and
                             // controlPointIds[i].
                             CartesianPoint cp = FindEntity(ind, stepListHTable) as CartesianPoint;
+                            if (cp == null) allFound = false;
                             controlPoints.Add(cp);
                         }
                         // The record becomes Resolved only when at least one point was looked up,
-                        // there is one weight per point, and the knot multiplicities fit the point
-                        // count. Otherwise it stays Parsed with solved false, and a later call
-                        // looks the points up again.
-                        if ((controlPoints.Count > 0) && (weights.Count == controlPoints.Count) && KnotsFitControlPoints())
+                        // every point was found, there is one weight per point, and the knot
+                        // multiplicities fit the point count. Otherwise it stays Parsed with solved
+                        // false, and a later call looks the points up again.
+                        if (allFound && (controlPoints.Count > 0) && (weights.Count == controlPoints.Count) && KnotsFitControlPoints())
                         {
                             solved = true; State = ParseState.Resolved; return;
                         }
