@@ -209,7 +209,7 @@ namespace StepTranslator
                         int unitfactor = UnitConverter.GetUnitFactor(mProjectSettingInfo_LinearUnits, mProjectSettingInfo_AngularUnits);
 
                         name = string.Empty;
-                        Name = ReportWriter.createEntity(Utility.B_SPLINE_CURVE, ref name);
+                        Name = ReportWriter.createEntity(Utility.CLOSED_SHELL, ref name);
                         string str1 = "#" + Convert.ToString(indexOfShapes);
                         string value = string.Format("{0}({1},({2})); ", str1, id, unitfactor);
                         name += value;
@@ -315,6 +315,7 @@ namespace StepTranslator
                 int localID = ReportWriter.createEntity(Utility.ORIENTED_EDGE, ref name);
                 string value = string.Format("{0},{1}", result, direction);
                 name += value;
+                name += StepTextParser.EntityEnd;
 
                 this.orientedEdgeTbl.Add(edge.orientedEdgeID, localID);
 
@@ -412,6 +413,7 @@ namespace StepTranslator
 
             foreach (Shell shell in inners)
             {
+                indexOffaces_b.Clear();
                 List<StepSurface> surf = shell.getlistofSurafces;
                 int index = 0;
                 foreach (StepSurface surface in surf)
