@@ -27,8 +27,8 @@ namespace StepTranslator
             ResolveValue();
         }
         /// <summary>
-        /// Builds an entity for writing only; trimIds stays null, so getItemlist fails on an entity
-        /// made here.
+        /// Builds an entity for writing only; trimIds stays null, and getItemlist writes the given
+        /// item entities.
         /// </summary>
         internal Seam_Curve(StepCurve CurveVal, List<StepEntity> itemVal)
         {
@@ -175,8 +175,8 @@ namespace StepTranslator
         }
 
         /// <summary>
-        /// Writes each referenced item, looking it up again by its stored id, and appends the new
-        /// ids as one list to itemStr.
+        /// Writes each referenced item from trimEntities and appends the new ids as one list to
+        /// itemStr.
         /// </summary>
         private void getItemlist(ref String itemStr)
         {
@@ -185,10 +185,9 @@ namespace StepTranslator
             int count = trimEntities.Count;
             // Items of a type not listed here are skipped, so the written list can be shorter than
             // trimIds.
-            for (int k = 0; k < trimIds.Count; k++)
+            for (int k = 0; k < count; k++)
             {
-                i = trimIds[k];
-                StepEntity entity = FindEntity(i, stepListHTable);
+                StepEntity entity = trimEntities[k];
                 // Order matters where types may derive from one another: the first matching branch
                 // decides which writer runs.
                 if (entity is ArcEntity)
