@@ -92,11 +92,11 @@ namespace StepTranslator
                 case ParseState.Parsed:
                     location = FindEntity(locRef, stepListHTable) as CartesianPoint;
                     direction = FindEntity(axisRef, stepListHTable) as StepDirection;
-                    // A missing direction becomes a zero vector so the entity can still be solved;
+                    // A missing direction becomes the default Z direction so the entity can still be solved;
                     // only a missing location keeps it unsolved.
                     if (direction == null)
                     {
-                        double[] temp = new double[3] { 0, 0, 0 };
+                        double[] temp = new double[3] { 0, 0, 1 };
                         direction = new StepDirection(temp);
                     }
 
