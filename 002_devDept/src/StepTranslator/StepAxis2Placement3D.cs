@@ -114,17 +114,21 @@ namespace StepTranslator
                     axis = FindEntity(axisRef, stepListHTable) as StepDirection;
                     refDirection = FindEntity(refDirRef, stepListHTable) as StepDirection;
 
-                    // A missing axis or reference direction is replaced with a zero vector, so
-                    // only a missing location keeps the placement unsolved.
+                    // A missing axis is replaced with the Z direction and a missing reference
+                    // direction with the X direction (Y when the axis lies along X) less its part
+                    // along the axis, so only a missing location keeps the placement unsolved.
                     if (axis == null)
                     {
-                        double[] temp = new double[3] { 0, 0, 0 };
+                        double[] temp = new double[3] { 0, 0, 1 };
                         axis = new StepDirection(temp);
                     }
 
                     if (refDirection == null)
                     {
-                        double[] temp1 = new double[3] { 0, 0, 0 };
+                        double[] z = axis.Components;
+                        double[] temp1 = (z[1] == 0 && z[2] == 0) ? new double[3] { 0, 1, 0 } : new double[3] { 1, 0, 0 };
+                        double along = (temp1[0] * z[0] + temp1[1] * z[1]) / (z[0] * z[0] + z[1] * z[1] + z[2] * z[2]);
+                        for (int k = 0; k < 3; k++) temp1[k] -= along * z[k];
                         refDirection = new StepDirection(temp1);
                     }
                     if (location != null && axis != null && refDirection != null)
