@@ -538,10 +538,9 @@ namespace StepTranslator {
 										if (!OnreferenceAF) {
 											blocksList.Add(mWVsb);
 										}
-										// Hashtable.Add throws on a duplicate key, so a second
-										// representation entry for the same product in this call
-										// raises an exception.
-										processedBlocks.Add(pID, mWVsb);
+										// Storing by key replaces any earlier representation entry
+										// for the same product in this call.
+										processedBlocks[pID] = mWVsb;
 									} else if (curveSet != null) {
 										StepBlock sdDef = new StepBlock();
 										sdDef.Name = block_name;
@@ -641,7 +640,7 @@ namespace StepTranslator {
 												// The colour is taken from every item whose colour
 												// array is non-null, so the last such item wins. The
 												// values are copied even when they mean no colour.
-												if (part_DF.ColorValues != null) {
+												if (part_DF != null && part_DF.ColorValues != null) {
 													sdDefR.ColorValues[0] = part_DF.ColorValues[0];
 													sdDefR.ColorValues[1] = part_DF.ColorValues[1];
 													sdDefR.ColorValues[2] = part_DF.ColorValues[2];
@@ -652,9 +651,9 @@ namespace StepTranslator {
 										sdDefR.ProductID = pID;
 										sdDefR.LinearUnits = lt;
 										sdDefR.AngularUnits = at;
-										// This throws if an earlier shell-model entry for this
-										// product was already stored in this call.
-										pendingBlocks.Add(pID, sdDefR);
+										// This replaces any earlier shell-model entry for this
+										// product stored in this call.
+										pendingBlocks[pID] = sdDefR;
 										if (!onReference) {
 											blocksList.Add(sdDefR);
 										}
@@ -784,18 +783,20 @@ namespace StepTranslator {
 								}
 							}
 						}
-						shaeRepres.Name = block_name;
-						shaeRepres.Register(hashtable3);
-						if (!nameTable.ContainsKey(shaeRepres.Name)) {
-							nameTable.Add(shaeRepres.Name, shpR.Id);
-						} else {
-							throw new Exception("User defined Error: There are copied entities." +
-								" The translator checks for unique names as there is no unique ID in STEP.");
+						if (!blocksList.Contains(shaeRepres)) {
+							shaeRepres.Name = block_name;
+							shaeRepres.Register(hashtable3);
+							if (!nameTable.ContainsKey(shaeRepres.Name)) {
+								nameTable.Add(shaeRepres.Name, shpR.Id);
+							} else {
+								throw new Exception("User defined Error: There are copied entities." +
+									" The translator checks for unique names as there is no unique ID in STEP.");
+							}
+							shaeRepres.ProductID = pID;
+							shaeRepres.LinearUnits = lt;
+							shaeRepres.AngularUnits = at;
+							blocksList.Add(shaeRepres);
 						}
-						shaeRepres.ProductID = pID;
-						shaeRepres.LinearUnits = lt;
-						shaeRepres.AngularUnits = at;
-						blocksList.Add(shaeRepres);
 					}
 					if (solidList.Count > 0) {
 						foreach (StepSolidWithVoids af in solidList) {
@@ -803,8 +804,8 @@ namespace StepTranslator {
 								solidData advFace = new solidData();
 								bool OnreferenceAF = false;
 								// pendingBlocks can only hold this product if the surface-model
-								// branch above ran, so only then is the existing block reused and
-								// not added again.
+								// branch above ran, so only then is the existing block taken from
+								// it.
 								if (pendingBlocks.Contains(pID)) {
 									shaeRepres = (StepBlock)pendingBlocks[pID];
 									OnreferenceAF = true;
@@ -863,23 +864,25 @@ namespace StepTranslator {
 									}
 								}
 								shaeRepres.BrepList.Add(advFace);
-								shaeRepres.Name = block_name;
-								shaeRepres.Register(hashtable3);
-								if (!nameTable.ContainsKey(shaeRepres.Name)) {
-									nameTable.Add(shaeRepres.Name, shpR.Id);
-								} else {
-									throw new Exception("User defined Error: There are copied entities." +
-										" The translator checks for unique names as there is no unique ID in STEP.");
+								if (!blocksList.Contains(shaeRepres)) {
+									shaeRepres.Name = block_name;
+									shaeRepres.Register(hashtable3);
+									if (!nameTable.ContainsKey(shaeRepres.Name)) {
+										nameTable.Add(shaeRepres.Name, shpR.Id);
+									} else {
+										throw new Exception("User defined Error: There are copied entities." +
+											" The translator checks for unique names as there is no unique ID in STEP.");
+									}
+									shaeRepres.ProductID = pID;
+									shaeRepres.LinearUnits = lt;
+									shaeRepres.AngularUnits = at;
+									if (!OnreferenceAF) {
+										blocksList.Add(shaeRepres);
+									}
 								}
-								shaeRepres.ProductID = pID;
-								shaeRepres.LinearUnits = lt;
-								shaeRepres.AngularUnits = at;
-								if (!OnreferenceAF) {
-									blocksList.Add(shaeRepres);
-								}
-								// processedBlocks is keyed by product id, so a second solid in the
-								// list throws on this Add.
-								processedBlocks.Add(pID, shaeRepres);
+								// processedBlocks is keyed by product id; a later solid in the
+								// list replaces the entry with the same block.
+								processedBlocks[pID] = shaeRepres;
 							}
 						}
 					}
@@ -914,18 +917,20 @@ namespace StepTranslator {
 								shaeRepres.FacetedBrepList.Add(blockBRep);
 							}
 						}
-						shaeRepres.Name = block_name;
-						shaeRepres.Register(hashtable3);
-						if (!nameTable.ContainsKey(shaeRepres.Name)) {
-							nameTable.Add(shaeRepres.Name, shpR.Id);
-						} else {
-							throw new Exception("User defined Error: There are copied entities." +
-								" The translator checks for unique names as there is no unique ID in STEP.");
+						if (!blocksList.Contains(shaeRepres)) {
+							shaeRepres.Name = block_name;
+							shaeRepres.Register(hashtable3);
+							if (!nameTable.ContainsKey(shaeRepres.Name)) {
+								nameTable.Add(shaeRepres.Name, shpR.Id);
+							} else {
+								throw new Exception("User defined Error: There are copied entities." +
+									" The translator checks for unique names as there is no unique ID in STEP.");
+							}
+							shaeRepres.ProductID = pID;
+							shaeRepres.LinearUnits = lt;
+							shaeRepres.AngularUnits = at;
+							blocksList.Add(shaeRepres);
 						}
-						shaeRepres.ProductID = pID;
-						shaeRepres.LinearUnits = lt;
-						shaeRepres.AngularUnits = at;
-						blocksList.Add(shaeRepres);
 						// The return ends the method after faceted breps, which are the last kind
 						// checked, so it changes nothing for the branches above.
 						return;
@@ -1141,9 +1146,8 @@ namespace StepTranslator {
 				hLiteral = string.Empty;
 				recordId = ReportWriter.bsh("Manifold_Solid_BREP", ref hLiteral);
 				MB_BRPtxt = BlockName;
-				// The format string has only three placeholders, so the record text is
-				// "BlockName.shellId" followed by a bare number with no "#" before it.
-				Mgstr_spc = String.Format(" ('{0}.{1}',{2},$)", MB_BRPtxt, srcBlk);
+				// The record text is "BlockName.shellId" followed by the reference to the shell.
+				Mgstr_spc = String.Format(" ('{0}.{1}',#{2},$)", MB_BRPtxt, srcBlk, srcBlk);
 				hLiteral += Mgstr_spc;
 				SFromBufs.WriteLine(hLiteral);
 				BREP_BLOCKsrRef = recordId;
