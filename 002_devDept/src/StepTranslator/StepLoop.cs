@@ -104,8 +104,8 @@ namespace StepTranslator
                         edges.Add(item);
                     }
 
-                    // Verify if at least one edge has been retrieved
-                    if (edges.Count > 0)
+                    // Verify that every edge has been retrieved
+                    if (edges.Count > 0 && !edges.Contains(null))
                     {
                         solved = true;
                         State = ParseState.huj;
