@@ -945,13 +945,12 @@ namespace StepTranslator
 			int trimmingAssociateCurveIndex = -1, newTrimmingAssociateCurveIndex, trimmingAssociateCurveListCount = 0;
 			trimmingAssociateCurveListCount = this.Curves.Count;
 
-			// Ids are looked up again by CurveIds rather than taken from Curves, so an id that
+			// Entities are taken from Curves, which keeps the order of the parsed ids, so an id that
 			// found no entity adds nothing to the list and the written list can be shorter than
 			// the parsed one.
-			for(int i = 0; i < this.CurveIds.Count; i++)
+			for(int i = 0; i < trimmingAssociateCurveListCount; i++)
 			{
-				trimmingAssociateCurveIndex = this.CurveIds[i];
-				StepEntity entity = FindEntity(trimmingAssociateCurveIndex, stepListHTable);
+				StepEntity entity = this.Curves[i];
 
 				// These checks are separate ifs, not else-ifs: an entity matching more than one
 				// type is written once per match and adds one id per match.
