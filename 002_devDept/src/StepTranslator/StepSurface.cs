@@ -1628,13 +1628,15 @@ namespace StepTranslator
                 }
 
                 string AnotherStr = string.Empty;
-                // This record is written even without a colour, in which case it carries the style
-                // id -1.
-                ReportWriter.NewEntity(StringLookup.GetString(1484118012), ref AnotherStr);
-                string strg = string.Format(StringLookup.GetString(1484115683), leftide);
-                AnotherStr += strg;
-                AnotherStr += StepTextParser.RecordEnd;
-                writeLine.WriteLine(AnotherStr);
+                // This record is written only when a colour style was written.
+                if (leftide != -1)
+                {
+                    ReportWriter.NewEntity(StringLookup.GetString(1484118012), ref AnotherStr);
+                    string strg = string.Format(StringLookup.GetString(1484115683), leftide);
+                    AnotherStr += strg;
+                    AnotherStr += StepTextParser.RecordEnd;
+                    writeLine.WriteLine(AnotherStr);
+                }
 
                 return;
             }
