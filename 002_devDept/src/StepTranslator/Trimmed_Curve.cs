@@ -540,10 +540,10 @@ namespace StepTranslator
 
             // Every trim point is written again as a new point record, and only the first two ids
             // are cited. Example: basis curve 12 and point ids 34 and 35 give "12,(34),(35),.T.,"
-            // followed by Utility.CARTESIAN_POINT.
+            // followed by the trimming preference .CARTESIAN..
             if (isCarteisian)
             {
-                string curveType = Utility.CARTESIAN_POINT;
+                string curveType = ".CARTESIAN.";
 
                 List<int> idPoints = new List<int>();
                 foreach (CartesianPoint point3D in point3DS)
@@ -587,7 +587,7 @@ namespace StepTranslator
                 else
                 {
                     //	#416237 = TRIMMED_CURVE('',#416196, (PARAMETER_VALUE(64.8719711951) ),(PARAMETER_VALUE( 65.6767890203)),.T.,.UNSPECIFIED.);
-                    string curveType = Utility.BSplineCurveWithKnots;
+                    string curveType = ".PARAMETER.";
 
                     string _uStrartvalue = this.uStartvalue.ToString(Utility.GEOMETRY_FORMAT, CultureInfo.InvariantCulture.NumberFormat);
                     string _uEndValue = this.uEndValue.ToString(Utility.GEOMETRY_FORMAT, CultureInfo.InvariantCulture.NumberFormat);
