@@ -149,8 +149,8 @@ internal sealed partial class TextImageLayout {
 			}
 		}
 
-		// Reached also when only an image is given, so a font is required in every drawing case.
-		if (GetTextSettings().GetFont() == null) throw new ArgumentNullException("font", "Font cannot be null if Text is provided");
+		// Reached also when only an image is given, so a font is required only when text is given.
+		if (!string.IsNullOrEmpty(GetTextSettings().GetText()) && GetTextSettings().GetFont() == null) throw new ArgumentNullException("font", "Font cannot be null if Text is provided");
 		// Only an all-zero rectangle is rejected; a zero-size rectangle at another position
 		// passes.
 		if (GetBounds() == Rectangle.Empty) throw new ArgumentNullException("contentBounds", "Control dimensions cannot be zero");
