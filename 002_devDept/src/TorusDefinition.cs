@@ -101,7 +101,9 @@ sealed class TorusDefinition : IgesEntity {
 			return (new ToroidalSurf(location.GetPoint(),extDir.direction,correctionVector.direction,_geoSurfaceMajRad,_geoSurfaceMinRad,Accuracy));
 		}
 
-		// Only form 1 yields a surface; other forms return null.
-		return null;
+		// Form 0 carries no reference direction, so one perpendicular to the axis is taken from a plane.
+		Plane axisPlane=new Plane(location.GetPoint(),extDir.direction);
+
+		return (new ToroidalSurf(location.GetPoint(),extDir.direction,axisPlane.AxisX,_geoSurfaceMajRad,_geoSurfaceMinRad,Accuracy));
 	}
 }
