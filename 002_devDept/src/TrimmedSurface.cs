@@ -182,7 +182,7 @@ internal sealed class TrimmedSurface : IgesEntity {
                     double num = surface.ControlBoundingBox().Diagonal;
                     MarkAsReferenced(boundary.ParameterCurvePointer(), entities);
                     devDept.Velsadex.Entities.ICurve outerCurve = ReadBoundary(boundary.ParameterCurvePointer() / 2, boundary.ModelCurvePointer() / 2, entities, blocks, surface, num, convert, xform);
-                    devDept.Velsadex.Entities.ICurve[] individualCurves = outerCurve.GetIndividualCurves();
+                    devDept.Velsadex.Entities.ICurve[] individualCurves = outerCurve != null ? outerCurve.GetIndividualCurves() : new devDept.Velsadex.Entities.ICurve[0];
                     // No holes and an outer loop that follows the surface's own perimeter mean the
                     // trim adds nothing, so the surface stays untrimmed.
                     if (paramLines.Length == 0 && HasValidBoundary(surface, individualCurves)) {
@@ -191,7 +191,7 @@ internal sealed class TrimmedSurface : IgesEntity {
 
                     bool flag3 = false;
                     double num2 = num * 0.001;
-                    if (surface is devDept.Velsadex.Entities.TabulatedSurface) {
+                    if (surface is devDept.Velsadex.Entities.TabulatedSurface && individualCurves.Length > 0) {
                         devDept.Velsadex.Entities.TrimCurve pTrim = (devDept.Velsadex.Entities.TrimCurve)individualCurves[0];
                         int matchCt;
                         // When fewer trim points land on their model edges than were checked, the
@@ -213,10 +213,9 @@ internal sealed class TrimmedSurface : IgesEntity {
                             double[] knot2 = tabulatedSurface.V;
                             domainU = tabulatedSurface.DomainV;
                             devDept.Velsadex.Entities.KnotVectorExtender.Offset(knot2, 0.0 - domainU.Low);
-                            // The second check still evaluates the original surface, not the
-                            // rescaled clone; a second failure falls back to model-space trimming
-                            // and skips the lift pass below.
-                            if (CountMatches(pTrim, surface, num2, individualCurves, out matchCt) != matchCt) {
+                            // The second check evaluates the rescaled clone; a second failure
+                            // falls back to model-space trimming and skips the lift pass below.
+                            if (CountMatches(pTrim, tabulatedSurface, num2, individualCurves, out matchCt) != matchCt) {
                                 surface = TrimSurfaceBackwardCompatibility(entities, blocks, convert, boundary, surface);
                                 flag3 = true;
                             }
@@ -622,9 +621,9 @@ internal sealed class TrimmedSurface : IgesEntity {
     }
 
     public static devDept.Velsadex.Entities.TrimCurve ReadTrimCurve(int ptr, System.Collections.Generic.List<IgesEntity> entities, System.Collections.Generic.Dictionary<string, devDept.Velsadex.Block> blocks, devDept.Velsadex.Entities.Surface surf, bool rev) {
-        // The curve is turned into NURBS form before its null check, so a null curve from
-        // BuildCurve would throw here instead.
-        devDept.Velsadex.Entities.Curve curve = BoundedSurface2.BuildCurve(ptr, entities, blocks, rev).GetNurbsForm();
+        // The curve is turned into NURBS form only when BuildCurve returns one; a null curve
+        // yields null.
+        devDept.Velsadex.Entities.Curve curve = BoundedSurface2.BuildCurve(ptr, entities, blocks, rev)?.GetNurbsForm();
         if (curve == null) {
             return null;
         }
