@@ -116,7 +116,7 @@ struct WideInt {
 				return value._HighBytes * 18446744073709551616.0;
 			}
 
-			return -(~value._LowBytes + ~value._HighBytes * 18446744073709551616.0);
+			return -((~value._LowBytes + 1UL) + ~value._HighBytes * 18446744073709551616.0);
 		}
 
 		// 18446744073709551616.0 is 2^64, the weight of the high half.
