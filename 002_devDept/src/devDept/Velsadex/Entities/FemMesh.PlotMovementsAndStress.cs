@@ -886,10 +886,10 @@ namespace devDept.Velsadex.Entities
 
                             for (int j = 0; j < ele.NumberOfNodes; j++)
                             {
-                                // Tresca is computed here as P3 minus P1. Example: principals 120,
-                                // 40, -30 give -150. The sign follows the column order stored in
+                                // Tresca is computed here as P1 minus P3. Example: principals 120,
+                                // 40, -30 give 150. The sign follows the column order stored in
                                 // Principals.
-                                double value = ele.Principals[j, 2] - ele.Principals[j, 0];
+                                double value = ele.Principals[j, 0] - ele.Principals[j, 2];
                                 TrackExtremesByElement(value, ele, j);
                             }
                         }
@@ -904,7 +904,7 @@ namespace devDept.Velsadex.Entities
                             {
                                 // Must use the same formula as the tracking loop above, or plotted
                                 // values could fall outside the legend range.
-                                double value = element.Principals[i, 2] - element.Principals[i, 0];
+                                double value = element.Principals[i, 0] - element.Principals[i, 2];
                                 element.plotValues[i] = (float)value;
                             }
                         }
