@@ -17,7 +17,7 @@ namespace devDept.Velsadex.Entities
 
         /// <summary>
         /// Reports whether points wind counter-clockwise about normal. The point farthest from the
-        /// normal axis through initialPointOnPlane sets the X direction of a frame whose Y is the
+        /// normal axis through initialPointOnPlane sets the X direction of a frame whose Z is the
         /// normal; the points are rotated into XY and tested there.
         /// </summary>
         static bool IsCounterClockwise( IList<Point3D> points, Vector3D normal, Point3D initialPointOnPlane ) {
@@ -31,7 +31,7 @@ namespace devDept.Velsadex.Entities
 				double distanceFitted = Math.Abs( Point3D.Distance( p, pointFitted ) );
 				if ( distanceFitted > maxDist ) {
 					maxDist = distanceFitted;
-					fitPlane = new Plane( pointFitted, new Vector3D( pointFitted, p ), new Vector3D( pointFitted, pointFitted + normal ) );
+					fitPlane = new Plane( pointFitted, new Vector3D( pointFitted, p ), Vector3D.Cross( normal, new Vector3D( pointFitted, p ) ) );
 				}
 			}
 
@@ -239,9 +239,9 @@ namespace devDept.Velsadex.Entities
 								// inflateBy 0.5, parameters from -0.05 to 1.05 are accepted.
 								if ( dist <= inflateBy && proj >= -inflateBy / segLen && proj <= 1 + inflateBy / segLen ) nodesInEdge++;
 							}
-							// When the next index reaches NumberOfNodes it wraps to 0, closing the
+							// When the next index reaches the face length it wraps to 0, closing the
 							// last edge back to the first corner.
-							index = face.indices[ i + jStep == el.NumberOfNodes ? 0 : i + jStep ];
+							index = face.indices[ i + jStep == face.indices.Length ? 0 : i + jStep ];
 							{
 								Point3D p = Vertices[ el.Connection[ index ] ];
 								double dist = p.DistanceTo( seg );
