@@ -56,7 +56,6 @@ namespace devDept.Velsadex.Entities
 
 				// Set point
 				p[j++] = new Geometry.Point3D(z * r0, w * r0);
-				renderContext.DrawQuadStrip(p, normals);
 			}
 			renderContext.DrawQuadStrip(p, normals);
 		}
