@@ -207,6 +207,9 @@ namespace devDept.Velsadex.Entities
 				// Orientation is checked before any face nodes are read, so that face winding, and
 				// with it the computed normals, is consistent.
 				currentElement.CheckOrientation();
+				if (currentElement.Faces != null) // Beam elements don't have faces
+					for (int f = 0; f < currentElement.Faces.Length; f++)
+						currentElement.Faces[f].visible = false;
 
 				// In by-element clipping, any element with a node past the plane is dropped before
 				// skin faces are found. Interior faces of its neighbours can then become skin
@@ -297,8 +300,8 @@ namespace devDept.Velsadex.Entities
 				if(clipping3DSolids && ClippingPlane != null && IsClipped(currentElement))
 					continue;
 
-				// Only faces marked visible here are hit tested by FindClosestTriangle. Faces from
-				// earlier regens keep their previous flag, because nothing here resets it.
+				// Only faces marked visible here are hit tested by FindClosestTriangle. Flags from
+				// earlier regens are reset at the start of Regen.
 				currentElement.Faces[faceValue].visible = true;
 				currentElement.Faces[faceValue].ComputeCentroid(vertices, currentElement.Connection);
 
@@ -737,7 +740,8 @@ namespace devDept.Velsadex.Entities
 			if (extraVertices.Count > 0)
 			{
 				foreach (IndexTriangle triangle in triangles)
-					triangle.V3 = -triangle.V3 - 1 + this.vertices.Length;
+					if (triangle.V3 < 0)
+						triangle.V3 = -triangle.V3 - 1 + this.vertices.Length;
 			}
 		}
 
