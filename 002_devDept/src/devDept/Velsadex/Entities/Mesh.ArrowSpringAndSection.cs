@@ -964,19 +964,20 @@ namespace devDept.Velsadex.Entities
 			}
 
 			// t is the parametric position of the crossing: f(P0) = -1 and denom = 4 give t = 0.25
-			// and ip = P0 + 0.25 * d. Values at or below toll are reported as VertexV1 and values
-			// at or above 1 - toll as VertexV2, with ip left null.
+			// and ip = P0 + 0.25 * d. Values within toll of 0 are reported as VertexV1 and values
+			// within toll of 1 as VertexV2, with ip left null. Values outside the segment give
+			// NoIntersection.
 			double t = -equation.ValueAt(seg.P0) / denom;
 			if (t <= toll || t >= 1 - toll) {
-				if (t <= toll) {
+				if (t <= toll && t >= -toll) {
 					return EdgeKind.VertexV1;
 				}
 
-				if (t >= 1 - toll) {
+				if (t >= 1 - toll && t <= 1 + toll) {
 					return EdgeKind.VertexV2;
 				}
 
-				// Non dovrebbe mai succedere.
+				// Fuori dal segmento.
 				return EdgeKind.NoIntersection;
 			}
 
