@@ -488,7 +488,7 @@ namespace devDept.Velsadex.Entities{
             bool restore = false;
             ShaderParameters shaderParams = data.ShaderParams;
             bool texture2D = false;
-            bool withNormals = false;
+            bool withNormals = shaderParams.withNormals;
 
             // Per-vertex colors are enabled only when the entity is drawn in its own colors, not
             // when forced gray or selected.
