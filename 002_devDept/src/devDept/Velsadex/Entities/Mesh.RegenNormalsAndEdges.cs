@@ -55,8 +55,8 @@ namespace devDept.Velsadex.Entities
 		/// </summary>
 		private static void AddTypedTriangle(Mesh mesh, int v1, int v2, int v3, List<IndexTriangle> tris, int g1, int g2, int g3, int n1, int n2, int n3)
 		{
-			// Color natures take the mesh color. Multicolor natures build the same triangle types
-			// as their Color counterparts, because their per-vertex colors come from PointRGB
+			// Color natures take the mesh color. Multicolor natures build uncolored IndexTriangle
+			// and SmoothTriangle types, because their per-vertex colors come from PointRGB
 			// vertices rather than from the triangles.
 			switch (mesh.Nature)
 			{
@@ -67,7 +67,7 @@ namespace devDept.Velsadex.Entities
 					tris.Add(new ColorTriangle(v1, v2, v3, mesh.Color));
 					break;
 				case natureType.MulticolorPlain:					
-					tris.Add(new ColorTriangle(v1,v2,v3,mesh.Color));
+					tris.Add(new IndexTriangle(v1,v2,v3));
 					break;
 				case natureType.RichPlain:					
 					tris.Add(new RichTriangle(v1, v2, v3, g1, g2, g3));
@@ -79,7 +79,7 @@ namespace devDept.Velsadex.Entities
 					tris.Add(new ColorSmoothTriangle(v1, v2, v3, mesh.Color));					
 					break;
 				case natureType.MulticolorSmooth:					
-					tris.Add(new ColorSmoothTriangle(v1, v2, v3, mesh.Color));					
+					tris.Add(new SmoothTriangle(v1, v2, v3));					
 					break;
 				case natureType.RichSmooth:					
 					tris.Add(new RichSmoothTriangle(v1, v2, v3, n1, n2, n3, g1, g2, g3));
@@ -1138,6 +1138,7 @@ namespace devDept.Velsadex.Entities
         public void Weld()
         {
             WeldVertices(ref vertices, ref TriangleIndices);
+            edgesWithoutDuplicates = null;
 
             // Recalcola gli spigoli
             CachedEdges = null;
@@ -1150,6 +1151,7 @@ namespace devDept.Velsadex.Entities
         public void Weld(double maxGap)
         {
             MergeCoincidentVertices(ref vertices, ref TriangleIndices, maxGap);
+            edgesWithoutDuplicates = null;
 
             // Recalcola gli spigoli
             CachedEdges = null;
