@@ -731,6 +731,7 @@ namespace devDept.Velsadex.Entities
 					d_side_merged_list_copy.Add(current);
 					trims_merged_list_copy.Add(currentTrim);
 					c3d_merged_list_copy.Add(currentCurve3D);
+					d_side_merged_list_copy.Add(next);
 					curves.RemoveAt(j);
 					// curves[j] was removed on the line before but trims[j] was not yet, so
 					// trims[j] is still the partner of the removed curve; the three lists must be
