@@ -276,7 +276,7 @@ namespace devDept.Velsadex.Entities
 							{
 								TrimCurve trimA=(TrimCurve)planarCurvesA[i];
 								TrimCurve trimB=(TrimCurve)planarCurvesB[i];
-								ICurve edge=(ICurve)((Entity)trimA.Edge).Clone();
+								ICurve edge=trimA!=null?(ICurve)((Entity)trimA.Edge).Clone():null;
 
 								if (trimA!=null && trimB!=null)
 								{

@@ -592,7 +592,7 @@ namespace devDept.Velsadex.Entities
 							TrimCurve miCurvaS = (TrimCurve)try5curves[loopII];
 							TrimCurve miCurvaG = (TrimCurve)try5curvesG[loopII];
 
-							ICurve curvaSol = (ICurve)((Entity)miCurvaS.Edge).Clone();
+							ICurve curvaSol = miCurvaS != null ? (ICurve)((Entity)miCurvaS.Edge).Clone() : null;
 
 							if (miCurvaS != null && miCurvaG != null)
 							{
