@@ -313,9 +313,9 @@ namespace devDept.Velsadex.Entities
 
                         Vertex v0 = (Vertex)Vertices[edge.StartPointIndex];
                         Vertex v1 = (Vertex)Vertices[edge.EndPointIndex];
-                        // The tolerance is a million times the overlap diagonal, so in practice
-                        // any point near the box counts as matching an end vertex.
-                        double tol = diag * 1000000.0;
+                        // The tolerance is a millionth of the overlap diagonal, so only points
+                        // very close to an end vertex count as matching it.
+                        double tol = diag / 1000000.0;
                         InitialPoint current = (InitialPoint)pts[i];
 
                         // An end point shared with another edge that is coplanar with the tested
