@@ -295,10 +295,10 @@ namespace devDept.Velsadex.Entities
 									// Coplanar marking is tried from the second solid's face
 									// first; the first solid is tried only if that did not
 									// succeed.
-									if (SolidB.Faces[key.SecondKey.FaceIndex].coplanarFacesIndices!=null)
+									if (faceB.coplanarFacesIndices!=null)
 										coplanarEdge=SolidA.TryMarkCoplanarEdge(surfaceA,key.FirstKey.FaceIndex,key.SecondKey.FaceIndex,trimA,trimB);
 
-									if (!coplanarEdge && SolidA.Faces[key.FirstKey.FaceIndex].coplanarFacesIndices!=null && SolidB.TryMarkCoplanarEdge(surfaceB,key.SecondKey.FaceIndex,key.FirstKey.FaceIndex,trimB,trimA))
+									if (!coplanarEdge && faceA.coplanarFacesIndices!=null && SolidB.TryMarkCoplanarEdge(surfaceB,key.SecondKey.FaceIndex,key.FirstKey.FaceIndex,trimB,trimA))
 									{
 										// face indices were stored in the opposite order
 										Array.Reverse(trimA.iid);
