@@ -737,6 +737,7 @@ namespace devDept.Velsadex.Entities
 				RegenMode = regenType.CompileOnly;
 				UpdateBoundingBox(null);
 				convexHull = null;
+				cachedHull = null;
 			}
 			else
 			{
@@ -1110,11 +1111,12 @@ namespace devDept.Velsadex.Entities
 			{
 				Point3D p = Vertices[i];
 
-				// The vertex index serves as both the pick color and the IdItemsMap key.
-				data.RenderContext.GetRGBForSelection(i, out byte red, out byte green, out byte blue);
+				// The current false color index serves as both the pick color and the IdItemsMap key.
+				data.RenderContext.GetRGBForSelection(data.FalseColorIndex, out byte red, out byte green, out byte blue);
 				coloredVertices[i] = new PointRGB(p.X, p.Y, p.Z, red, green, blue);
 
-				data.IdItemsMap.Add(i, new ViewportLayout.SelectedVertex(data.Parents, this, i));
+				data.IdItemsMap.Add(data.FalseColorIndex, new ViewportLayout.SelectedVertex(data.Parents, this, i));
+				data.FalseColorIndex += 1;
 			}
 
 			data.RenderContext.DrawPointsRGB(coloredVertices);
