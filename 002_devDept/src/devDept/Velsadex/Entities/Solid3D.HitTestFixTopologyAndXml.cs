@@ -307,12 +307,11 @@ namespace devDept.Velsadex.Entities
                                             // edge, with its parent list cleared.
                                             edges[face.Loops[k].Segments[l2].CurveIndex] = (Solid3D.Edge)this.edgeArray[face.Loops[k].Segments[l2].CurveIndex].Clone();
                                             edges[face.Loops[k].Segments[l2].CurveIndex].Parents = null;
-                                            // The post-increment applies after the value is read,
-                                            // so num5 holds the index of the matched segment
-                                            // itself. With l2 = 3 in a four-segment loop, num5
-                                            // becomes 3, and the next search starts at that same
-                                            // segment.
-                                            num5 = l2++ % face.Loops[k].Segments.Length;
+                                            // num5 holds the index of the segment after the
+                                            // matched one, wrapping to 0. With l2 = 3 in a
+                                            // four-segment loop, num5 becomes 0, and the next
+                                            // search starts at the following segment.
+                                            num5 = (l2 + 1) % face.Loops[k].Segments.Length;
                                             flag5 = true;
                                             break;
                                         }
