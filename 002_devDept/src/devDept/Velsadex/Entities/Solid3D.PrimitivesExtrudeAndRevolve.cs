@@ -278,7 +278,7 @@ namespace devDept.Velsadex.Entities
 			// Splits the region into its outer contour and its holes.
 			region.RemoveShelledContours(out ICurve outerContour, out IList<ICurve> innerContours);
 
-			return ExtrudeProfile(outerContour, innerContours, extrusionDirection, buildTopCap, true, tolerance);
+			return ExtrudeProfile(outerContour, innerContours, extrusionDirection, buildTopCap, buildBottomCap, tolerance);
 		}
 
 
