@@ -535,8 +535,8 @@ namespace devDept.Velsadex.Entities
             for (int j = 0; j < bottomOuter.Length; j++)
             {
                 AnalyticSurf value = Surface.Ruled(bottomOuter[j], topOuter[j]).__neefc3674d4031635e149c67d();
-                // faceIndex is never incremented, so every side face gets Index 0.
-                value.Index = faceIndex;
+                // faceIndex advances per side face, so each side face gets its own Index.
+                value.Index = faceIndex++;
                 faces.Add(new Solid3D.Face(value, new Solid3D.Loop(outerFaceEdges[j].ToArray()), true, null));
             }
             for (int j = 0; j < bottomInner.Length; j++)
@@ -544,7 +544,7 @@ namespace devDept.Velsadex.Entities
                 for (int k = 0; k < bottomInner[j].Length; k++)
                 {
                     AnalyticSurf value2 = Surface.Ruled(bottomInner[j][k], topInner[j][k]).__neefc3674d4031635e149c67d();
-                    value2.Index = faceIndex;
+                    value2.Index = faceIndex++;
                     faces.Add(new Solid3D.Face(value2, new Solid3D.Loop(innerFaceEdges[j][k].ToArray(), false), true, null));
                 }
             }
