@@ -478,7 +478,7 @@ namespace devDept.Velsadex.Fem
 			
 			if (distLoad != null)
 			{
-				tempLoad = distLoad;
+				tempLoad = (double[])distLoad.Clone();
 			}
 			
 			ApplyFaceLoad(nodes, dirPress, faceIndex);
@@ -489,7 +489,7 @@ namespace devDept.Velsadex.Fem
 				
 				for (i = 0; i < l; i++)
 				{
-					diffLoad[i] = tempLoad[i] - distLoad[i];
+					diffLoad[i] = distLoad[i] - tempLoad[i];
 				}
 				
 				Element3D.RotateFaceLoad(diffLoad, auxPressure, elFaces[faceIndex].indices);
