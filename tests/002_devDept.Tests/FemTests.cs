@@ -77,6 +77,15 @@ public class FemTests
         Assert.Equal(0.3, beam.Poisson);
     }
 
+    [Fact]
+    public void IBeamSectionGivesItsThinWalledTorsionConstant()
+    {
+        // K = (2 * width * flange^3 + web^3 * clear web height) / 3, with a clear web height of 200 - 2 * 10.
+        MaterialBeam i = new MaterialBeamI(Color.Gray, 210000, 0.3, 355, 7.85e-9, 1.2e-5, 100, 200, 10, 6);
+
+        Assert.Equal((2 * 100 * 1000 + 216 * 180) / 3.0, i.TorsionK, 6);
+    }
+
     private static double Force(double[,] k, double[] u, int row)
     {
         double sum = 0;

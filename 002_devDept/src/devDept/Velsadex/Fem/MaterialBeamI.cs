@@ -85,7 +85,7 @@ namespace devDept.Velsadex.Fem
 			Iv = (web3 * tWeb + 2 * width3 * flange) / 12;
 			Iw = height3 * web / 12 + 2 * (flange3 * width / 12 + flange * width * (tWeb + flange) * (tWeb + flange) / 4);
 
-			TorsionK = (2 * width3 * flange + web3 * tWeb) / 3;
+			TorsionK = (2 * width * flange3 + web3 * tWeb) / 3;
 
 			// Extreme fibre distance is the larger half-dimension; 100 wide by 200 high gives 100.
 			double maxBeam;
@@ -257,7 +257,7 @@ namespace devDept.Velsadex.Fem
 			AddFaceData(min, max, plotValue0, plotValue1, solved, colorTable, pts, normals, colors, texCoords, wNew, new[] { p11new, p10new, p10, p10, p11, p11new }, withColors);
 			AddFaceData(min, max, plotValue0, plotValue1, solved, colorTable, pts, normals, colors, texCoords, v, new[] { p10new, p9new, p10, p9, p10, p9new }, withColors);
 			AddFaceData(min, max, plotValue0, plotValue1, solved, colorTable, pts, normals, colors, texCoords, -1 * wNew, new[] { p01new, p0new, p01, p0, p01, p0new }, withColors);
-			AddFaceData(min, max, plotValue0, plotValue1, solved, colorTable, pts, normals, colors, texCoords, -1 * v, new[] { p02new, p01new, p01, p01, p02, p02new }, withColors);
+			AddFaceData(min, max, plotValue0, plotValue1, solved, colorTable, pts, normals, colors, texCoords, v, new[] { p02new, p01new, p01, p01, p02, p02new }, withColors);
 			AddFaceData(min, max, plotValue0, plotValue1, solved, colorTable, pts, normals, colors, texCoords, wNew, new[] { p9new, p8new, p9, p8, p9, p8new }, withColors);
 			AddFaceData(min, max, plotValue0, plotValue1, solved, colorTable, pts, normals, colors, texCoords, -1 * wNew, new[] { p3new, p02new, p02, p02, p3, p3new }, withColors);
 			AddFaceData(min, max, plotValue0, plotValue1, solved, colorTable, pts, normals, colors, texCoords, -1 * v, new[] { p8new, p7new, p7, p7, p8, p8new }, withColors);
