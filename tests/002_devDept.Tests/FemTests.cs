@@ -78,6 +78,15 @@ public class FemTests
     }
 
     [Fact]
+    public void SquareBeamSectionGivesItsTorsionConstant()
+    {
+        // A square of side a has K = 0.1406 a^4 (a = 2: 2.25).
+        MaterialBeam square = new MaterialBeamRect(Color.Gray, 210000, 0.3, 355, 7.85e-9, 1.2e-5, 2, 2);
+
+        Assert.Equal(0.1406 * 16, square.TorsionK, 0.01);
+    }
+
+    [Fact]
     public void IBeamSectionGivesItsThinWalledTorsionConstant()
     {
         // K = (2 * width * flange^3 + web^3 * clear web height) / 3, with a clear web height of 200 - 2 * 10.

@@ -83,7 +83,7 @@ namespace devDept.Velsadex.Fem
 		/// </summary>
 		private void torsionKCalc(double maxW, double minW, double minW3)
 		{
-			TorsionK = maxW * (minW3) * (0.33333333333333333 - 0.21 * minW / maxW * (1 - minW3 * minW / (12 * maxW)));
+			TorsionK = maxW * (minW3) * (0.33333333333333333 - 0.21 * minW / maxW * (1 - minW3 * minW / (12 * maxW * maxW * maxW * maxW)));
 		}
 
 		/// <summary>
