@@ -564,12 +564,11 @@ namespace devDept.Velsadex.Fem
 			Vector3D pressureOneComp = new Vector3D(0, 0, mod);
 
 			double[] backUpDistLoad = null;
-			// The same array is kept, not a copy, so after accumulation backUpDistLoad and
-			// distLoad point to the same data. The difference computed below therefore depends on
-			// that aliasing.
+			// A copy is kept, so after accumulation the difference computed below isolates the
+			// newly added pressure block.
 			if (distLoad != null)
 			{
-				backUpDistLoad = distLoad;
+				backUpDistLoad = (double[])distLoad.Clone();
 			}
 
 			AccumulateFacePressure(nodes, pressureOneComp, faceIndex);
@@ -580,7 +579,7 @@ namespace devDept.Velsadex.Fem
 				var distLoadPressureBlock = new double[length];
 				for (int i = 0; i < length; i++)
 				{
-					distLoadPressureBlock[i] = backUpDistLoad[i] - distLoad[i];
+					distLoadPressureBlock[i] = distLoad[i] - backUpDistLoad[i];
 				}
 
 				Element3D.RotateFaceLoad(distLoadPressureBlock, dir, elFaces[faceIndex].indices);
