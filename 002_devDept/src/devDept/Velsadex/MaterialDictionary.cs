@@ -173,9 +173,10 @@ namespace devDept.Velsadex {
         /// <returns><see langword="true"/> if the material was found and removed; otherwise <see langword="false"/>.</returns>
         public bool Remove(string materialName) {
             
-            // Unlike Add, this makes the context current without checking that it is valid, so it
-            // fails when no context has been set.
-            this.RenderContext.MakeCurrent();
+            // Like Clear, the context is made current only when it is valid.
+            if (ViewportLayout.IsContextValid(this.RenderContext)) {
+                this.RenderContext.MakeCurrent();
+            }
 
             Material material;
             if (base.TryGetValue(materialName, out material) == false)
