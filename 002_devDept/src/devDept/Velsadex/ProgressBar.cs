@@ -474,9 +474,9 @@ namespace devDept.Velsadex
 			if (vp.Viewports[ViewportIndex] != viewport)
                 return;
 
-            // While a cancel callback is set, textures are rebuilt only when the button is hidden.
+            // While a cancel callback is set, textures are rebuilt only when the button is visible.
             if (cancelAction != null)
-                if (!CancelButton.Visible) UpdateTextures(vp, viewport);
+                if (CancelButton.Visible) UpdateTextures(vp, viewport);
 			
 			double marginDist = 2 * (vp.ButtonStyle.Gap + 1) * DrawScale;
 
