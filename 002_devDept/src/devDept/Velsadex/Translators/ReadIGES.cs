@@ -179,23 +179,22 @@ namespace devDept.Velsadex.Translators {
 
 							var parentEntityStr = currLine.Substring(32, 8);
 							int nParent = -1;
-							// Substring(32, 8) returns 8 characters, so this comparison with a
-							// one-space string never matches and an all-blank field reaches
+							// An all-blank field keeps the default of -1 and is not passed to
 							// ParseIntegerField.
-							if (parentEntityStr != " ")
+							if (parentEntityStr.Trim().Length != 0)
 								nParent = ParseIntegerField(parentEntityStr);
 
 							var nColorStr = currLine.Substring(48, 8);
 							int nColor = -1;
-							if (nColorStr != " " && nColorStr != "0")
+							if (nColorStr.Trim().Length != 0 && nColorStr.Trim() != "0")
 								nColor = ParseIntegerField(nColorStr);
 
 							bool blank = false;
 							int statusNumber;
 							// A failed parse leaves statusNumber at 0, which marks the entity as
-							// blanked.
+							// visible.
 							int.TryParse(currLine.Substring(64, 2), out statusNumber);
-							if (statusNumber == 0)
+							if (statusNumber == 1)
 							{
 								blank = true;
 							}
@@ -362,8 +361,11 @@ namespace devDept.Velsadex.Translators {
 							// Decodes IGESEntity's params
 
 							StringBuilder strB = new StringBuilder(1000);
-							strB.Append(currLine.Substring(0, 64).Trim());
-							var semiColonIndex = currLine.IndexOf(';');
+							var firstSeg = currLine.Substring(0, 64).Trim();
+							strB.Append(firstSeg);
+							var semiColonIndex = firstSeg.LastIndexOf(';');
+							if (semiColonIndex != -1 && semiColonIndex != firstSeg.Length - 1)
+								semiColonIndex = -1;
 
 
 							// A record ends at a ';' that is the last character of the trimmed
