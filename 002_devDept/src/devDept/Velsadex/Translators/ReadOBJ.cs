@@ -454,8 +454,8 @@ namespace devDept.Velsadex.Translators
                                     state.FaceKind = 1;
                                 else if (isNormalEmpty)
                                 {
-                                    state.FaceKind = 3;
-                                    state.HasNormalIndices = true;
+                                    state.FaceKind = 2;
+                                    state.HasTextureIndices = true;
                                 }
                                 else
                                 {
@@ -557,6 +557,8 @@ namespace devDept.Velsadex.Translators
                             continue;
                         }
                         state.NextBlock();
+                        coloredMaterial = string.Empty;
+                        faceGroup = new FaceGroup(activeMaterial, state.FaceCount);
                     }
                     else if (s == ResourceStrings.fiz(1484071096))
                     {
