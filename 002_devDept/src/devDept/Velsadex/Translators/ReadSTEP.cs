@@ -175,6 +175,7 @@ namespace devDept.Velsadex.Translators
 							Blocks = blocks.ToDictionary(el => el.Key, el => el.Value);
 
 							// Each StepBlock---> separate block
+							if (bComplete)
 							foreach (StepTranslator.StepBlock block in listStepBlock)
 							{
 								List<Entity> entlist = Blocks[block.Name].Entities;
@@ -197,7 +198,6 @@ namespace devDept.Velsadex.Translators
                                     }
                                 }
 							}
-							bComplete = true;
 						}
 						// Read brep data directly.
 						else
@@ -1104,6 +1104,10 @@ namespace devDept.Velsadex.Translators
 					entReturn[index] = new Entity[0];
 				}
 			}
+			else
+			{
+				entReturn[index] = new Entity[0];
+			}
 		}
 
 		static void SwapFirstLoop(List<ICurve> loops, int trimSense)
@@ -1997,7 +2001,6 @@ namespace devDept.Velsadex.Translators
 							dPnt2 *= temp.Length();
 						}
 
-						if (!isSenseAgreement)
 						{
 							if (temp is Ellipse)
 							{
