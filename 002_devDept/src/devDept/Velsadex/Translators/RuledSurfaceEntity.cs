@@ -115,6 +115,11 @@ namespace devDept.Velsadex.Translators
             Surface surface = null;
             if (firstCurve != null && secondCurve != null)
             {
+                // A direction flag of 1 joins the first end of one curve to the last end of the other.
+                if (directionFlag == 1)
+                {
+                    secondCurve.Reverse();
+                }
                 surface = Surface.Ruled(firstCurve, secondCurve);
             }
 
