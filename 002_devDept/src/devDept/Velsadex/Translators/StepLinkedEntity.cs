@@ -59,10 +59,10 @@ namespace devDept.Velsadex.Translators
                         if (linkId == 0)
                         {
                             StepTextParser.cvk(ref text, ref token);
-                            // The trimmed value is overwritten on the next line, so untrimmed text
-                            // is what gets parsed here.
-                            token = text.Trim();
-                            token = text.Remove(0, 1);
+                            // The token is trimmed and its leading character dropped before
+                            // parsing.
+                            token = token.Trim();
+                            token = token.Remove(0, 1);
                             int.TryParse(token, out secondId);
                             linkId = secondId;
                         }
@@ -81,6 +81,7 @@ namespace devDept.Velsadex.Translators
                         {
                             firstRef = this.FindEntity(linkId, this.stepListHTable) as PointEntity;
                             secondRef = null;
+                            State = ParseState.solve;
                             return;
                         }
 
@@ -89,6 +90,7 @@ namespace devDept.Velsadex.Translators
                             thirdRef = this.FindEntity(linkId, this.stepListHTable) as StepLinkEntity;
                             firstRef = null;
                             secondRef = null;
+                            State = ParseState.solve;
                             return;
                         }
 
@@ -96,6 +98,7 @@ namespace devDept.Velsadex.Translators
                         {
                             secondRef = this.FindEntity(linkId, this.stepListHTable) as StepEdgeEntity;
                             firstRef = null;
+                            State = ParseState.solve;
                             return;
                         }
 
