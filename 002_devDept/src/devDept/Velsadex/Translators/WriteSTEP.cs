@@ -210,7 +210,7 @@ namespace devDept.Velsadex.Translators
 				if (entities.Count == 1 && entities[0] is Entities.BlockReference)
 				{
 					var blockRef = (Entities.BlockReference)entities[0];
-					if (blocks[blockRef.BlockName].BasePoint == Point3D.Origin)
+					if (blocks[blockRef.BlockName].BasePoint == Point3D.Origin && (blockRef.Transformation == null || blockRef.Transformation.IsIdentity()) && (!selectedOnly || blockRef.Selected))
 						firstEntityIsEntireModel = true;
 				}
 
@@ -228,7 +228,7 @@ namespace devDept.Velsadex.Translators
 					// the block dictionary.
 					block.Name = System.Guid.NewGuid().ToString();
                     block.LinearUnits = units; 
-                    AddToBlock(block, entities, layersToSave, units, blocks, errorLog, usedBlocks);
+                    AddToBlock(block, selectedOnly ? entities.Where(e => e.Selected) : entities, layersToSave, units, blocks, errorLog, usedBlocks);
 					rstepBlocks.Add(block);
 					// The wrapper is registered after AddToBlock, so the references it contains
 					// have already been counted.
