@@ -346,7 +346,7 @@ namespace devDept.Velsadex.Translators
         private string strHtmlColor(System.Drawing.Color color)
         {
             // format with at least 2 chars using 0 on the left for each color component.
-            return "" + color.R.ToString("00") + color.G.ToString("00") + color.B.ToString("00");
+            return "" + color.R.ToString("X2") + color.G.ToString("X2") + color.B.ToString("X2");
         }
 
 		#endregion
