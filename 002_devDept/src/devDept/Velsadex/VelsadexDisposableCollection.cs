@@ -77,7 +77,7 @@ namespace devDept.Velsadex
 		{
 			// The render context is made current before disposal so that graphics memory is freed
 			// in the right context; without a layout, the item is removed but not disposed.
-			if (viewportLayout != null)
+			if (viewportLayout != null && baseList.Contains(item))
 			{
 				viewportLayout.renderContext.MakeCurrent();
 				item.Dispose();
