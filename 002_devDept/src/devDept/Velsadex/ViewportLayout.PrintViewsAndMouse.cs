@@ -303,10 +303,9 @@ namespace devDept.Velsadex
             v = new devDept.Geometry.Point2D[outerLoop.Count];
             for (int j = 0; j < outerLoop.Count; j++)
             {
-                // Only X and Y of each vertex are read here; Z is dropped before the rotation to
-                // the XY plane.
-                double[] temp = ((devDept.Geometry.Point2D)vertexList[outerLoop[j]]).ToArray();
-                v[j] = toXY * new devDept.Geometry.Point3D(temp[0], temp[1]);                
+                // Each full 3D vertex is rotated to the XY plane before its X and Y are
+                // used.
+                v[j] = toXY * vertexList[outerLoop[j]];                
             }
 
 			// With no inner loops this stays null and the outer loop is triangulated without
@@ -322,8 +321,7 @@ namespace devDept.Velsadex
 					loops2D.Add(new devDept.Geometry.Point2D[innerLoops[n].Count]);
 					for (int j = 0; j < innerLoops[n].Count; j++)
 					{
-						double[] temp = ((devDept.Geometry.Point2D)vertexList[innerLoops[n][j]]).ToArray();
-						loops2D[n][j] = toXY * new devDept.Geometry.Point2D(temp[0], temp[1]);
+						loops2D[n][j] = toXY * vertexList[innerLoops[n][j]];
 					}
 				}
 			}
