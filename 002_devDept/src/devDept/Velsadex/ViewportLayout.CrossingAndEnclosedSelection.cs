@@ -263,9 +263,9 @@ namespace devDept.Velsadex
             }
             else
             {
-                foreach (int index in Groups[entity.GroupIndex])
+                foreach (int index in groupsToUse[entity.GroupIndex])
                 {
-                    tmpEnt = EntityCache[index];
+                    tmpEnt = entitiestoUse[index];
                     tmpEnt.GetSelectionInfoItem().mdp.SetFlag(status);
                     // The picked entity's flag is set again harmlessly, but it is not added twice
                     // because the caller already listed it.
