@@ -316,28 +316,28 @@ namespace devDept.Velsadex
         /// <param name="degrees">The angle in degrees</param>
         public void RotateLeft(double degrees)
         {
-            RotateLeftBy(degrees, true);
+            RotateLeftBy(degrees * Math.PI / 180.0, true);
         }
 
         /// <summary>Rotate to the right the displayed 3D model in the viewport given an angle in degrees</summary>
         /// <param name="degrees">The angle in degrees</param>
         public void RotateRight(double degrees)
         {
-            RotateRightBy(degrees, true);
+            RotateRightBy(degrees * Math.PI / 180.0, true);
         }
 
         /// <summary>Rotate to the up the displayed 3D model in the viewport given an angle in degrees</summary>
         /// <param name="degrees">The angle in degrees</param>
         public void RotateUp(double degrees)
         {
-            RotateUpBy(degrees, true);
+            RotateUpBy(degrees * Math.PI / 180.0, true);
         }
 
         /// <summary>Rotate to the down the displayed 3D model in the viewport given an angle in degrees</summary>
         /// <param name="degrees">The angle in degrees</param>
         public void RotateDown(double degrees)
         {
-            RotateDownBy(degrees, true);
+            RotateDownBy(degrees * Math.PI / 180.0, true);
         }
 
         #endregion
@@ -881,8 +881,9 @@ namespace devDept.Velsadex
             }
             else
             {
-                hoverTimer.Dispose();
-                hoverTimer = null;
+                System.Threading.Timer oldTimer = Interlocked.Exchange(ref hoverTimer, null);
+                if (oldTimer != null)
+                    oldTimer.Dispose();
                 isDoubleClickPending = false;
             }
         }
