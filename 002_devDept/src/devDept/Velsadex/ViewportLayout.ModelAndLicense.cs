@@ -458,6 +458,17 @@ namespace devDept.Velsadex
 				}
 			}
 
+			// other references to a re-centred block are moved the same way
+			foreach (var ent in Entities)
+			{
+				if (ent != ret && ent is BlockReference otherRef && worldCoordinates.ContainsKey(otherRef.BlockName))
+				{
+					var coordinates = worldCoordinates[otherRef.BlockName];
+					otherRef.Transformation = otherRef.Transformation * new Translation(coordinates.X, coordinates.Y, coordinates.Z);
+					otherRef.RegenMode = regenType.RegenAndCompile;
+				}
+			}
+
 			// The outer reference is moved by the target block's centre, so the drawing looks
 			// unchanged while the block geometry sits around its origin.
 			ret.Transformation = ret.Transformation * new Translation(maxWC.X, maxWC.Y, maxWC.Z);
