@@ -816,12 +816,12 @@ namespace devDept.Velsadex
 						if (!args.RenderHandler(args, out bool selected, ref entity, false))
 							continue;
 
-						// In z-buffer-only mode the entity is drawn with DrawSelected and then
-						// still goes through the transparent render handler.
+						// In z-buffer-only mode the entity is drawn with DrawSelected only and
+						// skips the transparent render handler.
 						if (args.drawZBufferOnly)
 							entity.DrawSelected(args.GfxParams);
-
-						args.TransparentRenderHandler((RenderParams)args.GfxParams, entity, (GfxAttributesWire)args.GfxParams.Attributes);
+						else
+							args.TransparentRenderHandler((RenderParams)args.GfxParams, entity, (GfxAttributesWire)args.GfxParams.Attributes);
 					}
 				}
 			}
