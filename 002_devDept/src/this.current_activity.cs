@@ -85,8 +85,9 @@ sealed class CompositeCurveEntity : IgesEntity
                         if (part is BoundaryCurve)
                         {
                             BoundaryCurve boundary = (BoundaryCurve)part;
-                            boundary.SurfacePointer = previousId;
-                            surfaceId = boundary.SurfacePointer;
+                            if (surfaceId == 0)
+                                surfaceId = previousId;
+                            boundary.SurfacePointer = surfaceId;
                             boundaryIds.Add(newId);
                         }
                         else if (part is BoundedSurface2)
