@@ -1372,11 +1372,9 @@ using Units = Teigha.GraphicsInterface.Units;
                     }
                     else {
                         hl = new HatchLoop( HatchLoopTypes.Default );
-                        // The 2D curve is disposed when this block exits, right after being added
-                        // to the loop.
-                        using( var match2d = CurveToCurve2d( e.ContourList[ i ], trans ) ) {
-                            hl.Curves.Add( match2d );
-                        }
+                        // The 2D curve is added to the loop, which keeps using it.
+                        var match2d = CurveToCurve2d( e.ContourList[ i ], trans );
+                        hl.Curves.Add( match2d );
                         CloseHatchLoop( trans, hl, (ICurve)e.ContourList[ i ] );
                     }
 
@@ -1422,10 +1420,10 @@ using Units = Teigha.GraphicsInterface.Units;
 
             foreach( Point4D cp in nurbsCurve.ControlPoints ) {
                 rat.Add( cp.W );
-                cp2.Add( new Teigha.Geometry.Point2d( ( mat * (Point3D)cp ).ToArray() ) );
+                cp2.Add( new Teigha.Geometry.Point2d( ( mat * new Point3D( cp.X / cp.W, cp.Y / cp.W, cp.Z / cp.W ) ).ToArray() ) );
             }
-            // The weights are passed only for rational curves. The 2D control points are mapped
-            // without dividing by W.
+            // The weights are passed only for rational curves. The 2D control points are divided
+            // by W before they are mapped.
             if( nurbsCurve.IsRational )
                 return new Teigha.Geometry.NurbCurve2d( nurbsCurve.Degree, kc, cp2, rat, false );
             else
