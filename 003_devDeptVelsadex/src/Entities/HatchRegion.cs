@@ -303,7 +303,7 @@ namespace devDept.Velsadex.Entities
                 RenderContextBase rc = data.RenderContext;
 
                 // Every push here must be matched by a pop before returning; the shader is pushed
-                // once but popped twice, once after the first pass and once at the end, so the
+                // and popped around each pass, once after the first pass and once at the end, so the
                 // state stack depends on this exact order.
                 rc.PushShader();
                 rc.PushDepthStencilState();
@@ -328,6 +328,7 @@ namespace devDept.Velsadex.Entities
 
                 rc.PopRasterizerState();
                 rc.PopShader();
+                rc.PushShader();
 
                 // Draws the color buffer
                 rc.SetColorMask(colorMaskFlags.Red | colorMaskFlags.Green | colorMaskFlags.Blue | colorMaskFlags.Alpha);
