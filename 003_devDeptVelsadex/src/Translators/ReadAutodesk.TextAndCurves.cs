@@ -202,8 +202,9 @@ namespace devDept.Velsadex.Translators
 
 			if (!HasCurvedSegments(polyline2d, ref numberOfControlPoints))
 			{
-				foreach (object vertexObj in polyline2d)
+				foreach (Teigha.DatabaseServices.ObjectId vertexId in polyline2d)
 				{
+					using (Teigha.DatabaseServices.DBObject vertexObj = vertexId.GetObject(Teigha.DatabaseServices.OpenMode.ForRead, false, true))
 					if (vertexObj is Teigha.DatabaseServices.Vertex2d vertex2dObj)
 					{
 						numberOfControlPoints++;
@@ -228,8 +229,9 @@ namespace devDept.Velsadex.Translators
 		private static bool HasCurvedSegments(Teigha.DatabaseServices.Polyline2d polyline2d, ref int numberOfControlPoints)
 		{
 			bool isPolylineClosed2d = false;
-			foreach (object vertexObj in polyline2d)
+			foreach (Teigha.DatabaseServices.ObjectId vertexId in polyline2d)
 			{
+				using (Teigha.DatabaseServices.DBObject vertexObj = vertexId.GetObject(Teigha.DatabaseServices.OpenMode.ForRead, false, true))
 				if (vertexObj is Teigha.DatabaseServices.Vertex2d vertex2dObj)
 				{
 					numberOfControlPoints++;
