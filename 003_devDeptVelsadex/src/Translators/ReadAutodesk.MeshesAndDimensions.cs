@@ -277,7 +277,7 @@ namespace devDept.Velsadex.Translators
             bool rotPlane = false;
             // The plane is rotated only when the rotation check fails, and rotPlane records
             // whether it was rotated.
-            if (!devDept.Geometry.Utility.AreEqual(rot, Math.PI, Math.PI * 2))
+            if (!devDept.Geometry.Utility.AreEqual(rot, 0))
             {
                 plane.Rotate(rot, plane.AxisZ, Point3D.Origin);
                 rotPlane = true;
@@ -315,7 +315,7 @@ namespace devDept.Velsadex.Translators
 
             // The dimension line is placed through the text position along the plane's Y axis
             // rather than at dimArcPt.
-            Point3D arcOfsetPnt = ComputeDimensionLinePoint(plane, dimArcPt, x2Pt, textPosPoint);
+            Point3D arcOfsetPnt = ComputeDimensionLinePoint(plane, x2Pt, dimArcPt, textPosPoint);
             LinearDim linDim = new LinearDim(plane, x1Pt, x2Pt, arcOfsetPnt, dim.Dimtxt);
 
             using (DimStyleTableRecord fallbackStyle = DimensionStyler.GetDimensionStyleDataFromDimension(linDim, dim))
@@ -596,6 +596,7 @@ namespace devDept.Velsadex.Translators
 
             Point3D chordPoint = new Point3D(diamDim.ChordPoint.ToArray());
             Point3D farChordPoint = new Point3D(diamDim.FarChordPoint.ToArray());
+            RecomputeDefaultTextPosition(diamDim);
             Point3D textPosPoint = new Point3D(diamDim.TextPosition.ToArray());
 
             // The chord and far chord points are opposite ends of the diameter, so the center is

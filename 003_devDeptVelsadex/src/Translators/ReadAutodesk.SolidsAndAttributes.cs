@@ -49,6 +49,7 @@ namespace devDept.Velsadex.Translators
             var center = new Point3D(at3D.CenterPoint.ToArray());
             var z1 = new Point3D(at3D.XLine1Point.ToArray());
             var z2 = new Point3D(at3D.XLine2Point.ToArray());
+            RecomputeDefaultTextPosition(at3D);
             var text = new Point3D(at3D.TextPosition.ToArray());
             var cs = at3D.GetPlane().GetCoordinateSystem();
 
