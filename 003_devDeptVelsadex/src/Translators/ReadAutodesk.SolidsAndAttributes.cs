@@ -153,7 +153,7 @@ namespace devDept.Velsadex.Translators
                 var ptxz = new Point3D(ln2.P0.X, ln2.P0.Y, 0);
                 // For a tilted solid the 2D crossing is in flattened coordinates and has to be
                 // mapped back onto pl0 to get a 3D point.
-                try { ptxz = planar ? new Point3D(ptx.X, ptx.Y, 0) : pl0.PointAt(ptx); } catch (Exception) { }
+                try { ptxz = planar ? new Point3D(ptx.X, ptx.Y, ret.Vertices[0].Z) : pl0.PointAt(ptx); } catch (Exception) { }
                 ret.Vertices = new Point3D[] { ret.Vertices[0], ret.Vertices[1], ret.Vertices[2], ret.Vertices[3], ptxz };
                 ret.Triangles = new IndexTriangle[] { new IndexTriangle(0, 1, 4), new IndexTriangle(2, 3, 4) };
             }
@@ -165,7 +165,7 @@ namespace devDept.Velsadex.Translators
                 var ln22 = new Segment2D(pts[2], pts[3]);
                 if (Segment2D.Intersection(ln11, ln22, out Point2D ptx2))
                 {
-                    var ptxz = planar ? new Point3D(ptx2.X, ptx2.Y, 0) : pl0.PointAt(ptx2);
+                    var ptxz = planar ? new Point3D(ptx2.X, ptx2.Y, ret.Vertices[0].Z) : pl0.PointAt(ptx2);
                     ret.Vertices = new Point3D[] { ret.Vertices[0], ret.Vertices[1], ret.Vertices[2], ret.Vertices[3], ptxz };
                     ret.Triangles = new IndexTriangle[] { new IndexTriangle(0, 2, 4), new IndexTriangle(1, 3, 4) };
                 }
@@ -415,7 +415,7 @@ namespace devDept.Velsadex.Translators
                 ParseTextFormatting(dimtext, out allLines, out lineWeights);
                 if (allLines != null && allLines.Count > 0)
                     dimtext = allLines[0];
-                if (lineWeights != null && lineWeights.Length > 0)
+                if (lineWeights != null && lineWeights.Length > 0 && lineWeights[0] > 0)
                     dim.WidthFactor = lineWeights[0];
                 dim.TextOverride = SanitizeText(dimtext);
             }
