@@ -373,10 +373,9 @@ namespace devDept.Velsadex.Translators
 						            }
 						
 						
-						            // The tolerance passed equals 2*PI. So any sweep that lies
-						            // within 2*PI of 2*PI becomes a full Circle, which covers
-						            // every sweep from 0 to 4*PI.
-						            if (Utility.AreEqual(arc.EndAngle - arc.StartAngle, 2 * Math.PI, 2 * Math.PI))
+						            // Only a sweep that lies within 1e-12 of 2*PI becomes a
+						            // full Circle; any other sweep stays an Arc.
+						            if (Utility.AreEqual(arc.EndAngle - arc.StartAngle, 2 * Math.PI, 1e-12))
 						            {
 						                curveList.Add(new Entities.Circle(p, c, arc.Radius));
 						            }
@@ -408,7 +407,7 @@ namespace devDept.Velsadex.Translators
 						            // that plane.
 						            center = p1.Project(plane.PointAt(center));
 						
-						            if (Utility.AreEqual(ellipsearc.EndAngle - ellipsearc.StartAngle, 2 * Math.PI, 2 * Math.PI))
+						            if (Utility.AreEqual(ellipsearc.EndAngle - ellipsearc.StartAngle, 2 * Math.PI, 1e-12))
 						            {
 						                curveList.Add(new Entities.Ellipse(p1, center, ellipsearc.MajorRadius, ellipsearc.MinorRadius));
 						            }
