@@ -338,6 +338,8 @@ namespace TaldaNo
 
                 TeltavelTheBest.REFR(ref indLato, ref indFluido, ref M_V1[1], ref M_V2[1]);
 
+                prop.Pressione = M_V2[14];
+
                 M_V1[11] = TempEvaporazioneFluido_C;
                 M_V1[13] = 1;
                 M_V1[15] = SottoraffreddamentoFluido_K;
@@ -412,7 +414,8 @@ namespace TaldaNo
 
                 propTF.TemperaturaMedia = vTemperaturaMedia;
                 propTF.Titolo = vetTermofisiche[5];
-                propTF.ErrorNr = (int)vetTermofisiche[6];
+                if (propTF.ErrorNr != 655 && propTF.ErrorNr != 656)
+                    propTF.ErrorNr = (int)vetTermofisiche[6];
 
                 propTF.TemperaturaIngresso = TemperaturaIngresso_C;
                 propTF.TemperaturaUscita = TemperaturaUscita_C;
@@ -483,7 +486,7 @@ namespace TaldaNo
                     info.ConcentrazioneMassima = temperaturaMassima[2];
 
                     info.TemperaturaMinima = temperaturaMinima[1];
-                    info.TemperaturaMassima = PoderecalentamentoGlobal100anni[1];
+                    info.TemperaturaMassima = temperaturaMassima[1];
                     break;
                 case ITipoFluidoConst.Miscela_PROP8_Refrigerante:
                 case ITipoFluidoConst.Miscela_REFPROP_ZEOTROPA:

@@ -79,6 +79,28 @@ namespace TaldaNo.Tests
             Assert.Null(fixture.Service.InfoFluido(fluido));
         }
 
+        // The pump evaporator takes its pressure from the condensing side, 10.108 bar at 40 °C as
+        // above, and the glide is read at that pressure.
+        [Fact]
+        public void PumpEvaporatorGivesTheCondensingPressure()
+        {
+            Initialise(6, ".fbf", Refrigerant);
+            var pump = fixture.Service.CalcolaProprietaRefrigerante_PROP8_EvaporatorePompa(6, Lato, 5, 40, 3, 5);
+            Assert.Equal(10.108, pump.Pressione, 2);
+            Assert.Equal((float)pump.Pressione, pump.PresAss);
+        }
+
+        // An ammonia-water mixture reports the limits of its fluid file: -40 °C to 100 °C.
+        [Fact]
+        public void AmmoniaWaterInformationGivesTheMaximumTemperature()
+        {
+            var fluido = Initialise(7, ".fbf", Refrigerant);
+            fluido.TipoFluido = (int)ITipoFluidoConst.Miscela_Binaria_NH3_H2O;
+            var info = fixture.Service.InfoFluido(fluido);
+            Assert.Equal(-40, info.TemperaturaMinima);
+            Assert.Equal(100, info.TemperaturaMassima);
+        }
+
         [Fact]
         public void MissingFluidFileIsNotInitialised()
         {
