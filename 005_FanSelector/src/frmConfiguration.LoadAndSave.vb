@@ -375,7 +375,7 @@ Partial Public Class frmConfiguration
         ' changes only affect the preset check above.
         If NewDistanceUnit <> OldDistanceUnit Then
             'Convert the sound distance to the new units
-            calSoundDistance.Text = Math.Round(Drabetec.Cheetah2.Conversion.ChangeDistanceUnit(calSoundDistance.Text, OldDistanceUnit, NewDistanceUnit))
+            calSoundDistance.Text = Drabetec.Cheetah2.Conversion.ChangeDistanceUnit(calSoundDistance.Text, OldDistanceUnit, NewDistanceUnit)
             ' Each later change converts from the unit now shown, not from the saved one.
             OldDistanceUnit = NewDistanceUnit
             lblSoundDistanceUnit.Text = cmbDistanceUnit.EditValue
@@ -387,12 +387,14 @@ Partial Public Class frmConfiguration
 
         'Check that the user hasn't changed the user preset unit set
         If cmbVolumeUnit.EditValue = 0 And cmbPressureUnit.EditValue = 0 And
+                cmbPowerUnit.EditValue = 0 And cmbVelocityUnit.EditValue = 0 And
                 cmbTemperatureUnit.SelectedIndex = 0 And cmbDistanceUnit.SelectedIndex = 0 Then
             ' Setting the index fires cmbUnitPreset_SelectedIndexChanged, which rewrites all six
-            ' units, power and velocity included, although only four are tested here.
+            ' units, power and velocity included; all six are tested here.
             cmbUnitPreset.SelectedIndex = 0
 
         ElseIf cmbVolumeUnit.EditValue = 3 And cmbPressureUnit.EditValue = 3 And
+                cmbPowerUnit.EditValue = 1 And cmbVelocityUnit.EditValue = 1 And
                 cmbTemperatureUnit.SelectedIndex = 1 And cmbDistanceUnit.SelectedIndex = 1 Then
             cmbUnitPreset.SelectedIndex = 1
         Else

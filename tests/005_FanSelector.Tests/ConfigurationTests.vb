@@ -50,8 +50,8 @@ Public Class ConfigurationTests
         Assert.Equal(1, Program.Settings.PowerUnit)
         Assert.Equal(1, Program.Settings.TemperatureUnit)
         Assert.Equal(1, Program.Settings.DistanceUnit)
-        ' The sound distance follows the unit: 1.5 m is 4.92 ft, rounded to 5.
-        Assert.Equal(5.0F, Program.Settings.SoundDistance)
+        ' The sound distance follows the unit: 1.5 m is 4.92 ft, kept unrounded.
+        Assert.Equal(1.5 / 0.3048, Program.Settings.SoundDistance, 4)
         Assert.True(Program.Settings.Motor2Pole)
         Assert.False(Program.Settings.Motor4Pole)
         Assert.Equal(1, Program.Settings.MotorFrequency)
@@ -68,6 +68,30 @@ Public Class ConfigurationTests
         Assert.Equal(CheckState.Unchecked, configuration.lstClipboard.Items(0).CheckState)
         Assert.Equal(CheckState.Checked, configuration.lstClipboard.Items(1).CheckState)
         configuration.btnClose.PerformClick()
+        Program.Settings.Reset()
+    End Sub
+
+    ''' <summary>
+    ''' Imperial volume, pressure, temperature and distance with power in kW and velocity in m/s
+    ''' (unit 0) match no preset: the loaded power and velocity units are kept and saved as they were.
+    ''' </summary>
+    <Fact>
+    Public Sub UnitsMatchingNoPresetAreKept()
+        Program.Start()
+        Program.Settings.Reset()
+        Program.Settings.VolumeUnit = 3
+        Program.Settings.PressureUnit = 3
+        Program.Settings.TemperatureUnit = 1
+        Program.Settings.DistanceUnit = 1
+        Program.Settings.PowerUnit = 0
+        Program.Settings.VelocityUnit = 0
+        Dim configuration As frmConfiguration = OpenConfiguration()
+        Assert.Equal(CShort(0), configuration.cmbPowerUnit.EditValue)
+        Save(configuration)
+        Program.Settings.Reload()
+        Assert.Equal(3, Program.Settings.VolumeUnit)
+        Assert.Equal(0, Program.Settings.PowerUnit)
+        Assert.Equal(0, Program.Settings.VelocityUnit)
         Program.Settings.Reset()
     End Sub
 
