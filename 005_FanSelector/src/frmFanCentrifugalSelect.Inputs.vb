@@ -168,8 +168,8 @@ Partial Public Class frmFanCentrifugalSelect
     Public Sub SetDuty(ByVal volume As Single, ByVal pressure As Single, ByVal volumeunit As Drabetec.Cheetah2.Constants.VolumeUnit, ByVal pressureunit As Drabetec.Cheetah2.Constants.PressureUnit, ByVal pressuretype As Drabetec.Cheetah2.Constants.PressureType)
         txtVolume.Text = volume
         txtPressure.Text = pressure
-        cmbVolumeUnit.EditValue = volumeunit
-        cmbPressureUnit.EditValue = pressureunit
+        cmbVolumeUnit.EditValue = CShort(volumeunit)
+        cmbPressureUnit.EditValue = CShort(pressureunit)
         ' The enum value is used as the radio index, so the radio items must follow the
         ' PressureType order.
         radPressureType.SelectedIndex = pressuretype

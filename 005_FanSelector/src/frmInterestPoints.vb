@@ -32,9 +32,9 @@ Public Class frmInterestPoints
         With _WorkingPoint
             txtVolume.EditValue = .SelectionInformation.Volume
             txtPressure.EditValue = .SelectionInformation.Pressure
-            cmbVolumeUnit.EditValue = .SelectionInformation.VolumeUnit
-            cmbPressureUnit.EditValue = .SelectionInformation.PressureUnit
-            cmbPowerUnit.EditValue = .SelectionInformation.PowerUnit
+            cmbVolumeUnit.EditValue = CShort(.SelectionInformation.VolumeUnit)
+            cmbPressureUnit.EditValue = CShort(.SelectionInformation.PressureUnit)
+            cmbPowerUnit.EditValue = CShort(.SelectionInformation.PowerUnit)
             ' Power, speed, efficiency and system constant exist only for a selected point.
             ' Otherwise the fields are blanked, and the volume handler checks for that blank.
             If .SelectionResult = Constants.SelectionResult.Selected Then
