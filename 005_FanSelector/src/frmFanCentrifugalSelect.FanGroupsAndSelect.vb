@@ -28,6 +28,9 @@ Partial Public Class frmFanCentrifugalSelect
 			Using tFanGroupsDT As New dbRALVOTRO.tFanGroupsDataTable
 				tFanGroupsTA.FillByCategory(tFanGroupsDT, category, "CENT", programModeIndex, licenceLevel)
 
+				While scrollProducts.Controls.Count > 0
+					scrollProducts.Controls(0).Dispose()
+				End While
 				scrollProducts.Controls.Clear()
 				Dim nextTop As Integer = 0
 
@@ -92,8 +95,8 @@ Partial Public Class frmFanCentrifugalSelect
 
 				grpDesign.Visible = False
 				grpHanding.Visible = False
-				grpPlenumSize.Visible = False
-				grpOutletSize.Visible = False
+				grpPlenumSize.Visible = True
+				grpOutletSize.Visible = True
 
 				grpMinClass.Enabled = False
 				grpFanStyles.Enabled = False
