@@ -1013,7 +1013,7 @@ Partial Class frmFanCentrifugalSelect
 		Me.tblDesign.AutoSizeMode = System.Windows.Forms.AutoSizeMode.GrowAndShrink
 		Me.tblDesign.ColumnCount = 1
 		Me.tblDesign.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle)
-		Me.tblDesign.Controls.Add(Me.btnTriFrame, 0, 5)
+		Me.tblDesign.Controls.Add(Me.btnTriFrame, 0, 6)
 		Me.tblDesign.Controls.Add(Me.btnSingleScroll, 0, 0)
 		Me.tblDesign.Controls.Add(Me.btnTwinFrame, 0, 3)
 		Me.tblDesign.Controls.Add(Me.btnTwinScroll, 0, 2)
@@ -1023,7 +1023,7 @@ Partial Class frmFanCentrifugalSelect
 		Me.tblDesign.Location = New System.Drawing.Point(4, 22)
 		Me.tblDesign.Margin = New System.Windows.Forms.Padding(2)
 		Me.tblDesign.Name = "tblDesign"
-		Me.tblDesign.RowCount = 6
+		Me.tblDesign.RowCount = 7
 		Me.tblDesign.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 54.0!))
 		Me.tblDesign.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 54.0!))
 		Me.tblDesign.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 54.0!))
