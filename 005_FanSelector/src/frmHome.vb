@@ -19,7 +19,7 @@ Public Class frmHome
         clsGlobal.SwitchForm(My.Forms.frmFanSizingProducts)
     End Sub
 
-    Private Sub SimpleButton1_Click(sender As Object, e As System.EventArgs) Handles btnDuctCalculation.Click
+    Private Sub SimpleButton1_Click(sender As Object, e As System.EventArgs) Handles btnFanSelection.Click
         clsGlobal.SwitchForm(My.Forms.frmFanSelection)
     End Sub
 
