@@ -147,6 +147,7 @@ Public Class frmInterestPoints
             .Pressure = txtPressure.EditValue
             .VolumeUnit = cmbVolumeUnit.EditValue
             .PressureUnit = cmbPressureUnit.EditValue
+            .PowerUnit = cmbPowerUnit.EditValue
         End With
 
         Dim Sel As New AeroDynamicSelection
@@ -206,7 +207,7 @@ Public Class frmInterestPoints
     Private Sub txtPressure_EditValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPressure.EditValueChanged
         ' Only typing in this editor triggers it, so values set by other handlers do not feed
         ' back. With C locked, Q = √(P / C). For example, P = 400 and C = 100 give Q = 2.
-        If lokSystemConstant.Checked And txtPressure.EditorContainsFocus Then
+        If lokSystemConstant.Checked And txtPressure.EditorContainsFocus And txtSystemConstant.Text <> "" Then
             Dim C As Single = txtSystemConstant.EditValue
             Me.txtVolume.EditValue = Math.Sqrt(CDbl(txtPressure.EditValue / C))
         End If

@@ -200,6 +200,39 @@ Public Class SystemBalanceTests
     End Sub
 
     ''' <summary>
+    ''' The power unit chosen in the editor is the point's: 0.6 m³/s at 500 Pa asked again in hp gives
+    ''' its power in hp, 1.341 times the kW figure, in the editor and in its row.
+    ''' </summary>
+    <Fact>
+    Public Sub AnInterestPointTakesThePowerUnitChosenForIt()
+        Dim screen As frmSystemBalance = Open()
+        Apply(screen, 0.8, 600)
+        screen.btnAddInterestPoint.PerformClick()
+        Dim editor As frmInterestPoints = Program.Forms.frmInterestPoints
+        Program.Pump(Function() editor.Visible)
+        editor.txtVolume.EditValue = 0.6
+        editor.txtPressure.EditValue = 500.0
+        editor.btnApply.PerformClick()
+        Program.Pump(Function() editor.IsDisposed)
+        Dim point As RALVOTROFan = CType(screen.SystemBalance.InterestPoints(0), RALVOTROFan)
+        Dim node As DevExpress.XtraTreeList.Nodes.TreeListNode = screen.tlInterestPoints.Nodes(0)
+        Dim kW As Double = point.SelectionPower
+
+        screen.tlInterestPoints.FocusedNode = node
+        screen.btnEditInterestPoint.PerformClick()
+        editor = Program.Forms.frmInterestPoints
+        Program.Pump(Function() editor.Visible)
+        editor.cmbPowerUnit.EditValue = 1S
+        editor.btnApply.PerformClick()
+        Dim shown As Double = CDbl(editor.txtPower.EditValue)
+        Program.Pump(Function() editor.IsDisposed)
+        Assert.Equal(Drabetec.Cheetah2.Constants.PowerUnit.puHP, point.SelectionInformation.PowerUnit)
+        Assert.Equal(kW * 1.341, point.SelectionPower, 4)
+        Assert.Equal(point.SelectionPower, shown, 4)
+        Assert.Equal(point.SelectionPower, Row(screen, node)(2), 4)
+    End Sub
+
+    ''' <summary>
     ''' Dragging the base fan's dot with the volume locked moves only the pressure: the fan is
     ''' reselected at 0.8 m³/s and the dropped pressure, and k follows (P / 0.64).
     ''' </summary>
