@@ -128,7 +128,8 @@ Public Class frmMain
         If System.IO.File.Exists(My.Application.Info.DirectoryPath + "\PressureLoss\PressureLosses.exe") Then
             Dim process As New System.Diagnostics.Process
             process.StartInfo.UseShellExecute = True
-            System.Diagnostics.Process.Start(My.Application.Info.DirectoryPath + "\PressureLoss\PressureLosses.exe")
+            Using startedProcess As System.Diagnostics.Process = System.Diagnostics.Process.Start(My.Application.Info.DirectoryPath + "\PressureLoss\PressureLosses.exe")
+            End Using
         Else
 
             Dim StartDir As String = Environment.GetFolderPath(Environment.SpecialFolder.StartMenu)
