@@ -19,14 +19,14 @@ Public Class frmPrintOptions
         chkPrintChart.CheckedChanged, _
         chkPrintDrawing.CheckedChanged
 
-        ' A disabled box counts as satisfied, so any disabled option keeps Continue enabled.
+        ' Continue is enabled only when at least one enabled option is ticked.
         ' Visibility is not checked, so a hidden ticked box also counts.
-        btnContinue.Enabled = (chkPrintTechnical.Checked Or Not chkPrintTechnical.Enabled) Or _
-            (chkSummary.Checked Or Not chkSummary.Enabled) Or _
-            (chkIsolator.Checked Or Not chkIsolator.Enabled) Or _
-            (chkSoundDesign.Checked Or Not chkSoundDesign.Enabled) Or _
-            (chkPrintChart.Checked Or Not chkPrintChart.Enabled) Or _
-            (chkPrintDrawing.Checked Or Not chkPrintDrawing.Enabled)
+        btnContinue.Enabled = (chkPrintTechnical.Checked And chkPrintTechnical.Enabled) Or _
+            (chkSummary.Checked And chkSummary.Enabled) Or _
+            (chkIsolator.Checked And chkIsolator.Enabled) Or _
+            (chkSoundDesign.Checked And chkSoundDesign.Enabled) Or _
+            (chkPrintChart.Checked And chkPrintChart.Enabled) Or _
+            (chkPrintDrawing.Checked And chkPrintDrawing.Enabled)
 
     End Sub
 
