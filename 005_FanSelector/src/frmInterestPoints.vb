@@ -245,8 +245,10 @@ Public Class frmInterestPoints
         If Me.txtVolume.EditorContainsFocus And lokSystemConstant.Checked And txtSystemConstant.Text <> "" Then
             Dim C As Single = txtSystemConstant.EditValue
             Me.txtPressure.EditValue = C * e.NewValue ^ 2
-            Me.txtSpeed.EditValue = Me.txtSpeed.EditValue * (e.NewValue / e.OldValue)
-            Me.txtPower.EditValue = Me.txtPower.EditValue * (e.NewValue / e.OldValue) ^ 3
+            If e.OldValue > 0 Then
+                Me.txtSpeed.EditValue = Me.txtSpeed.EditValue * (e.NewValue / e.OldValue)
+                Me.txtPower.EditValue = Me.txtPower.EditValue * (e.NewValue / e.OldValue) ^ 3
+            End If
         End If
 
     End Sub

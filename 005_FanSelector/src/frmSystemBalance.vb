@@ -627,6 +627,7 @@ Public Class frmSystemBalance
             Me.btnApplySelection.PerformClick()
 
             Charting.CreateGraph(Me.chtSystemBalance, SystemBalance.BaseFan, Nothing)
+            Me.RefreshInterestPoints("")
         End If
     End Sub
 
@@ -643,6 +644,7 @@ Public Class frmSystemBalance
             SystemBalance.BaseFan.SelectionInformation.PressureUnit = Me.cmbPressureUnit.EditValue
             SystemBalance.BaseFan.ChartOptions.ShowSelectionCurves = False
             Charting.CreateGraph(Me.chtSystemBalance, SystemBalance.BaseFan, Nothing)
+            Me.RefreshInterestPoints("")
         End If
     End Sub
 
@@ -730,6 +732,10 @@ Public Class frmSystemBalance
 
         ' Save the mouse location
         Dim mousePt As New System.Drawing.PointF(e.X, e.Y)
+
+        If SystemBalance.BaseFan Is Nothing Then
+            Return False
+        End If
 
         Dim DesiredCurveList As New CurveList
         For index As Integer = 0 To Me.chtSystemBalance.GraphPane.CurveList.Count - 1
@@ -819,19 +825,19 @@ Public Class frmSystemBalance
         '' horizontal line
         pane.GraphObjList.Remove(lineX)
         pane.GraphObjList.Remove(lineY)
-        ' The lines are removed above and added below, so GraphObjList holds one of each.
+        ' The lines are removed above and added again only inside the axis ranges, so GraphObjList holds at most one of each.
         If currY >= pane.YAxis.Scale.Min And currY <= pane.YAxis.Scale.Max Then
             lineX = New LineObj(Color.Gray, pane.XAxis.Scale.Min, currY, pane.XAxis.Scale.Max, currY)
             lineX.Line.Style = Drawing2D.DashStyle.Dash
+            pane.GraphObjList.Add(lineX)
         End If
 
         '' Vertical line
         If currX >= pane.XAxis.Scale.Min And currX <= pane.XAxis.Scale.Max Then
             lineY = New LineObj(Color.Gray, currX, pane.YAxis.Scale.Min, currX, pane.YAxis.Scale.Max)
             lineY.Line.Style = Drawing2D.DashStyle.Dash
+            pane.GraphObjList.Add(lineY)
         End If
-        pane.GraphObjList.Add(lineX)
-        pane.GraphObjList.Add(lineY)
 
 
         ' Manually drag the specified point
@@ -871,7 +877,7 @@ Public Class frmSystemBalance
                     lockPressure = frmInterestPoints.lokPressure.Checked
                     lockSpeed = frmInterestPoints.lokSpeed.Checked
                     lockSystemConstant = frmInterestPoints.lokSystemConstant.Checked
-                    If Me.txtSpeed.EditValue IsNot Nothing Then
+                    If IsNumeric(frmInterestPoints.txtSpeed.EditValue) Then
                         dSpeed = frmInterestPoints.txtSpeed.EditValue
                     End If
                 End If
@@ -1046,7 +1052,7 @@ Public Class frmSystemBalance
 
         'If the system constant is locked and the user is clicking in pressure then pressure and system constant will be locked.
         'Therefore volume will have to change to maintain parity with that requirement.
-        If Me.lokSystemConstant.Checked And Me.txtPressure.EditorContainsFocus Then
+        If Me.lokSystemConstant.Checked And Me.txtPressure.EditorContainsFocus And Me.txtSystemConstant.Text <> "" Then
             ' Only runs while the user types in pressure. Q = √(P / k), so with k = 125 and P =
             ' 500 the volume becomes 2.
             Dim dblSystemConstant As Single = Me.txtSystemConstant.EditValue
@@ -1087,8 +1093,10 @@ Public Class frmSystemBalance
         If Me.txtVolume.EditorContainsFocus And Me.lokSystemConstant.Checked And Me.txtSystemConstant.Text <> "" Then
             Dim dblSystemConstant As Single = Me.txtSystemConstant.EditValue
             Me.txtPressure.EditValue = dblSystemConstant * (e.NewValue ^ 2)
-            Me.txtSpeed.EditValue *= (e.NewValue / e.OldValue)
-            Me.txtPower.EditValue *= (e.NewValue / e.OldValue) ^ 3
+            If e.OldValue > 0 Then
+                Me.txtSpeed.EditValue *= (e.NewValue / e.OldValue)
+                Me.txtPower.EditValue *= (e.NewValue / e.OldValue) ^ 3
+            End If
         End If
     End Sub
 

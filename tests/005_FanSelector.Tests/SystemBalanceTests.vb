@@ -233,6 +233,34 @@ Public Class SystemBalanceTests
     End Sub
 
     ''' <summary>
+    ''' A change of the volume or pressure unit redraws the chart: the base fan's and the interest
+    ''' point's curves are drawn again with it.
+    ''' </summary>
+    <Fact>
+    Public Sub AUnitChangeRedrawsTheInterestPointCurves()
+        Dim screen As frmSystemBalance = Open()
+        Apply(screen, 0.8, 600)
+        screen.btnAddInterestPoint.PerformClick()
+        Dim editor As frmInterestPoints = Program.Forms.frmInterestPoints
+        Program.Pump(Function() editor.Visible)
+        editor.txtVolume.EditValue = 0.6
+        editor.txtPressure.EditValue = 500.0
+        editor.btnApply.PerformClick()
+        Program.Pump(Function() editor.IsDisposed)
+        Dim point As RALVOTROFan = CType(screen.SystemBalance.InterestPoints(0), RALVOTROFan)
+        For Each change As Action In {Sub() screen.cmbVolumeUnit.EditValue = 1S, Sub() screen.cmbPressureUnit.EditValue = 1S,
+                                      Sub() screen.cmbVolumeUnit.EditValue = 0S, Sub() screen.cmbPressureUnit.EditValue = 0S}
+            change()
+            For Each fan As RALVOTROFan In {screen.SystemBalance.BaseFan, point}
+                Assert.NotNull(Curve(screen, fan.Guid))
+                Assert.NotNull(Curve(screen, fan.Guid & "DUTY"))
+                Assert.NotNull(Curve(screen, fan.Guid & "VOLUMEPRESSURE"))
+            Next
+        Next
+        AssertCurves(screen, point, 500 / 0.36)
+    End Sub
+
+    ''' <summary>
     ''' Dragging the base fan's dot with the volume locked moves only the pressure: the fan is
     ''' reselected at 0.8 m³/s and the dropped pressure, and k follows (P / 0.64).
     ''' </summary>
