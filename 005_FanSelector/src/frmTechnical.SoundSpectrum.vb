@@ -116,8 +116,9 @@ Partial Public Class frmTechnical
                     ' On first use it fills those lists and selects their first rows, so the saved
                     ' values must be set afterwards to win. It keeps the SWL fields loaded above
                     ' because it only fills ones that are blank or "0".
+                    Dim savedCriterion As Object = .RequiredNoiseRatingCriteria
                     ProcessSoundDesign()
-                    ddlNoiseRatingCriterion.EditValue = .RequiredNoiseRatingCriteria
+                    ddlNoiseRatingCriterion.EditValue = savedCriterion
                     ddlOutletType.EditValue = .OutletType
                 End With
 
@@ -464,7 +465,7 @@ Partial Public Class frmTechnical
                 Else
                     values.Add("-")
                 End If
-                addedNode = tlDuctworkSystem.AppendNode(values.ToArray(), addedNode)
+                addedNode = tlDuctworkSystem.AppendNode(values.ToArray(), Nothing)
                 ' The section is kept on the node so a row can be mapped back to its
                 ' DuctWorkSection.
                 addedNode.Tag = section
