@@ -105,6 +105,7 @@ Partial Public Class frmTechnical
     Private Sub btnDeleteDuct_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDeleteDuct.Click
         If MessageBox.Show(dlgConfirmDuctSectionDelete.Text, "", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
             tlDuctworkSystem.Nodes.Remove(tlDuctworkSystem.FocusedNode)
+            RecalculateTreatment()
         End If
     End Sub
 
@@ -136,6 +137,8 @@ Partial Public Class frmTechnical
         ' This is skipped while a fan is loading, so the loaded list is kept.
         If loadingFan = False Then
             tlAttenuators.ClearNodes()
+            myFan.SoundDesign.Attenuators.ActiveAttenuator = Nothing
+            btnSetActiveAttenuator.Enabled = False
         End If
     End Sub
 
