@@ -57,11 +57,11 @@ Public Class rptDrawing
             Using DimensionsData As New dbRALVOTRO.tDimensionsDataTable
                 DimensionsAdapter.FillByCriteria(DimensionsData, Category, myFan.Diameter, myFan.Motors.ActiveMotor.FrameSize, FanPosition, Load, myFan.FanDimensionId, SupportId, Arrangement)
                 tblDims.BeginInit()
-                ' Each row starts with one placeholder cell from the designer. It is removed so
-                ' only looked-up dimensions are shown. This assumes both rows exist and still hold
-                ' that placeholder.
-                tblDims.Rows(0).Cells.RemoveAt(0)
-                tblDims.Rows(1).Cells.RemoveAt(0)
+                ' Each row starts with one placeholder cell from the designer. All cells, including
+                ' any added by an earlier run, are removed so only looked-up dimensions are shown.
+                ' This assumes both rows exist.
+                tblDims.Rows(0).Cells.Clear()
+                tblDims.Rows(1).Cells.Clear()
                 ' The table is widened to the detail band width. Added cells then share that width
                 ' by weight.
                 tblDims.WidthF = 2697
