@@ -85,8 +85,8 @@ Public Class rptSoundDesign
         ' row.
         If myFan.SoundDesign Is Nothing = False Then
 
-            '1.Remove 1st
-            soundTable.Rows.RemoveAt(0)
+            '1.Remove all
+            soundTable.Rows.Clear()
 
             ' Header row for the sound table. It replaces the placeholder removed just above and
             ' must have nine cells, matching the key column plus eight bands in each data row.
@@ -276,7 +276,7 @@ Public Class rptSoundDesign
             End With
 
             '2.
-            attenutatorTable.Rows.RemoveAt(0)
+            attenutatorTable.Rows.Clear()
             ' Attenuator header widths are 70 + 130 + 5 × 50 + 8 × 30 = 690. The data row below
             ' must use the same widths cell by cell.
             oRow = New DevExpress.XtraReports.UI.XRTableRow
