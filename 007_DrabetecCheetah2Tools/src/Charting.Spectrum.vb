@@ -263,22 +263,22 @@ Partial Public Class Charting
               SoundUnit = _ChartOptions.CustomSpectrumUnitList(k)
               ' A unit of -1 means the spectrum's own unit.
               If SoundUnit = CType(-1, Constants.SoundUnit) Then SoundUnit = Spectrum.SoundUnit
-              ' The fallback is checked against k, not i, so with per-spectrum colouring the
-              ' list must hold an entry at index i.
-              OverallColor = If(_ChartOptions.CustomSpectrumColors.Count - 1 < k, GenerateRandomColor(Color.Gray), _ChartOptions.CustomSpectrumColors(If(CustomSoundSpectrumIsDefault = False, k, i)))
+              ' The fallback is checked against the same index used to pick the colour.
+              OverallColor = If(_ChartOptions.CustomSpectrumColors.Count - 1 < If(CustomSoundSpectrumIsDefault = False, k, i), GenerateRandomColor(Color.Gray), _ChartOptions.CustomSpectrumColors(If(CustomSoundSpectrumIsDefault = False, k, i)))
 
               ' Without ApplySpectrumCalculation the spectrum is drawn as stored. The overall
-              ' append and the clamp below then work on that instance's dB array.
+              ' append and the clamp below work on a copy of its dB values.
               Dim workingSpectrum As SoundSpectrum = If(_ChartOptions.ApplySpectrumCalculation, Spectrum.CalculateSpectrum(SoundUnit, 0, 0, CType(-1, Constants.DistanceUnit), SoundSpectrum.eDirectivityConstant.Q1, 0), Spectrum)
+              Dim workingDB As Double() = CType(workingSpectrum.dB.Clone(), Double())
 
               If _ChartOptions.ShowOverallSoundSpectrum Then
-                Array.Resize(workingSpectrum.dB, workingSpectrum.dB.Length + 1)
-                workingSpectrum.dB(workingSpectrum.dB.Length - 1) = workingSpectrum.Overall
+                Array.Resize(workingDB, workingDB.Length + 1)
+                workingDB(workingDB.Length - 1) = workingSpectrum.Overall
               End If
 
-              For j As Integer = 0 To workingSpectrum.dB.Length - 1
-                If workingSpectrum.dB(j) < 0 Then
-                  workingSpectrum.dB(j) = 0
+              For j As Integer = 0 To workingDB.Length - 1
+                If workingDB(j) < 0 Then
+                  workingDB(j) = 0
                 End If
               Next
 
@@ -299,18 +299,18 @@ Partial Public Class Charting
                 If (SoundUnit = Constants.SoundUnit.Lp_freejet Or _
                     SoundUnit = Constants.SoundUnit.Lw_freejet Or _
                     SoundUnit = Constants.SoundUnit.Sv_freejet) And Fan.BreakoutSpectrum IsNot Nothing Then
-                  Dim bar As BarItem = .AddBar(SoundUnitToString(SoundUnit, Nothing), Nothing, workingSpectrum.dB, OverallColor)
+                  Dim bar As BarItem = .AddBar(SoundUnitToString(SoundUnit, Nothing), Nothing, workingDB, OverallColor)
                   bar.Bar.Fill.Type = FillType.Solid
                 Else
-                  Dim bar As BarItem = .AddBar(SoundUnitToString(SoundUnit, Nothing), Nothing, workingSpectrum.dB, OverallColor)
+                  Dim bar As BarItem = .AddBar(SoundUnitToString(SoundUnit, Nothing), Nothing, workingDB, OverallColor)
                   bar.Bar.Fill.Type = FillType.Solid
                 End If
               Else
-                Dim curve As LineItem = .AddCurve(If(String.IsNullOrEmpty(Spectrum.Description), SoundUnitToString(SoundUnit, Nothing), Spectrum.Description), Nothing, workingSpectrum.dB, OverallColor, curveSymbol)
+                Dim curve As LineItem = .AddCurve(If(String.IsNullOrEmpty(Spectrum.Description), SoundUnitToString(SoundUnit, Nothing), Spectrum.Description), Nothing, workingDB, OverallColor, curveSymbol)
                 curve.Line.IsAntiAlias = True
 
                 If _ChartOptions.ShowSKULabels AndAlso Not String.IsNullOrEmpty(Fan.SKU) Then
-                  Dim text As New TextObj(Fan.SKU, 0, workingSpectrum.dB(0), CoordType.AxisXYScale, AlignH.Left, AlignV.Bottom)
+                  Dim text As New TextObj(Fan.SKU, 0, workingDB(0), CoordType.AxisXYScale, AlignH.Left, AlignV.Bottom)
                   text.ZOrder = ZOrder.A_InFront
                   text.FontSpec.Border.Width = _ChartOptions.LabelBorderWidth
                   If text.FontSpec.Border.Width > 0 Then

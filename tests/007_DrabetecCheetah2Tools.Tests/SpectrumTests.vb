@@ -60,4 +60,33 @@ Public Class SpectrumTests
             Assert.True(Pane.XAxis.Scale.IsVisible)
         End Using
     End Sub
+
+    ' Drawing leaves the stored spectra as they were: the overall and the zero clamp go only into
+    ' the drawn series, so a second drawing gives the same nine values. With one colour for two
+    ' spectra the second spectrum, past the list, gets a generated colour.
+    <Fact>
+    Public Sub SpectrumPerUnitDrawsTheStoredSpectraUnchangedAndColoursPastTheList()
+        Dim f = SelectedFan()
+        Dim Duct As New SoundSpectrum With {.dB = {-3, 10, 20, 30, 40, 50, 60, 70}, .Description = "Duct"}
+        With f.ChartOptions
+            .ChartType = Constants.ChartType.SpectrumPerUnit
+            .ApplySpectrumCalculation = False
+            .ShowOverallSoundSpectrum = True
+            .CustomSoundSpectrums.Add(Duct)
+            .CustomSoundSpectrums.Add(New SoundSpectrum With {.dB = {5, 15, 25, 35, 45, 55, 65, 75}, .Description = "Room"})
+            .CustomSpectrumUnitList.Add(Constants.SoundUnit.SoundPowerLw)
+            .CustomSpectrumColors.Add(Color.Red)
+        End With
+        Using g As New ZedGraphControl With {.Width = 600, .Height = 600}
+            Charting.CreateGraph(g, f)
+            Charting.CreateGraph(g, f)
+            Dim Pane = Assert.Single(g.MasterPane.PaneList)
+            Assert.Equal({"Duct", "Room"}, Pane.CurveList.Select(Function(c) c.Label.Text).ToArray)
+            Assert.Equal(9, Pane.CurveList(0).Points.Count)
+            Near({0, 10, 20, 30, 40, 50, 60, 70}, Ys(Pane.CurveList(0)).Take(8).ToArray)
+            Assert.Equal(Color.Red, Pane.CurveList(0).Color)
+            Assert.Equal(9, Pane.CurveList(1).Points.Count)
+        End Using
+        Assert.Equal({-3.0, 10, 20, 30, 40, 50, 60, 70}, Duct.dB)
+    End Sub
 End Class
