@@ -106,7 +106,9 @@ Partial Public Class Charting
     End Sub
 
     Public Shared Sub CreateCompareGraph(ByVal Graph As ZedGraphControl, ByVal Fans As CheetahCollection, ByVal ChartOptions As ChartOptions, Optional ByVal ShowSelectedCurveOnly As Boolean = True, Optional ByVal ShowDescriptionLabels As Boolean = True, Optional ByVal ShowSKULabels As Boolean = False, Optional ByVal SoundType As Constants.SoundType = CType(-1, Constants.SoundType), Optional ByVal SoundUnit As Constants.SoundUnit = CType(-1, Constants.SoundUnit))
-        CreateCompareWebGraph(Graph.MasterPane, Graph.CreateGraphics, Fans, ChartOptions, ShowSelectedCurveOnly, ShowDescriptionLabels, ShowSKULabels, SoundType, SoundUnit)
+        Using g As Graphics = Graph.CreateGraphics
+            CreateCompareWebGraph(Graph.MasterPane, g, Fans, ChartOptions, ShowSelectedCurveOnly, ShowDescriptionLabels, ShowSKULabels, SoundType, SoundUnit)
+        End Using
         ' Invalidate followed by Refresh repaints the control immediately.
         Graph.Invalidate()
         Graph.Refresh()

@@ -35,6 +35,7 @@ Partial Public Class Charting
         Graph.MasterPane.IsPenWidthScaled = False
         Graph.MasterPane.Border.IsVisible = False
         Dim lastPane As GraphPane = Nothing
+        Dim g As Graphics = Graph.CreateGraphics
         Select Case _Options.ChartType
 
             Case Constants.ChartType.Combined
@@ -63,7 +64,7 @@ Partial Public Class Charting
                     Graph.MasterPane.InnerPaneGap = -5
                     ' Three rows in one column: power, volume, efficiency from top to bottom. Only
                     ' the bottom pane keeps its X scale and title.
-                    Graph.MasterPane.SetLayout(Graph.CreateGraphics, 3, 1)
+                    Graph.MasterPane.SetLayout(g, 3, 1)
                     Graph.MasterPane.Legend.IsVisible = False
                 Else
                     ' Both arrays start with no elements and grow by one for each pane actually
@@ -116,7 +117,7 @@ Partial Public Class Charting
                     If _Options.CustomCombinedProportions.Count = Graph.MasterPane.PaneList.Count Then CustomCombinedProportions = _Options.CustomCombinedProportions.ToArray
                     ' With the column flag set, each entry of 1 means one pane per row, so the
                     ' panes stack vertically with heights set by the proportions.
-                    Graph.MasterPane.SetLayout(Graph.CreateGraphics, True, CustomCombinedItems, CustomCombinedProportions)
+                    Graph.MasterPane.SetLayout(g, True, CustomCombinedItems, CustomCombinedProportions)
                     Graph.MasterPane.Legend.IsVisible = False
 
                 End If
@@ -141,7 +142,7 @@ Partial Public Class Charting
                 _GraphPane.Y2Axis.MinSpace = _Options.MinSpaceRight
 
                 Graph.MasterPane.InnerPaneGap = -5
-                Graph.MasterPane.SetLayout(Graph.CreateGraphics, PaneLayout.ExplicitCol23)
+                Graph.MasterPane.SetLayout(g, PaneLayout.ExplicitCol23)
                 Graph.MasterPane.Legend.IsVisible = False
 
 
@@ -154,7 +155,7 @@ Partial Public Class Charting
                     _GraphPane.YAxis.MinSpace = _Options.MinSpace
                     _GraphPane.Y2Axis.MinSpace = _Options.MinSpaceRight
                 Next
-                Graph.MasterPane.SetLayout(Graph.CreateGraphics, 3, 1)
+                Graph.MasterPane.SetLayout(g, 3, 1)
                 Graph.MasterPane.Legend.IsVisible = False
 
             Case Constants.ChartType.Design
@@ -162,50 +163,50 @@ Partial Public Class Charting
                 _GraphPane.YAxis.MinSpace = _Options.MinSpace
                 Graph.MasterPane.Add(_GraphPane)
                 DrawPane(_GraphPane, Constants.ChartType.Design, Fan, _Options, Nothing)
-                Graph.MasterPane.SetLayout(Graph.CreateGraphics, 1, 1)
+                Graph.MasterPane.SetLayout(g, 1, 1)
 
 
             Case Constants.ChartType.Volume
                 Dim _GraphPane As New GraphPane
                 Graph.MasterPane.Add(_GraphPane)
                 DrawPane(_GraphPane, Constants.ChartType.Volume, Fan, _Options, existingHeatMap)
-                Graph.MasterPane.SetLayout(Graph.CreateGraphics, 1, 1)
+                Graph.MasterPane.SetLayout(g, 1, 1)
 
             Case Constants.ChartType.Power
                 Dim _GraphPane As New GraphPane
                 Graph.MasterPane.Add(_GraphPane)
                 DrawPane(_GraphPane, Constants.ChartType.Power, Fan, _Options, Nothing)
-                Graph.MasterPane.SetLayout(Graph.CreateGraphics, 1, 1)
+                Graph.MasterPane.SetLayout(g, 1, 1)
 
             Case Constants.ChartType.InputPower
                 Dim _GraphPane As New GraphPane
                 Graph.MasterPane.Add(_GraphPane)
                 DrawPane(_GraphPane, Constants.ChartType.InputPower, Fan, _Options, Nothing)
-                Graph.MasterPane.SetLayout(Graph.CreateGraphics, 1, 1)
+                Graph.MasterPane.SetLayout(g, 1, 1)
 
             Case Constants.ChartType.Efficiency
                 Dim _GraphPane As New GraphPane
                 Graph.MasterPane.Add(_GraphPane)
                 DrawPane(_GraphPane, Constants.ChartType.Efficiency, Fan, _Options, Nothing)
-                Graph.MasterPane.SetLayout(Graph.CreateGraphics, 1, 1)
+                Graph.MasterPane.SetLayout(g, 1, 1)
 
             Case Constants.ChartType.SoundPower
                 Dim _GraphPane As New GraphPane
                 Graph.MasterPane.Add(_GraphPane)
                 DrawPane(_GraphPane, Constants.ChartType.SoundPower, Fan, _Options, Nothing)
-                Graph.MasterPane.SetLayout(Graph.CreateGraphics, 1, 1)
+                Graph.MasterPane.SetLayout(g, 1, 1)
 
             Case Constants.ChartType.PowerVsRPM
                 Dim _GraphPane As New GraphPane
                 Graph.MasterPane.Add(_GraphPane)
                 DrawPane(_GraphPane, Constants.ChartType.PowerVsRPM, Fan, _Options, Nothing)
-                Graph.MasterPane.SetLayout(Graph.CreateGraphics, 1, 1)
+                Graph.MasterPane.SetLayout(g, 1, 1)
 
             Case Constants.ChartType.ResultingCurve
                 Dim _GraphPane As New GraphPane
                 Graph.MasterPane.Add(_GraphPane)
                 DrawPane(_GraphPane, Constants.ChartType.ResultingCurve, Fan, _Options, Nothing)
-                Graph.MasterPane.SetLayout(Graph.CreateGraphics, 1, 1)
+                Graph.MasterPane.SetLayout(g, 1, 1)
 
             Case Constants.ChartType.Shading
                 Dim _GraphPane As New GraphPane
@@ -312,7 +313,7 @@ Partial Public Class Charting
                     _Options.PowerList.Add(315)
                 End If
                 DrawPane(_GraphPane, Constants.ChartType.Shading, Fan, _Options, Nothing)
-                Graph.MasterPane.SetLayout(Graph.CreateGraphics, 1, 1)
+                Graph.MasterPane.SetLayout(g, 1, 1)
                 Graph.MasterPane.Legend.IsVisible = False
                 Graph.GraphPane.Legend.IsVisible = _ChartOptions.ClassSpeeds.Count > 0
 
@@ -357,7 +358,7 @@ Partial Public Class Charting
                 Graph.MasterPane.Legend.Border.IsVisible = False
                 Graph.MasterPane.Legend.Position = LegendPos.TopFlushLeft
                 Graph.MasterPane.Legend.Fill.Type = FillType.None
-                Graph.MasterPane.SetLayout(Graph.CreateGraphics, True, SpectrumItems, SpectrumProportions)
+                Graph.MasterPane.SetLayout(g, True, SpectrumItems, SpectrumProportions)
                 ' Spectrum charts skip the shared axis block below, so their scales are computed
                 ' here.
                 Graph.AxisChange()
@@ -403,7 +404,7 @@ Partial Public Class Charting
                 Graph.MasterPane.Legend.Border.IsVisible = False
                 Graph.MasterPane.Legend.Position = LegendPos.TopFlushLeft
                 Graph.MasterPane.Legend.Fill.Type = FillType.None
-                Graph.MasterPane.SetLayout(Graph.CreateGraphics, True, SpectrumItems, SpectrumProportions)
+                Graph.MasterPane.SetLayout(g, True, SpectrumItems, SpectrumProportions)
                 Graph.AxisChange()
 
             Case Constants.ChartType.CustomSpectrum
@@ -439,11 +440,12 @@ Partial Public Class Charting
                 Graph.MasterPane.Legend.Border.IsVisible = False
                 Graph.MasterPane.Legend.Position = LegendPos.TopFlushLeft
                 Graph.MasterPane.Legend.Fill.Type = FillType.None
-                Graph.MasterPane.SetLayout(Graph.CreateGraphics, True, SpectrumItems, SpectrumProportions)
+                Graph.MasterPane.SetLayout(g, True, SpectrumItems, SpectrumProportions)
                 Graph.AxisChange()
 
 
         End Select
+        g.Dispose()
         ' Spectrum charts were finished inside their own cases. Everything below applies only to
         ' curve charts.
         If _Options.ChartType <> Constants.ChartType.SpectrumPerType And _Options.ChartType <> Constants.ChartType.SpectrumPerUnit And _Options.ChartType <> Constants.ChartType.ThirdOctaveSpectrumPerUnit And _Options.ChartType <> Constants.ChartType.ThirdOctaveSpectrumPerType And _Options.ChartType <> Constants.ChartType.CustomSpectrum Then
