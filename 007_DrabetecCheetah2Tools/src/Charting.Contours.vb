@@ -108,9 +108,8 @@ Partial Public Class Charting
                 'if we are at a termination point or boundary, process the curve.
                 If spanIndex = -1 Or i = curves.Count - 1 Then
                     If Not newCurve.Volume Is Nothing Then
-                        ' A single point is enough to pass this check. The right pass below needs
-                        ' at least two.
-                        If newCurve.Volume.Length > 0 Then 'this condition absolutely must hold for the bezier() processor to load AND not cause an overlap exception.
+                        ' This pass needs at least two points, as does the right pass below.
+                        If newCurve.Volume.Length > 1 Then 'this condition absolutely must hold for the bezier() processor to load AND not cause an overlap exception.
 
                             'assign the angle to the newCurve Structure and process
                             newCurve.PitchAngle1 = pitchAngle
