@@ -10,7 +10,7 @@ Partial Public Class Class_Function
     ''' Loads the whole file to read its format; returns "" for any format not listed.
     ''' </summary>
     Public Shared Function GetImgFormat(ByVal FileName As String) As String
-        Dim Org_Img As Image = Image.FromFile(FileName)
+        Using Org_Img As Image = Image.FromFile(FileName)
         If Org_Img.RawFormat.Equals(Imaging.ImageFormat.Png) Then
             Return "PNG"
         ElseIf Org_Img.RawFormat.Equals(Imaging.ImageFormat.Jpeg) Then
@@ -32,6 +32,7 @@ Partial Public Class Class_Function
         Else
             Return ""
         End If
+        End Using
     End Function
 
     ''' <summary>
@@ -178,7 +179,7 @@ Partial Public Class Class_Function
     End Function
 
     Public Shared Function DataToBytes(ByVal Data As Object) As Byte()
-        If IsDBNull(Data) Or Not IsNumeric(Data) Then
+        If IsDBNull(Data) OrElse Not TypeOf Data Is Byte() Then
             Return Nothing
         Else
             Return Data
@@ -448,6 +449,9 @@ Partial Public Class Class_Function
         Catch ex As Exception
             ErrorInfo = ex
             MsgBox(ErrorInfo.Message)
+            If XLBook IsNot Nothing Then XLBook.Close(False)
+            If XLApp IsNot Nothing Then XLApp.Quit()
+            XLApp = Nothing
             Return -2
         End Try
         XLBook.Close(False)
