@@ -297,14 +297,15 @@ Partial Public Class Class_Function
         strCurTestID = TestData(0).TestID
         AirFlow = TestData(0).AirFlow
         ' Seeding with 100 means only rows below 100 update the outputs. MinEff is stored through
-        ' CInt, so later rows are compared against the rounded value, for example 42.5 becoming
-        ' 42.
+        ' CInt, while later rows are compared against the unrounded minimum kept in dMinEff.
         MinEff = 100
+        Dim dMinEff As Double = 100
         For varI = 0 To TestData.GetUpperBound(0)
             strTestDataID = TestData(varI).TestDataID
             If InStr(strTestDataID, strCurTestID) > 0 Then
-                If MinEff > FanEffCalc(TestData(varI).AirFlow, TestData(varI).StPressure, TestData(varI).Power) Then
-                    MinEff = CInt(FanEffCalc(TestData(varI).AirFlow, TestData(varI).StPressure, TestData(varI).Power))
+                If dMinEff > FanEffCalc(TestData(varI).AirFlow, TestData(varI).StPressure, TestData(varI).Power) Then
+                    dMinEff = FanEffCalc(TestData(varI).AirFlow, TestData(varI).StPressure, TestData(varI).Power)
+                    MinEff = CInt(dMinEff)
                     AirFlow = TestData(varI).AirFlow
                     StPressure = TestData(varI).StPressure
                 End If
@@ -327,11 +328,13 @@ Partial Public Class Class_Function
         ' Same seeding and CInt rounding as GetDataMin_StEff, using total pressure instead of
         ' static pressure.
         MinEff = 100
+        Dim dMinEff As Double = 100
         For varI = 0 To TestData.GetUpperBound(0)
             strTestDataID = TestData(varI).TestDataID
             If InStr(strTestDataID, strCurTestID) > 0 Then
-                If MinEff > FanEffCalc(TestData(varI).AirFlow, TestData(varI).TotalPressure, TestData(varI).Power) Then
-                    MinEff = CInt(FanEffCalc(TestData(varI).AirFlow, TestData(varI).TotalPressure, TestData(varI).Power))
+                If dMinEff > FanEffCalc(TestData(varI).AirFlow, TestData(varI).TotalPressure, TestData(varI).Power) Then
+                    dMinEff = FanEffCalc(TestData(varI).AirFlow, TestData(varI).TotalPressure, TestData(varI).Power)
+                    MinEff = CInt(dMinEff)
                     AirFlow = TestData(varI).AirFlow
                     TotalPressure = TestData(varI).TotalPressure
                 End If
