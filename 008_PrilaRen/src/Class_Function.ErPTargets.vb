@@ -10,7 +10,7 @@ Partial Public Class Class_Function
         ' strict, so on ties the earlier index wins. An unknown DataKind returns -1 and leaves
         ' MaxData as passed in.
         Dim i As Integer
-        Dim RNo As Integer = (-1)
+        Dim RNo As Integer = 0
         If IsDBNull(TestData) = True Then Return (-1)
 
         ' Matching ignores case because both sides are lowered. "Voltage".ToLower and the similar
@@ -161,10 +161,9 @@ Partial Public Class Class_Function
         AxisMaxX = MatchAxisMax(MaxX)  '根据数据范围设置坐标轴范围
         AxisMaxY = MatchAxisMax(MaxY)
         ' Rounds the lower bound down to a thousand on X and a hundred on Y. For example 2300
-        ' gives 1.8, stored as 2000, and 250 gives 2.0, stored as 200. A value of 0 gives -0.5,
-        ' which CInt rounds to 0.
-        AxisMinX = CInt(MinX / 1000 - 0.5) * 1000
-        AxisMinY = CInt(MinY / 100 - 0.5) * 100
+        ' gives 2000 and 250 gives 200; exact multiples such as 3000 stay as they are.
+        AxisMinX = CInt(Math.Floor(MinX / 1000)) * 1000
+        AxisMinY = CInt(Math.Floor(MinY / 100)) * 100
         ' These checks only ever widen the current axes and never shrink them. To fit a smaller
         ' data set, reset Maximum and Minimum before calling.
         If ChartArea.AxisX.Maximum < AxisMaxX Then ChartArea.AxisX.Maximum = AxisMaxX
@@ -678,6 +677,7 @@ Partial Public Class Class_Function
             request.Method = Net.WebRequestMethods.Ftp.GetDateTimestamp
             Dim response As Net.FtpWebResponse = CType(request.GetResponse(), Net.FtpWebResponse)
             FileDate = response.LastModified
+            response.Close()
         Catch ex As Exception
             MsgBox(ex.Message)
             Return (-1)
@@ -695,9 +695,10 @@ Partial Public Class Class_Function
             '根据uri创建ftpWebRequest对象
             request = CType(Net.FtpWebRequest.Create(New Uri(FTPFileURL)), Net.FtpWebRequest)
             request.Method = Net.WebRequestMethods.Ftp.GetFileSize
-            Dim response As Net.FtpWebResponse = CType(request.GetResponse(), Net.FtpWebResponse)
-            '返回ftpResponse的ContentLength属性，也就是文件大小
-            Return response.ContentLength
+            Using response As Net.FtpWebResponse = CType(request.GetResponse(), Net.FtpWebResponse)
+                '返回ftpResponse的ContentLength属性，也就是文件大小
+                Return response.ContentLength
+            End Using
         Catch ex As Exception
             MsgBox(ex.Message)
             Return (-1)
