@@ -15,7 +15,7 @@ Partial Public Class Class_Function
             Case "inH2O(in.wg.)"
                 TempPressure = pressure * 249
             Case "mmHg"
-                TempPressure = pressure * 133.228
+                TempPressure = pressure * 133.322
             Case "kgf/cm²"
                 TempPressure = pressure * 98066.5
             Case "atm"
