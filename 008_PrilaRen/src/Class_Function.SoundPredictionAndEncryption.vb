@@ -166,7 +166,7 @@ Partial Public Class Class_Function
     End Function
 
     ''' <summary>
-    ''' Among points with an inlet LA above 0, this keeps the one whose speed is closest to
+    ''' Among points with an inlet (InOut 1) or outlet LA above 0, this keeps the one whose speed is closest to
     ''' DPPoint.Speed. Because the comparison is strict, the first point wins a tie. X is the record
     ''' index and Y is the test point index.
     ''' </summary>
@@ -183,7 +183,7 @@ Partial Public Class Class_Function
 
         For Index = 0 To Data.GetUpperBound(0)
             For Index1 = 0 To Data(Index).TestData.Length - 1
-                If Data(Index).TestData(Index1).Lp_In.LA > 0 Then
+                If (InOut = 1 AndAlso Data(Index).TestData(Index1).Lp_In.LA > 0) OrElse (InOut <> 1 AndAlso Data(Index).TestData(Index1).Lp_Out.LA > 0) Then
                     If Math.Abs(DPPoint.Speed - Data(Index).TestData(Index1).Speed) < Math.Abs(DPPoint.Speed - SpeedTemp) Then
                         d = Distance
                         P3.X = Index
@@ -226,7 +226,7 @@ Partial Public Class Class_Function
         Dim DPPoint As Point
         DPPoint = FindNearDP(DPDataMeasure, DPDataCalc, InOut)
 
-        If IsNothing(DPPoint) Then Return -3
+        If CheckTestInfoDataForAcoustic(DPDataMeasure, InOut) < 0 Then Return -3
         ' The product is looked up only by the name in the first measured record.
         If g_MZFan.GetProductBaseInfoByName(DPDataMeasure(0).TestInfo.ProductName, FanProductInfo, RtnStr) <= 0 Then Return -5
 
@@ -263,7 +263,7 @@ Partial Public Class Class_Function
             DPDataCalc.Lw_In = LwPredictionCalc(LaCalcTemp.L_Octave, DPDataCalc, d, NSpeed, FanType, Blades_Count)
             DPDataCalc.Lp_In = LW2LP(DPDataCalc.Lw_In, 1, MicNumber)
         Else
-            DPDataCalc.Lw_Out = LwPredictionCalc(LaCalcTemp1.L_Octave, DPDataCalc, d, NSpeed, FanType, Blades_Count)
+            DPDataCalc.Lw_Out = LwPredictionCalc(LaCalcTemp.L_Octave, DPDataCalc, d, NSpeed, FanType, Blades_Count)
             DPDataCalc.Lp_Out = LW2LP(DPDataCalc.Lw_Out, 1, MicNumber)
         End If
 
@@ -362,7 +362,7 @@ Partial Public Class Class_Function
         Dim strModel As String
         strModel = ""
         For Each de As ManagementObject In oMC.Get()
-            strDisk = de("signature")
+            strDisk = Convert.ToString(de("signature"))
             strDiskSerial = de("serialnumber")
             strModel = de("Model")
             If strDisk.Length > 10 Then
@@ -374,7 +374,7 @@ Partial Public Class Class_Function
     End Function
     ''' <summary>
     ''' Key and IV are cut or padded to DES length (8), for example "abc" becomes "abcDDDDD". Any
-    ''' failure, including a non-ASCII key whose UTF-8 bytes exceed 8, returns SourceStr unchanged.
+    ''' failure, including a non-ASCII key whose UTF-8 bytes exceed 8, is thrown to the caller.
     ''' </summary>
     Public Shared Function EncryptDes(ByVal SourceStr As String, ByVal myKey As String, ByVal myIV As String) As String
         'UC Description
@@ -417,7 +417,7 @@ Partial Public Class Class_Function
             ' GetBuffer can be longer than the data, so only Mst.Length bytes are encoded.
             Return Convert.ToBase64String(Mst.GetBuffer(), 0, Convert.ToInt32(Mst.Length))
         Catch
-            Return SourceStr
+            Throw
         End Try
     End Function
 
@@ -573,11 +573,19 @@ Partial Public Class Class_Function
 ErrHandler:
         If Err.Number Then
             MsgBox(Err.Description, vbInformation, "UTF8_ANSI")
+            CloseQuietly(oAns)
+            CloseQuietly(oUTF8)
 
         End If
         UTF8_ANSI = bSuc
 
     End Function
+    Private Shared Sub CloseQuietly(ByVal o As Object)
+        Try
+            If o IsNot Nothing Then o.Close()
+        Catch
+        End Try
+    End Sub
     ''' <summary>
     ''' 将容器转换为图片，并将图片保存到文件
     ''' </summary>
