@@ -228,7 +228,9 @@ Partial Public Class Class_Function
         Dim MyMemoryStream As New System.IO.MemoryStream(MyByte)
         ' Nothing or bytes that do not form an image throw here; unlike ImageToByte, there is no
         ' catch.
-        ByteToImage = Image.FromStream(MyMemoryStream)
+        Using TempImage As Image = Image.FromStream(MyMemoryStream)
+            ByteToImage = New Bitmap(TempImage)
+        End Using
         MyMemoryStream.Position = 0
         MyMemoryStream.Close()
     End Function
@@ -476,10 +478,11 @@ Partial Public Class Class_Function
         ' An empty or Nothing path returns True and leaves the current image untouched.
         If Len(PicFile) > 0 Then
             Try
-                Dim PicStream As New System.IO.FileStream(PicFile, System.IO.FileMode.Open, System.IO.FileAccess.Read)
-                PicControl.Image = Image.FromStream(PicStream)
-                PicStream.Close()
-                PicStream.Dispose()
+                Using PicStream As New System.IO.FileStream(PicFile, System.IO.FileMode.Open, System.IO.FileAccess.Read)
+                    PicControl.Image = Image.FromStream(PicStream)
+                    PicStream.Close()
+                    PicStream.Dispose()
+                End Using
             Catch ex As Exception
                 ' On failure the message is shown, False is returned and the picture box keeps its
                 ' previous image.
