@@ -198,9 +198,12 @@ Partial Public Class Class_MZProduct
         ResultProduct = Nothing
       End If
     Catch ex As Exception
-      ' A short record throws an index error that is caught here. ResultProduct then stays filled
-      ' only up to field i, and the positive count is still returned.
+      ' A short record throws an index error that is caught here. ResultProduct is then cleared,
+      ' ResultInfo holds the error and 0 is returned.
       MsgBox(ex.Message + "--" & i)
+      ResultInfo = ex.Message
+      ResultProduct = Nothing
+      n = 0
     End Try
 
     Return n
@@ -209,8 +212,8 @@ Partial Public Class Class_MZProduct
 
   ''' <summary>
   ''' This fills the same base fields as GetProductBaseInfoByName and then adds the phase count,
-  ''' cabling, pictures and type names. It returns GET_PRODUCT_INFO's count whether or not the later
-  ''' lookups succeed.
+  ''' cabling, pictures and type names. It returns GET_PRODUCT_INFO's count, or 0 when an exception
+  ''' is raised while parsing or during the later lookups.
   ''' </summary>
   Public Function GetProductInfoByName(ByVal ProductName As String, ByRef ResultProduct As ProductExtendInfo, ByRef ResultInfo As String) As Integer
     '------------------2016-06-20 追加------------------------------
@@ -467,6 +470,9 @@ Partial Public Class Class_MZProduct
 CONT:
     Catch ex As Exception
       MsgBox(ex.Message + "--" & i)
+      ResultInfo = ex.Message
+      ResultProduct = Nothing
+      n = 0
     End Try
 
     Return n
