@@ -205,7 +205,6 @@ Partial Public Class Class_MZProduct
                 TestInfoData = Nothing
                 Return 0
             End If
-            ResultInfo = sb_Err.ToString
             TestInfoData = Nothing
             Return -4
         End If
