@@ -173,7 +173,7 @@ Partial Public Class Class_MZProduct
         Catch ex As Exception
             MsgBox(ex.Message)
             ResultInfo = ex.Message
-            DelTestInfoByID = -3
+            Return -3
         End Try
         WriteDBLog("成功删除测试编号为" & TestID & "对应的测试信息及数据")
         ResultInfo = "OK"
