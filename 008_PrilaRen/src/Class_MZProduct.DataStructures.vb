@@ -69,7 +69,7 @@ Partial Public Class Class_MZProduct
         ' Removes the rows of one image library that no product refers to. GraphType picks the
         ' library by table: 1 FanPhotoLib, 2 WiringLib, 3 FanDrawingLib, 4 SchematicLib, 5
         ' NamePlateLib. The return value is what EXEC_CMD gives for the select, which is taken as
-        ' the number of unused rows.
+        ' the number of unused rows, or zero when the delete fails.
         Dim SqlStr1 As String       '筛选未用图片命令行
         Dim SqlStr2 As String       '删除未用图片命令行
         Dim MyString As New System.Text.StringBuilder(4000000)
@@ -140,9 +140,9 @@ Partial Public Class Class_MZProduct
         ' skips it and is returned unchanged.
         If PicCount > 0 Then
             If EXEC_CMD(1, SqlStr2, MyString, ErrString) < 0 Then
-                ' On failure the user sees the error text, but the function still returns the
-                ' counted number, not zero.
+                ' On failure the user sees the error text, and the function returns zero.
                 MsgBox("操作失败：" + ErrString.ToString)
+                PicCount = 0
             Else
                 ' The log entry is written only after a successful delete, and its result is not
                 ' checked.
