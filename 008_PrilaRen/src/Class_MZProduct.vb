@@ -290,15 +290,14 @@ Partial Public Class Class_MZProduct
             mylanguage = 2
         End If
 
-        ' The same native call that GetTypes uses for "PowerSupplyType", with the same language
-        ' code.
-        count = GET_PHASE_TYPE(rslt, strinfo, mylanguage)
+        ' Reads only the PowerSupplyType row whose TypeID matches, with TypeID as a parameter.
+        count = Fill(rslt, strinfo, ";", "#", "select [TypeID],[Phase],[MinVoltage],[MaxVoltage],[descript_CH],[descript_EN] from PowerSupplyType where [TypeID]=?", TypeID)
 
         If (count > 0) Then
 
-            ' The result is one ';'-separated string. CInt on fields 0 to 3 throws if any of them
+            ' The one row's fields are '#'-separated. CInt on fields 0 to 3 throws if any of them
             ' is not numeric.
-            rsltstring = rslt.ToString.Split(";"c)
+            rsltstring = rslt.ToString.Split("#"c)
 
             ' Fields are read by position in the order of m_PowerSupplyTypeField: 0 TypeID, 1
             ' Phase, 2 MinVoltage, 3 MaxVoltage, 4 descript_CH, 5 descript_EN. Only the first six
@@ -308,7 +307,7 @@ Partial Public Class Class_MZProduct
             PowerSupplyInfo.MinVoltage = CInt(rsltstring(2))
             PowerSupplyInfo.MaxVoltage = CInt(rsltstring(3))
             PowerSupplyInfo.Descript_CH = CStr(rsltstring(4))
-            PowerSupplyInfo.Descript_CH = CStr(rsltstring(5))
+            PowerSupplyInfo.Descript_EN = CStr(rsltstring(5))
 
             ResultInfo = "OK"
         Else
