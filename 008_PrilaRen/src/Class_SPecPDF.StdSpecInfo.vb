@@ -28,7 +28,9 @@ Partial Public Class Class_SPecPDF
 
         '生成和logo图片文件
         StdSpecData.Logo = IO.Path.Combine(Application.StartupPath, "temp", "MZlogo.png")
-        My.Resources.MZLogo.Save(StdSpecData.Logo)
+        Using logoImg As System.Drawing.Image = My.Resources.MZLogo
+            logoImg.Save(StdSpecData.Logo)
+        End Using
         StdSpecData.Title = LangConv("Class_SPecPDF", "0262")
         StdSpecData.ModelName = LangConv("Class_SPecPDF", "0269") & FanData.ProductInfo.BaseInfo.ProductName
         StdSpecData.TypeName = LangConv("Class_SPecPDF", "0270") & FanData.ProductInfo.BaseInfo.Motortype & " " & FanData.ProductInfo.ProductTypeName
