@@ -271,7 +271,11 @@ Partial Public Class Class_SPecPDF
 
         '返回页面的大小
         EndPoint.X = StartPoint.X + TargetWidth
-        EndPoint.Y = StartPoint.Y + TargetHeight
+        If StartPoint.Y + TargetHeight > m_StdPageContentEnd.Y Then
+            EndPoint.Y = m_StdPageContentStart.Y + TargetHeight
+        Else
+            EndPoint.Y = StartPoint.Y + TargetHeight
+        End If
     End Sub
 
     ''' <summary>
@@ -660,7 +664,7 @@ Partial Public Class Class_SPecPDF
         TargetHeight = TargetWidth * (QP.ImageHeight / QP.ImageWidth)
 
         '确定换行
-        If StartY + TitleHeight + TargetHeight > m_StdPageContentEnd.Y Then
+        If StartY + TitleHeight + 5 + LineHeight + TargetHeight > m_StdPageContentEnd.Y Then
             QP.NewPage()
             StartY = m_StdPageContentStart.Y
         End If
