@@ -291,7 +291,7 @@ Partial Public Class Class_SPecPDF
         QP.SetPageSize("A4")
         _m_AirFlowFile = AirFlowFile
 
-        Dim NewForm As Dialog_ECSpecforPack
+        Dim NewForm As Dialog_ECSpecforPack = Nothing
         Try
 
             '根据数据库赋初值
@@ -322,10 +322,15 @@ Partial Public Class Class_SPecPDF
             If QP.SaveToFile(mFileName) = 1 Then
             Else
                 MsgBox(LangConv("Class_SPecPDF", "0400", "")) '"打开PDF文档失败，请关闭文档后");
+                Return ""
             End If
         Catch ex As Exception
             MsgBox(ex.Message)
             Return ""
+        Finally
+            If NewForm IsNot Nothing Then
+                NewForm.Dispose()
+            End If
         End Try
         Return (mFileName)
     End Function
