@@ -63,11 +63,11 @@ Partial Public Class Class_SPecPDF
 
             Text_Data = m_Values_PackSpec_EC.ECPackSpecTable.PLineBrown_Ch
             QP.SetFillColor(0.9, 0.9, 0.9)
-            QP.DrawBox(XPos_Title + CellWidth_Title + 1, YPos, m_PackSpec_RowWidth - CellWidth_Title - 1, CellHeight, 1)
+            QP.DrawBox(XPos_Title + CellWidth_Title + 1, YPos, CellWidth_Title, CellHeight, 1)
             AddSubsettedFont(Text_Data, 6, "")
             QP.SetTextColor(0, 0, 0)
             QP.SetTextSize(8)
-            QP.FitTextBox(XPos_Title + CellWidth_Title + 1, YPos, m_PackSpec_RowWidth - CellWidth_Title - 1, CellHeight, Text_Data, 0)
+            QP.FitTextBox(XPos_Title + CellWidth_Title + 1, YPos, CellWidth_Title, CellHeight, Text_Data, 0)
 
             Text_Title = "蓝色电源线" & vbCrLf & "Blue supply line(S)"
             QP.SetFillColor(0.8, 0.8, 0.8)
@@ -101,11 +101,11 @@ Partial Public Class Class_SPecPDF
 
             Text_Data = m_Values_PackSpec_EC.ECPackSpecTable.PLineBlack_Ch
             QP.SetFillColor(0.9, 0.9, 0.9)
-            QP.DrawBox(XPos_Title + CellWidth_Title + 1, YPos, m_PackSpec_RowWidth - CellWidth_Title - 1, CellHeight, 1)
+            QP.DrawBox(XPos_Title + CellWidth_Title + 1, YPos, CellWidth_Title, CellHeight, 1)
             AddSubsettedFont(Text_Data, 6, "")
             QP.SetTextColor(0, 0, 0)
             QP.SetTextSize(8)
-            QP.FitTextBox(XPos_Title + CellWidth_Title + 1, YPos, m_PackSpec_RowWidth - CellWidth_Title - 1, CellHeight, Text_Data, 0)
+            QP.FitTextBox(XPos_Title + CellWidth_Title + 1, YPos, CellWidth_Title, CellHeight, Text_Data, 0)
 
             Text_Title = "黄绿色电源线" & vbCrLf & "Green/yellow line(PE)"
             QP.SetFillColor(0.8, 0.8, 0.8)
@@ -149,11 +149,11 @@ Partial Public Class Class_SPecPDF
 
             Text_Data = m_Values_PackSpec_EC.ECPackSpecTable.PLineBlack_Ch
             QP.SetFillColor(0.9, 0.9, 0.9)
-            QP.DrawBox(XPos_Title + CellWidth_Title + 1, YPos, m_PackSpec_RowWidth - CellWidth_Title - 1, CellHeight, 1)
+            QP.DrawBox(XPos_Title + CellWidth_Title + 1, YPos, CellWidth_Title, CellHeight, 1)
             AddSubsettedFont(Text_Data, 6, "")
             QP.SetTextColor(0, 0, 0)
             QP.SetTextSize(8)
-            QP.FitTextBox(XPos_Title + CellWidth_Title + 1, YPos, m_PackSpec_RowWidth - CellWidth_Title - 1, CellHeight, Text_Data, 0)
+            QP.FitTextBox(XPos_Title + CellWidth_Title + 1, YPos, CellWidth_Title, CellHeight, Text_Data, 0)
 
 
             Text_Title = "蓝色电源线" & vbCrLf & "Blue supply line"
@@ -280,11 +280,11 @@ Partial Public Class Class_SPecPDF
         ' of this row.
         Text_Data = m_Values_PackSpec_EC.Nvoltage
         QP.SetFillColor(0.9, 0.9, 0.9)
-        QP.DrawBox(XPos_Title + CellWidth_Title + 1, YPos, m_PackSpec_RowWidth - CellWidth_Title - 1, CellHeight, 1)
+        QP.DrawBox(XPos_Title + CellWidth_Title + 1, YPos, CellWidth_Title, CellHeight, 1)
         AddSubsettedFont(Text_Data, 6, "")
         QP.SetTextColor(0, 0, 0)
         QP.SetTextSize(8)
-        QP.FitTextBox(XPos_Title + CellWidth_Title + 1, YPos, m_PackSpec_RowWidth - CellWidth_Title - 1, CellHeight, Text_Data, 0)
+        QP.FitTextBox(XPos_Title + CellWidth_Title + 1, YPos, CellWidth_Title, CellHeight, Text_Data, 0)
 
         '电流
         Text_Title = "电流" & vbCrLf & "Current"
@@ -315,11 +315,11 @@ Partial Public Class Class_SPecPDF
 
         Text_Data = m_Values_PackSpec_EC.Npower
         QP.SetFillColor(0.9, 0.9, 0.9)
-        QP.DrawBox(XPos_Title + CellWidth_Title + 1, YPos, m_PackSpec_RowWidth - CellWidth_Title - 1, CellHeight, 1)
+        QP.DrawBox(XPos_Title + CellWidth_Title + 1, YPos, CellWidth_Title, CellHeight, 1)
         AddSubsettedFont(Text_Data, 6, "")
         QP.SetTextColor(0, 0, 0)
         QP.SetTextSize(8)
-        QP.FitTextBox(XPos_Title + CellWidth_Title + 1, YPos, m_PackSpec_RowWidth - CellWidth_Title - 1, CellHeight, Text_Data, 0)
+        QP.FitTextBox(XPos_Title + CellWidth_Title + 1, YPos, CellWidth_Title, CellHeight, Text_Data, 0)
 
         '转速
         Text_Title = "转速" & vbCrLf & "Speed"
