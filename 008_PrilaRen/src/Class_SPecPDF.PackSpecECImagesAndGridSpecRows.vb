@@ -96,7 +96,9 @@ Partial Public Class Class_SPecPDF
         ' The temp folder under the startup path must already exist, or the save fails before any
         ' logo is drawn. The file is overwritten on each call.
         Strtemp = IO.Path.Combine(Application.StartupPath, "temp", "MZlogo.png")
-        My.Resources.MZLogo.Save(Strtemp)
+        Using logo As System.Drawing.Image = My.Resources.MZLogo
+            logo.Save(Strtemp)
+        End Using
         Me.QP.AddImageFromFile(Strtemp, 0)
         ' The image is inset by one point and the frame is drawn after it, so the border stays on
         ' top of the logo.
@@ -190,36 +192,36 @@ Partial Public Class Class_SPecPDF
         Me.AddSubsettedFont(price, 6, "")
         Me.QP.SetTextSize(8)
         Me.QP.FitTextBox(XPos, YPos - psl_line_h * 3, Me.QP.PageWidth - 19 - XPos, psl_line_h, price, 0)
-        Me.QP.DrawBox(XPos, YPos - psl_line_h * 4, psl_col_w, psl_line_h, 0)
+        Me.QP.DrawBox(XPos, YPos - psl_line_h * 4, psl_col_w * 2 / 3, psl_line_h, 0)
         price = m_Values_PackSpec_EC.ECPackSpecTable.Weight
         Me.AddSubsettedFont(price, 6, "")
         Me.QP.SetTextSize(8)
-        Me.QP.FitTextBox(XPos, YPos - psl_line_h * 4, psl_col_w, psl_line_h, price, 0)
-        Me.QP.DrawBox(XPos + psl_col_w, YPos - psl_line_h * 4, psl_col_w, psl_line_h, 0)
+        Me.QP.FitTextBox(XPos, YPos - psl_line_h * 4, psl_col_w * 2 / 3, psl_line_h, price, 0)
+        Me.QP.DrawBox(XPos + psl_col_w * 2 / 3, YPos - psl_line_h * 4, psl_col_w * 2 / 3, psl_line_h, 0)
         price = m_Values_PackSpec_EC.ECPackSpecTable.Number
         Me.AddSubsettedFont(price, 6, "")
         Me.QP.SetTextSize(8)
-        Me.QP.FitTextBox(XPos + psl_col_w, YPos - psl_line_h * 4, psl_col_w, psl_line_h, price, 0)
-        Me.QP.DrawBox(XPos + psl_col_w * 2, YPos - psl_line_h * 4, Me.QP.PageWidth - 19 - XPos - psl_col_w * 2, psl_line_h, 0)
+        Me.QP.FitTextBox(XPos + psl_col_w * 2 / 3, YPos - psl_line_h * 4, psl_col_w * 2 / 3, psl_line_h, price, 0)
+        Me.QP.DrawBox(XPos + psl_col_w * 4 / 3, YPos - psl_line_h * 4, Me.QP.PageWidth - 19 - XPos - psl_col_w * 4 / 3, psl_line_h, 0)
         price = m_Values_PackSpec_EC.ECPackSpecTable.Ratio
         Me.AddSubsettedFont(price, 6, "")
         Me.QP.SetTextSize(8)
-        Me.QP.FitTextBox(XPos + psl_col_w * 2, YPos - psl_line_h * 4, Me.QP.PageWidth - 19 - XPos - psl_col_w * 2, psl_line_h, price, 0)
-        Me.QP.DrawBox(XPos, YPos - psl_line_h * 5, psl_col_w, psl_line_h, 0)
+        Me.QP.FitTextBox(XPos + psl_col_w * 4 / 3, YPos - psl_line_h * 4, Me.QP.PageWidth - 19 - XPos - psl_col_w * 4 / 3, psl_line_h, price, 0)
+        Me.QP.DrawBox(XPos, YPos - psl_line_h * 5, psl_col_w * 2 / 3, psl_line_h, 0)
         price = "重量"
         Me.AddSubsettedFont(price, 6, "")
         Me.QP.SetTextSize(8)
-        Me.QP.FitTextBox(XPos, YPos - psl_line_h * 5, psl_col_w, psl_line_h, price, 0)
-        Me.QP.DrawBox(XPos + psl_col_w, YPos - psl_line_h * 5, psl_col_w, psl_line_h, 0)
+        Me.QP.FitTextBox(XPos, YPos - psl_line_h * 5, psl_col_w * 2 / 3, psl_line_h, price, 0)
+        Me.QP.DrawBox(XPos + psl_col_w * 2 / 3, YPos - psl_line_h * 5, psl_col_w * 2 / 3, psl_line_h, 0)
         price = "数量"
         Me.AddSubsettedFont(price, 6, "")
         Me.QP.SetTextSize(8)
-        Me.QP.FitTextBox(XPos + psl_col_w, YPos - psl_line_h * 5, psl_col_w, psl_line_h, price, 0)
-        Me.QP.DrawBox(XPos + psl_col_w * 2, YPos - psl_line_h * 5, Me.QP.PageWidth - 19 - XPos - psl_col_w * 2, psl_line_h, 0)
+        Me.QP.FitTextBox(XPos + psl_col_w * 2 / 3, YPos - psl_line_h * 5, psl_col_w * 2 / 3, psl_line_h, price, 0)
+        Me.QP.DrawBox(XPos + psl_col_w * 4 / 3, YPos - psl_line_h * 5, Me.QP.PageWidth - 19 - XPos - psl_col_w * 4 / 3, psl_line_h, 0)
         price = "比例"
         Me.AddSubsettedFont(price, 6, "")
         Me.QP.SetTextSize(8)
-        Me.QP.FitTextBox(XPos + psl_col_w * 2, YPos - psl_line_h * 5, Me.QP.PageWidth - 19 - XPos - psl_col_w * 2, psl_line_h, price, 0)
+        Me.QP.FitTextBox(XPos + psl_col_w * 4 / 3, YPos - psl_line_h * 5, Me.QP.PageWidth - 19 - XPos - psl_col_w * 4 / 3, psl_line_h, price, 0)
         ' Moves YPos to the block's other edge, 120 points from where it began, so the caller can
         ' keep placing content from there.
         YPos = YPos - psl_line_h * 6
