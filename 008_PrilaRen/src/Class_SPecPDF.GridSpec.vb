@@ -443,7 +443,10 @@ Partial Public Class Class_SPecPDF
 
         System.IO.Directory.CreateDirectory(Application.StartupPath + "\SPecPDF\")
 
-        File.Delete(FileName)
+        Try
+            File.Delete(FileName)
+        Catch ex As IOException
+        End Try
 
         Dim SaveFileNameResult As Integer
         SaveFileNameResult = QP.SaveToFile(FileName)
