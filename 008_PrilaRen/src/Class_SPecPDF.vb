@@ -101,7 +101,7 @@ Partial Public Class Class_SPecPDF
         AddSubsettedFont(str)
         QP.SetTextSize(5)
         QP.SetTextAlign(TextAlign.Right)
-        QP.FitTextBox(20, 835, 560, 5, str, TextBox.ShrinkToFit)
+        QP.FitTextBox(StartX, StartY, width, height, str, TextBox.ShrinkToFit)
     End Sub
     '设置表格标题格
     Private Sub SetTitleCell(ByVal Title As String, ByVal FontSize As Integer, ByVal X As Double, ByVal Y As Double, ByVal Width As Double, ByVal Height As Double)
@@ -155,6 +155,7 @@ Partial Public Class Class_SPecPDF
             IO.File.Delete(SpecFile)
             If QP.SaveToFile(SpecFile) <> 1 Then
                 MsgBox(Class_LanguageString.LangConv("Class_SPecPDF", "0400", ""))
+                Return ""
             End If
         Catch ex As Exception
             MsgBox(ex.Message)
@@ -192,7 +193,9 @@ Partial Public Class Class_SPecPDF
         ' not created here, so it must already exist. Any exception thrown here reaches the
         ' caller's Try.
         Dim file As String = IO.Path.Combine(Application.StartupPath, "temp", "MZlogo.png")
-        My.Resources.MZLogo.Save(file)
+        Using logo = My.Resources.MZLogo
+            logo.Save(file)
+        End Using
         QP.AddImageFromFile(file, 6)
         QP.FitImage(20, 20, 80, 40, ImageAlign.Mode_Align_Left, ImageAlign.Mode_Align_Left, ImageScale.Mode_Scale_ShrinkOnly)
 
