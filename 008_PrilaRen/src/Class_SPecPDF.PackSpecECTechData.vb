@@ -410,7 +410,7 @@ Partial Public Class Class_SPecPDF
         QP.FitTextBox(i_X_Start, YPos, i_LabCell_Width, CellHeight, str_Tag, 0)
 
         '数值
-        str_Value = m_Values_PackSpec_EC.ECPackSpecTable.SpeedSet_Ch
+        str_Value = m_Values_PackSpec_EC.ECPackSpecTable.SpeedSet_Ch & vbCrLf & m_Values_PackSpec_EC.ECPackSpecTable.SpeedSet_En
 
         QP.SetFillColor(0.9, 0.9, 0.9)
         QP.DrawBox(i_X_Start + i_LabCell_Width + 1, YPos, m_PackSpec_RowWidth - i_LabCell_Width - 1, CellHeight, 1)
