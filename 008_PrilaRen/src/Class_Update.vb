@@ -38,6 +38,8 @@ Public Class Class_Update
         Catch ex As Exception
             MsgBox(Class_LanguageString.LangConv("Class_Update", "1900", "") + ex.Message, MsgBoxStyle.Critical, Class_LanguageString.LangConv("Class_Update", "1901", ""))
             Return -1
+        Finally
+            xmlWebClient.Dispose()
         End Try
 
         _serverConfig = New Class_XmlVersionConfigFile(serverXml)
@@ -86,10 +88,14 @@ Public Class Class_Update
 
         Try
             Dim newUpdaterFileName As String = Path.Combine(Application.StartupPath, "Updater.exe")
+            Dim tempUpdaterFileName As String = newUpdaterFileName & ".tmp"
+            client.DownloadFile(New Uri(_updateUrl & "Updater.exe"), tempUpdaterFileName)
             File.Delete(newUpdaterFileName)
-            client.DownloadFile(New Uri(_updateUrl & "Updater.exe"), newUpdaterFileName)
+            File.Move(tempUpdaterFileName, newUpdaterFileName)
         Catch ex As Exception
             MsgBox(Class_LanguageString.LangConv("Class_Update", "1902", "") + ex.Message, MsgBoxStyle.Critical, Class_LanguageString.LangConv("Class_Update", "1901", ""))
+        Finally
+            client.Dispose()
         End Try
     End Sub
 
