@@ -30,8 +30,8 @@ Public Class Dialog_ChangeGraphID
         Dim sRst As New System.Text.StringBuilder(4000)
         Dim RstCode As Integer
 
-        ' CInt would throw on empty text, so this check must stay before the Select.
-        If Me.TextBox_ID.Text = "" Then
+        ' CInt would throw on empty or non-numeric text, so this check must stay before the Select.
+        If Not Integer.TryParse(Me.TextBox_ID.Text, RstCode) Then
             Me.Label_ErrInfo.Text = LangConv("Dialog_ChangeGraphID", "0501", "")          '请在文本框内输入
             Exit Sub
         End If
@@ -57,6 +57,15 @@ Public Class Dialog_ChangeGraphID
                         '同步更新风机类型表的图片ID号
                         sSQL = "update FanInfo set [PhotoID]=" & CInt(Me.TextBox_ID.Text) & " where [PhotoID]=" & m_OldID
                         RstCode = EXEC_CMD(1, sSQL, sErr, sRst)
+                        If RstCode < 0 Then
+                            Me.Label_ErrInfo.Text = sRst.ToString()
+                            sSQL = "update FanPhotoLib set [PhotoID]=" & m_OldID & " where [PhotoID]=" & CInt(Me.TextBox_ID.Text)
+                            EXEC_CMD(1, sSQL, sErr, sRst)
+                            Exit Sub
+                        End If
+                    Else
+                        Me.Label_ErrInfo.Text = sRst.ToString()
+                        Exit Sub
                     End If
                 End If
 
@@ -74,6 +83,15 @@ Public Class Dialog_ChangeGraphID
                         '同步更新风机类型表的接线图ID号
                         sSQL = "update FanInfo set [WiringID]=" & CInt(Me.TextBox_ID.Text) & " where [WiringID]=" & m_OldID
                         RstCode = EXEC_CMD(1, sSQL, sErr, sRst)
+                        If RstCode < 0 Then
+                            Me.Label_ErrInfo.Text = sRst.ToString()
+                            sSQL = "update WiringLib set [WiringID]=" & m_OldID & " where [WiringID]=" & CInt(Me.TextBox_ID.Text)
+                            EXEC_CMD(1, sSQL, sErr, sRst)
+                            Exit Sub
+                        End If
+                    Else
+                        Me.Label_ErrInfo.Text = sRst.ToString()
+                        Exit Sub
                     End If
                 End If
 
@@ -91,6 +109,15 @@ Public Class Dialog_ChangeGraphID
                         '同步更新风机类型表的图纸ID号
                         sSQL = "update FanInfo set [DrawingID]=" & CInt(Me.TextBox_ID.Text) & " where [DrawingID]=" & m_OldID
                         RstCode = EXEC_CMD(1, sSQL, sErr, sRst)
+                        If RstCode < 0 Then
+                            Me.Label_ErrInfo.Text = sRst.ToString()
+                            sSQL = "update FanDrawingLib set [DrawingID]=" & m_OldID & " where [DrawingID]=" & CInt(Me.TextBox_ID.Text)
+                            EXEC_CMD(1, sSQL, sErr, sRst)
+                            Exit Sub
+                        End If
+                    Else
+                        Me.Label_ErrInfo.Text = sRst.ToString()
+                        Exit Sub
                     End If
                 End If
 
