@@ -200,6 +200,9 @@ Public Class Dialog_ECSpecforPack
 
         If m_SpecValues.SupplyVoltage <> TextBox_SupplyVoltage.Text Then Return True
 
+        If m_SpecValues.Nvoltage <> TextBox_Nvoltage.Text Or m_SpecValues.Ncurrent <> TextBox_Ncurrent.Text Then Return True
+        If m_SpecValues.Npower <> TextBox_Npower.Text Or m_SpecValues.Nspeed <> TextBox_Nspeed.Text Then Return True
+
         If Not m_SpecValues.ECPackSpecTable.Equals(NewValues) Then Return True
 
         Return False

@@ -175,6 +175,27 @@ Public Class DocumentTests
     End Sub
 
     <Fact>
+    Public Sub ECPackSpecShowsTheNamePlateRatingsEditedInTheDialog()
+        g_VerType = "Admin"
+        ' The first export stores the required maxima; the second changes only the nameplate voltage.
+        m_Answers(GetType(Dialog_ECSpecforPack)) = Sub(f)
+                                                       Dim d As Dialog_ECSpecforPack = CType(f, Dialog_ECSpecforPack)
+                                                       d.TextBox_MaxCurrent.Text = "2.6 A"
+                                                       d.TextBox_MaxPower.Text = "560 W"
+                                                       d.TextBox_MaxSpeed.Text = "2500 r/min"
+                                                       d.OK_Button.PerformClick()
+                                                   End Sub
+        Dim charts As Integer
+        Assert.DoesNotContain("231 VAC", ExportFromSpec("NVP-400-EC", 3, "_ECPackSpec", charts))
+        m_Answers(GetType(Dialog_ECSpecforPack)) = Sub(f)
+                                                       Dim d As Dialog_ECSpecforPack = CType(f, Dialog_ECSpecforPack)
+                                                       d.TextBox_Nvoltage.Text = "231 VAC"
+                                                       d.OK_Button.PerformClick()
+                                                   End Sub
+        Assert.Contains("231 VAC", ExportFromSpec("NVP-400-EC", 3, "_ECPackSpec", charts))
+    End Sub
+
+    <Fact>
     Public Sub TestReportListsTheTestPoints()
         g_VerType = "Admin"
         Dim charts As Integer
