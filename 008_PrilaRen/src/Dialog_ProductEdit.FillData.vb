@@ -226,7 +226,7 @@ Partial Public Class Dialog_ProductEdit
         If Button_Rename.Text = Class_LanguageString.LangConv("Dialog_ProductEdit", "0530", "") Then
             ' Unlocking needs explicit confirmation. If the user cancels, the name box stays
             ' disabled and the caption stays unchanged.
-            If MsgBox(Class_LanguageString.LangConv("Dialog_ProductEdit", "0540", ""), MsgBoxStyle.OkCancel + MsgBoxStyle.Critical + MsgBoxStyle.Question, Class_LanguageString.LangConv("Dialog_ProductEdit", "0541", "")) = MsgBoxResult.Ok Then
+            If MsgBox(Class_LanguageString.LangConv("Dialog_ProductEdit", "0540", ""), MsgBoxStyle.OkCancel + MsgBoxStyle.Question, Class_LanguageString.LangConv("Dialog_ProductEdit", "0541", "")) = MsgBoxResult.Ok Then
                 TextBox_ProductName.Enabled = True
                 Button_Rename.Text = Class_LanguageString.LangConv("Dialog_ProductEdit", "0542", "")
             End If
