@@ -78,10 +78,10 @@ Partial Public Class Dialog_ProductEdit
             TextBox_Size.Focus()
             Return False
         End If
-        ' Val reads the number and CInt rounds it, so the two differ only when there is a
-        ' fraction. "12" passes and "12.5" is rejected. A number beyond the Integer range makes
-        ' CInt throw OverflowException.
-        If CInt(Val(TextBox_Size.Text.Trim)) <> Val(TextBox_Size.Text.Trim) Then
+        ' Val reads the number and Fix drops any fraction, so the two differ only when there is a
+        ' fraction. "12" passes and "12.5" is rejected. A number beyond the Integer range is
+        ' rejected with the same message.
+        If Fix(Val(TextBox_Size.Text.Trim)) <> Val(TextBox_Size.Text.Trim) OrElse Val(TextBox_Size.Text.Trim) > Integer.MaxValue OrElse Val(TextBox_Size.Text.Trim) < Integer.MinValue Then
             InfoStr = Class_LanguageString.LangConv("Dialog_ProductEdit", "0578", "")
             TabControl_Product.SelectTab(TabPage_Base)
             TextBox_Size.SelectAll()
@@ -175,6 +175,7 @@ Partial Public Class Dialog_ProductEdit
             ProductInfo.BaseInfo.Memo = RichTextBox_Memo.Text
             If Len(RichTextBox_Memo.Text) > 1000 Then
                 InfoStr = Class_LanguageString.LangConv("Dialog_ProductEdit", "0582", "")
+                Return False
             End If
         End If
 
@@ -626,6 +627,8 @@ Partial Public Class Dialog_ProductEdit
         '进风方式
         If ComboBox_InletType.SelectedIndex < 0 Then
             If ProductInfo.BaseInfo.ProductType <> 8 Then
+                InfoStr = Class_LanguageString.LangConv("Dialog_ProductEdit", "0627", "")
+            Else
                 InfoStr = Class_LanguageString.LangConv("Dialog_ProductEdit", "0627", "")
             End If
             TabControl_Product.SelectTab(TabPage_Structure)

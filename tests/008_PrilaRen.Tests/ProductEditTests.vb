@@ -199,6 +199,20 @@ Public Class ProductEditTests
     End Sub
 
     <Fact>
+    Public Sub SizeBeyondTheIntegerRangeIsRefusedWithAHint()
+        Dim ed As Dialog_ProductEdit = OpenEditor("NVP-400-EC")
+        Try
+            ed.TextBox_Size.Text = "99999999999"
+            ed.Button_Save.PerformClick()
+            Assert.Equal(Class_LanguageString.LangConv("Dialog_ProductEdit", "0578", ""), ed.Label_Hint.Text)
+            Assert.Equal(400, Info("NVP-400-EC").BaseInfo.ProductSize)
+        Finally
+            ed.TextBox_Size.Text = "400"
+            ed.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub SaveAsAnExistingNameIsRefused()
         Dim ed As Dialog_ProductEdit = OpenEditor("NVP-400-EC")
         Try
