@@ -186,15 +186,15 @@ Partial Public Class Dialog_ProductEdit
 
         ErrMsg = ""
 
-        ' In the AC branch, the capacitor is enabled only when a phase is selected and the saved
-        ' product's PhaseCount is 1.
+        ' In the AC branch, the capacitor is enabled only when a phase is selected and the
+        ' selected phase's count is 1.
         If ComboBox_MotorType.SelectedItem.ToString() = "AC" Then
             If IsNothing(ComboBox_Phase.SelectedItem) = False Then
                 Dim Phase As Integer
 
                 Phase = Split(ComboBox_Phase.SelectedItem.ToString(), ":")(0)
 
-                If m_OldProductInfo.PhaseCount = 1 Then
+                If g_MZFan.GetPowerPhase_ByID(CStr(Phase), ErrMsg) = 1 Then
                     TextBox_Capacitor.Enabled = True
                 End If
             End If

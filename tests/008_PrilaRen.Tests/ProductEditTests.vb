@@ -213,6 +213,20 @@ Public Class ProductEditTests
     End Sub
 
     <Fact>
+    Public Sub CentrifugalProductSavedWithANewWeightKeepsItsBladeCount()
+        Dim ed As Dialog_ProductEdit = OpenEditor("NVP-400-EC")
+        Try
+            ed.TextBox_Weight.Text = "7.5"
+            ed.Button_Save.PerformClick()
+            Dim p As Class_MZProduct.ProductBaseInfo = Info("NVP-400-EC").BaseInfo
+            Assert.Equal(7.5, CDbl(p.Weight))
+            Assert.Equal(7, p.BladesCount)
+        Finally
+            ed.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub SaveAsAnExistingNameIsRefused()
         Dim ed As Dialog_ProductEdit = OpenEditor("NVP-400-EC")
         Try
