@@ -425,7 +425,10 @@ Partial Public Class Dialog_ProductEdit
                 If MsgBox(Class_LanguageString.LangConv("Dialog_ProductEdit", "0695", ""), MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2) = MsgBoxResult.Yes Then
                     passForm.PassConfirm = "YOUR_PASSWORD"
                     If passForm.ShowDialog() = DialogResult.OK Then
-                        g_MZFan.SetProductInfoChecked(Me.TextBox_ProductName.Text, 0, ExecuteStr)
+                        If g_MZFan.SetProductInfoChecked(Me.TextBox_ProductName.Text, 0, ExecuteStr) = False Then
+                            MsgBox(Class_LanguageString.LangConv("Dialog_ProductEdit", "0692", ""))
+                            Exit Sub
+                        End If
                         '审核取消只修改UI
                         Me.Label_IsChecked.Text = Class_LanguageString.LangConv("Dialog_ProductEdit", "0538", "")
                         Me.Label_IsChecked.ForeColor = Color.Red
