@@ -17,7 +17,7 @@ Partial Public Class Dialog_ProductEdit
         Dim myFormat As String
 
         ' "0" is refused before the empty check and before CInt, so an ID of zero is never
-        ' replaced; CInt below still throws on non-numeric text.
+        ' replaced; non-numeric text is refused before CInt as well.
         If TextBox_PhotoID.Text.Trim = "0" Then
             MsgBox(Class_LanguageString.LangConv("Dialog_ProductEdit", "0696", ""))
             Exit Sub
@@ -28,6 +28,10 @@ Partial Public Class Dialog_ProductEdit
 
         End If
 
+        If Not IsNumeric(TextBox_PhotoID.Text.Trim) Then
+            MsgBox(Class_LanguageString.LangConv("Dialog_ProductEdit", "0697", ""))
+            Exit Sub
+        End If
         myPhotoID = CInt(TextBox_PhotoID.Text.Trim)
 
         '检查该图片是否已经被其他的产品使用，如果是，显示出使用这些图片的产品
@@ -63,6 +67,7 @@ Partial Public Class Dialog_ProductEdit
                 Class_Function.SetImg(PictureBox_Photo, myGraphFile)
             Else
                 MsgBox(Class_LanguageString.LangConv("Dialog_ProductEdit", "0699", ""))
+                Exit Sub
             End If
 
             ' Keeps the in-memory photo list in step with the database so later selections show
@@ -105,6 +110,10 @@ Partial Public Class Dialog_ProductEdit
 
         End If
 
+        If Not IsNumeric(TextBox_DrawingID.Text.Trim) Then
+            MsgBox(Class_LanguageString.LangConv("Dialog_ProductEdit", "0697", ""))
+            Exit Sub
+        End If
         myDrawingID = CInt(TextBox_DrawingID.Text.Trim)
 
         '检查该图片是否已经被其他的产品使用，如果是，显示出使用这些图片的产品
@@ -134,6 +143,7 @@ Partial Public Class Dialog_ProductEdit
                 Class_Function.SetImg(PictureBox_Drawing, myGraphFile)
             Else
                 MsgBox(Class_LanguageString.LangConv("Dialog_ProductEdit", "0699", ""))
+                Exit Sub
             End If
 
             If Not IsNothing(MyGlobal.g_Graph_Drawing) Then
@@ -186,6 +196,10 @@ Partial Public Class Dialog_ProductEdit
 
         End If
 
+        If Not IsNumeric(myWiringIDstr) Then
+            MsgBox(Class_LanguageString.LangConv("Dialog_ProductEdit", "0697", ""))
+            Exit Sub
+        End If
         myWiringID = CInt(myWiringIDstr)
 
 
@@ -215,6 +229,7 @@ Partial Public Class Dialog_ProductEdit
                 Class_Function.SetImg(myPictureBox, myGraphFile)
             Else
                 MsgBox(Class_LanguageString.LangConv("Dialog_ProductEdit", "0699", ""))
+                Exit Sub
             End If
 
             If Not IsNothing(MyGlobal.g_Graph_Wiring) Then
@@ -492,6 +507,10 @@ Partial Public Class Dialog_ProductEdit
 
         End If
 
+        If Not IsNumeric(Me.TextBox_SchematicID.Text.Trim) Then
+            MsgBox(Class_LanguageString.LangConv("Dialog_ProductEdit", "0697", ""))
+            Exit Sub
+        End If
         mySchematicID = CInt(Me.TextBox_SchematicID.Text.Trim)
 
         '检查该图片是否已经被其他的产品使用，如果是，显示出使用这些图片的产品
@@ -524,6 +543,7 @@ Partial Public Class Dialog_ProductEdit
                 Class_Function.SetImg(Me.PictureBox_Schematic, myGraphFile)
             Else
                 MsgBox(Class_LanguageString.LangConv("Dialog_ProductEdit", "0699", ""))
+                Exit Sub
             End If
 
             If Not IsNothing(MyGlobal.g_Graph_Schematic) Then
