@@ -92,7 +92,9 @@ Partial Public Class Dialog_ProductEdit
         Dim lPrdtNames As New System.Text.StringBuilder(400000)
         Dim sErr As New System.Text.StringBuilder(4000)
 
-        OldNameplateID = CInt(TextBox_NamePlateID.Text.Trim())
+        If Not Integer.TryParse(TextBox_NamePlateID.Text.Trim(), OldNameplateID) Then
+            Exit Sub
+        End If
         ' Doubling single quotes keeps the product name a single SQL string literal.
         sqlStr = "select [ProductName] from FanInfo where [NamePlateID]=" & OldNameplateID & " AND [ProductName]<>'" & Replace(m_OldProductInfo.BaseInfo.ProductName, "'", "''") & "'"
         iRows = Class_MZProduct.EXEC_CMD(0, sqlStr, lPrdtNames, sErr)
@@ -120,6 +122,7 @@ Partial Public Class Dialog_ProductEdit
                 Call Class_Function.SetImg(PictureBox_NamePlate, imgLoc)
             Else
                 MsgBox(Class_LanguageString.LangConv("Dialog_ProductEdit", "0699", ""))
+                Exit Sub
             End If
 
             If IsNothing(MyGlobal.g_Graph_NamePlate) = False Then
