@@ -49,7 +49,10 @@ Public Class Dialog_TestDataEdit
         Dim strError As String = ""
         ' The record is written under the ID from the read-only box, so the ID cannot be changed
         ' here.
-        MyGlobal.g_MZFan.UpdateTestDataByID(m_TestData.TestDataID, m_TestData, strError)
+        If Not MyGlobal.g_MZFan.UpdateTestDataByID(m_TestData.TestDataID, m_TestData, strError) Then
+            MsgBox(strError, MsgBoxStyle.Exclamation)
+            Return
+        End If
 
         Me.DialogResult = DialogResult.OK
         Me.Close()
