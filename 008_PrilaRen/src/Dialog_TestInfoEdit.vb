@@ -1,3 +1,5 @@
+Imports System.Globalization
+
 ''' <summary>
 ''' Edits one test record. The caller passes it to the constructor and reads m_TestInfo back after
 ''' the dialog returns OK.
@@ -6,18 +8,29 @@ Public Class Dialog_TestInfoEdit
     Public m_TestInfo As Class_MZProduct.TestInfo = New Class_MZProduct.TestInfo
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
+        ' CDate and CInt throw on empty or non-numeric text, so a bad date, voltage, frequency or
+        ' temperature stops the save here, before any field of the record is changed. Val never
+        ' throws: "12.5mm" gives 12.5 and "abc" gives 0.
+        Dim testDate As Date
+        Dim voltage, frequency, temperature As Integer
+        Try
+            testDate = CDate(TextBox_TestDate.Text)
+            voltage = CInt(TextBox_Voltage.Text)
+            frequency = CInt(TextBox_Frequency.Text)
+            temperature = CInt(TextBox_Temperature.Text)
+        Catch ex As Exception
+            MsgBox(ex.Message)
+            Exit Sub
+        End Try
         m_TestInfo.TestID = TextBox_TestID.Text
         m_TestInfo.ProductName = TextBox_ProductName.Text
-        ' CDate and CInt throw on empty or non-numeric text, so a bad date, voltage, frequency or
-        ' temperature stops the save here. Val never throws: "12.5mm" gives 12.5 and "abc" gives
-        ' 0.
-        m_TestInfo.TestDate = CDate(TextBox_TestDate.Text)
+        m_TestInfo.TestDate = testDate
         m_TestInfo.Tester = TextBox_Tester.Text
-        m_TestInfo.Voltage = CInt(TextBox_Voltage.Text)
-        m_TestInfo.Frequency = CInt(TextBox_Frequency.Text)
+        m_TestInfo.Voltage = voltage
+        m_TestInfo.Frequency = frequency
         m_TestInfo.OutletSize = Val(TextBox_OutletSize.Text)
         m_TestInfo.OutletArea = Val(TextBox_OutletArea.Text)
-        m_TestInfo.Temperature = CInt(TextBox_Temperature.Text)
+        m_TestInfo.Temperature = temperature
         m_TestInfo.BaroPressure = Val(TextBox_Pressure.Text)
         ' Val takes the leading number and CInt rounds it, so "45.6%" becomes 46 and an empty box
         ' becomes 0.
@@ -71,24 +84,24 @@ Public Class Dialog_TestInfoEdit
             TextBox_Tester.Text = m_TestInfo.Tester
             TextBox_Voltage.Text = CStr(m_TestInfo.Voltage)
             TextBox_Frequency.Text = CStr(m_TestInfo.Frequency)
-            TextBox_OutletSize.Text = CStr(m_TestInfo.OutletSize)
-            TextBox_OutletArea.Text = CStr(m_TestInfo.OutletArea)
+            TextBox_OutletSize.Text = m_TestInfo.OutletSize.ToString(CultureInfo.InvariantCulture)
+            TextBox_OutletArea.Text = m_TestInfo.OutletArea.ToString(CultureInfo.InvariantCulture)
             TextBox_Temperature.Text = CStr(m_TestInfo.Temperature)
-            TextBox_Pressure.Text = CStr(m_TestInfo.BaroPressure)
+            TextBox_Pressure.Text = m_TestInfo.BaroPressure.ToString(CultureInfo.InvariantCulture)
             TextBox_Humidity.Text = CStr(m_TestInfo.Humidity)
-            TextBox_Density.Text = CStr(m_TestInfo.Density)
-            TextBox_Capacitor.Text = CStr(m_TestInfo.Capacitor)
+            TextBox_Density.Text = m_TestInfo.Density.ToString(CultureInfo.InvariantCulture)
+            TextBox_Capacitor.Text = m_TestInfo.Capacitor.ToString(CultureInfo.InvariantCulture)
             ComboBox_Connection.Text = m_TestInfo.Connection
             RichTextBox_Memo.Text = m_TestInfo.Memo
-            TextBox_Lp63.Text = CStr(m_TestInfo.Lw_B.L_Octave.F63)
-            TextBox_Lp125.Text = CStr(m_TestInfo.Lw_B.L_Octave.F125)
-            TextBox_Lp250.Text = CStr(m_TestInfo.Lw_B.L_Octave.F250)
-            TextBox_Lp500.Text = CStr(m_TestInfo.Lw_B.L_Octave.F500)
-            TextBox_Lp1000.Text = CStr(m_TestInfo.Lw_B.L_Octave.F1000)
-            TextBox_Lp2000.Text = CStr(m_TestInfo.Lw_B.L_Octave.F2000)
-            TextBox_Lp4000.Text = CStr(m_TestInfo.Lw_B.L_Octave.F4000)
-            TextBox_Lp8000.Text = CStr(m_TestInfo.Lw_B.L_Octave.F8000)
-            TextBox_LpA.Text = CStr(m_TestInfo.Lw_B.LA)
+            TextBox_Lp63.Text = m_TestInfo.Lw_B.L_Octave.F63.ToString(CultureInfo.InvariantCulture)
+            TextBox_Lp125.Text = m_TestInfo.Lw_B.L_Octave.F125.ToString(CultureInfo.InvariantCulture)
+            TextBox_Lp250.Text = m_TestInfo.Lw_B.L_Octave.F250.ToString(CultureInfo.InvariantCulture)
+            TextBox_Lp500.Text = m_TestInfo.Lw_B.L_Octave.F500.ToString(CultureInfo.InvariantCulture)
+            TextBox_Lp1000.Text = m_TestInfo.Lw_B.L_Octave.F1000.ToString(CultureInfo.InvariantCulture)
+            TextBox_Lp2000.Text = m_TestInfo.Lw_B.L_Octave.F2000.ToString(CultureInfo.InvariantCulture)
+            TextBox_Lp4000.Text = m_TestInfo.Lw_B.L_Octave.F4000.ToString(CultureInfo.InvariantCulture)
+            TextBox_Lp8000.Text = m_TestInfo.Lw_B.L_Octave.F8000.ToString(CultureInfo.InvariantCulture)
+            TextBox_LpA.Text = m_TestInfo.Lw_B.LA.ToString(CultureInfo.InvariantCulture)
             Me.Text = Class_LanguageString.LangConv("Dialog_TestInfoEdit", "1042", "") & m_TestInfo.TestID
         End If
     End Sub
