@@ -314,6 +314,10 @@ Public Class FanSelMain
         If (Not IsNothing(g_MainWin)) Then
             g_MainWin.UIRefresh()
         End If
+
+        If (Not IsNothing(g_FanGrid)) Then
+            g_FanGrid.SetUI()
+        End If
     End Sub
 
     Private Sub ToolStripMenuItem_Option_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Menu_option.Click
@@ -425,7 +429,7 @@ Public Class FanSelMain
         Dim ServerFileDate As Date
 
         If (g_UserDefaultDB.ToLower <> g_SystemDefaultDB.ToLower) Then
-            If MsgBox(Class_LanguageString.LangConv("FanSelMain", "0041", "") & g_UserDefaultDB & vbCrLf & Class_LanguageString.LangConv("FanSelMain", "0042", "") & g_SystemDefaultDB & vbCrLf & Class_LanguageString.LangConv("FanSelMain", "0043", ""), MsgBoxStyle.OkCancel + vbCritical + MsgBoxStyle.Question) = MsgBoxResult.Cancel Then
+            If MsgBox(Class_LanguageString.LangConv("FanSelMain", "0041", "") & g_UserDefaultDB & vbCrLf & Class_LanguageString.LangConv("FanSelMain", "0042", "") & g_SystemDefaultDB & vbCrLf & Class_LanguageString.LangConv("FanSelMain", "0043", ""), MsgBoxStyle.OkCancel + MsgBoxStyle.Critical) = MsgBoxResult.Cancel Then
                 Exit Sub
             End If
         End If
@@ -558,7 +562,11 @@ Public Class FanSelMain
         Try
             PGB_Download.Visible = False
             ToolStripSplitButton_cancel.Visible = False
+            BottomTip_Total.Visible = True
+            BottomTip_count.Visible = True
+            BottomTip_DBSNo.Visible = True
             If (e.Cancelled) Then
+                File.Delete(g_SystemDefaultDB & "Tmp")
                 BottomTip_Hint.Text = "Download cancelled!"
                 Exit Sub
             End If
@@ -569,8 +577,8 @@ Public Class FanSelMain
                     TempFileInfo.Delete()
                     Exit Sub
                 End If
-                File.Delete(g_SystemDefaultDB)
-                Rename(g_SystemDefaultDB & "Tmp", g_SystemDefaultDB)
+                File.Copy(g_SystemDefaultDB & "Tmp", g_SystemDefaultDB, True)
+                File.Delete(g_SystemDefaultDB & "Tmp")
                 If (g_CurrentDBName = g_UserDefaultDB) Then
                     g_MainWin.ListView_result.Items.Clear()
                     g_MainWin.m_SearchResult = Nothing
@@ -582,6 +590,8 @@ Public Class FanSelMain
                         g_TotalProducts = g_MZFan.GetProductsCount(False)
                     ElseIf g_VerType = "Customer" Then
                         g_TotalProducts = g_MZFan.GetProductsCount(True)
+                    Else
+                        g_TotalProducts = g_MZFan.GetProductsCount(IsCustomerVer())
                     End If
 
                     g_DBSerialNo = g_MZFan.GetDBSerialNo()
@@ -603,6 +613,7 @@ Public Class FanSelMain
                 File.Delete(g_SystemDefaultDB & "Tmp")
             End If
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
     End Sub
 
