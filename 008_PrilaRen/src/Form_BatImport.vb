@@ -114,9 +114,9 @@ Public Class Form_BatImport
                                         MsgBox("文件：" & myFiles(i) & vbCrLf & _
                                                "数据ID：" & myTestInfoData.TestData(p).TestID & vbCrLf & _
                                                "发生错误！-->" & m_errStr)
-                                        ' Return leaves at once, skipping the totals, the database
-                                        ' log and the cursor and progress reset at the end.
-                                        Return
+                                        ' GoTo leaves the file loop at once and goes on to the totals,
+                                        ' the database log and the cursor and progress reset at the end.
+                                        GoTo ImportEnd
                                     End If
                                     If CheckBox_ShowErrMsg.Checked Then
                                         MsgBox("文件：" & myFiles(i) & vbCrLf & _
@@ -131,8 +131,8 @@ Public Class Form_BatImport
                             If CheckBox_ErrStop.Checked = True Then
                                 MsgBox("文件：" & myFiles(i) & vbCrLf & _
                                        "导入测试信息时出错(" & m_errStr & ")")
-                                ' This Return also skips the totals, the log and the UI reset.
-                                Return
+                                ' Exit For leaves the file loop and goes on to the totals, the log and the UI reset.
+                                Exit For
                             End If
                             If CheckBox_ShowErrMsg.Checked Then
                                 MsgBox("文件：" & myFiles(i) & vbCrLf & _
@@ -143,12 +143,12 @@ Public Class Form_BatImport
                             Continue For
                         End If
                     Catch ex As Exception
-                        ' After an exception, execution falls through to the success entry and the
-                        ' import count.
+                        ' After an exception, the file is skipped and not counted as imported.
                         tmpItem.SubItems.Add("发生异常" & ex.Message)
                         If CheckBox_ShowErrMsg.Checked Then
                             MsgBox(ex.Message)
                         End If
+                        Continue For
                     End Try
 
                     '数据导入成功
@@ -167,6 +167,7 @@ Public Class Form_BatImport
                 End If
             Next
 
+ImportEnd:
             ' For example, 10 files with 7 readable and 5 stored show 10, 7 and 5.
             Label_Stat.Text = "【总文件数：" & myCount & "】【有效文件数：" & m_validCount & "】【共导入数据数：" & m_importCount & "】"
         Else
