@@ -287,4 +287,26 @@ Public Class ChartJobsTests
             cur.Close()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub CurveAnalysisCorrectsOutletLevelsWithTheDefaultBackground()
+        Dim cur As Form_Curve = OpenFor(Of Form_Curve)("NVP-400-EC", g_MainWin.Button_Curve)
+        Try
+            ' A test with outlet readings only and no measured background: 60 dB in every band,
+            ' LpA 65 dB. The default background (45.9 dB at 63 Hz, LA 52.7 dB) is taken off, as for
+            ' inlet readings: 10·lg(10^6.0 − 10^4.59) = 59.83 dB at 63 Hz.
+            Dim data(0) As Class_MZProduct.TestInfoData
+            ReDim data(0).TestData(0)
+            Dim lp As Class_Function.OctaveBand_A
+            lp.L_Octave.F63 = 60 : lp.L_Octave.F125 = 60 : lp.L_Octave.F250 = 60 : lp.L_Octave.F500 = 60
+            lp.L_Octave.F1000 = 60 : lp.L_Octave.F2000 = 60 : lp.L_Octave.F4000 = 60 : lp.L_Octave.F8000 = 60
+            lp.LA = 65
+            data(0).TestData(0).Lp_Out = lp
+            cur.AcousticDataCorrectionByBGNoise(data)
+            Assert.Equal(59.83, data(0).TestData(0).Lp_Out.L_Octave.F63, 2)
+            Assert.Equal(52.7, data(0).TestInfo.Lp_B.LA, 1)
+        Finally
+            cur.Close()
+        End Try
+    End Sub
 End Class
