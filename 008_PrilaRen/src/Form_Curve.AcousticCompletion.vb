@@ -280,7 +280,7 @@ Partial Public Class Form_Curve
                     End If
 
                     '计算频谱
-                    Lw_Pre = Class_Function.LwPredictionCalc(Lw_Set.L_Octave, MaxEffData, MaxEffPower, MaxEffSpeed, lngfantype, nfanblade)
+                    Lw_Pre = Class_Function.LwPredictionCalc(Lw_Set.L_Octave, MaxEffData, MaxEffPower, MaxEffData.Speed, lngfantype, nfanblade)
 
                     '-----------------根据LA修正Kw-begin------------------------------------------
                     SoundNoise = Split(StandProductInfo.Noise, "/")(0)
