@@ -82,9 +82,9 @@ Partial Public Class Form_Curve
 
             ' m_AxisXMin is only ever lowered here.
             If m_AxisXMin > i_MinX Then
-                ' This rounds down to a multiple of 1000: 2300 or 2700 give 2000. CInt rounds
-                ' halves to even, so 3000 gives 2000 while 4000 stays 4000.
-                m_AxisXMin = CInt(i_MinX / 1000 - 0.5) * 1000 '将坐标调整到1000的倍数
+                ' This rounds down to a multiple of 1000: 2300 or 2700 give 2000, and exact
+                ' multiples such as 3000 or 4000 stay as they are.
+                m_AxisXMin = CInt(Math.Floor(i_MinX / 1000)) * 1000 '将坐标调整到1000的倍数
             End If
             For j As Integer = 0 To i_Row1 - 1 '获取所有行
                 m_Airflow_Curve(i_temp).Points.AddXY(m_TestInfoData_Density(i_temp).TestData(j).AirFlow, m_TestInfoData_Density(i_temp).TestData(j).StPressure)
