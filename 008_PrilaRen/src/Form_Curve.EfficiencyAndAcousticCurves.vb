@@ -70,7 +70,7 @@ Partial Public Class Form_Curve
                 ErP2015_T_Line.IsValueShownAsLabel = False
                 ' The marker shape shifts through the MarkerStyle members with the test index.
                 ' Test 0 gets Circle and test 1 gets the next member.
-                ErP2015_T_Line.MarkerStyle = DataVisualization.Charting.MarkerStyle.Circle + i
+                ErP2015_T_Line.MarkerStyle = DataVisualization.Charting.MarkerStyle.Square + ((i + 1) Mod 9)
                 ErP2015_T_Line.MarkerSize = 1
 
                 ErP2015_T_Line.IsVisibleInLegend = True
@@ -92,7 +92,7 @@ Partial Public Class Form_Curve
                 ErP2020_T_Line.Color = Color.HotPink
                 ErP2020_T_Line.XValueType = DataVisualization.Charting.ChartValueType.UInt32
                 ErP2020_T_Line.IsValueShownAsLabel = False
-                ErP2020_T_Line.MarkerStyle = DataVisualization.Charting.MarkerStyle.Circle + i
+                ErP2020_T_Line.MarkerStyle = DataVisualization.Charting.MarkerStyle.Square + ((i + 1) Mod 9)
                 ErP2020_T_Line.MarkerSize = 1
 
                 ErP2020_T_Line.IsVisibleInLegend = True
@@ -112,7 +112,7 @@ Partial Public Class Form_Curve
                 m_Eff_T_Curve(i).Color = LineColorSet(i Mod 8)
                 m_Eff_T_Curve(i).XValueType = DataVisualization.Charting.ChartValueType.UInt32
                 m_Eff_T_Curve(i).IsValueShownAsLabel = False
-                m_Eff_T_Curve(i).MarkerStyle = DataVisualization.Charting.MarkerStyle.Circle + i
+                m_Eff_T_Curve(i).MarkerStyle = DataVisualization.Charting.MarkerStyle.Square + ((i + 1) Mod 9)
                 m_Eff_T_Curve(i).MarkerSize = 4
 
                 ' Legend visibility follows the checkbox at build time only. Toggling it later
@@ -388,7 +388,7 @@ Partial Public Class Form_Curve
                 m_Acoustic_Curve(i).Color = LineColorSet(i Mod 8)
                 m_Acoustic_Curve(i).XValueType = DataVisualization.Charting.ChartValueType.UInt32
                 m_Acoustic_Curve(i).IsValueShownAsLabel = False
-                m_Acoustic_Curve(i).MarkerStyle = DataVisualization.Charting.MarkerStyle.Circle + i
+                m_Acoustic_Curve(i).MarkerStyle = DataVisualization.Charting.MarkerStyle.Square + ((i + 1) Mod 9)
                 m_Acoustic_Curve(i).MarkerSize = 4
 
                 m_Acoustic_Curve(i).IsVisibleInLegend = CheckBox_Power_EFFLengend.Checked

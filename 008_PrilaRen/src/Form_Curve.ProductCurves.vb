@@ -52,7 +52,7 @@ Partial Public Class Form_Curve
             m_Airflow_Curve(i_temp).Color = LineColorSet(i_temp Mod 8)
             m_Airflow_Curve(i_temp).XValueType = DataVisualization.Charting.ChartValueType.UInt32
             m_Airflow_Curve(i_temp).IsValueShownAsLabel = False
-            m_Airflow_Curve(i_temp).MarkerStyle = 2 + i_temp
+            m_Airflow_Curve(i_temp).MarkerStyle = 2 + (i_temp Mod 8)
             m_Airflow_Curve(i_temp).MarkerSize = 6
             m_Airflow_Curve(i_temp).IsVisibleInLegend = True  '图例可见性
             Chart_AirFlow.Series.Add(m_Airflow_Curve(i_temp)) '图形增加曲线
@@ -144,7 +144,7 @@ Partial Public Class Form_Curve
             m_Power_Curve(i_temp).Color = LineColorSet(i_temp Mod 8)
             m_Power_Curve(i_temp).XValueType = DataVisualization.Charting.ChartValueType.UInt32
             m_Power_Curve(i_temp).IsValueShownAsLabel = False
-            m_Power_Curve(i_temp).MarkerStyle = 2 + i_temp
+            m_Power_Curve(i_temp).MarkerStyle = 2 + (i_temp Mod 8)
             m_Power_Curve(i_temp).MarkerSize = 4
             ' Unlike the pressure chart, legend entries here follow CheckBox_Power_EFFLengend.
             m_Power_Curve(i_temp).IsVisibleInLegend = CheckBox_Power_EFFLengend.Checked
@@ -208,7 +208,7 @@ Partial Public Class Form_Curve
             m_Eff_S_ErP2015_Curve.Color = Color.DarkTurquoise
             m_Eff_S_ErP2015_Curve.XValueType = DataVisualization.Charting.ChartValueType.UInt32
             m_Eff_S_ErP2015_Curve.IsValueShownAsLabel = False
-            m_Eff_S_ErP2015_Curve.MarkerStyle = 2 + i_temp
+            m_Eff_S_ErP2015_Curve.MarkerStyle = 2 + (i_temp Mod 8)
             m_Eff_S_ErP2015_Curve.MarkerSize = 1
             m_Eff_S_ErP2015_Curve.IsVisibleInLegend = True
             Chart_Eff_S.Series.Add(m_Eff_S_ErP2015_Curve) '图形增加曲线
@@ -227,7 +227,7 @@ Partial Public Class Form_Curve
             m_Eff_S_ErP2020_Curve.Color = Color.HotPink
             m_Eff_S_ErP2020_Curve.XValueType = DataVisualization.Charting.ChartValueType.UInt32
             m_Eff_S_ErP2020_Curve.IsValueShownAsLabel = False
-            m_Eff_S_ErP2020_Curve.MarkerStyle = 2 + i_temp
+            m_Eff_S_ErP2020_Curve.MarkerStyle = 2 + (i_temp Mod 8)
             m_Eff_S_ErP2020_Curve.MarkerSize = 1
             m_Eff_S_ErP2020_Curve.IsVisibleInLegend = True
             Chart_Eff_S.Series.Add(m_Eff_S_ErP2020_Curve) '图形增加曲线
@@ -242,7 +242,7 @@ Partial Public Class Form_Curve
             m_Eff_S_Curve(i_temp).Color = LineColorSet(i_temp Mod 8)
             m_Eff_S_Curve(i_temp).XValueType = DataVisualization.Charting.ChartValueType.UInt32
             m_Eff_S_Curve(i_temp).IsValueShownAsLabel = False
-            m_Eff_S_Curve(i_temp).MarkerStyle = 2 + i_temp
+            m_Eff_S_Curve(i_temp).MarkerStyle = 2 + (i_temp Mod 8)
             m_Eff_S_Curve(i_temp).MarkerSize = 4
             m_Eff_S_Curve(i_temp).IsVisibleInLegend = CheckBox_Power_EFFLengend.Checked
             m_Eff_S_Curve(i_temp).ToolTip = LangConv("Form_Curve", "1122", "") & "#VALX m³/h\n" & LangConv("Form_Curve", "1127", "") & "#VALY %"

@@ -356,7 +356,7 @@ Public Class Form_FanCompare
             LineCurveAirFlow.Color = ColorSet
             LineCurveAirFlow.XValueType = DataVisualization.Charting.ChartValueType.UInt32
             LineCurveAirFlow.IsValueShownAsLabel = False
-            LineCurveAirFlow.MarkerStyle = i + 2
+            LineCurveAirFlow.MarkerStyle = (i Mod 8) + 2
             LineCurveAirFlow.MarkerSize = 6
             LineCurveAirFlow.IsVisibleInLegend = True
             LineCurveAirFlow.IsValueShownAsLabel = False
@@ -436,7 +436,7 @@ Public Class Form_FanCompare
             LineCurvePower.Color = ColorSet
             LineCurvePower.XValueType = DataVisualization.Charting.ChartValueType.UInt32
             LineCurvePower.IsValueShownAsLabel = False
-            LineCurvePower.MarkerStyle = i + 2
+            LineCurvePower.MarkerStyle = (i Mod 8) + 2
             LineCurvePower.MarkerSize = 4
             LineCurvePower.IsVisibleInLegend = True
             LineCurvePower.IsValueShownAsLabel = False
@@ -504,7 +504,7 @@ Public Class Form_FanCompare
             LineCurveEff.Color = ColorSet
             LineCurveEff.XValueType = DataVisualization.Charting.ChartValueType.UInt32
             LineCurveEff.IsValueShownAsLabel = False
-            LineCurveEff.MarkerStyle = i + 2
+            LineCurveEff.MarkerStyle = (i Mod 8) + 2
             LineCurveEff.MarkerSize = 4
             LineCurveEff.IsVisibleInLegend = True
             LineCurveEff.IsVisibleInLegend = True
