@@ -47,6 +47,7 @@ Partial Public Class Form_Curve
         ' title.
         If ReturnCode < 0 Then '非正常-点不在试验范围内
             newTitle1.Text = LangConv("Form_Curve", "1160", "") & "(Not available)"
+            m_WorkPoint_Octave.Points.Clear()
             Exit Sub
         End If
 
