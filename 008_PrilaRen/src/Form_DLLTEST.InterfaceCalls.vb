@@ -425,10 +425,11 @@ Partial Public Class Form_DLLTEST
             ' The returned text is treated as an image path and loaded from the box it is written
             ' to here.
             RichTextBox_GraphPathName_GetGraph.Text = Result.ToString
-            ' An empty path skips image loading, and the picture box is only made visible.
+            ' An empty path skips image loading; the picture box is cleared and made visible.
             If Len(Result.ToString) > 0 Then
                 Class_Function.SetImg(PictureBox_GetGraph, RichTextBox_GraphPathName_GetGraph.Text)
             Else
+                PictureBox_GetGraph.Image = Nothing
                 PictureBox_GetGraph.Visible = True
             End If
 
