@@ -163,6 +163,7 @@ Public Class Form_ExportDoc
                 myImage = Image.FromFile(Form_Spec.m_StdSpec.Photo)
                 Clipboard.SetImage(myImage)
                 RichTextBox_Preview.Paste()
+                myImage.Dispose()
                 ' Save stays hidden for image and test data previews because Button_Save_Click has
                 ' no case for them. Showing it would let a click do nothing.
                 Button_Save.Visible = False
@@ -237,6 +238,7 @@ Public Class Form_ExportDoc
                 myImage = Image.FromFile(Form_Spec.m_StdSpec.Drawing_Pic)
                 Clipboard.SetImage(myImage)
                 RichTextBox_Preview.Paste()
+                myImage.Dispose()
                 m_OrgContent = RichTextBox_Preview.Text
                 Button_Save.Visible = False
             Case "Button_Preview_connection"
@@ -244,6 +246,7 @@ Public Class Form_ExportDoc
                 myImage = Image.FromFile(Form_Spec.m_StdSpec.Connection_Pic)
                 Clipboard.SetImage(myImage)
                 RichTextBox_Preview.Paste()
+                myImage.Dispose()
                 m_OrgContent = RichTextBox_Preview.Text
                 Button_Save.Visible = False
             Case "Button_Preview_Schema"
@@ -251,6 +254,7 @@ Public Class Form_ExportDoc
                 myImage1 = Image.FromFile(Form_Spec.m_StdSpec.Schema_Pic)
                 Clipboard.SetImage(myImage1)
                 RichTextBox_Preview.Paste()
+                myImage1.Dispose()
                 m_OrgContent = RichTextBox_Preview.Text
                 Button_Save.Visible = False
             Case "Button_Preview_Interface"
@@ -264,6 +268,7 @@ Public Class Form_ExportDoc
                 myImage1 = Image.FromFile(Form_Spec.m_StdSpec.NamePlate_Pic)
                 Clipboard.SetImage(myImage1)
                 RichTextBox_Preview.Paste()
+                myImage1.Dispose()
                 m_OrgContent = RichTextBox_Preview.Text
                 Button_Save.Visible = False
             Case "Button_Preview_Notice"
