@@ -367,6 +367,11 @@ Partial Public Class Form_FanGrid
             End If
         Next
 
+        If cnt > 0 AndAlso m_FanList.Length > cnt Then
+            ReDim Preserve m_FanList(cnt - 1)
+            ReDim Preserve m_ResultFans(cnt - 1)
+        End If
+
         UIClear()
 
         ' With no matches both filtered arrays stay Nothing, so nothing is shown.
