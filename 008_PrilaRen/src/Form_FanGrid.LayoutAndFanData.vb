@@ -13,6 +13,9 @@ Partial Public Class Form_FanGrid
     '輸出：None
     Private Sub ShowInstallLayout(ByVal Index As Integer)
         ' The pictures of the previously shown result are removed before the new layout is drawn.
+        For k As Integer = Panel_Illust.Controls.Count - 1 To 0 Step -1
+            Panel_Illust.Controls(k).Dispose()
+        Next
         Panel_Illust.Controls.Clear()
         Dim i, j, Rownumber As Integer
         ' The array has FanCount slots, and Rownumber runs across all rows. The FanRows entries
@@ -42,6 +45,7 @@ Partial Public Class Form_FanGrid
         ' The 5 and 15 px are margins kept free inside Panel2.
         Panel_Illust.Width = SplitContainer1.Panel2.Width - 5
         Panel_Illust.Height = SplitContainer1.Panel2.Height - 15
+        If TotalWidth = 0 OrElse TotalHeight = 0 Then Return
         ' The panel takes the TotalWidth:TotalHeight ratio along one side. If the other side then
         ' overflows the available area, it is clamped and the first side is recomputed. For
         ' example, a 500×285 area with 1800×1200 first gives a height of 333, which is then

@@ -357,6 +357,9 @@ Partial Public Class Form_FanGrid
         ChartInitial_Power()
         ChartInitial_Efficiency_S()
         ChartInitial_Octave()
+        For k As Integer = Panel_Illust.Controls.Count - 1 To 0 Step -1
+            Panel_Illust.Controls(k).Dispose()
+        Next
         Panel_Illust.Controls.Clear()
     End Sub
 #End Region
