@@ -253,7 +253,7 @@ Partial Public Class Form_FanGrid
             a(i).Lp_In = TestData(i).Lp_In
             a(i).Lw_In = TestData(i).Lw_In
             a(i).Lp_Out = TestData(i).Lp_Out
-            a(i).Lp_Out = TestData(i).Lp_Out
+            a(i).Lw_Out = TestData(i).Lw_Out
         Next
         Return a
     End Function
@@ -368,16 +368,22 @@ Partial Public Class Form_FanGrid
     Private Sub SizeGroupFilter(ByVal GridList() As GridOutput, ByRef NewList() As GridOutput)
         Dim i As Integer, j As Integer
         Dim k As Integer = 0
+        Dim Found As Boolean
         For i = 0 To GridList.GetUpperBound(0)
-            ReDim Preserve NewList(k)
-            NewList(k) = GridList(i)
-            For j = 0 To k
+            Found = False
+            For j = 0 To k - 1
                 If GridList(i).Supply = NewList(j).Supply And GridList(i).ImpellerSize = NewList(j).ImpellerSize Then
+                    Found = True
                     If GridList(i).TotalPower < NewList(j).TotalPower Then
                         NewList(j) = GridList(i)
                     End If
                 End If
             Next
+            If Not Found Then
+                ReDim Preserve NewList(k)
+                NewList(k) = GridList(i)
+                k = k + 1
+            End If
         Next
     End Sub
 #End Region
