@@ -81,12 +81,13 @@ Public Class Form_Option
         g_AutoSaveSet = CheckBox_SaveClose.Checked
         g_LoadLastSet = CheckBox_SetLoad.Checked
         g_AutoCheckUpdate = CheckBox_CheckUpdate.Checked
-        If (TextBox_MaxDisplay.Text.Trim <> "") Then
+        Dim _maxCount As Integer
+        If Integer.TryParse(TextBox_MaxDisplay.Text.Trim, _maxCount) Then
             ' KeyPress and MaxLength 4 limit typed input to digits, so at most 9999. "0" means no
             ' limit.
-            g_MaxDSPCount = CInt(TextBox_MaxDisplay.Text.Trim)
+            g_MaxDSPCount = _maxCount
         Else
-            ' An empty box falls back to 100 rather than failing the conversion.
+            ' An empty or non-numeric box falls back to 100 rather than failing the conversion.
             g_MaxDSPCount = 100         '最大显示结果数不能为空
         End If
         g_UserDefaultDB = TextBox_DefaultDB.Text.Trim
@@ -159,7 +160,7 @@ Public Class Form_Option
 
     '浏览查找产品库
     Private Sub Button_Browse_Click(sender As System.Object, e As System.EventArgs) Handles Button_Browse.Click
-        Dim _OpenFileDB As New OpenFileDialog
+        Using _OpenFileDB As New OpenFileDialog
         Dim _strFilePath As String
         ' Appending "|*.db" makes the translated text the filter label, so only .db files are
         ' listed.
@@ -168,6 +169,7 @@ Public Class Form_Option
             _strFilePath = _OpenFileDB.FileName
             TextBox_DefaultDB.Text = _strFilePath
         End If
+        End Using
     End Sub
 
     Private Sub Button_UseLocalDefault_Click(sender As System.Object, e As System.EventArgs) Handles Button_UseLocalDefault.Click
