@@ -609,7 +609,9 @@ Public Class Form_PicSelect
                         If Class_Function.GetImgFormat(g_Graph_Photo(i).GraphFile) = "EMF" Then
                             m_ImageList.Images.Add(My.Resources.EMF)
                         Else
-                            m_ImageList.Images.Add(Image.FromFile(g_Graph_Photo(i).GraphFile))
+                            Using FileImage As Image = Image.FromFile(g_Graph_Photo(i).GraphFile)
+                                m_ImageList.Images.Add(New Bitmap(FileImage))
+                            End Using
                         End If
                         ' The key is the file path; double-click and OK return it as
                         ' m_SelectedPicFile. SetKeyName(i - istart) assumes every earlier image in
@@ -617,6 +619,7 @@ Public Class Form_PicSelect
                         m_ImageList.Images.SetKeyName(i - istart, g_Graph_Photo(i).GraphFile)
                     Catch ex As Exception
                         MsgBox(ex.Message)
+                        If m_ImageList.Images.Count = i - istart Then m_ImageList.Images.Add(g_Graph_Photo(i).GraphFile, New Bitmap(1, 1))
                     End Try
                 Next
             Case 2
@@ -626,11 +629,14 @@ Public Class Form_PicSelect
                         If Class_Function.GetImgFormat(g_Graph_Wiring(i).GraphFile) = "EMF" Then
                             m_ImageList.Images.Add(My.Resources.EMF)
                         Else
-                            m_ImageList.Images.Add(Image.FromFile(g_Graph_Wiring(i).GraphFile))
+                            Using FileImage As Image = Image.FromFile(g_Graph_Wiring(i).GraphFile)
+                                m_ImageList.Images.Add(New Bitmap(FileImage))
+                            End Using
                         End If
                         m_ImageList.Images.SetKeyName(i - istart, g_Graph_Wiring(i).GraphFile)
                     Catch ex As Exception
                         MsgBox(ex.Message)
+                        If m_ImageList.Images.Count = i - istart Then m_ImageList.Images.Add(g_Graph_Wiring(i).GraphFile, New Bitmap(1, 1))
                     End Try
                 Next
             Case 3
@@ -640,11 +646,14 @@ Public Class Form_PicSelect
                         If Class_Function.GetImgFormat(g_Graph_Drawing(i).GraphFile) = "EMF" Then
                             m_ImageList.Images.Add(My.Resources.EMF)
                         Else
-                            m_ImageList.Images.Add(Image.FromFile(g_Graph_Drawing(i).GraphFile))
+                            Using FileImage As Image = Image.FromFile(g_Graph_Drawing(i).GraphFile)
+                                m_ImageList.Images.Add(New Bitmap(FileImage))
+                            End Using
                         End If
                         m_ImageList.Images.SetKeyName(i - istart, g_Graph_Drawing(i).GraphFile)
                     Catch ex As Exception
                         MsgBox(ex.Message)
+                        If m_ImageList.Images.Count = i - istart Then m_ImageList.Images.Add(g_Graph_Drawing(i).GraphFile, New Bitmap(1, 1))
                     End Try
                 Next
             Case 4
@@ -654,11 +663,14 @@ Public Class Form_PicSelect
                         If Class_Function.GetImgFormat(g_Graph_Schematic(i).GraphFile) = "EMF" Then
                             m_ImageList.Images.Add(My.Resources.EMF)
                         Else
-                            m_ImageList.Images.Add(Image.FromFile(g_Graph_Schematic(i).GraphFile))
+                            Using FileImage As Image = Image.FromFile(g_Graph_Schematic(i).GraphFile)
+                                m_ImageList.Images.Add(New Bitmap(FileImage))
+                            End Using
                         End If
                         m_ImageList.Images.SetKeyName(i - istart, g_Graph_Schematic(i).GraphFile)
                     Catch ex As Exception
                         MsgBox(ex.Message)
+                        If m_ImageList.Images.Count = i - istart Then m_ImageList.Images.Add(g_Graph_Schematic(i).GraphFile, New Bitmap(1, 1))
                     End Try
                 Next
             Case 5
@@ -668,11 +680,14 @@ Public Class Form_PicSelect
                         If Class_Function.GetImgFormat(g_Graph_NamePlate(i).GraphFile) = "EMF" Then
                             m_ImageList.Images.Add(My.Resources.EMF)
                         Else
-                            m_ImageList.Images.Add(Image.FromFile(g_Graph_NamePlate(i).GraphFile))
+                            Using FileImage As Image = Image.FromFile(g_Graph_NamePlate(i).GraphFile)
+                                m_ImageList.Images.Add(New Bitmap(FileImage))
+                            End Using
                         End If
                         m_ImageList.Images.SetKeyName(i - istart, g_Graph_NamePlate(i).GraphFile)
                     Catch ex As Exception
                         MsgBox(ex.Message)
+                        If m_ImageList.Images.Count = i - istart Then m_ImageList.Images.Add(g_Graph_NamePlate(i).GraphFile, New Bitmap(1, 1))
                     End Try
                 Next
         End Select
@@ -944,6 +959,8 @@ Public Class Form_PicSelect
                     End If
                 End If
         End Select
+        If m_CurrentPage > m_TotalPage Then m_CurrentPage = Math.Max(m_TotalPage, 1)
+        If m_TotalPage > 0 Then LoadGraphToListView(m_CurrentPage)
     End Sub
     '''<summary>更改某一个产品图形，更改前会判断有多少个产品与该图相关联。</summary>
     Private Sub ToolStripMenuItem_change_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem_change.Click
@@ -1019,7 +1036,10 @@ Public Class Form_PicSelect
                 MsgBox("导入失败，导入图形文件格式必须为PNG，而当前指定的图片文件格式为：" + ImportFileFormat)
                 Exit Sub
             Else
-                ChangeGraphType.ChangeGraph(m_GraphType, ChangePicID, ChangeFilename)
+                If Not ChangeGraphType.ChangeGraph(m_GraphType, ChangePicID, ChangeFilename) Then
+                    MsgBox("导入失败")
+                    Exit Sub
+                End If
 
                 ListView_Pic.Items.Clear()
                 ' Updates the cached path so the reload below shows the new file. The page flag
@@ -1043,8 +1063,8 @@ Public Class Form_PicSelect
             Select Case m_GraphType
                 Case 1              '1-实景图，2-接线图，3-安装图，4-原理图，5-铭牌
                     ' The cached entries still hold the old ID, so every page of this type is
-                    ' marked unloaded and re-read on its next load. The page on screen is not
-                    ' reloaded here.
+                    ' marked unloaded and re-read on its next load. The page on screen is
+                    ' reloaded below.
                     Array.Clear(g_Graph_Photo_PageLoad, 0, g_Graph_Photo_PageLoad.Length)
                 Case 2
                     Array.Clear(g_Graph_Wiring_PageLoad, 0, g_Graph_Wiring_PageLoad.Length)
@@ -1055,6 +1075,7 @@ Public Class Form_PicSelect
                 Case 5
                     Array.Clear(g_Graph_NamePlate_PageLoad, 0, g_Graph_NamePlate_PageLoad.Length)
             End Select
+            LoadGraphToListView(m_CurrentPage)
         End If
     End Sub
 
@@ -1167,14 +1188,14 @@ Public Class Form_PicSelect
             Case 1              '1-实景图，2-接线图，3-安装图，4-原理图，5-铭牌
                 ' If any FanInfo row holds NULL in this column, NOT IN matches nothing, and no
                 ' picture is listed or deleted.
-                SQLcmd = "select [PhotoID] from FanPhotoLib where [PhotoID] NOT IN(select distinct [PhotoID] from FanInfo)"
-                SQLcmd2 = "delete from FanPhotoLib where [PhotoID] NOT IN(select distinct [PhotoID] from FanInfo)"
+                SQLcmd = "select [PhotoID] from FanPhotoLib where [PhotoID]<>0 and [PhotoID] NOT IN(select distinct [PhotoID] from FanInfo)"
+                SQLcmd2 = "delete from FanPhotoLib where [PhotoID]<>0 and [PhotoID] NOT IN(select distinct [PhotoID] from FanInfo)"
             Case 2
                 SQLcmd = "select [WiringID] from WiringLib where [WiringID] NOT IN(select distinct [WiringID] from FanInfo)"
                 SQLcmd2 = "delete from WiringLib where [WiringID] NOT IN(select distinct [WiringID] from FanInfo)"
             Case 3
-                SQLcmd = "select [DrawingID] from FanDrawingLib where [DrawingID] NOT IN(select distinct [DrawingID] from FanInfo)"
-                SQLcmd2 = "delete from FanDrawingLib where [DrawingID] NOT IN(select distinct [DrawingID] from FanInfo)"
+                SQLcmd = "select [DrawingID] from FanDrawingLib where [DrawingID]<>0 and [DrawingID] NOT IN(select distinct [DrawingID] from FanInfo)"
+                SQLcmd2 = "delete from FanDrawingLib where [DrawingID]<>0 and [DrawingID] NOT IN(select distinct [DrawingID] from FanInfo)"
             Case 4
                 SQLcmd = "select [SchematicID] from SchematicLib where [SchematicID] NOT IN(select distinct [SchematicID] from FanInfo)"
                 SQLcmd2 = "delete from SchematicLib where [SchematicID] NOT IN(select distinct [SchematicID] from FanInfo)"

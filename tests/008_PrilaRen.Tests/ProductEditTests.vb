@@ -537,4 +537,22 @@ Public Class ProductEditTests
             pick.Close()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub LibraryPicturesAfterADeletedOneKeepTheirOwnImages()
+        Assert.Equal(3, g_MZFan.AddGraph(1, NewPng(40), "Not used"))
+        Dim pick As Form_PicSelect = OpenPhotoLibrary("1")
+        Try
+            pick.ToolStripMenuItem_del.PerformClick()
+            Assert.Equal({"2", "3"}, pick.ListView_Pic.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text))
+            ' Each picture's image is the file read for its ID.
+            Dim images As ImageList = pick.ListView_Pic.LargeImageList
+            Assert.Equal(2, images.Images.Count)
+            For Each item As ListViewItem In pick.ListView_Pic.Items
+                Assert.Equal(item.Text, Path.GetFileName(images.Images.Keys(item.ImageIndex)))
+            Next
+        Finally
+            pick.Close()
+        End Try
+    End Sub
 End Class
