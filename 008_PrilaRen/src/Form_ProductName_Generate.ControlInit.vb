@@ -70,7 +70,7 @@ Partial Public Class Form_ProductName_Generate
         GroupBox_control.Text = "控制形式"
         RadioButton_Integrated.Text = "一体式"
         RadioButton_Seperate.Text = "分体式"
-        Label_Mask_Housing.Text = "网罩/外壳类型"
+        Label_Housing_Mask_EC.Text = "网罩/外壳类型"
         Label_OutletSize_EC.Text = "出风口直径"
     End Sub
 
@@ -147,7 +147,7 @@ Partial Public Class Form_ProductName_Generate
         ComboBox_Wheel_Attach.Enabled = False
 
         '风向/风轮特征
-        ComboBox_Direction_Rotation.Text = "风向/风轮特征"
+        Label_Direction_Rotation.Text = "风向/风轮特征"
         ComboBox_Direction_Rotation.Enabled = False
         ComboBox_Direction_Rotation.Items.Clear()
 
