@@ -57,12 +57,12 @@ Partial Public Class Form_ProductName_Generate
 
         End If
 
-        If Len(TextBox_Size.Text.Trim) = 0 Then
+        If Len(TextBox_Size.Text.Trim) = 0 OrElse Not IsNumeric(TextBox_Size.Text.Trim) Then
             MsgBox("请输入" + Label_Size_AC.Text, MsgBoxStyle.OkOnly)
             TextBox_Size.Focus()
             Return Nothing
         Else
-            SizeStr = TextBox_Size.Text
+            SizeStr = TextBox_Size.Text.Trim
         End If
 
         If ComboBox_ProductType.SelectedIndex < 0 Then
@@ -226,7 +226,7 @@ Partial Public Class Form_ProductName_Generate
             TextBox_Size_EC.Focus()
             Return ""
         Else
-            SizeStr = TextBox_Size_EC.Text
+            SizeStr = TextBox_Size_EC.Text.Trim
         End If
 
 
@@ -238,7 +238,7 @@ Partial Public Class Form_ProductName_Generate
                 TextBox_OutletSize_EC.Focus()
                 Return ""
             Else
-                SizeStr = String.Concat(SizeStr, "T", TextBox_OutletSize_EC.Text)
+                SizeStr = String.Concat(SizeStr, "T", TextBox_OutletSize_EC.Text.Trim)
             End If
         End If
 
@@ -395,9 +395,8 @@ Partial Public Class Form_ProductName_Generate
                 m_ProductInfo.BaseInfo.ProductSize = CType(SizeStr, Integer)
             Else
                 ' A size with an outlet part, e.g. "250T100", is not numeric, so the product size
-                ' is taken from its first three characters: 250. This relies on the base size
-                ' being exactly three digits. "90T50" would give "90T", and the cast would throw.
-                m_ProductInfo.BaseInfo.ProductSize = CType(Mid(SizeStr, 1, 3), Integer)
+                ' is taken from the part before the "T": 250.
+                m_ProductInfo.BaseInfo.ProductSize = CType(Split(SizeStr, "T")(0), Integer)
             End If
             m_ProductInfo.BaseInfo.Pole = CType(PoleStr, Integer)
 
