@@ -56,6 +56,7 @@ Partial Public Class Form_ProductName_Generate
 
                 ' The housing code is the text before the colon. When it is neither H nor Q, the
                 ' list stays empty but enabled.
+                If ComboBox_Blade_Wheel_Housing.SelectedItem Is Nothing Then Exit Select
                 strTemp = Split(ComboBox_Blade_Wheel_Housing.SelectedItem.ToString, ":")
 
                 If strTemp(0) = "H" Then
@@ -238,8 +239,9 @@ Partial Public Class Form_ProductName_Generate
             If MsgBox("产品型号已添加至产品库，你想要马上编辑产品信息吗？" & vbNewLine &
                       "(新增产品ID=" & iResult & ")", MsgBoxStyle.YesNo) = vbYes Then
 
-                Dim oDialog As New Dialog_ProductEdit(m_ProductInfo, Nothing)
-                oDialog.ShowDialog()
+                Using oDialog As New Dialog_ProductEdit(m_ProductInfo, Nothing)
+                    oDialog.ShowDialog()
+                End Using
             End If
 
         Else
