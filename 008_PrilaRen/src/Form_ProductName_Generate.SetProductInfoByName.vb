@@ -419,8 +419,8 @@ Partial Public Class Form_ProductName_Generate
                 End Select     '电源类型
             End If
 
-            If IsNumeric(sName_list_EC(3)) = True Then
-                ProductInfo.BaseInfo.ProductSize = CInt(sName_list_EC(3))  '特征尺寸
+            If IsNumeric(Microsoft.VisualBasic.Left(sName_list_EC(3), 3)) = True Then
+                ProductInfo.BaseInfo.ProductSize = CInt(Microsoft.VisualBasic.Left(sName_list_EC(3), 3))  '特征尺寸
             Else
                 ErrInfo = "特征尺寸无法识别"
                 Return -1
@@ -466,9 +466,13 @@ Partial Public Class Form_ProductName_Generate
                         ErrInfo = "风叶类型无法识别"
                         Return -1
                 End Select
-                ' CInt runs here without a numeric check, so a letter or an empty field raises
-                ' InvalidCastException to the caller.
-                ProductInfo.BaseInfo.BladesCount = CInt(sName_list_EC(7))  '叶片数量
+                ' A letter or an empty field is rejected before CInt runs.
+                If IsNumeric(sName_list_EC(7)) = True Then
+                    ProductInfo.BaseInfo.BladesCount = CInt(sName_list_EC(7))  '叶片数量
+                Else
+                    ErrInfo = "叶片数量无法识别"
+                    Return -1
+                End If
                 ' Axial EC names use B/S here, but the duct and "L" branches use A/B, so "B" means
                 ' 0 here and 1 there. AC names take B or L for 0 and S or R for 1.
                 Select Case sName_list_EC(8)                           '风向/旋向
@@ -481,8 +485,8 @@ Partial Public Class Form_ProductName_Generate
                         Return -1
                 End Select
                 ' Letters A and C to L give controller 1, and M, N and P to X give controller 2.
-                ' Both runs map to the same MaskType sequence 0, 7, 3, 9, 4, 2, 10, 8, 5, 1, 6. B
-                ' and O are not accepted. A new guard type needs an entry in each run.
+                ' Each guard keeps its MaskType in both runs, as named in the guard list; the
+                ' second run puts W (MaskType 10) after V. B and O are not accepted.
                 Select Case sName_list_EC(9)                           '控制器/网罩类型
                     Case "A"
                         ProductInfo.BaseInfo.Controler = 1

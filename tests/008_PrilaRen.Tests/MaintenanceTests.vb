@@ -248,6 +248,39 @@ Public Class MaintenanceTests
     End Sub
 
     <Fact>
+    Public Sub RoundDuctModelWithItsOutletSizeIsAdded()
+        Dim was As Object = g_VerType
+        Dim gen As Form_ProductName_Generate = Nothing
+        Try
+            g_VerType = "Admin"
+            gen = New Form_ProductName_Generate
+            gen.Show()
+            gen.TabControl_Name.SelectedTab = gen.TabPage_EC_DC
+            Pick(gen.ComboBox_Poles_EC, "4")
+            Pick(gen.ComboBox_Supply_EC, "E")
+            gen.TextBox_Size_EC.Text = "250"
+            Pick(gen.ComboBox_ProductFunc, "P")
+            Pick(gen.ComboBox_ProductType_EC, "G")
+            gen.RadioButton_Integrated.Checked = True
+            Pick(gen.ComboBox_Blade_Wheel_Housing, "Y")
+            ' A round duct outlet asks for its diameter, joined to the size with "T".
+            gen.TextBox_OutletSize_EC.Text = "100"
+            Pick(gen.ComboBox_Blades_Inlet_EC, "D")
+            Pick(gen.ComboBox_Direction_Rotation_EC, "A")
+            Pick(gen.ComboBox_Housing_MASK_EC, "Y")
+            gen.TextBox_DesignCode_EC.Text = "01"
+            gen.Button_generate.PerformClick()
+            Assert.Equal("ECF(K)4E250T100-PGYDAY01", gen.TextBox_result.Text)
+            gen.Button_AddProduct.PerformClick()
+            ' The size is the part before the "T".
+            Assert.Equal("EC#250#7", Rows("select [MotorType],[Size],[ProductType] from FanInfo where [ProductName]='ECF(K)4E250T100-PGYDAY01'"))
+        Finally
+            If gen IsNot Nothing Then gen.Close()
+            g_VerType = was
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ProductAddedFromTheGeneratorOpensInTheEditorWithItsSupply()
         Dim was As Object = g_VerType
         Dim gen As Form_ProductName_Generate = Nothing
