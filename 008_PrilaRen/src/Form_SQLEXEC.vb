@@ -22,7 +22,7 @@ Public Class Form_SQLEXEC
         Dim res As Integer
 
         _CMD.CMDStr = RichTextBox_SQLCMD.Text.Trim
-        If RichTextBox_SQLCMD.Text = "" Then Exit Sub
+        If _CMD.CMDStr = "" Then Exit Sub
         '判断命令类型
         If RadioButton_Select.Checked Then
             _CMD.CMDType = 0
@@ -85,6 +85,8 @@ Public Class Form_SQLEXEC
         Try
             _response.ReturnValue = Class_MZProduct.EXEC_CMD(e.Argument.CMDType, e.Argument.CMDStr, resultStr, ErrInfoStr)
         Catch exp As Exception
+            _response.ReturnValue = -1
+            ErrInfoStr.Append(exp.Message)
             MsgBox(exp.Message)
         End Try
 
