@@ -378,7 +378,7 @@ Partial Public Class Form_Spec
                 Curve.LegendText = TestInfo.Voltage & "V " & TestInfo.Frequency & "Hz"
             End If
         ElseIf (MotorType = "EC" Or MotorType = "DC") Then
-            If IsNumeric(Val(TestInfo.Connection)) Then
+            If IsNumeric(TestInfo.Connection) Then
                 Curve.LegendText = "+" & TestInfo.Connection & "V"
             Else
                 Curve.LegendText = "undefine"
@@ -416,7 +416,7 @@ Partial Public Class Form_Spec
             l_NewSeries.XValueType = DataVisualization.Charting.ChartValueType.UInt32
             l_NewSeries.IsValueShownAsLabel = False
             ' The first test gets marker value 2 (Circle), the second 3 (Diamond), and so on.
-            l_NewSeries.MarkerStyle = 2 + I '标记类型
+            l_NewSeries.MarkerStyle = 2 + (I Mod 8) '标记类型
             l_NewSeries.MarkerSize = 3
             l_NewSeries.IsVisibleInLegend = True
             Chart_AirFlow.Series.Add(l_NewSeries)
@@ -462,7 +462,7 @@ Partial Public Class Form_Spec
             l_NewSeries.Color = LineColorSet(I Mod 8)
             l_NewSeries.XValueType = DataVisualization.Charting.ChartValueType.UInt32
             l_NewSeries.IsValueShownAsLabel = False
-            l_NewSeries.MarkerStyle = 2 + I '标记类型
+            l_NewSeries.MarkerStyle = 2 + (I Mod 8) '标记类型
             l_NewSeries.MarkerSize = 3
             l_NewSeries.IsVisibleInLegend = True
             Chart_Power.Series.Add(l_NewSeries)
@@ -506,7 +506,7 @@ Partial Public Class Form_Spec
             l_NewSeries.Color = LineColorSet(I Mod 8)
             l_NewSeries.XValueType = DataVisualization.Charting.ChartValueType.UInt32
             l_NewSeries.IsValueShownAsLabel = False
-            l_NewSeries.MarkerStyle = 2 + I '标记类型
+            l_NewSeries.MarkerStyle = 2 + (I Mod 8) '标记类型
             l_NewSeries.MarkerSize = 3
             l_NewSeries.IsVisibleInLegend = True
             Chart_Eff.Series.Add(l_NewSeries)
@@ -650,6 +650,7 @@ Partial Public Class Form_Spec
             l_SearchResult = Class_Function.DPCalcByNearCurve(l_AirFlow, l_Pressure,
                                                                             l_TempForm.m_FanTestData_density, l_TempForm.m_TestInfoData_Density,
                                                                             l_TechParas_Customize, l_TechParas, l_Temp_TestDescription, m_FanData.ProductInfo.BaseInfo.ProductType)
+            l_TempForm.Dispose()
             ' Only results -1 and -2 clear l_TechParas to Nothing. Other results keep the values
             ' DPCalcByNearCurve left.
             If l_SearchResult < 0 Then
@@ -710,6 +711,7 @@ Partial Public Class Form_Spec
         ' The "saved to" text is shown whatever StdSpec_GeneratePDF returned.
         StatusText.Text = LangConv("Form_SPec", "1740", "") & Export_StdSpec  '文档已保存至
         Application.DoEvents()
+        l_ExportDoc_Form.Dispose()
         l_ExportDoc_Form = Nothing
 
         Me.Cursor = Cursors.Default
@@ -751,6 +753,7 @@ Partial Public Class Form_Spec
             l_SearchResult = Class_Function.DPCalcByNearCurve(l_AirFlow, l_Pressure,
                                                                             l_TempForm.m_FanTestData_density, l_TempForm.m_TestInfoData_Density,
                                                                             l_TechParas_Customize, l_TechParas, l_Temp_TestDescription, m_FanData.ProductInfo.BaseInfo.ProductType)
+            l_TempForm.Dispose()
             If l_SearchResult < 0 Then
                 If l_SearchResult = -1 Then
                     StatusText.Text = LangConv("Form_Curve", "1152", "") '查找的工况点超出下界
@@ -782,6 +785,7 @@ Partial Public Class Form_Spec
         Else
             StatusText.Text = ("Ready")
         End If
+        l_ExportDoc_Form.Dispose()
         Me.Cursor = Cursors.Default
     End Function
 
@@ -905,6 +909,7 @@ Partial Public Class Form_Spec
         If IsNothing(FanData) Then
             MsgBox("Undefined product information!")
             Me.Close()
+            Exit Sub
         End If
         m_FanData = FanData
         m_ProductInfo = FanData.ProductInfo
@@ -931,6 +936,7 @@ Partial Public Class Form_Spec
         If IsNothing(m_ProductInfo) Then
             MsgBox(LangConv("Form_Spec", "1682", ""))            '请先确认产品型号已定义！
             Me.Close()
+            Exit Sub
         End If
 
         ' ProductID is padded to six digits, so 42 shows as "000042".
@@ -1058,6 +1064,8 @@ Partial Public Class Form_Spec
         ' the image is alive.
         m_Form.PictureBox_Photo.Image = Image.FromFile(m_ProductInfo.Drawing)
         m_Form.ShowDialog()
+        m_Form.PictureBox_Photo.Image.Dispose()
+        m_Form.Dispose()
     End Sub
 
 #Region "输出文档"
@@ -1079,6 +1087,7 @@ Partial Public Class Form_Spec
             Dim m_CurveSpeedForm As Form_Curve = New Form_Curve(m_ProductInfo, m_ProductTestInfoData, l_AirDensity)
             Me.Cursor = Cursors.Default
             m_CurveSpeedForm.ShowDialog()
+            m_CurveSpeedForm.Dispose()
         End If
     End Sub
 
