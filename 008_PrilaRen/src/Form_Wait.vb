@@ -2,12 +2,14 @@ Public Class Form_Wait
     Public m_Location As New Point
     Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
         Static i As Integer = 0
-        Dim pic(4) As System.Drawing.Image
+        Static pic(4) As System.Drawing.Image
 
-        pic(0) = My.Resources.ANI1
-        pic(1) = My.Resources.ANI2
-        pic(2) = My.Resources.ANI3
-        pic(3) = My.Resources.ANI4
+        If pic(0) Is Nothing Then
+            pic(0) = My.Resources.ANI1
+            pic(1) = My.Resources.ANI2
+            pic(2) = My.Resources.ANI3
+            pic(3) = My.Resources.ANI4
+        End If
 
         Me.PictureBox1.Image = pic(i)
         ' Static index persists between ticks and wraps 0 to 3, one frame per default 100 ms tick.
