@@ -465,8 +465,10 @@ Public Class Form_import
             If g_MZFan.AddTestInfo(TestInfoData.TestInfo, ErrMsg) Then
                 For i As Integer = 0 To TestInfoData.TestData.GetUpperBound(0)
                     ' This returns at the first row that fails. Rows already added and the new
-                    ' TestInfo are not removed here, and m_ImportedOK stays False.
+                    ' TestInfo are removed here, and m_ImportedOK stays False.
                     If Not g_MZFan.AddTestData(TestInfoData.TestData(i), ErrMsg) Then
+                        MsgBox(ErrMsg.ToString)
+                        g_MZFan.DelTestInfoByID(TestInfoData.TestInfo.TestID, ErrMsg)
                         Return False
                     End If
                 Next
