@@ -362,15 +362,7 @@ Partial Public Class Form_Curve
                     ' no background was measured, the defaults are filled in first, as for inlet
                     ' levels.
                     If TestInfoData(i).TestInfo.Lp_B.LA = 0 Then
-                        TestInfoData(i).TestInfo.Lp_B.L_Octave.F63 = m_DefaultBGLp.L_Octave.F63
-                        TestInfoData(i).TestInfo.Lp_B.L_Octave.F125 = m_DefaultBGLp.L_Octave.F125
-                        TestInfoData(i).TestInfo.Lp_B.L_Octave.F250 = m_DefaultBGLp.L_Octave.F250
-                        TestInfoData(i).TestInfo.Lp_B.L_Octave.F500 = m_DefaultBGLp.L_Octave.F500
-                        TestInfoData(i).TestInfo.Lp_B.L_Octave.F1000 = m_DefaultBGLp.L_Octave.F1000
-                        TestInfoData(i).TestInfo.Lp_B.L_Octave.F2000 = m_DefaultBGLp.L_Octave.F2000
-                        TestInfoData(i).TestInfo.Lp_B.L_Octave.F4000 = m_DefaultBGLp.L_Octave.F4000
-                        TestInfoData(i).TestInfo.Lp_B.L_Octave.F8000 = m_DefaultBGLp.L_Octave.F8000
-                        TestInfoData(i).TestInfo.Lp_B.LA = m_DefaultBGLp.LA
+                        TestInfoData(i).TestInfo.Lp_B = m_DefaultBGLp
                     End If
                     If TestInfoData(i).TestInfo.Lp_B.LA > 0 Then
                         TestInfoData(i).TestData(j).Lp_Out = BGOctaveCorrection(TestInfoData(i).TestData(j).Lp_Out, TestInfoData(i).TestInfo.Lp_B)
