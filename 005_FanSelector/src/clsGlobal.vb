@@ -23,6 +23,28 @@ Public Class clsGlobal
         form.Show()
         form.BringToFront()
     End Sub
+    ''' <summary>
+    ''' Disposes the controls inside parent, and with each HoverButton the font and images it was
+    ''' given, before a list of buttons is built again.
+    ''' </summary>
+    Public Shared Sub DisposeChildControls(ByVal parent As Control)
+        For i As Integer = parent.Controls.Count - 1 To 0 Step -1
+            Dim ctl As Control = parent.Controls(i)
+            DisposeChildControls(ctl)
+            Dim btn As HoverButton = TryCast(ctl, HoverButton)
+            If btn IsNot Nothing Then
+                Dim fnt As Font = btn.Font
+                Dim imgs As Drawing.Image() = {btn.NormalImage, btn.HoverImage, btn.DownImage}
+                btn.Dispose()
+                If fnt IsNot Nothing Then fnt.Dispose()
+                For Each img As Drawing.Image In imgs
+                    If img IsNot Nothing Then img.Dispose()
+                Next
+            Else
+                ctl.Dispose()
+            End If
+        Next
+    End Sub
     Public Shared Function ConvertLineBreaks(ByVal text As String) As String
         ' Direction depends only on whether "<br />" appears, so text holding both forms is only
         ' converted to plain text. Null text throws here.

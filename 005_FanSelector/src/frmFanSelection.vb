@@ -95,23 +95,7 @@ Public Class frmFanSelection
 
     End Sub
     Private Sub Search()
-        Do While scrollResults.Controls.Count > 0
-            Dim c As Control = scrollResults.Controls(0)
-            Dim hb As HoverButton = TryCast(c, HoverButton)
-            Dim imgs() As Image = Nothing
-            Dim fnt As Font = Nothing
-            If hb IsNot Nothing Then
-                imgs = New Image() {hb.NormalImage, hb.HoverImage, hb.DownImage}
-                fnt = hb.Font
-            End If
-            c.Dispose()
-            If imgs IsNot Nothing Then
-                For Each img As Image In imgs
-                    If img IsNot Nothing Then img.Dispose()
-                Next
-            End If
-            If fnt IsNot Nothing Then fnt.Dispose()
-        Loop
+        clsGlobal.DisposeChildControls(scrollResults)
         scrollResults.Controls.Clear()
 
         Dim arr As New ArrayList

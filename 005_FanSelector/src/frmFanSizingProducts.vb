@@ -42,8 +42,8 @@ Public Class frmFanSizingProducts
     Public Sub ReloadProducts()
         ' The lists are rebuilt on every reload, so clearing first keeps buttons from being added
         ' twice.
-        DisposeChildControls(pnlFanGroups)
-        DisposeChildControls(pnlFanGroupCategory)
+        clsGlobal.DisposeChildControls(pnlFanGroups)
+        clsGlobal.DisposeChildControls(pnlFanGroupCategory)
         pnlFanGroups.Controls.Clear()
         pnlFanGroupCategory.Controls.Clear()
 
@@ -124,26 +124,6 @@ Public Class frmFanSizingProducts
                 End Using
             End Using
         End Using
-    End Sub
-
-    Private Sub DisposeChildControls(ByVal parent As Control)
-        For i As Integer = parent.Controls.Count - 1 To 0 Step -1
-            Dim ctl As Control = parent.Controls(i)
-            DisposeChildControls(ctl)
-            Dim btn As HoverButton = TryCast(ctl, HoverButton)
-            If btn IsNot Nothing Then
-                Dim fnt As Font = btn.Font
-                Dim imgs As Image() = {btn.NormalImage, btn.HoverImage, btn.DownImage}
-                RemoveHandler btn.Click, AddressOf button_Click
-                btn.Dispose()
-                If fnt IsNot Nothing Then fnt.Dispose()
-                For Each img As Image In imgs
-                    If img IsNot Nothing Then img.Dispose()
-                Next
-            Else
-                ctl.Dispose()
-            End If
-        Next
     End Sub
 
     Private Sub frmFanSizingProducts_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
