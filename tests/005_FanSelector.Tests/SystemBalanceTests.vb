@@ -37,6 +37,19 @@ Public Class SystemBalanceTests
         Screen.btnApplySelection.PerformClick()
     End Sub
 
+    ''' <summary>The base fan at 0.8 m³/s and 600 Pa, and an interest point added at 0.6 m³/s and 500 Pa.</summary>
+    Private Shared Function AddPoint(ByVal Screen As frmSystemBalance) As RALVOTROFan
+        Apply(Screen, 0.8, 600)
+        Screen.btnAddInterestPoint.PerformClick()
+        Dim editor As frmInterestPoints = Program.Forms.frmInterestPoints
+        Program.Pump(Function() editor.Visible)
+        editor.txtVolume.EditValue = 0.6
+        editor.txtPressure.EditValue = 500.0
+        editor.btnApply.PerformClick()
+        Program.Pump(Function() editor.IsDisposed)
+        Return CType(Screen.SystemBalance.InterestPoints(0), RALVOTROFan)
+    End Function
+
     Private Shared Function Curve(ByVal Screen As frmSystemBalance, ByVal Tag As String) As CurveItem
         Dim index As Integer = Screen.chtSystemBalance.GraphPane.CurveList.IndexOfTag(Tag)
         Return If(index < 0, Nothing, Screen.chtSystemBalance.GraphPane.CurveList(index))
@@ -206,21 +219,13 @@ Public Class SystemBalanceTests
     <Fact>
     Public Sub AnInterestPointTakesThePowerUnitChosenForIt()
         Dim screen As frmSystemBalance = Open()
-        Apply(screen, 0.8, 600)
-        screen.btnAddInterestPoint.PerformClick()
-        Dim editor As frmInterestPoints = Program.Forms.frmInterestPoints
-        Program.Pump(Function() editor.Visible)
-        editor.txtVolume.EditValue = 0.6
-        editor.txtPressure.EditValue = 500.0
-        editor.btnApply.PerformClick()
-        Program.Pump(Function() editor.IsDisposed)
-        Dim point As RALVOTROFan = CType(screen.SystemBalance.InterestPoints(0), RALVOTROFan)
+        Dim point As RALVOTROFan = AddPoint(screen)
         Dim node As DevExpress.XtraTreeList.Nodes.TreeListNode = screen.tlInterestPoints.Nodes(0)
         Dim kW As Double = point.SelectionPower
 
         screen.tlInterestPoints.FocusedNode = node
         screen.btnEditInterestPoint.PerformClick()
-        editor = Program.Forms.frmInterestPoints
+        Dim editor As frmInterestPoints = Program.Forms.frmInterestPoints
         Program.Pump(Function() editor.Visible)
         editor.cmbPowerUnit.EditValue = 1S
         editor.btnApply.PerformClick()
@@ -239,15 +244,7 @@ Public Class SystemBalanceTests
     <Fact>
     Public Sub AUnitChangeRedrawsTheInterestPointCurves()
         Dim screen As frmSystemBalance = Open()
-        Apply(screen, 0.8, 600)
-        screen.btnAddInterestPoint.PerformClick()
-        Dim editor As frmInterestPoints = Program.Forms.frmInterestPoints
-        Program.Pump(Function() editor.Visible)
-        editor.txtVolume.EditValue = 0.6
-        editor.txtPressure.EditValue = 500.0
-        editor.btnApply.PerformClick()
-        Program.Pump(Function() editor.IsDisposed)
-        Dim point As RALVOTROFan = CType(screen.SystemBalance.InterestPoints(0), RALVOTROFan)
+        Dim point As RALVOTROFan = AddPoint(screen)
         For Each change As Action In {Sub() screen.cmbVolumeUnit.EditValue = 1S, Sub() screen.cmbPressureUnit.EditValue = 1S,
                                       Sub() screen.cmbVolumeUnit.EditValue = 0S, Sub() screen.cmbPressureUnit.EditValue = 0S}
             change()

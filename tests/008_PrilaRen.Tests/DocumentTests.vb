@@ -165,6 +165,14 @@ Public Class DocumentTests
         Dim stored As New Class_MZProduct.PackSpecData_EC
         g_MZFan.GetPackSpecData_EC("NVP-400-EC", stored)
         Assert.Equal("560", stored.MaxPower)
+        Assert.DoesNotContain("231 VAC", text)
+        ' A second export that changes only the nameplate voltage shows it.
+        m_Answers(GetType(Dialog_ECSpecforPack)) = Sub(f)
+                                                       Dim d As Dialog_ECSpecforPack = CType(f, Dialog_ECSpecforPack)
+                                                       d.TextBox_Nvoltage.Text = "231 VAC"
+                                                       d.OK_Button.PerformClick()
+                                                   End Sub
+        Assert.Contains("231 VAC", ExportFromSpec("NVP-400-EC", 3, "_ECPackSpec", charts))
         ' The pack spec is refused for other motors.
         Dim ac As New Form_Spec(ProductData("NVA-350-4E"))
         ac.Show()
@@ -172,27 +180,6 @@ Public Class DocumentTests
         ac.Button_ExportDoc.PerformClick()
         ac.Close()
         Assert.Contains("This specification is only for EC.", m_Messages.Last())
-    End Sub
-
-    <Fact>
-    Public Sub ECPackSpecShowsTheNamePlateRatingsEditedInTheDialog()
-        g_VerType = "Admin"
-        ' The first export stores the required maxima; the second changes only the nameplate voltage.
-        m_Answers(GetType(Dialog_ECSpecforPack)) = Sub(f)
-                                                       Dim d As Dialog_ECSpecforPack = CType(f, Dialog_ECSpecforPack)
-                                                       d.TextBox_MaxCurrent.Text = "2.6 A"
-                                                       d.TextBox_MaxPower.Text = "560 W"
-                                                       d.TextBox_MaxSpeed.Text = "2500 r/min"
-                                                       d.OK_Button.PerformClick()
-                                                   End Sub
-        Dim charts As Integer
-        Assert.DoesNotContain("231 VAC", ExportFromSpec("NVP-400-EC", 3, "_ECPackSpec", charts))
-        m_Answers(GetType(Dialog_ECSpecforPack)) = Sub(f)
-                                                       Dim d As Dialog_ECSpecforPack = CType(f, Dialog_ECSpecforPack)
-                                                       d.TextBox_Nvoltage.Text = "231 VAC"
-                                                       d.OK_Button.PerformClick()
-                                                   End Sub
-        Assert.Contains("231 VAC", ExportFromSpec("NVP-400-EC", 3, "_ECPackSpec", charts))
     End Sub
 
     <Fact>
