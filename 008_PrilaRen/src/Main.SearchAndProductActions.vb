@@ -424,10 +424,10 @@ Partial Public Class Main
                 OrthoWnd.Show()
             End If
 
-            Cursor = Cursors.Default
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
+        Cursor = Cursors.Default
 
     End Sub
 
