@@ -101,10 +101,9 @@ Partial Public Class Main
         End If
 
         If CheckBox_Size.Checked = True Then
-            If IsNumeric(TextBox_MinSize.Text.Trim()) Then
-                ' IsNumeric also accepts text such as "-5" or "1.5". CUInt throws on the negative
-                ' one and rounds the fractional one, and nothing in this method catches the
-                ' exception.
+            If IsNumeric(TextBox_MinSize.Text.Trim()) AndAlso CDbl(TextBox_MinSize.Text.Trim()) >= 0 Then
+                ' IsNumeric also accepts text such as "-5" or "1.5". A negative value is treated
+                ' as invalid input, and CUInt rounds the fractional one.
                 tmpMinSizeLimit = CUInt(TextBox_MinSize.Text.Trim())
             Else
                 MsgBox(LangConv("Main", "0127"))
@@ -113,7 +112,7 @@ Partial Public Class Main
                 Return ("Error")
             End If
 
-            If IsNumeric(TextBox_MaxSize.Text.Trim()) Then
+            If IsNumeric(TextBox_MaxSize.Text.Trim()) AndAlso CDbl(TextBox_MaxSize.Text.Trim()) >= 0 Then
                 tmpMaxSizeLimit = CUInt(TextBox_MaxSize.Text.Trim())
             Else
                 MsgBox(LangConv("Main", "0128"))

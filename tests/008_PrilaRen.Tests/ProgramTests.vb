@@ -129,6 +129,34 @@ Public Class ProgramTests
     End Sub
 
     <Fact>
+    Public Sub NegativeSizeLimitIsRefusedWithAHint()
+        Start()
+        Dim shown As New List(Of String)
+        Dim answer As New Timer With {.Interval = 100}
+        AddHandler answer.Tick, Sub()
+                                    For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(b) b.GetType().Name = "MessageBoxForm").ToList()
+                                        shown.Add(MessageText(f))
+                                        f.Close()
+                                    Next
+                                End Sub
+        answer.Start()
+        Try
+            g_MainWin.Button_ClearQuery.PerformClick()
+            g_MainWin.CheckBox_Size.Checked = True
+            g_MainWin.TextBox_MinSize.Text = "-5"
+            g_MainWin.TextBox_MaxSize.Text = "300"
+            g_MainWin.Button_Query.PerformClick()
+            g_MainWin.TextBox_MinSize.Text = "250"
+            g_MainWin.TextBox_MaxSize.Text = "-300"
+            g_MainWin.Button_Query.PerformClick()
+            Assert.Equal({Class_LanguageString.LangConv("Main", "0127"), Class_LanguageString.LangConv("Main", "0128")}, shown)
+        Finally
+            answer.Stop()
+            g_MainWin.Button_ClearQuery.PerformClick()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub SearchByDutyPointWithAndWithoutDensityCorrection()
         Start()
         g_MainWin.Button_ClearQuery.PerformClick()
