@@ -67,9 +67,10 @@ Partial Public Class Main
                 End If
 
             Case "GetTestData" '不显示曲线
+                e.Result = menuText + ":"
                 If (MyGlobal.g_MZFan.GetProductInfoByName(proName, m_SelectedFanData.ProductInfo, errInfo) > 0) Then
                     '基本信息检索成功
-                    e.Result = MyGlobal.g_MZFan.GetProductTestInfoData(proName, m_SelectedFanData.ProductInfo.BaseInfo.ProductType, m_SelectedFanData.TestInfoData, errInfo)
+                    e.Result &= MyGlobal.g_MZFan.GetProductTestInfoData(proName, m_SelectedFanData.ProductInfo.BaseInfo.ProductType, m_SelectedFanData.TestInfoData, errInfo)
                 Else
                     '未检索到基本信息
                     e.Result &= "NG"
@@ -144,7 +145,7 @@ Partial Public Class Main
                     PassForm.Label_Hint.Text = Class_LanguageString.LangConv("Main", "0087", "")
                     PassForm.PassConfirm = "mz2018"
                     If (Not PassForm.ShowDialog() = Windows.Forms.DialogResult.OK) Then
-                        Return
+                        Exit Select
                     End If
                     g_AdminConfirmed = True
                 End If

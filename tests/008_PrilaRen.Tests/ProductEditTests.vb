@@ -318,6 +318,23 @@ Public Class ProductEditTests
     End Sub
 
     <Fact>
+    Public Sub CancelledPasswordForACheckedProductLeavesTheWaitCursorOff()
+        SelectInList("NVP-450-EC")
+        AnswerPassword(Nothing)
+        Dim done As Boolean = False
+        Dim completed As ComponentModel.RunWorkerCompletedEventHandler = Sub() done = True
+        AddHandler g_MainWin.BGW_ReadData.RunWorkerCompleted, completed
+        Try
+            g_MainWin.EditProductInfo()
+            ProgramTests.Pump(Function() done)
+            Assert.Same(Cursors.Default, g_MainWin.Cursor)
+            Assert.False(Application.OpenForms.OfType(Of Dialog_ProductEdit)().Any())
+        Finally
+            RemoveHandler g_MainWin.BGW_ReadData.RunWorkerCompleted, completed
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub WrongPasswordLeavesTheProductUnchecked()
         Dim ed As Dialog_ProductEdit = OpenEditor("NVF-160-4E")
         Try
