@@ -19,9 +19,9 @@ Public Class Startup
         '-------------------完成多国语言初始化-------------------------
         '-------------------采用非缺省值初始化数据库路径--------------
         If InStr(g_UserDefaultDB, ".\") > 0 Then
-            ' Every ".\" is replaced. For example, ".\db\fan.mdb" becomes the startup folder
+            ' The path is resolved against the startup folder. For example, ".\db\fan.mdb" becomes the startup folder
             ' followed by "\db\fan.mdb".
-            g_UserDefaultDB = Replace(g_UserDefaultDB, ".\", Application.StartupPath & "\")
+            g_UserDefaultDB = System.IO.Path.GetFullPath(System.IO.Path.Combine(Application.StartupPath, g_UserDefaultDB))
         End If
         If g_UserDefaultDB = "\\LocalDefault" Then
             g_UserDefaultDB = g_SystemDefaultDB
@@ -112,6 +112,8 @@ Public Class Startup
         Catch ex As Exception
             g_RemoteNetwork = False
         End Try
+        tmpWebClient.Dispose()
+        tmpPingSender.Dispose()
     End Sub
     '-----------询问用户是否要更新，不询问使用哪个UpdateFrom------------
     Private Sub UpdateAutoSelect()
@@ -264,6 +266,10 @@ Public Class Startup
     End Sub
 
     Private Sub BGW_Prepare_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BGW_Prepare.RunWorkerCompleted
+        If e.Error IsNot Nothing Then
+            MsgBox(e.Error.Message, MsgBoxStyle.Critical)
+            End
+        End If
         ' g_MainWin must already be set when the worker finishes; otherwise startup stops here
         ' before the two-second wait.
         If IsNothing(g_MainWin) Then

@@ -283,6 +283,23 @@ Public Class ProgramTests
     End Sub
 
     <Fact>
+    Public Sub ConfiguredCollectionPathThroughAParentFolderIsOpened()
+        Start()
+        Dim keep As String = g_UserDefaultDB
+        Dim err As New StringBuilder(4000)
+        Try
+            ' The shipped collection, relative to the program's folder, as "..\...\data\MZFan.db".
+            g_UserDefaultDB = Uri.UnescapeDataString(New Uri(Application.StartupPath & "/").MakeRelativeUri(New Uri(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data", "MZFan.db"))).ToString()).Replace("/", "\")
+            Assert.StartsWith("..\", g_UserDefaultDB)
+            GetType(Startup).GetMethod("GloabalInitial", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(New Startup, Nothing)
+            Assert.True(Class_MZProduct.SET_DBPATHNAME(g_UserDefaultDB, err) = 0, err.ToString())
+        Finally
+            g_UserDefaultDB = keep
+            Class_MZProduct.SET_DBPATHNAME(g_SystemDefaultDB, err)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub AnotherCollectionIsOpenedFromTheSettingsMenu()
         Start()
         Dim first As String = g_CurrentDBName
