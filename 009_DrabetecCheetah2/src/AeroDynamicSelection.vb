@@ -229,8 +229,8 @@ Public Class AeroDynamicSelection
 
     ''' <summary>
     ''' Fills Curve.KfR only when the accessories use a K factor. Otherwise KfR stays Nothing
-    ''' and every point counts as 1. Each point is scaled with Fan.Diameter and
-    ''' Fan.SelectionSpeed, and the loss uses Fan.Area.
+    ''' and every point counts as 1. Each point is scaled with Diameter and
+    ''' Speed, and the loss uses Area.
     ''' </summary>
     Public Sub CalculateKfRProfile(ByVal Fan As Fan, ByVal Curve As Curve, ByVal Diameter As Double, ByVal Speed As Double, ByVal Area As Double)
 
@@ -246,7 +246,7 @@ Public Class AeroDynamicSelection
 
             For c As Integer = 0 To profileLength
 
-                TempKfR(c) = CalculateKfR(Accessories, Curve.Volume(c), Curve.Pressure(c), Curve.Diameter, Curve.Speed, Fan.Area, Fan.Diameter, Fan.SelectionSpeed)
+                TempKfR(c) = CalculateKfR(Accessories, Curve.Volume(c), Curve.Pressure(c), Curve.Diameter, Curve.Speed, Area, Diameter, Speed)
 
             Next
 
@@ -556,6 +556,7 @@ Public Class AeroDynamicSelection
                 Curve.InterceptOK = True
 
                 A_Interception = aeroPressure
+                iVolume = B_V1 + (B_V2 - B_V1) * ((aeroPressure - B_P1) / (B_P2 - B_P1))
 
                 Exit For
 
@@ -1593,6 +1594,7 @@ Public Class AeroDynamicSelection
                         End If
 
                     Case SelectionType.FixedSpeedIndexSpecified, SelectionType.VariableSpeedIndexSpecified
+                        selectedCurve = Nothing
                         If Info.IndexSpecified >= 0 AndAlso Info.IndexSpecified < Fan.Curves.Count Then
 
                             selectedCurve = Fan.Curves.Item(Info.IndexSpecified)
@@ -1666,9 +1668,23 @@ Public Class AeroDynamicSelection
 
                     ' The handler can move selectedCurveIndex. Only Fan.RejectionResult is
                     ' checked afterwards.
+                    Dim priorRejectionResult = Fan.RejectionResult
+                    Dim priorRejectionText = Fan.RejectionText
+                    Fan.RejectionResult = 0
+
                     RaiseEvent StageSeriesIding(Fan, interceptVolume, interceptPressure, selectedCurveIndex)
 
                     If Fan.RejectionResult > 0 Then
+                        selectionData.RejectionText = Fan.RejectionText
+                        selectionData.RejectionResult = Fan.RejectionResult
+                    End If
+
+                    If Not isActiveDutyPoint Then
+                        Fan.RejectionResult = priorRejectionResult
+                        Fan.RejectionText = priorRejectionText
+                    End If
+
+                    If selectionData.RejectionResult > 0 Then
                         SelectionResult = Constants.SelectionResult.Unselected
                         Return SelectionResult
                     End If
@@ -1711,6 +1727,7 @@ Public Class AeroDynamicSelection
 
                 Dim valuePercent As Double
                 Dim pitchAngleSplits As Int32
+                Dim solveAccepted As Boolean = False
 
                 ' The lambda writes accepted results straight into this method's locals, and
                 ' GeneralCurveSolve reads them from there. Constant system and constant
@@ -1934,10 +1951,10 @@ Public Class AeroDynamicSelection
 
                                 ' Brent's return value is not used. Results come from the last
                                 ' delegate call that accepted, and if none accepts, the
-                                ' intercept locals stay at zero.
+                                ' selection is rejected.
                                 Optimisation.Brent(Function(x As Double) As Double
                                                        Dim brentCurve As Curve = Nothing
-                                                       interceptAndInterpolateDelegate.Invoke(BottomCurve, lowerPresCurve, x, brentCurve)
+                                                       If interceptAndInterpolateDelegate.Invoke(BottomCurve, lowerPresCurve, x, brentCurve) Then solveAccepted = True
                                                        Return brentCurve.InterceptDuty
                                                    End Function, lowerPresCurve.PitchAngle1, BottomCurve.PitchAngle1, 0.00000000001, 100)
 
@@ -1965,11 +1982,19 @@ Public Class AeroDynamicSelection
                                     End If
 
                                     If interceptAndInterpolateDelegate(BottomCurve, lowerPresCurve, valuePercent, interpolatedCurve) Then
+                                        solveAccepted = True
                                         Exit For
                                     End If
 
                                 Next
 
+                            End If
+
+                            If Not solveAccepted Then
+                                selectionData.RejectionText = "900 - No Curve Interceptions found"
+                                selectionData.RejectionResult = 900
+                                SelectionResult = Constants.SelectionResult.Unselected
+                                Return SelectionResult
                             End If
 
                         Else
@@ -2338,12 +2363,12 @@ Public Class AeroDynamicSelection
                 selectionData.SelectionDuty = interceptDuty
                 selectionData.SelectionPressureDuty = interceptPressureDuty
 
-                ' Reports the requested duty instead of the intercept. Scaling back from the
-                ' curve's speed and diameter returns it to the duty point's basis.
+                ' Reports the requested duty instead of the intercept. The requested duty is
+                ' already on the duty point's basis.
                 If Info.UseRequestedDutyForCalculations Then
 
-                    selectionData.SelectionVolume = interceptVolume * (selectionData.SelectionSpeed / selectedCurve.Speed) * (Fan.Diameter / selectedCurve.Diameter) ^ 3
-                    selectionData.SelectionPressure = interceptPressure * (selectionData.SelectionSpeed / selectedCurve.Speed) ^ 2 * (Fan.Diameter / selectedCurve.Diameter) ^ 2
+                    selectionData.SelectionVolume = preSelectionVolume
+                    selectionData.SelectionPressure = preSelectionPressure
 
                 End If
 
@@ -2561,7 +2586,7 @@ Public Class AeroDynamicSelection
 
             ' input power in comparison to the output power (fan stall) - also we need to compensate again for the 
             ' pressure which could have forcedly limited the "output power"
-            If Info.MinimumPower > 0 And Info.MinimumPower > selectionData.SelectionInputPower Then
+            If Info.MinimumPower > 0 And selectedCurve.InputPowerCurve AndAlso Info.MinimumPower > selectionData.SelectionInputPower Then
                 selectionData.RejectionText = "1410 - Fan power lower than minimum power filter MIN:" & Info.MinimumPower & " OP:" & selectionData.SelectionInputPower.ToString("F0")
                 selectionData.RejectionResult = 1410
                 SelectionResult = Constants.SelectionResult.Unselected
@@ -2644,7 +2669,7 @@ Public Class AeroDynamicSelection
                 ' at the curve's speed and diameter, using the volume duty limits.
                 Dim SelectionVolumeDuty = (selectedCurve.Pressure(0) / interceptPressure) * 100
 
-                If Math.Ceiling(SelectionVolumeDuty) < Info.MinimumDuty Or Math.Floor(SelectionVolumeDuty) > Info.MaximumDuty Then
+                If Math.Ceiling(SelectionVolumeDuty) < Info.MinimumDuty Or (Info.MaximumDuty > 0 And Math.Floor(SelectionVolumeDuty) > Info.MaximumDuty) Then
                     selectionData.RejectionText = "1001 - Selection Pressure Duty outside of configured tolerence MIN:" & Info.MinimumDuty & " OP:" & SelectionVolumeDuty.ToString("F0") & " MAX:" & Info.MaximumDuty
                     selectionData.RejectionResult = 1001
                     SelectionResult = Constants.SelectionResult.Unselected

@@ -85,4 +85,99 @@ Public Class AeroDynamicSelectionTests
         Assert.InRange(f.SelectionVolume, 2.5, 2.7536746)
         Assert.Equal(112, f.SelectionPressure / f.SelectionVolume ^ 2, 6)
     End Sub
+
+    ' Constant pressure at 850 Pa lies between (3, 800) and (2.5, 900): 2.75 m³/s. The volume
+    ' limits are checked against that volume.
+    <Fact>
+    Public Sub ConstantPressureChecksTheInterceptVolumeAgainstTheLimits()
+        Dim c = MakeCurve(1450, 630)
+        Dim cs As New Curves
+        cs.Add(c)
+        Dim found As Boolean
+        c.MinimumVolume = 1
+        Assert.True(New AeroDynamicSelection().InterceptConstantPressure(c, cs, 2.5, 850, found))
+        Assert.Equal(2.75, c.InterceptVolume, 9)
+        c.MinimumVolume = 0
+        c.MaximumVolume = 2
+        Assert.False(New AeroDynamicSelection().InterceptConstantPressure(c, cs, 2.5, 850, found))
+    End Sub
+
+    <Fact>
+    Public Sub AnIndexOutsideTheCurvesIsRejectedWith955()
+        Dim f = TwoBladeAngles(Constants.InterpolationType.PitchAngleLinear)
+        f.SelectionInformation.SelectionType = Constants.SelectionType.FixedSpeedIndexSpecified
+        f.SelectionInformation.IndexSpecified = 2
+        Assert.Equal(Constants.SelectionResult.Unselected, New AeroDynamicSelection().AerodynamicSelection(f))
+        Assert.Equal(955, f.RejectionResult)
+    End Sub
+
+    ' A stage-idle handler's rejection reaches the fan; a code left on the fan from an earlier
+    ' selection does not reject another duty point, and stays on the fan.
+    <Fact>
+    Public Sub StageIdleRejectionIsKeptAndOldCodesAreNot()
+        Dim f = MakeFan()
+        f.SelectionInformation.CalculateStageIdle = True
+        Dim s As New AeroDynamicSelection
+        AddHandler s.StageSeriesIding, Sub(ByRef Fan As Fan, V As Double, P As Double, ByRef ChosenCurve As Integer)
+                                           Fan.RejectionText = "5000 - Stage idle"
+                                           Fan.RejectionResult = 5000
+                                       End Sub
+        Assert.Equal(Constants.SelectionResult.Unselected, s.AerodynamicSelection(f))
+        Assert.Equal(5000, f.RejectionResult)
+
+        Dim g = MakeFan()
+        g.SelectionInformation.CalculateStageIdle = True
+        g.RejectionResult = 900
+        Dim other As New DutyPoint With {.Volume = 2.5, .Pressure = 700}
+        Assert.Equal(Constants.SelectionResult.Selected, New AeroDynamicSelection().AerodynamicSelection(g, Nothing, other))
+        Assert.Equal(2.753674, other.SelectionData.SelectionVolume, 5)
+        Assert.Equal(900, g.RejectionResult)
+    End Sub
+
+    ' 3 m³/s at 1008 Pa (p = 112 Q²): the 30° curve reaches 2.7536746 (92 %), so no angle up to
+    ' 30° meets the duty.
+    <Fact>
+    Public Sub GeneralCurveSolveWithoutAnAngleMeetingTheDutyIsRejected()
+        Dim f = TwoBladeAngles(Constants.InterpolationType.GeneralCurveSolve)
+        f.SelectionInformation.SelectionType = Constants.SelectionType.FixedSpeedIndexSpecified
+        f.SelectionInformation.IndexSpecified = 0
+        f.SelectionInformation.Volume = 3
+        f.SelectionInformation.Pressure = 1008
+        Assert.Equal(Constants.SelectionResult.Unselected, New AeroDynamicSelection().AerodynamicSelection(f))
+        Assert.Equal(900, f.RejectionResult)
+    End Sub
+
+    ' The 1450 rpm curve is selected; a last curve tested at 1200 rpm does not change the
+    ' requested duty reported.
+    <Fact>
+    Public Sub RequestedDutyIsReportedAsRequested()
+        Dim f = MakeFan()
+        f.Curves.Add(MakeCurve(1200, 630))
+        f.SelectionInformation.SelectionType = Constants.SelectionType.FixedSpeedAbove
+        f.SelectionInformation.UseRequestedDutyForCalculations = True
+        Assert.Equal(Constants.SelectionResult.Selected, New AeroDynamicSelection().AerodynamicSelection(f))
+        Assert.Equal(0, f.SelectionCurveIndex)
+        Assert.Equal(2.5, f.SelectionVolume, 9)
+        Assert.Equal(700, f.SelectionPressure, 6)
+    End Sub
+
+    ' The test curve has no input-power data, so only its power (3.258 kW) meets the filter.
+    <Fact>
+    Public Sub MinimumPowerFilterPassesAFanWithoutInputPowerData()
+        Dim f = MakeFan()
+        f.SelectionInformation.MinimumPower = 1
+        Assert.Equal(Constants.SelectionResult.Selected, New AeroDynamicSelection().AerodynamicSelection(f))
+    End Sub
+
+    ' One point of 2.5 m³/s at 750 Pa against 700 Pa asked is 107 %; a maximum duty of 0 sets no
+    ' limit.
+    <Fact>
+    Public Sub SinglePointFanWithoutMaximumDutyIsSelected()
+        Dim f = MakeFan()
+        f.Curves(0).Volume = {2.5}
+        f.Curves(0).Pressure = {750}
+        f.Curves(0).Power = {3.2}
+        Assert.Equal(Constants.SelectionResult.Selected, New AeroDynamicSelection().AerodynamicSelection(f))
+        Assert.Equal(0, f.RejectionResult)
+    End Sub
 End Class
