@@ -129,10 +129,10 @@ Public Class Conditions
         InletPressureMetric = If((SuppressABSForSuction), Conversion.ChangePressureUnit(Me.InletPressure, Me.PressureUnit, Constants.PressureUnit.puPa, False) * -1, System.Math.Abs(Conversion.ChangePressureUnit(Me.InletPressure, Me.PressureUnit, Constants.PressureUnit.puPa, False) * -1))
         If BarometricPressureOverride = 0 Then
             ' The rounded altitude picks the line. Both lines give 74793 Pa at 2500 m, and 1000 m
-            ' gives 90712.2 Pa. Any rounded altitude outside 0 to 2500, negative ones included,
-            ' uses the second line.
+            ' gives 90712.2 Pa. Any rounded altitude above 2500 uses the second line; negative
+            ' ones use the first line.
             Select Case System.Math.Round(AltitudeMetric)
-                Case 0 To 2500
+                Case Is <= 2500
                     BarometricPressureMetric = 101325 - (AltitudeMetric - 0) * 10.6128
                 Case Else
                     BarometricPressureMetric = 74793 - ((AltitudeMetric - 2500) * 7.999)

@@ -77,6 +77,15 @@ Public Class ConditionsTests
         Assert.Equal(90712.2, c.BarometricPressure, 6)
     End Sub
 
+    ' Below sea level the first line goes on: at -100 m, 101325 + 100 · 10.6128 = 102386.28 Pa, so
+    ' the air is denser than at sea level (1.204 · 102386.28 / 101325).
+    <Fact>
+    Public Sub AirBelowSeaLevelIsDenser()
+        Dim c As New Conditions With {.Altitude = -100}
+        Assert.Equal(1.2166107, c.ComputeDensity(), 6)
+        Assert.Equal(102386.28, c.BarometricPressure, 6)
+    End Sub
+
     ' 20 °C, 50 % RH: vapour pressure 6.112 · e^(17.67·20/263.5) · 0.5 = 11.6847 hPa, density
     ' 1.204 · (101325 - 0.378 · 1168.47) / 101325.
     <Fact>
