@@ -115,12 +115,21 @@ Public Class Constants
 
             ' Now search all assemblies for the full name and get the first match
             Dim AllAssemblies = AppDomain.CurrentDomain.GetAssemblies()
-            Dim AllTypes = AllAssemblies.SelectMany(Function(a) a.GetTypes())
+            Dim AllTypes = AllAssemblies.SelectMany(Function(a) LoadableTypes(a))
             ' The first match need not be an enum; Enum.Parse then throws and StringToEnum returns
             ' its default.
             foundType = AllTypes.FirstOrDefault(Function(t) t.FullName.Equals(fullName))
         End If
         Return foundType
+    End Function
+
+    ''' <summary>Returns the types of an assembly that can be loaded.</summary>
+    Private Shared Function LoadableTypes(ByVal a As System.Reflection.Assembly) As IEnumerable(Of Type)
+        Try
+            Return a.GetTypes()
+        Catch ex As System.Reflection.ReflectionTypeLoadException
+            Return ex.Types.Where(Function(t) t IsNot Nothing)
+        End Try
     End Function
 
     Public Enum AMCAType
