@@ -31,13 +31,13 @@ Public Class CurveSmoothing
                 ' arrays separate from the test data.
                 Curve.Volume = CType(Curve.TestVolume.Clone, Double())
                 Curve.Pressure = CType(Curve.TestPressure.Clone, Double())
-                If Curve.PowerCurve Then
+                If Curve.PowerCurve AndAlso Curve.TestPower IsNot Nothing Then
                     Curve.Power = CType(Curve.TestPower.Clone, Double())
                 End If
-                If Curve.InputPowerCurve Then
+                If Curve.InputPowerCurve AndAlso Curve.TestInputPower IsNot Nothing Then
                     Curve.InputPower = CType(Curve.TestInputPower.Clone, Double())
                 End If
-                If Curve.RPMCurve Then
+                If Curve.RPMCurve AndAlso Curve.TestRPM IsNot Nothing Then
                     Curve.RPM = CType(Curve.TestRPM.Clone, Double())
                 End If
                 If Curve.AmpsCurve AndAlso Curve.TestAmps IsNot Nothing Then
