@@ -171,9 +171,9 @@ Public Class ElectricHeater
             ' cap instead of the target.
             If Me.WinterActualPower > Me.MaximumPower Then
                 Me.WinterActualPower = Me.MaximumPower
-                ' With MaximumPower 6 and flow 0.5, the rise is 6 / (0.5 × 1.25) = 9.6 K above the
-                ' inlet.
-                Me.WinterAirTemperature = Me.WinterAirTemperature_In + Me.MaximumPower / (flow * 1.25)
+                ' With MaximumPower 6, density 1.2 and flow 0.5, the rise is 6 × 1000 / (1.2 × 1006 ×
+                ' 0.5) ≈ 9.94 K above the inlet.
+                Me.WinterAirTemperature = Me.WinterAirTemperature_In + Me.MaximumPower * 1000 / (Density * cp * flow)
             Else
                 Me.WinterAirTemperature = Me.WinterAirTemperature_Target
             End If
@@ -193,7 +193,7 @@ Public Class ElectricHeater
             Me.SummerActualPower = Density * cp * flow * (outletT - inletT) / 1000
             If Me.SummerActualPower > Me.MaximumPower Then
                 Me.SummerActualPower = Me.MaximumPower
-                Me.SummerAirTemperature = Me.SummerAirTemperature_In + Me.MaximumPower / (flow * 1.25)
+                Me.SummerAirTemperature = Me.SummerAirTemperature_In + Me.MaximumPower * 1000 / (Density * cp * flow)
             Else
                 Me.SummerAirTemperature = Me.SummerAirTemperature_Target
             End If

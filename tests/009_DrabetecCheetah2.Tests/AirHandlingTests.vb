@@ -5,8 +5,8 @@ Public Class AirHandlingTests
     ' Supply fan at 0.5 m³/s and 1.204 kg/m³. Pre-heater -5 → 5 °C: 1.204 · 1006 · 0.5 · 10 / 1000 =
     ' 6.05612 kW of 10 kW, 14.4 A × 0.605612 = 8.7208 A, ½ · 1.204 · (0.5 / 0.25)² = 2.408 Pa; its
     ' outlet becomes the exchanger's supply inlet. The exchanger hands its 15 °C, 40 % outlet to the
-    ' post coil and post heater; the post heater (2 kW) cannot reach 20 °C: 15 + 2 / (0.5 · 1.25) =
-    ' 18.2 °C. Filter 500 × 400 mm: 2.5 m/s, 10 · 2.5² + 5 · 2.5 + 1 = 76 Pa.
+    ' post coil and post heater; the post heater (2 kW) cannot reach 20 °C: 15 + 2000 / (1.204 · 1006 ·
+    ' 0.5) = 18.30244 °C. Filter 500 × 400 mm: 2.5 m/s, 10 · 2.5² + 5 · 2.5 + 1 = 76 Pa.
     <Fact>
     Public Sub HeatRecoveryUnitChain()
         Dim hru As New HeatRecoveryUnit
@@ -29,7 +29,7 @@ Public Class AirHandlingTests
         Assert.Equal(40.0F, hru.PostHeaterCoil.WinterRH_In)
         hru.PostElectricHeater.Calculate()
         Assert.Equal(2, hru.PostElectricHeater.WinterActualPower, 6)
-        Assert.Equal(18.2, hru.PostElectricHeater.WinterAirTemperature, 5)
+        Assert.Equal(18.30244, hru.PostElectricHeater.WinterAirTemperature, 4)
         Assert.Equal(3, hru.PostElectricHeater.WinterActualCurrent, 5)
 
         hru.SupplyPanelFilter.Calculate()
