@@ -57,17 +57,17 @@ Public Class FEI
 
             ' Overload rule: shaft power divided by drive efficiency above 150% of rated motor
             ' power gives -1.
-            If fan.SelectionPower / nTrans0 > 1.5 * motor.RatedPower Then Return -1.0
+            If P1 / nTrans0 > 1.5 * Conversion.ChangePowerUnit(motor.RatedPower, motor.RatingUnit, Constants.PowerUnit.pukW, False) Then Return -1.0
 
             nMotor0 = SelectionTools.CalculateMotorLoss(fan, nTrans0, Constants.MotorLossType.AMCA208MotorLoss)
 
 
-            If fan.SelectionPower / nTrans0 > 1.5 * motor.RatedPower Then Return -1.0
+            If P1 / nTrans0 > 1.5 * Conversion.ChangePowerUnit(motor.RatedPower, motor.RatingUnit, Constants.PowerUnit.pukW, False) Then Return -1.0
             Dim P0_tmp As Double = -1.0
             If Conversion.ChangePowerUnit(motor.RatedPower, motor.RatingUnit, Constants.PowerUnit.pukW, False) <> -1.0 Then
                 P0_tmp = P1 * (1 / nTrans0) * (1 / nMotor0)
             Else
-                P0_tmp = -1.0
+                Return -1.0
             End If
 
 

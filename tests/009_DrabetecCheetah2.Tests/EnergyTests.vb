@@ -69,6 +69,15 @@ Public Class EnergyTests
         Assert.Equal(0, FEI.CalculateFEI(f, Constants.PressureType.ptStatic, False, False))
     End Sub
 
+    ' The same selection in watts against the 4 kW motor is no overload: still 1.37.
+    <Fact>
+    Public Sub FEIComparesPowerInOneUnit()
+        Dim f = SelectedFan()
+        f.SelectionInformation.PowerUnit = Constants.PowerUnit.puW
+        f.SelectionPower *= 1000
+        Assert.Equal(1.37, FEI.CalculateFEI(f, Constants.PressureType.ptStatic, False, False), 9)
+    End Sub
+
     ' Peak total efficiency 74.691 % is below the FEG80 limit at 630 mm (78.358 %) and above the
     ' FEG75 one (73.975 %): FEG 80.
     <Fact>
