@@ -100,12 +100,13 @@ Public Module FEICalculationExtensions
 
         Dim aTotalMotorPower As Double
 
-        ' An override is read in MotorPowerUnit. Otherwise the motor rating is taken in the
-        ' selection power unit.
+        ' An override is read in MotorPowerUnit. Otherwise the motor rating is taken in its
+        ' RatingUnit.
         If item.FEICalculation.RatedMotorPower IsNot Nothing Then
             aTotalMotorPower = Conversion.ChangePowerUnit(CType(item.FEICalculation.RatedMotorPower, Double), item.FEICalculation.MotorPowerUnit, Constants.PowerUnit.pukW, False)
         Else
-            aTotalMotorPower = Conversion.ChangePowerUnit(aMotor.RatedPower, SI.PowerUnit, Constants.PowerUnit.pukW, False)
+            If aMotor Is Nothing Then Return False
+            aTotalMotorPower = Conversion.ChangePowerUnit(aMotor.RatedPower, aMotor.RatingUnit, Constants.PowerUnit.pukW, False)
         End If
 
         Dim FEIHertz As Nullable(Of Constants.Hertz) = FEICalculation.NominalHertz
@@ -157,7 +158,7 @@ Public Module FEICalculationExtensions
 
         Dim calcP1Act As Double
 
-        calcP1Act = FanInputPowerInW / FefficiencyActSub1
+        calcP1Act = FanInputPower / FefficiencyActSub1
         ' Returning here leaves Output.FEI at 0 and the pass flag False.
         If calcP1Act > (1.5 * aTotalMotorPower) Then
             'to stop calculation as per FEG regulation
@@ -194,7 +195,7 @@ Public Module FEICalculationExtensions
 
     ''' <summary>
     ''' Prints the Output stored by the last Calculate on this item, so Calculate must run first.
-    ''' Only the overload test is repeated here.
+    ''' The overload outcome is also read from that Output.
     ''' </summary>
     Public Function ShowFEIDebug(ByVal item As Cheetah2.IFEICalculation) As String
 
@@ -276,7 +277,7 @@ Public Module FEICalculationExtensions
 
             ' On overload the report ends here, so the actual motor efficiency, FEPact and FEI
             ' lines are absent.
-            If Fan.SelectionPower / If(item.FEICalculation.Output.FEPactBeltEfficiency = 0.0, 1.0, item.FEICalculation.Output.FEPactBeltEfficiency) > 1.5 * Motor.RatedPower Then
+            If item.FEICalculation.Output.FEPactMotorEfficiency = 0.0 Then
                 sb.AppendLine("Selection Power / ntrans,act > 1.5 * Motor Power")
                 sb.AppendLine("OVERLOAD!")
                 Return sb.ToString

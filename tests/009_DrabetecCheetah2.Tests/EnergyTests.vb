@@ -78,6 +78,33 @@ Public Class EnergyTests
         Assert.Equal(1.37, FEI.CalculateFEI(f, Constants.PressureType.ptStatic, False, False), 9)
     End Sub
 
+    Private Class FEIFan : Inherits Fan : Implements IFEICalculation
+        Public Property FEICalculation As New FEICalculation Implements IFEICalculation.FEICalculation
+    End Class
+
+    ' Selection power and motor power unit in watts, the motor rated 4 kW: no overload. Total
+    ' basis, ducted: FEPref 4.911631 kW over 3.258065 / 0.898844 = 3.624728 kW gives 1.36. With no
+    ' motor Calculate fails and the report says so.
+    <Fact>
+    Public Sub FEICalculationReadsEachPowerInItsUnit()
+        Dim f As New FEIFan With {.Diameter = 630, .Area = 0.5, .MaximumSpeed = 2000, .SelectionSpeed = 1450}
+        f.Curves.Add(MakeCurve(1450, 630))
+        f.SelectionInformation.Volume = 2.5
+        f.SelectionInformation.Pressure = 700
+        f.Motors.Add(New Motor With {.RatedPower = 4})
+        f.Motors.ActiveMotor = f.Motors(0)
+        Assert.Equal(Constants.SelectionResult.Selected, New AeroDynamicSelection().AerodynamicSelection(f))
+        f.SelectionInformation.PowerUnit = Constants.PowerUnit.puW
+        f.SelectionPower *= 1000
+        f.FEICalculation.MotorPowerUnit = Constants.PowerUnit.puW
+        Assert.True(FEICalculationExtensions.Calculate(f))
+        Assert.Equal(1.36, f.FEICalculation.Output.FEI, 9)
+        Assert.DoesNotContain("OVERLOAD", FEICalculationExtensions.ShowFEIDebug(f))
+        f.Motors.ActiveMotor = Nothing
+        Assert.False(FEICalculationExtensions.Calculate(f))
+        Assert.Contains("No motor found!", FEICalculationExtensions.ShowFEIDebug(f))
+    End Sub
+
     ' Peak total efficiency 74.691 % is below the FEG80 limit at 630 mm (78.358 %) and above the
     ' FEG75 one (73.975 %): FEG 80.
     <Fact>
