@@ -22,6 +22,7 @@ Public Class ImpellerScaling
         ' must stay unchanged.
         Me.AboveTest = CType(Helpers.Clone(AboveTest), Curves)
         Me.BelowTest = CType(Helpers.Clone(BelowTest), Curves)
+        Me.ImpellerScaleMode = ImpellerScaleMode
 
     End Sub
 

@@ -105,4 +105,15 @@ Public Class ImpellerScalingTests
         Assert.Equal(4.34160745, r(0).Volume(0), 7)
         Assert.Equal(312.728129, r(0).Pressure(0), 5)
     End Sub
+
+    ' A scaler made in fan-law mode moves the curves it normalises to the target diameter.
+    <Fact>
+    Public Sub FanLawModeSetsTheNewDiameter()
+        Dim curves As New Curves
+        curves.Add(MakeCurve(1450, 710))
+        Dim scaler As New ImpellerScaling(ImpellerScaleMode:=ImpellerScaling.eImpellerScaleMode.eFanLaws)
+        scaler.NormaliseCurves(curves, 630, 0, 1450)
+        Assert.Equal(630, curves(0).Diameter)
+        Assert.Equal(2.79451596, curves(0).Volume(0), 7)
+    End Sub
 End Class
