@@ -91,6 +91,7 @@ Public Class Interpolation
                 ACurve = Fan.Curves(i)
                 BCurve = Fan.Curves(i - 1)
             End Select
+            Exit For
           End If
         Next
       Else
@@ -350,6 +351,7 @@ Public Class Interpolation
                 ACurve = Fan.Curves(i)
                 BCurve = Fan.Curves(i - 1)
             End Select
+            Exit For
           End If
         Next
       Else

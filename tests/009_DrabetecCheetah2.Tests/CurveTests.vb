@@ -78,6 +78,21 @@ Public Class InterpolationTests
         Assert.Equal(3.0, c.Power(0), 9)
         Assert.Throws(Of Exception)(Function() Interpolation.InterpolateCurve(a, New Curve With {.Volume = {1.0}, .PitchAngle1 = 20}, 25))
     End Sub
+
+    ' Given only the fan, the two curves either side of the target are used: 10° / 500 mm at 4,
+    ' 20° / 630 mm at 8 and 30° / 800 mm at 16 m³/s give 6 halfway between the first two.
+    <Fact>
+    Public Sub FanCurvesEitherSideOfTheTargetAreUsed()
+        Dim f As New Fan
+        For Each k In {1, 2, 3}
+            Dim c = MakeCurve(1450, {500, 630, 800}(k - 1))
+            c.PitchAngle1 = 10 * k
+            c.Volume = c.Volume.Select(Function(v) v * 2 ^ (k - 1)).ToArray
+            f.Curves.Add(c)
+        Next
+        Assert.Equal(6, Interpolation.InterpolateCurve(Nothing, Nothing, 15, Fan:=f).Volume(0), 9)
+        Assert.Equal(6, Interpolation.InterpolateCurveDiameter(Nothing, Nothing, 565, Fan:=f).Volume(0), 9)
+    End Sub
 End Class
 
 Public Class ImpellerScalingTests
