@@ -49,7 +49,7 @@ Public Class Scaling
         '
         'V change
         '
-        Volume = Volume * (Speed / Curve.Speed) * (Fan.Diameter / Curve.Diameter) ^ 3
+        Volume = Volume * (Speed / Curve.Speed) * (Size / Curve.Diameter) ^ 3
         '
         'Volume Factor
         '
@@ -61,14 +61,14 @@ Public Class Scaling
         '
         'P Change
         '
-        Pressure = Pressure * (Speed / Curve.Speed) ^ 2 * (Fan.Diameter / Curve.Diameter) ^ 2 * mySelectionDensity * myOverrideDensityFactor
+        Pressure = Pressure * (Speed / Curve.Speed) ^ 2 * (Size / Curve.Diameter) ^ 2 * mySelectionDensity * myOverrideDensityFactor
         '
         'Power Change
         '
         If Curve.PowerCurve Then
 
             ' Without a power curve, Power and Efficiency are left as passed in.
-            Power = Power * (Speed / Curve.Speed) ^ 3 * (Fan.Diameter / Curve.Diameter) ^ 5 * mySelectionDensity * myOverrideDensityFactor
+            Power = Power * (Speed / Curve.Speed) ^ 3 * (Size / Curve.Diameter) ^ 5 * mySelectionDensity * myOverrideDensityFactor
             '
             'Power Factor
             '

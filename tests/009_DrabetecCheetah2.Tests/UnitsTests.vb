@@ -6,7 +6,7 @@ Imports Xunit
 Public Class ScalingTests
     ' 1450 → 1600 rpm and 630 → 710 mm: Q × (1600/1450)(710/630)³, p × (1600/1450)²(710/630)²,
     ' P × (1600/1450)³(710/630)⁵. Efficiency stays 2.5 · 900 / (3.2 · 10) = 70.3125 %; the velocity
-    ' pressure is ½ · 1.204 · (Q / 0.5 m²)².
+    ' pressure is ½ · 1.204 · (Q / 0.5 m²)². A Size of 710 on the 630 mm fan scales the same way.
     <Fact>
     Public Sub FanLawsScaleSpeedAndSize()
         Dim f = MakeFan()
@@ -18,6 +18,13 @@ Public Class ScalingTests
         Assert.Equal(7.81618654, pw, 6)
         Assert.Equal(70.3125, eff, 9)
         Assert.Equal(37.54458, dyn, 4)
+
+        f.Diameter = 630
+        v = 2.5 : p = 900 : pw = 3.2
+        Scaling.ScalePerformance(f, f.Curves(0), v, p, pw, eff, dyn, Speed:=1600, Size:=710)
+        Assert.Equal(3.9486204, v, 6)
+        Assert.Equal(1391.81678, p, 4)
+        Assert.Equal(7.81618654, pw, 6)
     End Sub
 End Class
 
