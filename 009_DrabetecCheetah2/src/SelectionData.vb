@@ -130,9 +130,8 @@
 
 
                     Case eCalculateSystemMode.Pressure
-                        ' The guard tests SelectionPressure even when the active point divides by
-                        ' its own Pressure.
-                        If (activeDutyPoint.SelectionData.SelectionPressure > 0) Then
+                        ' The guard tests the same reference that the ratio below divides by.
+                        If (CDbl(IIf((Me Is Advanced.ActiveDutyPoint), activeDutyPoint.Pressure, activeDutyPoint.SelectionData.SelectionPressure)) > 0) Then
 
                             ' Math.Pow detects negatives in .net so messes with things
                             _DutyPercent = Math.Sqrt(CDbl(Pressure / IIf((Me Is Advanced.ActiveDutyPoint), activeDutyPoint.Pressure, activeDutyPoint.SelectionData.SelectionPressure))) * 100
@@ -145,7 +144,7 @@
                         End If
 
                     Case eCalculateSystemMode.Volume
-                        If (activeDutyPoint.SelectionData.SelectionVolume > 0) Then
+                        If (CDbl(IIf((Me Is Advanced.ActiveDutyPoint), activeDutyPoint.Volume, activeDutyPoint.SelectionData.SelectionVolume)) > 0) Then
                             ' For example, a volume of 5 against 10 gives 50%, and the pressure
                             ' becomes 500 × 0.25 = 125.
                             _DutyPercent = CDbl(Volume / IIf((Me Is Advanced.ActiveDutyPoint), activeDutyPoint.Volume, activeDutyPoint.SelectionData.SelectionVolume) * 100)

@@ -18,6 +18,19 @@ Public Class AeroDynamicSelectionTests
         Assert.Equal(1450, f.SelectionSpeed)
     End Sub
 
+    ' After a selection, clearing the duty's pressure or volume leaves the other as it was.
+    <Fact>
+    Public Sub ClearingTheDutyKeepsTheOtherValue()
+        Dim f = MakeFan()
+        f.SelectionInformation.SelectionType = Constants.SelectionType.FixedSpeedAbove
+        Assert.Equal(Constants.SelectionResult.Selected, New AeroDynamicSelection().AerodynamicSelection(f))
+        f.SelectionInformation.Pressure = 0
+        Assert.Equal(2.5, f.SelectionInformation.Volume)
+        f.SelectionInformation.Pressure = 700
+        f.SelectionInformation.Volume = 0
+        Assert.Equal(700.0, f.SelectionInformation.Pressure)
+    End Sub
+
     ' Fan laws along the same system curve: n = 1450 · 2.5 / 2.753674 = 1316.423 rpm, and power
     ' 3.258065 · (2.5 / 2.7536746)³ = 2.438046 kW.
     <Fact>
