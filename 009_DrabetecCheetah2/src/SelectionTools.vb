@@ -31,12 +31,12 @@ Public Class SelectionTools
         ' This is the upper end of the ramp: 6.7 hp expressed in kW.
         Dim L2 As Single = Conversion.ChangePowerUnit(6.7, Constants.PowerUnit.puHP, Constants.PowerUnit.pukW, False)
         ' Up to 1 kW the value is fixed at 0.94, above L2 it is fixed at 0.98, and between them it
-        ' follows a straight ramp. At 3 kW the ramp gives 0.0224 + 0.93 = 0.952. A NaN power
-        ' matches no branch and leaves 0.
+        ' follows a straight ramp in horsepower. At 3 kW (about 4.02 hp) the ramp gives 0.0300 +
+        ' 0.93 ≈ 0.960. A NaN power matches no branch and leaves 0.
         If powerKw <= L1 Then
           _driveLoss = 0.94
         ElseIf powerKw > L1 And powerKw <= L2 Then
-          _driveLoss = 0.00746 * powerKw + 0.93
+          _driveLoss = 0.00746 * Conversion.ChangePowerUnit(powerKw, Constants.PowerUnit.pukW, Constants.PowerUnit.puHP, False) + 0.93
         ElseIf powerKw > L2 Then
           _driveLoss = 0.98
         End If
@@ -84,7 +84,8 @@ Public Class SelectionTools
   Public Shared Function CalculateETAMotorActual(ByVal Fan As Fan, ByVal Hertz As Constants.Hertz, ByVal MotorOutputPower As Double, ByVal Power As Double, ByVal VFDNamePlate As Double, ByVal MotorGrade As String, ByVal VFDSelection As Boolean) As Double
 
     Dim Motor = Fan.Motors.ActiveMotor
-    ' -1 stays as the result when there is no active motor or no nominal efficiency row.
+    ' -1 stays as the result when there is no active motor, no nominal efficiency row or no
+    ' coefficient row.
     Dim ETAMActual As Double = -1
     Dim ETAM As Double = -1
 
@@ -125,9 +126,10 @@ Public Class SelectionTools
         If VFDSelection Then
           Dim dtMotorCoeffVFD = CreateVFDPolyphaseInductionMotorCoeffTable()
           ' Unlike the nominal lookup, coefficients are matched on exact kW. An output power that
-          ' is not a key here, such as 315 kW or anything above 375 kW, gets -1 for each
-          ' coefficient.
+          ' is not a key here, such as 315 kW or anything above 375 kW, has no coefficients, and
+          ' the method returns -1.
           Dim drMotorCoeffVFDNominalA As DataRow() = dtMotorCoeffVFD.Select(String.Format("kW = {0}", MotorOutputPowerStringData))
+          If drMotorCoeffVFDNominalA.Length = 0 Then Return ETAMActual
           Dim ValueMotorCoeffVFDNominalA As Object
           ValueMotorCoeffVFDNominalA = If(drMotorCoeffVFDNominalA.Length > 0, drMotorCoeffVFDNominalA(0).Item(String.Format("{0}A", _poles)), -1)
 
@@ -171,8 +173,9 @@ Public Class SelectionTools
 
           Dim dtMotorCoeff = CreatePolyphaseInductionMotorCoeffTable()
           ' Coefficients are matched on exact kW, as in the VFD branch. This table stops at 300
-          ' kW, and unmatched outputs get -1 for each coefficient.
+          ' kW, and unmatched outputs make the method return -1.
           Dim drMotorCoeffNominalA As DataRow() = dtMotorCoeff.Select(String.Format("kW = {0}", MotorOutputPowerStringData))
+          If drMotorCoeffNominalA.Length = 0 Then Return ETAMActual
           Dim ValueMotorCoeffNominalA As Object
           ValueMotorCoeffNominalA = If(drMotorCoeffNominalA.Length > 0, drMotorCoeffNominalA(0).Item(String.Format("{0}A", _poles)), -1)
           Dim drMotorCoeffNominalB As DataRow() = dtMotorCoeff.Select(String.Format("kW = {0}", MotorOutputPowerStringData))
@@ -565,7 +568,7 @@ Public Class SelectionTools
   ''' percent and power factor as a fraction; phase 3 supplies the √3 factor. Example: 11 kW at 400
   ''' V, phase 3, pf 0.85 and 90 gives 11000 / 530.0 ≈ 20.8 A.
   ''' </summary>
-  Public Shared Function CalculateAirOverFLC(airOverRatingKw As Double, v As Integer, phase As Double, Optional pf100 As Double = 1.0, Optional motereff100 As Double = 1.0) As Double
+  Public Shared Function CalculateAirOverFLC(airOverRatingKw As Double, v As Integer, phase As Double, Optional pf100 As Double = 1.0, Optional motereff100 As Double = 100.0) As Double
     Return airOverRatingKw * 1000 / (v * pf100 * (motereff100 / 100) * Math.Sqrt(phase))
   End Function
 #End Region

@@ -7,13 +7,14 @@ Public Class SelectionToolsTests
     End Function
 
     ' AMCA 208: V-belt 0.96 · (10 / 11.6412)^0.05 = 0.952733; the in-house equation
-    ' 10 · (3.9 + 4.44 · 10^-0.62) / 100 = 0.496508; synchronous belt at 3 kW 0.00746 · 3 + 0.93.
+    ' 10 · (3.9 + 4.44 · 10^-0.62) / 100 = 0.496508; synchronous belt at 3 kW (4.023 hp)
+    ' 0.00746 · 4.023 + 0.93.
     <Fact>
     Public Sub DriveLosses()
         Dim t As New SelectionTools
         Assert.Equal(0.952733, t.CalculateDriveLoss(FanAt(10), Constants.DriveLossType.AMCA208VBelt), 5)
         Assert.Equal(0.496508, t.CalculateDriveLoss(FanAt(10), Constants.DriveLossType.DrabetecEquation), 5)
-        Assert.Equal(0.95238, t.CalculateDriveLoss(FanAt(3), Constants.DriveLossType.AMCA208SynchronousBelt), 5)
+        Assert.Equal(0.96001, t.CalculateDriveLoss(FanAt(3), Constants.DriveLossType.AMCA208SynchronousBelt), 5)
         Assert.Equal(0.98, t.CalculateDriveLoss(FanAt(10), Constants.DriveLossType.AMCA208SynchronousBelt), 5)
     End Sub
 
@@ -24,7 +25,8 @@ Public Class SelectionToolsTests
     End Sub
     ' AMCA 207, IE2 at 50 Hz: the 5.5 kW 4-pole motor is 87.7 % at full load; at half load the
     ' part-load factor 1.08361 · 0.5 / (0.03759 + 0.5) - 0.044353 · 0.5² = 0.996752 gives 0.874152.
-    ' Outputs above the table (over 1000 kW) have no row: -1.
+    ' Outputs above the table (over 1000 kW) have no row: -1; so has 315 kW, which has no
+    ' part-load coefficients, fixed speed or on a drive.
     <Fact>
     Public Sub MotorEfficiencyAtPartLoad()
         Dim f As New Fan
@@ -32,5 +34,14 @@ Public Class SelectionToolsTests
         f.Motors.ActiveMotor = f.Motors(0)
         Assert.Equal(0.874152, SelectionTools.CalculateETAMotorActual(f, Constants.Hertz.Hertz50, 5.5, 2.75, 0, "IE2", False), 6)
         Assert.Equal(-1, SelectionTools.CalculateETAMotorActual(f, Constants.Hertz.Hertz50, 1200, 600, 0, "IE2", False))
+        Assert.Equal(-1, SelectionTools.CalculateETAMotorActual(f, Constants.Hertz.Hertz50, 315, 315, 0, "IE2", False))
+        Assert.Equal(-1, SelectionTools.CalculateETAMotorActual(f, Constants.Hertz.Hertz50, 315, 315, 400, "IE2", True))
+    End Sub
+
+    ' 11 kW at 400 V, three phase, pf 0.85 and the default efficiency of 100 %: 11000 / (400 ·
+    ' 0.85 · √3) = 18.67898 A.
+    <Fact>
+    Public Sub FullLoadCurrentDefaultsToFullEfficiency()
+        Assert.Equal(18.67898, SelectionTools.CalculateAirOverFLC(11, 400, 3, 0.85), 5)
     End Sub
 End Class
