@@ -161,14 +161,14 @@ Public Class SoundSpectrum
             Dim DistanceM As Double
             DistanceM = ChangeDistanceUnit(Distance, DistanceUnit, Constants.DistanceUnit.duM)
             Dim pressureDistanceConstant As Double
-            ' This is the DirectivityConstant drabetecer, not the field, so the source pressure is
-            ' undone with the requested directivity.
-            Select Case DirectivityConstant
+            ' This is the stored DirectivityConstant field, not the drabetecer, so the source pressure is
+            ' undone with its own directivity.
+            Select Case Me.DirectivityConstant
                 Case eDirectivityConstant.OldMethod
                     pressureDistanceConstant = (20 * Math.Log10(DistanceM) + Propagation)
                 Case Else
                     Dim solidAngle = 1
-                    Select Case DirectivityConstant
+                    Select Case Me.DirectivityConstant
                         Case eDirectivityConstant.D2
                             solidAngle = 2
                         Case eDirectivityConstant.D3
@@ -208,7 +208,10 @@ Public Class SoundSpectrum
         End If
         'correct to A-weight if required
         If RequiredUnit = Constants.SoundUnit.SoundPowerLwA Or RequiredUnit = Constants.SoundUnit.SoundPressureLpA Or RequiredUnit = Constants.SoundUnit.BreakOutLwA Or RequiredUnit = Constants.SoundUnit.BreakOutLpA Then
+            Dim OriginalApplyAWeight = ApplyAWeight
+            ApplyAWeight = True
             AWeight(tmpdB)
+            ApplyAWeight = OriginalApplyAWeight
         End If
         ' convert to pressure if needed at new Distance
         If RequiredUnit = Constants.SoundUnit.SoundPressureLp Or RequiredUnit = Constants.SoundUnit.SoundPressureLpA Or RequiredUnit = Constants.SoundUnit.BreakOutLpA Then

@@ -13,6 +13,17 @@ Public Class SoundSpectrumTests
         Assert.Equal(80, s.dB(0))
     End Sub
 
+    ' Sound pressure stored at 1 m over a hemisphere (D2) is 10 log(4π / 2) = 7.9818 dB below the
+    ' power, whatever directivity the call asks for. A-weighting is added to the result even where
+    ' ApplyAWeight is False: 80 - 26.2 in the 63 Hz band.
+    <Fact>
+    Public Sub PressureToPowerWithItsOwnDirectivityAndAWeighting()
+        Dim s As New SoundSpectrum(Constants.SoundUnit.SoundPressureLp) With {.Distance = 1, .DirectivityConstant = SoundSpectrum.eDirectivityConstant.D2, .dB = {80, 80, 80, 80, 80, 80, 80, 80}}
+        Assert.Equal(87.981799, s.CalculateSpectrum(Constants.SoundUnit.SoundPowerLw, DirectivityConstant:=SoundSpectrum.eDirectivityConstant.Q1).dB(0), 5)
+        Dim w As New SoundSpectrum With {.ApplyAWeight = False, .dB = {80, 80, 80, 80, 80, 80, 80, 80}}
+        Assert.Equal(53.8, w.CalculateSpectrum(Constants.SoundUnit.SoundPowerLwA).dB(0), 9)
+    End Sub
+
     ' A-weighting -26.2 ... -1.1 on a flat 80 dB spectrum: 10 log Σ 10^((80 + w) / 10) = 86.987.
     <Fact>
     Public Sub AWeightedOverall()
