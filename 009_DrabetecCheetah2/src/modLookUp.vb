@@ -33,10 +33,11 @@ Public Class LookUp
     ' duplicate key throws from Add, leaving the lookup partly filled.
     Me.Clear()
     Using Com = New SqliteCommand(Sql, Conn)
-      Dim Row = Com.ExecuteReader
-      While Row.Read
-        Me.Add(Row.GetValue(0), Row.GetValue(1))
-      End While
+      Using Row = Com.ExecuteReader
+        While Row.Read
+          Me.Add(Row.GetValue(0), Row.GetValue(1))
+        End While
+      End Using
     End Using
   End Sub
   Public Function ToList() As ArrayList

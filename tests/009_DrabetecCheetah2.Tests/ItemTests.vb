@@ -102,6 +102,15 @@ Public Class LookUpTests
             all.Add(l)
             Assert.Equal("m³/s", all("Volume", 0L))
             Assert.Equal(2, l.ToDataTable.Rows.Count)
+
+            ' A duplicate key stops the load; the table it read stays free for the next command.
+            Using cmd As New SqliteCommand("INSERT INTO tUnits VALUES (1, 'l/s');", conn)
+                cmd.ExecuteNonQuery()
+            End Using
+            Assert.Throws(Of ArgumentException)(Sub() l.GetLookUp("Volume", conn, "SELECT fUnitId, fUnitText FROM tUnits ORDER BY fUnitId"))
+            Using cmd As New SqliteCommand("DROP TABLE tUnits;", conn)
+                cmd.ExecuteNonQuery()
+            End Using
         End Using
     End Sub
 End Class
