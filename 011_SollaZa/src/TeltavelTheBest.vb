@@ -152,7 +152,7 @@ Public Class TeltavelTheBest
     End Function
 
     <DllImport("TeltavelTheBest.dll", ExactSpelling:=True, CharSet:=CharSet.Ansi, SetLastError:=True)>
-    Public Shared Sub VOLUMEMOLARE(ByRef Pr As Single, ByRef Tc As Single, ByRef Umr As Single, ByRef Vm As Single, ByVal IER As Long)
+    Public Shared Sub VOLUMEMOLARE(ByRef Pr As Single, ByRef Tc As Single, ByRef Umr As Single, ByRef Vm As Single, ByRef IER As Long)
     End Sub
 
     <DllImport("TeltavelTheBest.dll", ExactSpelling:=True, CharSet:=CharSet.Ansi, SetLastError:=True)>
@@ -436,7 +436,7 @@ Public Class TeltavelTheBest
     End Sub
 
     <DllImport("TeltavelTheBest.dll", ExactSpelling:=True, CharSet:=CharSet.Ansi, SetLastError:=True)>
-    Public Shared Sub PARVAPO(ByRef INDLATO As Long, ByRef INDFLUIDO As Long, ByRef TCOND As Single, ByRef PRESS As Single, ByRef TSURR As Single, ByRef TSOTT As Single, ByRef DNLIQ As Single, ByRef CSLIQ As Single, ByRef CTLIQ As Single, ByRef VSLIQ As Single, ByRef DNGAS As Single, ByRef CSGAS As Single, ByRef CTGAS As Single, ByRef VSGAS As Single, ByRef ENTVAPSATURO As Single, ByRef ENTLIQSATURO As Double, ByRef ENTVAPSURR As Single, ByRef ENTLIQSOTT As Single)
+    Public Shared Sub PARVAPO(ByRef INDLATO As Long, ByRef INDFLUIDO As Long, ByRef TCOND As Single, ByRef PRESS As Single, ByRef TSURR As Single, ByRef TSOTT As Single, ByRef DNLIQ As Single, ByRef CSLIQ As Single, ByRef CTLIQ As Single, ByRef VSLIQ As Single, ByRef DNGAS As Single, ByRef CSGAS As Single, ByRef CTGAS As Single, ByRef VSGAS As Single, ByRef ENTVAPSATURO As Single, ByRef ENTLIQSATURO As Single, ByRef ENTVAPSURR As Single, ByRef ENTLIQSOTT As Single)
     End Sub
 
 
