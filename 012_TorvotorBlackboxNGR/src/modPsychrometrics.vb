@@ -124,7 +124,7 @@ Module modPsychrometrics
                               - 0.47549 * Log(P) ^ 3 _
                               + 0.016186 * Log(P) ^ 4 + 0.01
         ElseIf P < 1555100 Then
-            fMattTemperatur = 28.841 * Log(P) _
+            fMattTemperatur = -28.841 * Log(P) _
                               + 7.0525 * Log(P) ^ 2 _
                               - 0.52218 * Log(P) ^ 3 _
                               + 0.016732 * Log(P) ^ 4 - 0.22
