@@ -38,6 +38,7 @@ Public Class RALVOTROFan
             If FanType = Constants.FanType.Axial And SelectionPitchAngle > 0 Then
                 Return Description & " / " & Math.Round(SelectionPitchAngle) & "°" 'Use the Selection Pitch Angle to Select the Appropriate Description
             ElseIf FanType <> Constants.FanType.RoofExtract And FanType <> Constants.FanType.Mixed And (FanStyle <> "" Or FanClass <> "") Then
+                FullDescription = Description
                 If FanStyle <> "" Then
                     FullDescription = Description & "/" & FanStyle
                     If SelectionInformation IsNot Nothing Then

@@ -137,5 +137,9 @@ Public Class SelectionTests
         Dim text As String = DataLayer.ShowErPDebug(fan)
         Assert.Contains("ErP Compliance Debugging Information", text)
         Assert.Contains("Fan SKU: " & vbTab & vbTab & vbTab & vbTab & "BDB630", text)
+
+        ' A class without a style still follows the description.
+        fan.FanStyle = ""
+        Assert.Equal("BDB 630 (I)", fan.FullDescription)
     End Sub
 End Class
