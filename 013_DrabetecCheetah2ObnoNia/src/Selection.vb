@@ -66,6 +66,7 @@ Public Class Selection
 
                     If Not Result Then
                         Fan.RejectionText = "2000 - No Suitable Class Found For Operating Speed (" & Math.Round(Fan.SelectionSpeed) & ") or Below Minimum Speed "
+                        Fan.RejectionResult = 2000
                     End If
                 End If
 
