@@ -59,7 +59,7 @@ Namespace Global.Teltavel.Bl
         End Function
 
         Public Shared Sub RealDllRelease()
-            Container.Resolve(Of CatalogueDatabase)().Close()
+            If Container IsNot Nothing Then Container.Resolve(Of CatalogueDatabase)().Close()
         End Sub
     End Class
 

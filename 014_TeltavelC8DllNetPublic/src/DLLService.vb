@@ -88,7 +88,7 @@ Friend NotInheritable Class DLLService
             Dim GeoList As List(Of String) = GeometriesList(1)
 
             If GeoList IsNot Nothing AndAlso GeoList.Count > 0 Then
-                _instanceId = Nothing
+                _instanceId = Guid.NewGuid()
                 _instanceCreated = Now
                 _initializationDone = True
                 Init = 0
@@ -114,7 +114,7 @@ Friend NotInheritable Class DLLService
 
     Friend Function DllRelease() As Integer
         InitService.RealDllRelease()
-        _container.Dispose()
+        If _container IsNot Nothing Then _container.Dispose()
 
         _initializationDone = False
         _instanceId = Nothing
@@ -190,7 +190,7 @@ Friend NotInheritable Class DLLService
             Dim result As IList(Of Teltavel.Model.DTO.GeometryDtoFull) = geometryService.GetGeometryListByModality(iModality)
             Return result.Select(Function(x) x.Descrizione).ToList
         Catch ex As Exception
-            MsgBox(ex.ToString)
+            System.Diagnostics.Trace.TraceError(ex.ToString)
         End Try
         Return Nothing
 
@@ -299,7 +299,7 @@ Friend NotInheritable Class DLLService
             If CalculationModule.bLog Then
                 IO.File.AppendAllText(percorsoFileLog, vbCrLf & "Calculation completed!")
             End If
-            CalculateFromArray = 0
+            CalculateFromArray = CoilsProject.CalculationData.ErrorCode
         Else
             CalculateFromArray = CoilsProject.CalculationData.ErrorCode
 
@@ -355,6 +355,7 @@ Friend NotInheritable Class DLLService
     End Property
 
     Friend Function HeatRecovery_isEnabled() As Boolean
+        If Not InitializationDone Then Return False
         Dim heatRecoveryService As HeatRecoveryProjectService = _container.Resolve(Of HeatRecoveryProjectService)()
         Return heatRecoveryService.isHeatRecoveryEnable()
     End Function

@@ -58,6 +58,15 @@ Public Class CoilEngineTests
         a = Engine.WaterCoil(2, 27, 50, 7, 12, 0)
         a(9) = "40" : a(10) = "1"                        ' more circuits than the 34 tubes
         Assert.Equal(5, Engine.Started().CalculateFromArray(a, o))
+
+        ' The same with the Termokar option on.
+        Dim termokar As String = IO.Path.Combine(Engine.Folder, "Termokar.ini")
+        IO.File.WriteAllText(termokar, "")
+        Try
+            Assert.Equal(5, Engine.Started().CalculateFromArray(a, o))
+        Finally
+            IO.File.Delete(termokar)
+        End Try
     End Sub
 
     <Fact>
@@ -100,6 +109,15 @@ Public Class CoilEngineTests
         Assert.False(s.InitializationDone)
         Assert.Null(s.MaterialsList())
         Assert.Equal(0, s.CalculateFromArray(Engine.WaterCoil(2, 27, 50, 7, 12, 0), Nothing))
+
+        ' An engine never started has nothing to release.
+        Dim container = Teltavel.Bl.InitService.Container
+        Teltavel.Bl.InitService.Container = Nothing
+        Try
+            Assert.Equal(0, CType(Activator.CreateInstance(GetType(DLLService), True), DLLService).DllRelease())
+        Finally
+            Teltavel.Bl.InitService.Container = container
+        End Try
     End Sub
 
 End Class
