@@ -31,12 +31,11 @@ Public Class SoundSpectrum
         Me.SoundUnit = Unit
     End Sub
     ''' <summary>
-    ''' Bands at or below zero are treated as empty and left unchanged. The Apply branch runs only
-    ''' when the ApplyAWeight field is also True. Otherwise the weighting is removed rather than
-    ''' added.
+    ''' Bands at or below zero are treated as empty and left unchanged. Apply adds the weighting;
+    ''' False removes it.
     ''' </summary>
     Private Sub AWeight(ByRef dB() As Double, Optional Apply As Boolean = True)
-        If Apply AndAlso ApplyAWeight Then
+        If Apply Then
             '   apply A weight to octaves
             If dB(0) > 0 Then dB(0) = dB(0) - 26.2   '125
             If dB(1) > 0 Then dB(1) = dB(1) - 16.1
@@ -66,10 +65,6 @@ Public Class SoundSpectrum
     Public ReadOnly Property Overall(Unit As Constants.SoundUnit) As Double
         Get
             Dim OverallValue As Double
-            ' The Apply branch of AWeight needs ApplyAWeight True. The field is forced here and
-            ' restored below, so a False setting cannot reverse the weighting.
-            Dim OriginalApplyAWeight = ApplyAWeight
-            ApplyAWeight = True
             Dim tmpdB(7) As Double
             ' Work on a copy so reading the overall never changes the stored bands.
             tmpdB = CType(dB.Clone(), Double())
@@ -90,7 +85,6 @@ Public Class SoundSpectrum
                 ' infinity.
                 OverallValue += 10 ^ (tmpdB(i) / 10)
             Next
-            ApplyAWeight = OriginalApplyAWeight
             OverallValue = 10 * Math.Log10(OverallValue)
 
             ' convert to pressure if needed
@@ -208,10 +202,7 @@ Public Class SoundSpectrum
         End If
         'correct to A-weight if required
         If RequiredUnit = Constants.SoundUnit.SoundPowerLwA Or RequiredUnit = Constants.SoundUnit.SoundPressureLpA Or RequiredUnit = Constants.SoundUnit.BreakOutLwA Or RequiredUnit = Constants.SoundUnit.BreakOutLpA Then
-            Dim OriginalApplyAWeight = ApplyAWeight
-            ApplyAWeight = True
             AWeight(tmpdB)
-            ApplyAWeight = OriginalApplyAWeight
         End If
         ' convert to pressure if needed at new Distance
         If RequiredUnit = Constants.SoundUnit.SoundPressureLp Or RequiredUnit = Constants.SoundUnit.SoundPressureLpA Or RequiredUnit = Constants.SoundUnit.BreakOutLpA Then
