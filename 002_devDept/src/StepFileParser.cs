@@ -365,7 +365,7 @@ internal sealed class StepFileParser
 		}
 		else if (name == StringLookup.fiz(1484104306))
 		{
-			entity = new Circle2(id, name, parameters, table);
+			entity = new StepQuasiUniformCurve(id, name, parameters, table);
 		}
 		else if (name == StringLookup.fiz(1484104212))
 		{

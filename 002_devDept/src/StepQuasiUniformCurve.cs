@@ -5,23 +5,23 @@ using System;
 using System.Collections.Generic;
 
 /// <summary>
-/// STEP entity holding an ordered list of Cartesian point references and a closed flag. Each
+/// STEP quasi-uniform curve: an ordered list of Cartesian point references and a closed flag. Each
 /// ResolveValue call moves it at most one stage: Unparsed, then Parsed, then Resolved.
 /// </summary>
-internal sealed class Circle2 : StepTranslator.StepEntity {
+internal sealed class StepQuasiUniformCurve : StepTranslator.StepEntity {
 	private bool closed;
 	private int entityId;
 	private List<int> pointIds;
 	private List<StepTranslator.CartesianPoint> points;
 	
-	public Circle2() {
+	public StepQuasiUniformCurve() {
 		this.entityId = -1;
 		this.points = null;
 		this.closed = false;
 	}
 	
 	
-	internal Circle2( int id, string keyword, string valueText, System.Collections.Hashtable entities )
+	internal StepQuasiUniformCurve( int id, string keyword, string valueText, System.Collections.Hashtable entities )
 		: base( id, keyword, valueText, entities ) {
 		this.entityId = -1;
 		this.pointIds = null;
@@ -34,7 +34,7 @@ internal sealed class Circle2 : StepTranslator.StepEntity {
 	/// This constructor leaves pointIds null and closed false; only points and entityId are set,
 	/// which is what writing uses.
 	/// </summary>
-	public Circle2( int id, List<StepTranslator.CartesianPoint> pointList ) {
+	public StepQuasiUniformCurve( int id, List<StepTranslator.CartesianPoint> pointList ) {
 		this.entityId = id;
 		this.points = pointList;
 	}

@@ -137,9 +137,9 @@ namespace StepTranslator
             {
                 id = ((BoundedCurve)baseCurve).WriteToStream();
             }
-            else if (baseCurve is Circle2)
+            else if (baseCurve is StepQuasiUniformCurve)
             {
-                id = ((Circle2)baseCurve).WriteDescription();
+                id = ((StepQuasiUniformCurve)baseCurve).WriteDescription();
             }
             else if (baseCurve is CompositeCurve2)
             {

@@ -514,9 +514,9 @@ namespace StepTranslator
 			{
 				sweptCurveId = (this.SweptCurve as BoundedCurve).WriteToStream();
 			}
-			else if(this.SweptCurve is Circle2)
+			else if(this.SweptCurve is StepQuasiUniformCurve)
 			{
-				sweptCurveId = (this.SweptCurve as Circle2).WriteDescription();
+				sweptCurveId = (this.SweptCurve as StepQuasiUniformCurve).WriteDescription();
 			}
 			else if(this.SweptCurve is CompositeCurve2)
 			{
@@ -694,9 +694,9 @@ namespace StepTranslator
 			{
 				profileCurveId = (this.SweptCurve as BoundedCurve).WriteToStream();
 			}
-			else if(this.SweptCurve is Circle2)
+			else if(this.SweptCurve is StepQuasiUniformCurve)
 			{
-				profileCurveId = (this.SweptCurve as Circle2).WriteDescription();
+				profileCurveId = (this.SweptCurve as StepQuasiUniformCurve).WriteDescription();
 			}
 			else if(this.SweptCurve is CompositeCurve2)
 			{
@@ -894,9 +894,9 @@ namespace StepTranslator
 			{
 				s3dcurveId = (this.Curve as BoundedCurve).WriteToStream();
 			}
-			else if(this.Curve is Circle2)
+			else if(this.Curve is StepQuasiUniformCurve)
 			{
-				s3dcurveId = (this.Curve as Circle2).WriteDescription();
+				s3dcurveId = (this.Curve as StepQuasiUniformCurve).WriteDescription();
 			}
 			else if(this.Curve is CompositeCurve2)
 			{

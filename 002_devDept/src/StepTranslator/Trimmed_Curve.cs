@@ -499,9 +499,9 @@ namespace StepTranslator
             {
                 index = (basisCurve as BoundedCurve).WriteToStream();
             }
-            else if (basisCurve is Circle2)
+            else if (basisCurve is StepQuasiUniformCurve)
             {
-                index = (basisCurve as Circle2).WriteDescription();
+                index = (basisCurve as StepQuasiUniformCurve).WriteDescription();
             }
             else if (basisCurve is CompositeCurve2)
             {
