@@ -10,9 +10,9 @@ internal sealed class PendingReferenceEntity : StepEntity
     private int secondRefId;
     private int thirdRefId;
     internal StepEntity resolvedEntity;
-    internal DirectionEntity2 curveEntity;
+    internal StepShellBasedSurfaceModel curveEntity;
     internal StepSurfaceModel surfaceEntity;
-    internal List<DirectionEntity2> relatedCurves;
+    internal List<StepShellBasedSurfaceModel> relatedCurves;
     internal int ownerId;
 
     /// <summary>
@@ -26,7 +26,7 @@ internal sealed class PendingReferenceEntity : StepEntity
         resolvedEntity = null;
         curveEntity = null;
         ownerId = -1;
-        relatedCurves = new List<DirectionEntity2>();
+        relatedCurves = new List<StepShellBasedSurfaceModel>();
         ResolveValue();
     }
 
@@ -89,13 +89,13 @@ internal sealed class PendingReferenceEntity : StepEntity
                     {
                         surfaceEntity = (object)FindEntity(refIds[1], stepListHTable) as StepSurfaceModel;
                     }
-                    curveEntity = (object)FindEntity(refIds[0], stepListHTable) as DirectionEntity2;
+                    curveEntity = (object)FindEntity(refIds[0], stepListHTable) as StepShellBasedSurfaceModel;
                 }
                 // This loop overwrites curveEntity, so afterwards it holds the lookup for the last
                 // reference, which may be null.
                 for (int i = 0; i < refIds.Count; i++)
                 {
-                    curveEntity = (object)FindEntity(refIds[i], stepListHTable) as DirectionEntity2;
+                    curveEntity = (object)FindEntity(refIds[i], stepListHTable) as StepShellBasedSurfaceModel;
                     if (curveEntity != null)
                     {
                         relatedCurves.Add(curveEntity);

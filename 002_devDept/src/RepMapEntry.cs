@@ -5,7 +5,7 @@ using System;
 using System.Collections.Generic;
 
 /// <summary>
-/// Links a curve-side entity to one target, either a representation or a DirectionEntity2. Other
+/// Links a curve-side entity to one target, either a representation or a StepShellBasedSurfaceModel. Other
 /// target types are looked up but do not resolve it.
 /// </summary>
 internal sealed class RepMapEntry : StepTranslator.StepEntity {
@@ -13,7 +13,7 @@ internal sealed class RepMapEntry : StepTranslator.StepEntity {
 	private int secondId;
 	internal StepRepresentation SurfaceRef;
 	internal PendingReferenceEntity CurveRef;
-	internal DirectionEntity2 PointRef;
+	internal StepShellBasedSurfaceModel PointRef;
 	internal StepShellModel LineRef;
 	internal zp PlaneRef;
 	internal hz FaceRef;
@@ -63,12 +63,12 @@ internal sealed class RepMapEntry : StepTranslator.StepEntity {
 					this.firstId = swap;
 				}
 				this.SurfaceRef = this.FindEntity( this.secondId, this.stepListHTable ) as StepRepresentation;
-				this.PointRef = this.FindEntity( this.secondId, this.stepListHTable ) as DirectionEntity2;
+				this.PointRef = this.FindEntity( this.secondId, this.stepListHTable ) as StepShellBasedSurfaceModel;
 				this.LineRef = this.FindEntity( this.secondId, this.stepListHTable ) as StepShellModel;
 				this.PlaneRef = this.FindEntity( this.secondId, this.stepListHTable ) as zp;
 				this.FaceRef = this.FindEntity( this.secondId, this.stepListHTable ) as hz;
 				this.CurveRef = this.FindEntity( this.firstId, this.stepListHTable ) as PendingReferenceEntity;
-				// Resolved only for curve plus representation or curve plus DirectionEntity2. Any
+				// Resolved only for curve plus representation or curve plus StepShellBasedSurfaceModel. Any
 				// other pairing stays Parsed.
 				if( this.CurveRef != null && this.SurfaceRef != null ) {
 					this.solved = true;

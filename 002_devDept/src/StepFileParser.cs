@@ -262,7 +262,7 @@ internal sealed class StepFileParser
 		}
 		else if (name == StringLookup.fiz(1484104045))
 		{
-			entity = new DirectionEntity2(id, name, parameters, table);
+			entity = new StepShellBasedSurfaceModel(id, name, parameters, table);
 		}
 		else if (name == StringLookup.fiz(1484103949))
 		{

@@ -1832,14 +1832,14 @@ internal sealed class StepModelLoader
                     erepofprods = nurbsRTP.Entities;
                     if (erepofprods != null)
                     {
-                        // Every member of a group points back to its group; direction entities
+                        // Every member of a group points back to its group; shell-based surface models
                         // also take their display style from it.
                         foreach (StepEntity cpmprod in erepofprods)
                         {
                             cpmprod.SetContextRecord(nurbsRTP);
 
-                            if (cpmprod is DirectionEntity2)
-                                (cpmprod as DirectionEntity2).SetStyle(nurbsRTP);
+                            if (cpmprod is StepShellBasedSurfaceModel)
+                                (cpmprod as StepShellBasedSurfaceModel).SetStyle(nurbsRTP);
                         }
 
                     }

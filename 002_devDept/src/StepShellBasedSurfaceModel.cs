@@ -3,20 +3,20 @@ using System.Collections.Generic;
 using StepTranslator;
 
 //--------------------------------------------------------------------------------------------
-internal sealed class DirectionEntity2 : StepEntity {
+internal sealed class StepShellBasedSurfaceModel : StepEntity {
 
 	#region Fields
 	private List<int> _tempItems;
 	internal List<StepEntityList> ReferencedEntities;
 
 	/// <summary>
-	/// .DirectionEntity2
+	/// .StepShellBasedSurfaceModel
 	/// </summary>
 	/// <param name="id"></param>
 	/// <param name="type"></param>
 	/// <param name="value"></param>
 	/// <param name="hashtable"></param>
-	public DirectionEntity2(int id, string type, string value, Hashtable hashtable)
+	public StepShellBasedSurfaceModel(int id, string type, string value, Hashtable hashtable)
 		: base(id, type, value, hashtable) {
 		_tempItems = null;
 

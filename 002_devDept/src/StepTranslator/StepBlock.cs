@@ -247,11 +247,11 @@ namespace StepTranslator {
 					StepShellModel gs = value as StepShellModel;
 					if (gs != null) {
 						block = new StepBlock();
-						List<DirectionEntity2> gPList = gs.bes;
+						List<StepShellBasedSurfaceModel> gPList = gs.bes;
 						// Name, units and registration are set only when the shell model has
 						// items, so a shell model with an empty list gives no block.
 						if (gPList.Count > 0) {
-							foreach (DirectionEntity2 mPnt in gPList) {
+							foreach (StepShellBasedSurfaceModel mPnt in gPList) {
 								if (mPnt != null) {
 									List<StepEntityList> itemLists = mPnt.ReferencedEntities;
 									if (itemLists != null && itemLists.Count > 0) {
@@ -317,8 +317,8 @@ namespace StepTranslator {
 				PendingReferenceEntity pending = value as PendingReferenceEntity;
 				if (pending != null) {
 					StepSurfaceModel bgt = pending.surfaceEntity;
-					DirectionEntity2 curveEntity = pending.curveEntity;
-					List<DirectionEntity2> relatedCurves = pending.relatedCurves;
+					StepShellBasedSurfaceModel curveEntity = pending.curveEntity;
+					List<StepShellBasedSurfaceModel> relatedCurves = pending.relatedCurves;
 					// With a surface model that has no faces, this path neither returns nor adds a
 					// block; the name is already in nameTable, so a later registration under the
 					// same block_name would throw.
@@ -366,7 +366,7 @@ namespace StepTranslator {
 						if (relatedCurves.Count != 0) {
 							StepBlock gSOLS = new StepBlock();
 							solidData gSOLD = new solidData();
-							foreach (DirectionEntity2 relatedCurve in relatedCurves) {
+							foreach (StepShellBasedSurfaceModel relatedCurve in relatedCurves) {
 								List<StepEntityList> product = relatedCurve.ReferencedEntities;
 								if (product != null && product.Count > 0) {
 									foreach (StepEntityList pro in product) {
@@ -412,7 +412,7 @@ namespace StepTranslator {
 								PendingReferenceEntity mapped = entry.CurveRef;
 								if (mapped != null && mapped.Id == pending.Id) {
 									StepRepresentation representation = entry.SurfaceRef;
-									DirectionEntity2 curveSet = entry.PointRef;
+									StepShellBasedSurfaceModel curveSet = entry.PointRef;
 									StepShellModel shellModel = entry.LineRef;
 									if (representation != null) {
 										representation.eqz = new List<StepEntity>();
@@ -602,9 +602,9 @@ namespace StepTranslator {
 											throw new Exception("User defined Error: There are copied entities." +
 												" The translator checks for unique names as there is no unique ID in STEP.");
 										}
-										List<DirectionEntity2> part_DF_List = shellModel.bes;
+										List<StepShellBasedSurfaceModel> part_DF_List = shellModel.bes;
 										if (part_DF_List.Count > 0) {
-											foreach (DirectionEntity2 part_DF in part_DF_List) {
+											foreach (StepShellBasedSurfaceModel part_DF in part_DF_List) {
 												if (part_DF != null) {
 													List<StepEntityList> shapeDefList = part_DF.ReferencedEntities;
 													if (shapeDefList != null && shapeDefList.Count > 0) {
@@ -941,9 +941,9 @@ namespace StepTranslator {
 				if (sh_Df != null) {
 					StepBlock shPDef = new StepBlock();
 					solidData shDef = new solidData();
-					List<DirectionEntity2> poOLoop = sh_Df.bes;
+					List<StepShellBasedSurfaceModel> poOLoop = sh_Df.bes;
 					if (poOLoop.Count > 0) {
-						foreach (DirectionEntity2 shellItem in poOLoop) {
+						foreach (StepShellBasedSurfaceModel shellItem in poOLoop) {
 							if (shellItem != null) {
 								List<StepEntityList> poCarPt = shellItem.ReferencedEntities;
 								if (poCarPt != null && poCarPt.Count > 0) {

@@ -655,7 +655,7 @@ public partial class StepShellModel : StepEntity
     public int Id;
     public string Label;
     public global::StepTranslator.StepEntity ContextEntity;
-    internal global::System.Collections.Generic.List<global::DirectionEntity2> bes = new global::System.Collections.Generic.List<global::DirectionEntity2>();
+    internal global::System.Collections.Generic.List<global::StepShellBasedSurfaceModel> bes = new global::System.Collections.Generic.List<global::StepShellBasedSurfaceModel>();
 }
 
 public partial class StepTextParser
