@@ -282,22 +282,22 @@ static class MeshBuilder
         TopologyGraph mesh;
         TopoNode halfEdge, twin;
         int neighbourIndex;
-        Entity2[] vertices;
-        Edge2[] edges;
+        TopoVertex[] vertices;
+        TopoFace[] edges;
         List<TopoNode>[] halfEdgesPerTriangle;
 
         mesh = new TopologyGraph();
         // Two half-edges per edge, so this capacity avoids growing the list.
         mesh.GetHalfEdges().Capacity = 2 * model.fnz;
         TopoNode second;
-        vertices = new Entity2[model.fno.Count];
-        edges = new Edge2[model.fnm.Count];
+        vertices = new TopoVertex[model.fno.Count];
+        edges = new TopoFace[model.fnm.Count];
 
         model.__n3fb75988768a79291e2c97eb();
 
         foreach (Node2 vertCache in model.fno.Values)
         {
-            Entity2 vertex = new Entity2(vertCache.dsd, vertCache.dse);
+            TopoVertex vertex = new TopoVertex(vertCache.dsd, vertCache.dse);
             vertex.dsc = vertCache.dsc;
             vertex.dsf = vertCache.dsf;
             // Vertices are placed by their own index, so the array order matches the indices that
@@ -308,7 +308,7 @@ static class MeshBuilder
         halfEdgesPerTriangle = new List<TopoNode>[model.fnm.Count];
         foreach (ThreeSlotRecord tri in model.fnm.Values)
         {
-            Edge2 reg = new Edge2((ComponentBase)null);
+            TopoFace reg = new TopoFace((ComponentBase)null);
             reg.edj = tri.Revision;
             edges[tri.Revision] = reg;
 
@@ -334,11 +334,11 @@ static class MeshBuilder
                 // edges, with negative neighbour index, are always created.
                 if ((triangleIndex < neighbourIndex) || (neighbourIndex < 0))
                 {
-                    Edge2 edge = edges[triangleIndex];
+                    TopoFace edge = edges[triangleIndex];
                     Node2 vA = triangle.apr();
                     Node2 vB = triangle.aps();
                     halfEdge = new TopoNode(vertices[vA.dsc], edge);
-                    twin = new TopoNode(vertices[vB.dsc], (neighbourIndex < 0) ? Edge2.edi : edges[neighbourIndex]);
+                    twin = new TopoNode(vertices[vB.dsc], (neighbourIndex < 0) ? TopoFace.edi : edges[neighbourIndex]);
                     halfEdgesPerTriangle[triangleIndex].Add(halfEdge);
                     if (neighbourIndex >= 0)
                     {

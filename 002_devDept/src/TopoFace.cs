@@ -1,6 +1,6 @@
-internal sealed class Edge2
+internal sealed class TopoFace
 {
-	public static readonly Edge2 Empty;
+	public static readonly TopoFace Empty;
 
 	internal int Index;
 
@@ -12,20 +12,20 @@ internal sealed class Edge2
 
 	internal bool Enabled;
 
-	static Edge2()
+	static TopoFace()
 	{
-		Edge2.Empty = new Edge2(null);
+		TopoFace.Empty = new TopoFace(null);
 		// Marks the shared empty instance with -1; an instance built from a null source keeps
 		// Index at 0.
-		Edge2.Empty.Index = -1;
+		TopoFace.Empty.Index = -1;
 	}
 
-	public Edge2(ComponentBase source)
+	public TopoFace(ComponentBase source)
 		: this(source, null)
 	{
 	}
 
-	public Edge2(ComponentBase source, TopoNode owner)
+	public TopoFace(ComponentBase source, TopoNode owner)
 	{
 		this.Source = source;
 		this.Owner = owner;

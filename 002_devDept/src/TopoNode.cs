@@ -5,17 +5,17 @@ internal sealed class TopoNode
 {
   internal int Id;
   internal int Depth;
-  internal Entity2 Entity;
-  internal Edge2 Loop;
+  internal TopoVertex Entity;
+  internal TopoFace Loop;
   internal TopoNode Parent;
   internal TopoNode Child;
 
-  public TopoNode(Entity2 a)
+  public TopoNode(TopoVertex a)
   {
     this.Entity = a;
   }
 
-  public TopoNode(Entity2 a, Edge2 b)
+  public TopoNode(TopoVertex a, TopoFace b)
   {
     this.Entity = a;
     this.Loop = b;
@@ -44,22 +44,22 @@ internal sealed class TopoNode
     this.Depth = a;
   }
 
-  public Entity2 GetEntity()
+  public TopoVertex GetEntity()
   {
     return this.Entity;
   }
 
-  public void SetEntity(Entity2 a)
+  public void SetEntity(TopoVertex a)
   {
     this.Entity = a;
   }
 
-  public Edge2 GetLoop()
+  public TopoFace GetLoop()
   {
     return this.Loop;
   }
 
-  public void SetLoop(Edge2 a)
+  public void SetLoop(TopoFace a)
   {
     this.Loop = a;
   }

@@ -1,8 +1,8 @@
-internal sealed class Entity2 : ComponentBase {
+internal sealed class TopoVertex : ComponentBase {
     internal TopoNode item;
-    public Entity2(double x, double y) : base(x, y) {
+    public TopoVertex(double x, double y) : base(x, y) {
     }
-    public Entity2(double x, double y, TopoNode node) : base(x, y) {
+    public TopoVertex(double x, double y, TopoNode node) : base(x, y) {
         item = node;
     }
     public TopoNode GetItem() {

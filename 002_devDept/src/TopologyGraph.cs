@@ -6,9 +6,9 @@ using System.Collections.Generic;
 /// </summary>
 class TopologyGraph
 {
-    protected List<Entity2> Vertices;
+    protected List<TopoVertex> Vertices;
     protected List<TopoNode> HalfEdges;
-    protected List<Edge2> Edges;
+    protected List<TopoFace> Edges;
 
     #region Constructors
     public TopologyGraph()
@@ -20,15 +20,15 @@ class TopologyGraph
     {
         if ( createLists )
         {
-            Vertices = new List<Entity2>();
+            Vertices = new List<TopoVertex>();
             HalfEdges = new List<TopoNode>();
-            Edges = new List<Edge2>();
+            Edges = new List<TopoFace>();
         }
     }
     #endregion
 
     #region Methods
-    public List<Entity2> GetVertices()
+    public List<TopoVertex> GetVertices()
     {
         return Vertices;
     }
@@ -38,7 +38,7 @@ class TopologyGraph
         return HalfEdges;
     }
 
-    public List<Edge2> GetEdges()
+    public List<TopoFace> GetEdges()
     {
         return Edges;
     }
@@ -55,7 +55,7 @@ class TopologyGraph
     /// </summary>
     public virtual bool IsConsistent(bool mainTest, int depth)
     {
-        foreach (Entity2 vertex in Vertices)
+        foreach (TopoVertex vertex in Vertices)
         {
             if (vertex.Index >= 0)
             {
@@ -65,7 +65,7 @@ class TopologyGraph
                     return false;
             }
         }
-        foreach (Edge2 edge in Edges)
+        foreach (TopoFace edge in Edges)
         {
             if (edge.GetIndex() >= 0)
             {
@@ -115,7 +115,7 @@ class TopologyGraph
         }
         if (mainTest && depth > 0)
         {
-            foreach (Edge2 edge in Edges)
+            foreach (TopoFace edge in Edges)
             {
                 TopoNode start;
                 if (edge.Index >= 0)
@@ -149,7 +149,7 @@ class TopologyGraph
         {
             if ( node.Parent == null )
             {
-                TopoNode twin = new TopoNode(node.Next.Entity, Edge2.Default);
+                TopoNode twin = new TopoNode(node.Next.Entity, TopoFace.Default);
                 node.Parent = twin;
                 twin.Parent = node;
                 // The key is the twin's start vertex. Two open boundary edges ending at the same
