@@ -2,9 +2,9 @@ using devDept.Velsadex.Translators;
 using devDept.Geometry;
 using System.Collections.Generic;
 
-internal sealed class IgesGroupEntity2 : IgesEntity
+internal sealed class IgesViewEntity : IgesEntity
 {
-  internal IgesGroupEntity2(int a, int b, int c, int d, bool e, bool g, int i)
+  internal IgesViewEntity(int a, int b, int c, int d, bool e, bool g, int i)
     : base(a, b, c, d, e, g, i)
   {
     this.erv = "Velsadex 10.0";

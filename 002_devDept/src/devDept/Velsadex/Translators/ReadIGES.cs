@@ -300,12 +300,12 @@ namespace devDept.Velsadex.Translators {
 									newEntity = new IgesParameterEntity(nDirEntry, nStrings, nParent, nColor, independent, blank, nResponsive);
 									break;
 								case 408:
-									// Subfigure instances and type 410 groups are always created
+									// Subfigure instances and type 410 views are always created
 									// as not independent.
 									newEntity = new SubfigureInstance(nDirEntry, nStrings, nParent, nColor, false, blank, nResponsive);
 									break;
 								case 410:
-									newEntity = new IgesGroupEntity2(nDirEntry, nStrings, nParent, nColor, false, blank, nResponsive);
+									newEntity = new IgesViewEntity(nDirEntry, nStrings, nParent, nColor, false, blank, nResponsive);
 									break;
 								case 502:
 									newEntity = new VertexList(nDirEntry, nResponsive);
