@@ -1,4 +1,4 @@
-internal sealed class NativeMethods2
+internal sealed class ThreadNativeMethods
 {
     /// <summary>
     /// Win32 id of the calling OS thread, which is not the managed thread id.
