@@ -3,7 +3,7 @@ using System.IO;
 using System.Collections.Generic;
 
 // LAS File Reader
-internal sealed class PointCloudReader2
+internal sealed class LasPointReader
 {
     private Stream stream;
     private uint readerCount;
@@ -24,9 +24,9 @@ internal sealed class PointCloudReader2
     private BinaryBuffer scratchPoint = new BinaryBuffer();
 
     // <summary>
-    // Initializes a new instance of the <see cref="PointCloudReader2"/> class.
+    // Initializes a new instance of the <see cref="LasPointReader"/> class.
     // </summary>
-    public PointCloudReader2()
+    public LasPointReader()
     {
         pointSize = 0;
 
