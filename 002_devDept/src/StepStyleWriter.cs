@@ -5,7 +5,7 @@ using System.Runtime.CompilerServices;
 /// <summary>
 /// Every writer returns 0 without writing when no report stream is open.
 /// </summary>
-internal sealed class ReportWriter2
+internal sealed class StepStyleWriter
 {
     internal static int WriteVectorReport(double[] mdValue)
     {

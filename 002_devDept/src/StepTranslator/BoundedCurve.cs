@@ -695,7 +695,7 @@ namespace StepTranslator
             // the curve by tempId.
             if (HasColor)
             {
-                int listIId = ReportWriter2.WriteVectorReport(ColorValues);
+                int listIId = StepStyleWriter.WriteVectorReport(ColorValues);
                 int styleId = WriteAssignment(ref listIId, ref tempId);
                 knotsStr = string.Empty;
                 string knotsV = string.Empty;

@@ -1621,7 +1621,7 @@ namespace StepTranslator
                 // "no colour".
                 if (ColorValues[0] != -1)
                 {
-                    int contdataBase = ReportWriter2.WriteVectorReport(ColorValues);
+                    int contdataBase = StepStyleWriter.WriteVectorReport(ColorValues);
                     // The style record references the face id, so the face record must already
                     // have been written.
                     leftide = this.WriteColorStyle(ref contdataBase, ref Sent_id);
