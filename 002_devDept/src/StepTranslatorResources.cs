@@ -3,11 +3,11 @@
 /// </summary>
 [global::System.CodeDom.Compiler.GeneratedCodeAttribute("System.Resources.Tools.StronglyTypedResourceBuilder", "4.0.0.0")]
 [global::System.Diagnostics.DebuggerNonUserCodeAttribute()]
-internal sealed class Resources2 {
+internal sealed class StepTranslatorResources {
 	private static global::System.Resources.ResourceManager resourceMan;
 	private static global::System.Globalization.CultureInfo resourceCulture;
 
-	internal Resources2() {
+	internal StepTranslatorResources() {
 	}
 
 	/// <summary>
@@ -19,7 +19,7 @@ internal sealed class Resources2 {
 		if (object.ReferenceEquals(resourceMan, null)) {
 			// The base name must match the embedded resource name, or every lookup fails at run
 			// time.
-			global::System.Resources.ResourceManager temp = new global::System.Resources.ResourceManager("StepTranslator.StepTranslatorResources", typeof(Resources2).Assembly);
+			global::System.Resources.ResourceManager temp = new global::System.Resources.ResourceManager("StepTranslator.StepTranslatorResources", typeof(StepTranslatorResources).Assembly);
 			resourceMan = temp;
 		}
 		return resourceMan;

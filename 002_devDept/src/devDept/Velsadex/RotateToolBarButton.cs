@@ -64,18 +64,18 @@ namespace devDept.Velsadex
 				// The explicit Light and Dark themes choose the bitmap directly, ignoring the
 				// background brightness.
 				case colorThemeType.Light:
-					DrawImage(g, Resources2.GetBitmap15(), x, y, width, height);
+					DrawImage(g, StepTranslatorResources.GetBitmap15(), x, y, width, height);
 					break;
 				case colorThemeType.Dark:
-					DrawImage(g, Resources2.GetBitmap16(), x, y, width, height);
+					DrawImage(g, StepTranslatorResources.GetBitmap16(), x, y, width, height);
 					break;
 				default:
 					// When dark is true, this branch picks the same bitmap as the Light theme.
 					// When it is false, it picks the same bitmap as the Dark theme.
 					if (dark) 
-						DrawImage(g, Resources2.GetBitmap15(), x, y, width, height);
+						DrawImage(g, StepTranslatorResources.GetBitmap15(), x, y, width, height);
 					else
-						DrawImage(g, Resources2.GetBitmap16(), x, y, width, height);
+						DrawImage(g, StepTranslatorResources.GetBitmap16(), x, y, width, height);
 					break;
 			}
 		}

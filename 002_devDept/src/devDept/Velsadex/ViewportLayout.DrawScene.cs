@@ -132,7 +132,7 @@ namespace devDept.Velsadex
 
         private void CreatePreviewTexture()
         {
-            nullTexture = renderContext.CreateTexture2D(Resources2.GetBitmap03(), textureFilteringFunctionType.Nearest, textureFilteringFunctionType.Nearest, true, false, true, true);
+            nullTexture = renderContext.CreateTexture2D(StepTranslatorResources.GetBitmap03(), textureFilteringFunctionType.Nearest, textureFilteringFunctionType.Nearest, true, false, true, true);
         }
 
         private void DrawFrameRateBadge(ViewportLayout.DrawSceneParams myParams)

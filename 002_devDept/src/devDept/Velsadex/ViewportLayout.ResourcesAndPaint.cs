@@ -395,7 +395,7 @@ namespace devDept.Velsadex
 
                     // The default texture is loaded before RenderViewports, because viewport
                     // compilation receives defaultTexture through CompileUserInterfaceElements.
-                    using (System.Drawing.Bitmap temp = Resources2.GetBitmap10())
+                    using (System.Drawing.Bitmap temp = StepTranslatorResources.GetBitmap10())
                         defaultTexture.Load(renderContext, temp, textureFilteringFunctionType.Linear, textureFilteringFunctionType.Linear, true, true, true, true, false);
 
                     // High-quality shaders are switched off in the designer before SetupShaders

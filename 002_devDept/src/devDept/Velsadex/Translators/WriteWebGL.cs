@@ -196,7 +196,7 @@ namespace devDept.Velsadex.Translators
             if (String.IsNullOrEmpty(oversizedHeader))
             {
                 // Read the default HTML
-                oversizedHeader = Resources2.GetStringResource02();
+                oversizedHeader = StepTranslatorResources.GetStringResource02();
             }
             else
             {
@@ -324,7 +324,7 @@ namespace devDept.Velsadex.Translators
             // The template must contain these placeholders. Any placeholder that is missing is
             // simply not replaced.
             var htmlBody = oversizedHeader
-                  .Replace("@{{libraryCallout}}", Resources2.GetStringResource01())
+                  .Replace("@{{libraryCallout}}", StepTranslatorResources.GetStringResource01())
                   .Replace("@{{modelData}}", sb.ToString());
 
             if (htmlBodyColor.HasValue)
