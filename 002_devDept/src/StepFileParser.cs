@@ -250,7 +250,7 @@ internal sealed class StepFileParser
 		}
 		else if (name == StringLookup.fiz(1484105381))
 		{
-			entity = new StepReferenceEntity2(id, name, parameters, table);
+			entity = new StepVoidShell(id, name, parameters, table);
 		}
 		else if (name == StringLookup.fiz(1484104025))
 		{

@@ -30,7 +30,7 @@ internal sealed class StepLinkEntity : StepTranslator.StepEntity
 
     internal override void ResolveValue()
     {
-        // Works like StepReferenceEntity2: each call moves one stage forward, and a target that is
+        // Works like StepVoidShell: each call moves one stage forward, and a target that is
         // missing or of another type keeps the entity in Parsed so it can be resolved later.
         this.solved = false;
         switch (this.State)

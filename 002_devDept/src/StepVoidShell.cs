@@ -1,7 +1,7 @@
 using System;
 using devDept.Velsadex.Translators;
 
-internal sealed class StepReferenceEntity2 : StepTranslator.StepEntity
+internal sealed class StepVoidShell : StepTranslator.StepEntity
 {
     #region Fields
 
@@ -17,7 +17,7 @@ internal sealed class StepReferenceEntity2 : StepTranslator.StepEntity
     /// The base constructor runs before the fields are reset; ResolveValue is then called once,
     /// which only parses the text, because the state starts out unparsed.
     /// </summary>
-    internal StepReferenceEntity2(int a, string b, string c, System.Collections.Hashtable d)
+    internal StepVoidShell(int a, string b, string c, System.Collections.Hashtable d)
         : base(a, b, c, d)
     {
         this.referenceId = -1;

@@ -166,7 +166,7 @@ namespace StepTranslator {
 					block = new StepBlock();
 					block.IsSolid = true;
 					StepEntityList outerShell = mWV.fnd;
-					List<StepReferenceEntity2> innerSh = mWV.fnf;
+					List<StepVoidShell> innerSh = mWV.fnf;
 					solidData SDo = new solidData();
 					if (outerShell != null) {
 						FaceBound[] faceSet;
@@ -205,7 +205,7 @@ namespace StepTranslator {
 					// listOfSurface and the unique edge and point tables cover all shells. The
 					// Shell object keeps the void's own faces apart in inners.
 					if (innerSh.Count > 0) {
-						foreach (StepReferenceEntity2 voidSh in innerSh) {
+						foreach (StepVoidShell voidSh in innerSh) {
 							StepEntityList voidShell = voidSh.targetEntity;
 							if (voidShell != null) {
 								Shell Sh = new Shell();
@@ -476,7 +476,7 @@ namespace StepTranslator {
 											foreach (StepSolidWithVoids solid in solidList) {
 												StepEntityList clSh = solid.fnd;
 												mWVsb.IsSolid = true;
-												List<StepReferenceEntity2> shelList = solid.fnf;
+												List<StepVoidShell> shelList = solid.fnf;
 												solidData advFace = new solidData();
 												if (clSh != null) {
 													FaceBound[] shelFaceSet;
@@ -506,7 +506,7 @@ namespace StepTranslator {
 													}
 												}
 												if (shelList.Count > 0) {
-													foreach (StepReferenceEntity2 shell in shelList) {
+													foreach (StepVoidShell shell in shelList) {
 														StepEntityList shellshell = shell.targetEntity;
 														if (shellshell != null) {
 															Shell SSShell = new Shell();
@@ -812,7 +812,7 @@ namespace StepTranslator {
 								}
 								StepEntityList clSh = af.fnd;
 								shaeRepres.IsSolid = true;
-								List<StepReferenceEntity2> shelList = af.fnf;
+								List<StepVoidShell> shelList = af.fnf;
 								if (clSh != null) {
 									FaceBound[] shelFaceSet;
 									clSh.GetItems( out shelFaceSet);
@@ -840,7 +840,7 @@ namespace StepTranslator {
 									}
 								}
 								if (shelList.Count > 0) {
-									foreach (StepReferenceEntity2 shell in shelList) {
+									foreach (StepVoidShell shell in shelList) {
 										StepEntityList shellshell = shell.targetEntity;
 										if (shellshell != null) {
 											Shell SSShell = new Shell();

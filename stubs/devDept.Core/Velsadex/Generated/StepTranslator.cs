@@ -310,7 +310,7 @@ namespace StepTranslator
         public StepSolidWithVoids() { }
         public StepSolidWithVoids(int id, string name, string parameters, global::System.Collections.Hashtable table) {  }
         internal global::StepEntityList fnd;
-        internal global::System.Collections.Generic.List<global::StepReferenceEntity2> fnf = new global::System.Collections.Generic.List<global::StepReferenceEntity2>();
+        internal global::System.Collections.Generic.List<global::StepVoidShell> fnf = new global::System.Collections.Generic.List<global::StepVoidShell>();
         public bool HasColor;
         public dynamic ColorValues = global::Nothing.Value;
         public string ColorName;
