@@ -4,10 +4,10 @@ using devDept.Velsadex.Entities;
 using devDept.Velsadex.Translators;
 
 /// <summary>
-/// Composite curve record (type 308) that writes a depth, a name and a list of segment directory
+/// Subfigure definition record (type 308) that writes a depth, a name and a list of segment directory
 /// pointers, and reads them back.
 /// </summary>
-sealed class CompositeCurveEntity : IgesEntity
+sealed class SubfigureDefinition : IgesEntity
 {
     private List<int> segmentIds;
     private string curveName;
@@ -15,7 +15,7 @@ sealed class CompositeCurveEntity : IgesEntity
     private int depth;
 
     #region Constructors
-    public CompositeCurveEntity(string name, int depth, IList<Entity> csls)
+    public SubfigureDefinition(string name, int depth, IList<Entity> csls)
         : base(StringLookup.Get(1484014973), colorMethodType.byEntity, 0, System.Drawing.Color.Empty)
     {
         TypeNumber = 308;
@@ -25,7 +25,7 @@ sealed class CompositeCurveEntity : IgesEntity
         this.depth = depth;
     }
 
-    internal CompositeCurveEntity(int type, int layer, int colorIndex, int color, bool isVisible, bool lineTypeFlags, int lineWeight)
+    internal SubfigureDefinition(int type, int layer, int colorIndex, int color, bool isVisible, bool lineTypeFlags, int lineWeight)
         : base(type, layer, colorIndex, color, isVisible, lineTypeFlags, lineWeight)
     {
 

@@ -288,7 +288,7 @@ namespace devDept.Velsadex.Translators {
 									newEntity = new GeneralNote(nDirEntry, nStrings, nParent, nColor, independent, blank, nResponsive);
 									break;
 								case 308: // subfigure definition
-									newEntity = new CompositeCurveEntity(nDirEntry, nStrings, nParent, nColor, independent, blank, nResponsive);
+									newEntity = new SubfigureDefinition(nDirEntry, nStrings, nParent, nColor, independent, blank, nResponsive);
 									break;
 								case 314:
 									newEntity = new ColorDefinition(nDirEntry, nStrings, nParent, nColor, independent, blank, nResponsive);
@@ -422,7 +422,7 @@ namespace devDept.Velsadex.Translators {
 								!(abstractIGESEntity is ColorDefinition) &&
 								!(abstractIGESEntity is IgesParameterEntity) &&
 								!(abstractIGESEntity is Placement) &&
-								!(abstractIGESEntity is CompositeCurveEntity)) {
+								!(abstractIGESEntity is SubfigureDefinition)) {
 								Color entColor;
 								if (abstractIGESEntity.ColorDefinition < 0) {
 									// A negative colour number is a pointer to a type 314 entry;
@@ -446,17 +446,17 @@ namespace devDept.Velsadex.Translators {
 					// count of subfigure definitions
 					int subfigureCount = 0;
 					foreach (var entity in igesEntities) {
-						if (entity is CompositeCurveEntity)
+						if (entity is SubfigureDefinition)
 							subfigureCount++;
 					}
 
 					// load blocks
 					for (int cnt = igesEntities.Count - 1; cnt > -1; cnt--) {
 						IgesEntity entity = igesEntities[cnt];
-						if (entity is CompositeCurveEntity) {
+						if (entity is SubfigureDefinition) {
 
-							CompositeCurveEntity subfigureDef =
-							   (CompositeCurveEntity)entity;
+							SubfigureDefinition subfigureDef =
+							   (SubfigureDefinition)entity;
 
 							Block block = new Block();
 
@@ -500,7 +500,7 @@ namespace devDept.Velsadex.Translators {
 							if (!(igesEntity is ColorDefinition) &&
 								!(igesEntity is IgesParameterEntity) &&
 								!(igesEntity is Placement) &&
-								!(igesEntity is CompositeCurveEntity)) {
+								!(igesEntity is SubfigureDefinition)) {
 								Entities.Entity entity = igesEntity.Convert(igesEntities, Blocks, doSimplify);
 
 								if (entity == null)
