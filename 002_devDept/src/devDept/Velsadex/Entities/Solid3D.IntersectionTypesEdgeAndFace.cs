@@ -559,7 +559,7 @@ namespace devDept.Velsadex.Entities
 			}
 		}
 
-		private sealed class IntersectionContext2
+		private sealed class SurfaceIntersectionContext
 		{
 			internal int[] StartIndices;
 			internal int[] EndIndices;

@@ -457,7 +457,7 @@ namespace devDept.Velsadex.Entities
 		/// </summary>
 		ICurve[] IntersectSurface(Surface surfG, Plane sectionPlane, bool section, out ICurve[] curvesOnSolidTrims, out ICurve[] curvesOnGTrims)
 		{
-			IntersectionContext2 par = new IntersectionContext2();
+			SurfaceIntersectionContext par = new SurfaceIntersectionContext();
 			par.Solid = this;
 			TrimCurve[] emptyTrim = new TrimCurve[0];
 			curvesOnGTrims = emptyTrim;
