@@ -64,7 +64,7 @@ internal sealed class IgesFaceSurface : IgesEntity
 		}
 		else
 		{
-			body = new BSplineSurface2((NurbsSurf) surface);
+			body = new RationalBSplineSurface((NurbsSurf) surface);
 		}
 		body.AssignIds(ref identStart);
 		this.surfaceId = identStart;
@@ -135,9 +135,9 @@ internal sealed class IgesFaceSurface : IgesEntity
 		{
 			return null;
 		}
-		if (entities[index] is BSplineSurface2)
+		if (entities[index] is RationalBSplineSurface)
 		{
-			trimSurf = ((Surface)(((BSplineSurface2)entities[index]).BuildEntity(entities, blocks, flag))).__neefc3674d4031635e149c67d();
+			trimSurf = ((Surface)(((RationalBSplineSurface)entities[index]).BuildEntity(entities, blocks, flag))).__neefc3674d4031635e149c67d();
 		}
 		else if (entities[index] is RevolutionSurfaceEntity)
 		{

@@ -284,7 +284,7 @@ internal sealed class DecodeException : Exception
 /// <summary>
 /// IGES rational B-spline surface, entity type 128 (0x80).
 /// </summary>
-internal sealed class BSplineSurface2 : IgesEntity
+internal sealed class RationalBSplineSurface : IgesEntity
 {
     private double[] knotsU;
     private double[] knotsV;
@@ -300,7 +300,7 @@ internal sealed class BSplineSurface2 : IgesEntity
     private double uEnd;
     private double vStart;
     private double vEnd;
-    public BSplineSurface2(NurbsSurf surface)
+    public RationalBSplineSurface(NurbsSurf surface)
         : base("CODE_ENTITY2789", colorMethodType.byEntity, 0, Color.Black)
     {
         knotsU = surface.KnotVectorU;
@@ -321,7 +321,7 @@ internal sealed class BSplineSurface2 : IgesEntity
         EntityType = 0x80;
         EntityLabel = "";
     }
-    public BSplineSurface2(int degreeU, double[] knotsU, int degreeV, double[] knotsV, Point4D[,] controlPoints, bool closedU, bool closedV, int polynomial, double uStart, double uEnd, double vStart, double vEnd, colorMethodType colorMethod, int colorNumber, Color color)
+    public RationalBSplineSurface(int degreeU, double[] knotsU, int degreeV, double[] knotsV, Point4D[,] controlPoints, bool closedU, bool closedV, int polynomial, double uStart, double uEnd, double vStart, double vEnd, colorMethodType colorMethod, int colorNumber, Color color)
         : base("CODE_ENTITY2789", colorMethod, colorNumber, color)
     {
         this.knotsU = knotsU;
@@ -341,7 +341,7 @@ internal sealed class BSplineSurface2 : IgesEntity
         EntityType = 0x80;
         EntityLabel = "";
     }
-    internal BSplineSurface2(int type, int parameterStart, int lineCount, int transformation, bool hidden, bool subordinate, int form)
+    internal RationalBSplineSurface(int type, int parameterStart, int lineCount, int transformation, bool hidden, bool subordinate, int form)
         : base(type, parameterStart, lineCount, transformation, hidden, subordinate, form)
     {
     }

@@ -499,8 +499,8 @@ internal sealed class TrimmedSurface : IgesEntity {
     internal static devDept.Velsadex.Entities.Surface ReadSurface(int index, System.Collections.Generic.List<IgesEntity> entities, int form, System.Collections.Generic.Dictionary<string, devDept.Velsadex.Block> blocks, bool toCADObject) {
         Type type = entities[index].GetType();
         devDept.Velsadex.Entities.Surface result = null;
-        if (type == typeof(BSplineSurface2)) {
-            result = (devDept.Velsadex.Entities.Surface)((BSplineSurface2)entities[index]).BuildEntity(entities, blocks, toCADObject);
+        if (type == typeof(RationalBSplineSurface)) {
+            result = (devDept.Velsadex.Entities.Surface)((RationalBSplineSurface)entities[index]).BuildEntity(entities, blocks, toCADObject);
         }
         else if (type == typeof(RevolutionSurfaceEntity)) {
             result = (devDept.Velsadex.Entities.Surface)((RevolutionSurfaceEntity)entities[index]).Build(entities, blocks, toCADObject);

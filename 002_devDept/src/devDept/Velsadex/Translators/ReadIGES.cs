@@ -267,7 +267,7 @@ namespace devDept.Velsadex.Translators {
 									newEntity = new RationalBSplineCurve(nDirEntry, nStrings, nParent, nColor, independent, blank, nResponsive);
 									break;
 								case 128:
-									newEntity = new BSplineSurface2(nDirEntry, nStrings, nParent, nColor, independent, blank, nResponsive);
+									newEntity = new RationalBSplineSurface(nDirEntry, nStrings, nParent, nColor, independent, blank, nResponsive);
 									break;
 								case 140:
 									newEntity = new OffsetSurface(nDirEntry, nStrings, nParent, nColor, independent, blank, nResponsive);
