@@ -75,7 +75,7 @@ namespace jalvivik
       double dValue, dValue1, dValue2;
       dValue = X_g_kg * pA_hPa / (622d + X_g_kg);      // cisnienie czastkowe pary
       dValue1 = dValue / pMinus;
-      dValue2 = Math.Log(dValue1, 2.718281828459045);
+      dValue2 = Math.Log(dValue1, Math.E);
       // Magnus-type inversion with its own constants, not the exact inverse of
       // rCisnienieParyNasyconej, so the dew point and the saturation curve differ slightly.
       return 241.2 * dValue2 / (17.5043 - dValue2);
