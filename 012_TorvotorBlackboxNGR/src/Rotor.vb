@@ -726,7 +726,7 @@ Public Class Rotor
         Casing.GetCasingType(sCasingType, Diam)
         ' Reset on every call because ST3 sets 0 and SE at depth 100 adds 2 (giving 12). Without
         ' the reset, reconfiguring would stack these values.
-        AddToPD = 10
+        AddToPD = cAddToPDSTD
 
         Select Case strType
             Case "ST2"
