@@ -134,7 +134,6 @@ Module modPsychrometrics
     End Function
 
     Public Function fTemperaturIterering(ByVal Lufttryck As Double, ByVal Entalpi As Double, ByVal RelFukt As Double) As Double
-        Dim Temp As Double
         Dim XS As Double = RelFukt / 100
         Dim Entalpi2 As Double
         Dim Entalpi1 As Double
@@ -154,22 +153,18 @@ Module modPsychrometrics
         While (Entalpi2 > Entalpi)
             Entalpi1 = Entalpi1 - 1
 
-            Temp = Entalpi1
+            X = fAbsFukt(Lufttryck, Entalpi1, XS * 100) / 1000
 
-            X = fAbsFukt(Lufttryck, Temp, XS * 100) / 1000
-
-            Entalpi2 = 1.01 * Temp + X * (1.86 * Temp + 2501)
+            Entalpi2 = 1.01 * Entalpi1 + X * (1.86 * Entalpi1 + 2501)
         End While
 
         ' Then steps up 0.01 °C until the target is reached or passed.
         While (Entalpi2 < Entalpi)
             Entalpi1 = Entalpi1 + 0.01
 
-            Temp = Entalpi1
+            X = fAbsFukt(Lufttryck, Entalpi1, XS * 100) / 1000
 
-            X = fAbsFukt(Lufttryck, Temp, XS * 100) / 1000
-
-            Entalpi2 = 1.01 * Temp + X * (1.86 * Temp + 2501)
+            Entalpi2 = 1.01 * Entalpi1 + X * (1.86 * Entalpi1 + 2501)
         End While
 
         ' Returns the middle of the last 0.01 °C step.
