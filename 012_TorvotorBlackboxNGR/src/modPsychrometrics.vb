@@ -136,39 +136,39 @@ Module modPsychrometrics
     Public Function fTemperaturIterering(ByVal Lufttryck As Double, ByVal Entalpi As Double, ByVal RelFukt As Double) As Double
         Dim XS As Double = RelFukt / 100
         Dim Entalpi2 As Double
-        Dim Entalpi1 As Double
+        Dim Temp As Double
         Dim X As Double
 
         'Startvärden
-        Entalpi1 = Entalpi + 1
+        Temp = Entalpi + 1
         Entalpi2 = Entalpi + 2
 
         ' The target enthalpy serves as the first temperature guess, capped at 100 °C.
-        If Entalpi1 > 100 Then
-            Entalpi1 = 100
+        If Temp > 100 Then
+            Temp = 100
         End If
 
         ' Always runs at least once, stepping down 1 °C until enthalpy no longer exceeds the
         ' target.
         While (Entalpi2 > Entalpi)
-            Entalpi1 = Entalpi1 - 1
+            Temp = Temp - 1
 
-            X = fAbsFukt(Lufttryck, Entalpi1, XS * 100) / 1000
+            X = fAbsFukt(Lufttryck, Temp, XS * 100) / 1000
 
-            Entalpi2 = 1.01 * Entalpi1 + X * (1.86 * Entalpi1 + 2501)
+            Entalpi2 = 1.01 * Temp + X * (1.86 * Temp + 2501)
         End While
 
         ' Then steps up 0.01 °C until the target is reached or passed.
         While (Entalpi2 < Entalpi)
-            Entalpi1 = Entalpi1 + 0.01
+            Temp = Temp + 0.01
 
-            X = fAbsFukt(Lufttryck, Entalpi1, XS * 100) / 1000
+            X = fAbsFukt(Lufttryck, Temp, XS * 100) / 1000
 
-            Entalpi2 = 1.01 * Entalpi1 + X * (1.86 * Entalpi1 + 2501)
+            Entalpi2 = 1.01 * Temp + X * (1.86 * Temp + 2501)
         End While
 
         ' Returns the middle of the last 0.01 °C step.
-        fTemperaturIterering = Entalpi1 - 0.005
+        fTemperaturIterering = Temp - 0.005
     End Function
 
 #End Region
