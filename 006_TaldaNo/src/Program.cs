@@ -722,18 +722,18 @@ namespace TaldaNo
         {
             float TBS = (float)T;
             float PRE = (float)P;
-            float UMS = (float)UM;
-            float UM1 = 0;
+            float UMR = (float)UM;
+            float UMS = 0;
             try
             {
-                TeltavelTheBest.PROP1(ref TBS, ref UMS, ref PRE, ref UM1);
+                TeltavelTheBest.PROP1(ref TBS, ref UMR, ref PRE, ref UMS);
             }
             catch (Exception exc)
             {
                 WriteEventLogEntry(exc.ToString(), System.Diagnostics.EventLogEntryType.Error);
             }
 
-            return UM1;
+            return UMS;
         }
 
         public double PRO13(double tempBS, double umRel, double pres)
@@ -871,19 +871,19 @@ namespace TaldaNo
 
         public double PRO11(double tempIngressoBSAria, double tempIngressoBUAria, double pressioneAtmosferica)
         {
-            float TBS = (float)tempIngressoBSAria, UMR = (float)tempIngressoBUAria, PRE = (float)pressioneAtmosferica;
-            float TBU = 0;
+            float TBS = (float)tempIngressoBSAria, TBU = (float)tempIngressoBUAria, PRE = (float)pressioneAtmosferica;
+            float UMR = 0;
 
             try
             {
-                TeltavelTheBest.PRO11(ref TBS, ref UMR, ref PRE, ref TBU);
+                TeltavelTheBest.PRO11(ref TBS, ref TBU, ref PRE, ref UMR);
             }
             catch (Exception exc)
             {
                 WriteEventLogEntry(exc.ToString(), System.Diagnostics.EventLogEntryType.Error);
             }
 
-            return TBU;
+            return UMR;
         }
 
         public double PROP1(double tempIngressoBSAria, double umiditaRelativa, double pressioneAtmosferica)
@@ -939,12 +939,12 @@ namespace TaldaNo
 
         public double PROPUS(double tempBS, double umSpec, double press)
         {
-            float TBS = (float)tempBS, UM1 = (float)umSpec, PRE = (float)press;
+            float TBS = (float)tempBS, UMS = (float)umSpec, PRE = (float)press;
             float UMR = 0;
 
             try
             {
-                TeltavelTheBest.PROPUS(ref TBS, ref UM1, ref PRE, ref UMR);
+                TeltavelTheBest.PROPUS(ref TBS, ref UMS, ref PRE, ref UMR);
             }
             catch (Exception exc)
             {
