@@ -133,7 +133,7 @@ namespace devDept.Graphics
             for (int i = 0; i < count; i++)
             {
                 // Every element of vertices must actually be a PointRGB, or this cast throws.
-                Append(array, (PointRGB)(object)vertices[index++], ref offset);
+                Append(array, (PointRGB)vertices[index++], ref offset);
             }
 
             return array;
@@ -167,7 +167,7 @@ namespace devDept.Graphics
             int offset = 0;
             if (count > 0)
             {
-                RichSmoothTriangle richSmoothTriangle = (RichSmoothTriangle)(object)triangles[0];
+                RichSmoothTriangle richSmoothTriangle = (RichSmoothTriangle)triangles[0];
                 // Only the first triangle decides whether the data is textured, giving a stride of
                 // 8 floats, or untextured, giving a stride of 6. Every triangle in the list must
                 // agree with it, because the later T1..T3 lookups are never checked per triangle.
@@ -176,7 +176,7 @@ namespace devDept.Graphics
                     array = new float[(count * 3) * 8];
                     for (int i = 0; i < triangles.Count; i++)
                     {
-                        RichSmoothTriangle richSmoothTriangle2 = (RichSmoothTriangle)(object)triangles[i];
+                        RichSmoothTriangle richSmoothTriangle2 = (RichSmoothTriangle)triangles[i];
                         AddTriangleData(array, vertices[richSmoothTriangle2.V1], vertices[richSmoothTriangle2.V2], vertices[richSmoothTriangle2.V3], normals[richSmoothTriangle2.N1], normals[richSmoothTriangle2.N2], normals[richSmoothTriangle2.N3], texCoords[richSmoothTriangle2.T1], texCoords[richSmoothTriangle2.T2], texCoords[richSmoothTriangle2.T3], ref offset);
                     }
                 }
@@ -185,7 +185,7 @@ namespace devDept.Graphics
                     array = new float[(count * 3) * 6];
                     for (int j = 0; j < triangles.Count; j++)
                     {
-                        RichSmoothTriangle richSmoothTriangle3 = (RichSmoothTriangle)(object)triangles[j];
+                        RichSmoothTriangle richSmoothTriangle3 = (RichSmoothTriangle)triangles[j];
                         AddTriangleData(array, vertices[richSmoothTriangle3.V1], vertices[richSmoothTriangle3.V2], vertices[richSmoothTriangle3.V3], normals[richSmoothTriangle3.N1], normals[richSmoothTriangle3.N2], normals[richSmoothTriangle3.N3], ref offset);
                     }
                 }
@@ -202,14 +202,14 @@ namespace devDept.Graphics
             for (int i = 0; i < count; i++)
             {
                 IndexTriangle indexTriangle = triangles[i];
-                PointNormalUv pointNormalUv = (PointNormalUv)(object)vertices[indexTriangle.V1];
+                PointNormalUv pointNormalUv = (PointNormalUv)vertices[indexTriangle.V1];
                 // The texture coordinate is offset plus stored UV times scale. For example, U =
                 // 0.5 with scaleU = 2 and offsetU = 0.1 gives 1.1. Only the V value is flipped
                 // later, in Append(PointF).
                 PointF p = new PointF(offsetU + (float)pointNormalUv.U * scaleU, offsetV + (float)pointNormalUv.V * scaleV);
-                PointNormalUv pointNormalUv2 = (PointNormalUv)(object)vertices[indexTriangle.V2];
+                PointNormalUv pointNormalUv2 = (PointNormalUv)vertices[indexTriangle.V2];
                 PointF p2 = new PointF(offsetU + (float)pointNormalUv2.U * scaleU, offsetV + (float)pointNormalUv2.V * scaleV);
-                PointNormalUv pointNormalUv3 = (PointNormalUv)(object)vertices[indexTriangle.V3];
+                PointNormalUv pointNormalUv3 = (PointNormalUv)vertices[indexTriangle.V3];
                 PointF p3 = new PointF(offsetU + (float)pointNormalUv3.U * scaleU, offsetV + (float)pointNormalUv3.V * scaleV);
                 AddTriangleData(array, pointNormalUv, pointNormalUv2, pointNormalUv3, pointNormalUv.Normal, pointNormalUv2.Normal, pointNormalUv3.Normal, p, p2, p3, ref offset);
             }
@@ -233,11 +233,11 @@ namespace devDept.Graphics
                 for (int i = 0; i < triangles.Count; i++)
                 {
                     IndexTriangle indexTriangle = triangles[i];
-                    pointNormalUv = (PointNormalUv)(object)vertices[indexTriangle.V1];
+                    pointNormalUv = (PointNormalUv)vertices[indexTriangle.V1];
                     PointF p = new PointF(offsetU + (float)pointNormalUv.U * scaleU, offsetV + (float)pointNormalUv.V * scaleV);
-                    pointNormalUv2 = (PointNormalUv)(object)vertices[indexTriangle.V2];
+                    pointNormalUv2 = (PointNormalUv)vertices[indexTriangle.V2];
                     PointF p2 = new PointF(offsetU + (float)pointNormalUv2.U * scaleU, offsetV + (float)pointNormalUv2.V * scaleV);
-                    pointNormalUv3 = (PointNormalUv)(object)vertices[indexTriangle.V3];
+                    pointNormalUv3 = (PointNormalUv)vertices[indexTriangle.V3];
                     PointF p3 = new PointF(offsetU + (float)pointNormalUv3.U * scaleU, offsetV + (float)pointNormalUv3.V * scaleV);
                     // Vertices 2 and 3 swap places, together with their normals and texture
                     // coordinates, so the triangle's winding reverses and its back face is the one
@@ -264,7 +264,7 @@ namespace devDept.Graphics
             offset = 0;
             if (count > 0)
             {
-                richTriangle2 = (RichTriangle)(object)triangles[0];
+                richTriangle2 = (RichTriangle)triangles[0];
                 // The same first-triangle rule as the smooth variant: a T1 of -1 on triangles[0]
                 // drops texture coordinates for the whole list.
                 if (texCoords != null && richTriangle2.T1 != -1)
@@ -272,7 +272,7 @@ namespace devDept.Graphics
                     array = new float[count * 3 * 8];
                     for (i = 0; i < count; i++)
                     {
-                        richTriangle = (RichTriangle)(object)triangles[i];
+                        richTriangle = (RichTriangle)triangles[i];
                         // Plain triangles carry one flat normal per face, indexed by the
                         // triangle's position in the list, not by a normal index stored on the
                         // triangle.
@@ -285,7 +285,7 @@ namespace devDept.Graphics
                     array = new float[count * 3 * 6];
                     for (j = 0; j < triangles.Count; j++)
                     {
-                        RichTriangle richTriangle3 = (RichTriangle)(object)triangles[j];
+                        RichTriangle richTriangle3 = (RichTriangle)triangles[j];
                         normal = normals[j];
                         AddTriangleData(array, vertices[richTriangle3.V1], vertices[richTriangle3.V2], vertices[richTriangle3.V3], normal, ref offset);
                     }
@@ -303,10 +303,10 @@ namespace devDept.Graphics
             int offset = 0;
             for (int i = 0; i < triangles.Count; i++)
             {
-                SmoothTriangle smoothTriangle = (SmoothTriangle)(object)triangles[i];
+                SmoothTriangle smoothTriangle = (SmoothTriangle)triangles[i];
                 // Vertex colours come from the PointRGB vertices, while the alpha argument is the
                 // same for the whole mesh.
-                AddTriangleDataRGB(array, (PointRGB)(object)vertices[smoothTriangle.V1], (PointRGB)(object)vertices[smoothTriangle.V2], (PointRGB)(object)vertices[smoothTriangle.V3], normals[smoothTriangle.N1], normals[smoothTriangle.N2], normals[smoothTriangle.N3], ref offset, alpha);
+                AddTriangleDataRGB(array, (PointRGB)vertices[smoothTriangle.V1], (PointRGB)vertices[smoothTriangle.V2], (PointRGB)vertices[smoothTriangle.V3], normals[smoothTriangle.N1], normals[smoothTriangle.N2], normals[smoothTriangle.N3], ref offset, alpha);
             }
 
             return array;
@@ -319,7 +319,7 @@ namespace devDept.Graphics
             for (int i = 0; i < triangles.Count; i++)
             {
                 IndexTriangle indexTriangle = triangles[i];
-                AddTriangleDataRGB(array, (PointNormalUv)(object)vertices[indexTriangle.V1], (PointNormalUv)(object)vertices[indexTriangle.V2], (PointNormalUv)(object)vertices[indexTriangle.V3], colorMap, ref offset);
+                AddTriangleDataRGB(array, (PointNormalUv)vertices[indexTriangle.V1], (PointNormalUv)vertices[indexTriangle.V2], (PointNormalUv)vertices[indexTriangle.V3], colorMap, ref offset);
             }
 
             return array;
@@ -334,7 +334,7 @@ namespace devDept.Graphics
                 IndexTriangle indexTriangle = triangles[i];
                 // Passing V3 before V2 reverses the winding compared with
                 // GetCurvatureMapTriangleData. The normals themselves are left as they are.
-                AddTriangleDataRGB(array, (PointNormalUv)(object)vertices[indexTriangle.V1], (PointNormalUv)(object)vertices[indexTriangle.V3], (PointNormalUv)(object)vertices[indexTriangle.V2], colorMap, ref offset);
+                AddTriangleDataRGB(array, (PointNormalUv)vertices[indexTriangle.V1], (PointNormalUv)vertices[indexTriangle.V3], (PointNormalUv)vertices[indexTriangle.V2], colorMap, ref offset);
             }
 
             return array;
@@ -349,7 +349,7 @@ namespace devDept.Graphics
                 IndexTriangle indexTriangle = triangles[i];
                 // The face normal comes from normals[i], so normals must line up one-to-one with
                 // triangles.
-                AddTriangleDataRGB(array, (PointRGB)(object)vertices[indexTriangle.V1], (PointRGB)(object)vertices[indexTriangle.V2], (PointRGB)(object)vertices[indexTriangle.V3], normals[i], ref offset, alpha);
+                AddTriangleDataRGB(array, (PointRGB)vertices[indexTriangle.V1], (PointRGB)vertices[indexTriangle.V2], (PointRGB)vertices[indexTriangle.V3], normals[i], ref offset, alpha);
             }
 
             return array;
@@ -375,7 +375,7 @@ namespace devDept.Graphics
             int offset = 0;
             for (int i = 0; i < triangles.Count; i++)
             {
-                ColorTriangle colorTriangle = (ColorTriangle)(object)triangles[i];
+                ColorTriangle colorTriangle = (ColorTriangle)triangles[i];
                 AddTriangleData(array, vertices[colorTriangle.V1], vertices[colorTriangle.V2], vertices[colorTriangle.V3], normals[i], colorTriangle.R, colorTriangle.G, colorTriangle.B, ref offset);
             }
 
@@ -407,9 +407,9 @@ namespace devDept.Graphics
             int offset = 0;
             foreach (IndexTriangle triangle in triangles)
             {
-                pointNormalUv = (PointNormalUv)(object)vertices[triangle.V1];
-                pointNormalUv2 = (PointNormalUv)(object)vertices[triangle.V2];
-                pointNormalUv3 = (PointNormalUv)(object)vertices[triangle.V3];
+                pointNormalUv = (PointNormalUv)vertices[triangle.V1];
+                pointNormalUv2 = (PointNormalUv)vertices[triangle.V2];
+                pointNormalUv3 = (PointNormalUv)vertices[triangle.V3];
                 AddTriangleData(array, pointNormalUv, pointNormalUv2, pointNormalUv3, ref offset);
             }
 
@@ -425,9 +425,9 @@ namespace devDept.Graphics
             int offset = 0;
             foreach (IndexTriangle triangle in triangles)
             {
-                pointNormalUv = (PointNormalUv)(object)vertices[triangle.V1];
-                pointNormalUv2 = (PointNormalUv)(object)vertices[triangle.V2];
-                pointNormalUv3 = (PointNormalUv)(object)vertices[triangle.V3];
+                pointNormalUv = (PointNormalUv)vertices[triangle.V1];
+                pointNormalUv2 = (PointNormalUv)vertices[triangle.V2];
+                pointNormalUv3 = (PointNormalUv)vertices[triangle.V3];
                 AddTriangleInvData(array, pointNormalUv, pointNormalUv2, pointNormalUv3, ref offset);
             }
 
@@ -758,11 +758,11 @@ namespace devDept.Graphics
             offset = 0;
             for (i = 0; i < count; i++)
             {
-                pointWithDisplacement = (PointWithDisplacement)(object)vertices[lines[i].V1];
+                pointWithDisplacement = (PointWithDisplacement)vertices[lines[i].V1];
                 array[offset++] = pointWithDisplacement.DisplacementX(amplification);
                 array[offset++] = pointWithDisplacement.DisplacementY(amplification);
                 array[offset++] = pointWithDisplacement.DisplacementZ(amplification);
-                pointWithDisplacement = (PointWithDisplacement)(object)vertices[lines[i].V2];
+                pointWithDisplacement = (PointWithDisplacement)vertices[lines[i].V2];
                 array[offset++] = pointWithDisplacement.DisplacementX(amplification);
                 array[offset++] = pointWithDisplacement.DisplacementY(amplification);
                 array[offset++] = pointWithDisplacement.DisplacementZ(amplification);
@@ -783,7 +783,7 @@ namespace devDept.Graphics
             int offset = 0;
             for (int i = 0; i < count; i++)
             {
-                PointWithDisplacement pointWithDisplacement = (PointWithDisplacement)(object)points[i];
+                PointWithDisplacement pointWithDisplacement = (PointWithDisplacement)points[i];
                 result[offset++] = pointWithDisplacement.DisplacementX(amplification);
                 result[offset++] = pointWithDisplacement.DisplacementY(amplification);
                 result[offset++] = pointWithDisplacement.DisplacementZ(amplification);
@@ -804,7 +804,7 @@ namespace devDept.Graphics
             Color4D color4D = ToColor4D(color);
             for (int i = 0; i < points.Length; i++)
             {
-                PointWithDisplacement pointWithDisplacement = (PointWithDisplacement)(object)points[i];
+                PointWithDisplacement pointWithDisplacement = (PointWithDisplacement)points[i];
                 array[offset++] = pointWithDisplacement.DisplacementX(amplification);
                 array[offset++] = pointWithDisplacement.DisplacementY(amplification);
                 array[offset++] = pointWithDisplacement.DisplacementZ(amplification);
@@ -833,7 +833,7 @@ namespace devDept.Graphics
             for (int i = 0; i < points.Length; i++)
             {
                 Color4D color4D = ToColor4D(colors[i]);
-                PointWithDisplacement pointWithDisplacement = (PointWithDisplacement)(object)points[i];
+                PointWithDisplacement pointWithDisplacement = (PointWithDisplacement)points[i];
                 array[offset++] = pointWithDisplacement.DisplacementX(amplification);
                 array[offset++] = pointWithDisplacement.DisplacementY(amplification);
                 array[offset++] = pointWithDisplacement.DisplacementZ(amplification);
