@@ -468,13 +468,13 @@ namespace devDept.Graphics
             // onward.
             Append(data, (Point3D)v1, ref count);
             Append(data, n1, ref count);
-            Append(data, ToColor4D((v1.R), (v1.G), (v1.B), alpha), ref count);
+            Append(data, ToColor4D(v1.R, v1.G, v1.B, alpha), ref count);
             Append(data, (Point3D)v2, ref count);
             Append(data, n2, ref count);
-            Append(data, ToColor4D((v2.R), (v2.G), (v2.B), alpha), ref count);
+            Append(data, ToColor4D(v2.R, v2.G, v2.B, alpha), ref count);
             Append(data, (Point3D)v3, ref count);
             Append(data, n3, ref count);
-            Append(data, ToColor4D((v3.R), (v3.G), (v3.B), alpha), ref count);
+            Append(data, ToColor4D(v3.R, v3.G, v3.B, alpha), ref count);
         }
 
         public static void AddTriangleDataRGB(float[] data, PointNormalUv v1, PointNormalUv v2, PointNormalUv v3, System.Drawing.Color[] colorMap, ref int count)
@@ -491,7 +491,7 @@ namespace devDept.Graphics
             // colorIndex selects the entry in colorMap. The map's alpha is ignored, and each
             // vertex always gets an alpha of 1.
             System.Drawing.Color color = colorMap[(int)point.colorIndex];
-            Append(data, ToColor4D((color.R), (color.G), (color.B)), ref count);
+            Append(data, ToColor4D(color.R, color.G, color.B), ref count);
         }
 
         public static void AddTriangleData(float[] data, Point3D v1, Point3D v2, Point3D v3, Vector3D normal, byte r, byte g, byte b, ref int count)
