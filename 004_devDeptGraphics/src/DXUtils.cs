@@ -167,17 +167,17 @@ namespace devDept.Graphics
             int offset = 0;
             if (count > 0)
             {
-                RichSmoothTriangle richSmoothTriangle = (RichSmoothTriangle)triangles[0];
+                RichSmoothTriangle firstTriangle = (RichSmoothTriangle)triangles[0];
                 // Only the first triangle decides whether the data is textured, giving a stride of
                 // 8 floats, or untextured, giving a stride of 6. Every triangle in the list must
                 // agree with it, because the later T1..T3 lookups are never checked per triangle.
-                if (texCoords != null && richSmoothTriangle.T1 != -1)
+                if (texCoords != null && firstTriangle.T1 != -1)
                 {
                     array = new float[(count * 3) * 8];
                     for (int i = 0; i < triangles.Count; i++)
                     {
-                        RichSmoothTriangle richSmoothTriangle2 = (RichSmoothTriangle)triangles[i];
-                        AddTriangleData(array, vertices[richSmoothTriangle2.V1], vertices[richSmoothTriangle2.V2], vertices[richSmoothTriangle2.V3], normals[richSmoothTriangle2.N1], normals[richSmoothTriangle2.N2], normals[richSmoothTriangle2.N3], texCoords[richSmoothTriangle2.T1], texCoords[richSmoothTriangle2.T2], texCoords[richSmoothTriangle2.T3], ref offset);
+                        RichSmoothTriangle triangle = (RichSmoothTriangle)triangles[i];
+                        AddTriangleData(array, vertices[triangle.V1], vertices[triangle.V2], vertices[triangle.V3], normals[triangle.N1], normals[triangle.N2], normals[triangle.N3], texCoords[triangle.T1], texCoords[triangle.T2], texCoords[triangle.T3], ref offset);
                     }
                 }
                 else
@@ -185,8 +185,8 @@ namespace devDept.Graphics
                     array = new float[(count * 3) * 6];
                     for (int j = 0; j < triangles.Count; j++)
                     {
-                        RichSmoothTriangle richSmoothTriangle3 = (RichSmoothTriangle)triangles[j];
-                        AddTriangleData(array, vertices[richSmoothTriangle3.V1], vertices[richSmoothTriangle3.V2], vertices[richSmoothTriangle3.V3], normals[richSmoothTriangle3.N1], normals[richSmoothTriangle3.N2], normals[richSmoothTriangle3.N3], ref offset);
+                        RichSmoothTriangle triangle = (RichSmoothTriangle)triangles[j];
+                        AddTriangleData(array, vertices[triangle.V1], vertices[triangle.V2], vertices[triangle.V3], normals[triangle.N1], normals[triangle.N2], normals[triangle.N3], ref offset);
                     }
                 }
             }
@@ -257,17 +257,17 @@ namespace devDept.Graphics
             int j;
             int offset;
             RichTriangle richTriangle;
-            RichTriangle richTriangle2;
+            RichTriangle firstTriangle;
             Vector3D normal;
 
             array = null;
             offset = 0;
             if (count > 0)
             {
-                richTriangle2 = (RichTriangle)triangles[0];
+                firstTriangle = (RichTriangle)triangles[0];
                 // The same first-triangle rule as the smooth variant: a T1 of -1 on triangles[0]
                 // drops texture coordinates for the whole list.
-                if (texCoords != null && richTriangle2.T1 != -1)
+                if (texCoords != null && firstTriangle.T1 != -1)
                 {
                     array = new float[count * 3 * 8];
                     for (i = 0; i < count; i++)
