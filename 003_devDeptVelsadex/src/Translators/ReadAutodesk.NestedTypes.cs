@@ -36,7 +36,7 @@ namespace devDept.Velsadex.Translators
             /// <summary>The name of the entity's layer ("0" when there is no entity).</summary>
             public string GetLayer()
             {
-                return ownedEntity != null ? (string)ownedEntity.Layer : "0";
+                return ownedEntity != null ? ownedEntity.Layer : "0";
             }
 
             /// <summary>The entity's line weight.</summary>
@@ -63,7 +63,7 @@ namespace devDept.Velsadex.Translators
             /// <summary>The entity's line type scale.</summary>
             public double GetLinetypeScale()
             {
-                scale = ownedEntity != null ? (double)ownedEntity.LinetypeScale : 1.0;
+                scale = ownedEntity != null ? ownedEntity.LinetypeScale : 1.0;
                 return scale;
             }
 

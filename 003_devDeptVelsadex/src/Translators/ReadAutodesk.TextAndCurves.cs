@@ -634,7 +634,7 @@ namespace devDept.Velsadex.Translators
 				if (toAdd == knots[i + degree])
 				{
 					for (j = 0; j < degree; j++)
-						newKnots.Add((double)toAdd);
+						newKnots.Add(toAdd);
 
 					for (int j2 = j3; j2 < j3 + i - continLoc - 1; j2++)
 						newControlPoints.Add(controlPoints[j2]);
@@ -647,12 +647,12 @@ namespace devDept.Velsadex.Translators
 				}
 				else
 				{
-					newKnots.Add((double)toAdd);
+					newKnots.Add(toAdd);
 				}
 			}
 			// The end knot is repeated degree + 1 times, matching the clamped start.
 			for (j = 0; j <= degree; j++)
-				newKnots.Add((double)knots[n]);
+				newKnots.Add(knots[n]);
 
 			for (i = j3; i < controlPoints.Length; i++)
 			{

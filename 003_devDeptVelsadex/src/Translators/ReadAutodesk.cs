@@ -696,7 +696,7 @@ namespace devDept.Velsadex.Translators
 					continue;
 				
 				if ( xref )
-					br.EntityData = (string)xrefPaths[ br.BlockName ];
+					br.EntityData = xrefPaths[ br.BlockName ];
 
 				failedToLoad.Add(br);
 				tmpEntities.RemoveAt(i);
