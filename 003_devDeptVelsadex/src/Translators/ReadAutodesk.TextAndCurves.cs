@@ -619,15 +619,13 @@ namespace devDept.Velsadex.Translators
 				newKnots.Add(knots[0]);	
 			}
 
-			int a = degree;
-
 			int j3 = 0;
 			int continLoc = 0;
 
 			// A knot where knots[i] equals knots[i + degree] is written degree times, not degree +
 			// 1 times, and one control point there is dropped. For degree 2 and knots
 			// 0,0,0,1,1,1,2,2,2, the result is knots 0,0,0,1,1,2,2,2 and control points 0,1,3,4,5.
-			for (i = a + 1; i < (n - 1); i++)
+			for (i = degree + 1; i < (n - 1); i++)
 			{
 
 				double toAdd = knots[i];
