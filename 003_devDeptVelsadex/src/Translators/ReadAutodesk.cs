@@ -508,9 +508,9 @@ namespace devDept.Velsadex.Translators
 					// Exit may only be subscribed from the UI thread, so the subscription is
 					// marshalled through the dispatcher. Without a WPF application nothing is
 					// hooked, and the instance is only released through ReleaseIfLoaded.
-					// (Mend: the WPF calls are in their own methods, so that where WPF is absent,
-					// as on Mono, loading it fails there and nothing is hooked, as without a
-					// WPF application.)
+					// The WPF calls are in their own methods, so that where WPF is absent, as on
+					// Mono, loading it fails there and nothing is hooked, as without a WPF
+					// application.
 					try { HookApplicationExit(); }
 					catch (FileNotFoundException) { }
 				}
