@@ -581,10 +581,10 @@ namespace devDept.Velsadex.Translators
 			// Xref names are matched case-insensitively, the same comparer used for the blocks
 			// dictionary, so lookups by BlockName agree between the two.
 			Dictionary<string, string> xrefPaths = new Dictionary<string, string>(StringComparer.CurrentCultureIgnoreCase);
-			Dictionary<string, string> xrefDependentLayoutsClassNames = new Dictionary<string, string>();
+			Dictionary<string, string> duplicatedBlockNamesConversionTable = new Dictionary<string, string>();
 
 			Dictionary<string, BlockEx> blocks;
-			List<Entity> tmpEntities = ReadEntities( null, xrefDependentLayoutsClassNames, db, xrefPaths, out blocks, out textStyleCache, out lineTypeCache, out min, out max, worker, doWorkEventArgs);
+			List<Entity> tmpEntities = ReadEntities( null, duplicatedBlockNamesConversionTable, db, xrefPaths, out blocks, out textStyleCache, out lineTypeCache, out min, out max, worker, doWorkEventArgs);
 			// ReadEntities returns null on cancel, so the flag must be checked before tmpEntities
 			// is used.
 			if (cancelledFlag)
@@ -738,7 +738,7 @@ namespace devDept.Velsadex.Translators
 		/// <param name="minExt"></param>
 		/// <param name="maxExt"></param>
 		/// <param name="blocks"></param>
-		List<Entity> ReadEntities( string layoutName, Dictionary<string, string> xrefDependentLayoutsClassNames, Database db, Dictionary<string, string> xrefPaths, out Dictionary<string, BlockEx> blocks, out Dictionary<string, TextStyle> textStyles, out Dictionary<string, LinePattern> linePatterns, out Point3D minExt, out Point3D maxExt, BackgroundWorker worker, DoWorkEventArgs doWorkEventArgs)
+		List<Entity> ReadEntities( string layoutName, Dictionary<string, string> duplicatedBlockNamesConversionTable, Database db, Dictionary<string, string> xrefPaths, out Dictionary<string, BlockEx> blocks, out Dictionary<string, TextStyle> textStyles, out Dictionary<string, LinePattern> linePatterns, out Point3D minExt, out Point3D maxExt, BackgroundWorker worker, DoWorkEventArgs doWorkEventArgs)
 		{
 			// An empty layout name means the main drawing. Only then is the base point taken from
 			// Insbase, and only then are the layouts loaded below.
@@ -780,7 +780,7 @@ namespace devDept.Velsadex.Translators
 			
 			blocks = new Dictionary<string, BlockEx>(StringComparer.CurrentCultureIgnoreCase);
 
-			ReadEntityData ed = new ReadEntityData( layoutName, xrefDependentLayoutsClassNames, paperSpaceLayer, blocks, SkipHatches, SkipProxies, SkipOleObjects, null, textStyles, linePatterns );
+			ReadEntityData ed = new ReadEntityData( layoutName, duplicatedBlockNamesConversionTable, paperSpaceLayer, blocks, SkipHatches, SkipProxies, SkipOleObjects, null, textStyles, linePatterns );
 
 			ObjectId btrId = db.BlockTableId;
 			using (BlockTable bt = (BlockTable)btrId.GetObject(OpenMode.ForRead, false, true))
