@@ -1035,33 +1035,33 @@ using Units = Teigha.GraphicsInterface.Units;
             TrimCurve currentTrimCurve;
 
             var controlPoints = new Teigha.Geometry.Point3dCollection();
-            var knotsU = new Teigha.Geometry.DoubleCollection();
+            var weights = new Teigha.Geometry.DoubleCollection();
 
             // ControlPoints[i, j] is flattened in row-major order by the first index. The weights
             // are collected in the same order into the collection passed as weights.
             var uClount = e.ControlPoints.GetLength( 0 );
             var vClount = e.ControlPoints.GetLength( 1 );
 
-            for( int vc = 0; vc < uClount; vc++ ) {
-                for( int uc = 0; uc < vClount; uc++ ) {
-                    var tmp = e.ControlPoints[ vc, uc ];
+            for( int uc = 0; uc < uClount; uc++ ) {
+                for( int vc = 0; vc < vClount; vc++ ) {
+                    var tmp = e.ControlPoints[ uc, vc ];
                     controlPoints.Add( new Teigha.Geometry.Point3d( tmp.X / tmp.W, tmp.Y / tmp.W, tmp.Z / tmp.W ) );
 
-                    knotsU.Add( tmp.W );
+                    weights.Add( tmp.W );
                 }
             }
 
-            var knotsV = new Teigha.Geometry.KnotCollection();
+            var knotsU = new Teigha.Geometry.KnotCollection();
             for( int i = 0; i < e.KnotVectorU.Length; i++ )
-                knotsV.Add( e.KnotVectorU[ i ] );
+                knotsU.Add( e.KnotVectorU[ i ] );
 
-            var knotsY = new Teigha.Geometry.KnotCollection();
+            var knotsV = new Teigha.Geometry.KnotCollection();
             for( int i = 0; i < e.KnotVectorV.Length; i++ )
-                knotsY.Add( e.KnotVectorV[ i ] );
+                knotsV.Add( e.KnotVectorV[ i ] );
 
 
             // The two 17 arguments are passed unchanged to the NurbSurface constructor.
-            var nurbSurf = new Teigha.Geometry.NurbSurface( e.DegreeU, e.DegreeV, 17, 17, uClount, vClount, controlPoints, knotsU, knotsV, knotsY );
+            var nurbSurf = new Teigha.Geometry.NurbSurface( e.DegreeU, e.DegreeV, 17, 17, uClount, vClount, controlPoints, weights, knotsU, knotsV );
 
             const bool is3d = false;
             var contourCount = e.Trimming.ContourList.Count;

@@ -183,7 +183,7 @@ namespace Teigha.Geometry
     public partial class NurbSurface : Surface
     {
         public NurbSurface() { }
-        public NurbSurface(dynamic degreeU, dynamic degreeV, int p2, int p3, dynamic uClount, dynamic vClount, global::Teigha.Geometry.Point3dCollection controlPoints, object knotsU, object knotsV, object knotsY) {  }
+        public NurbSurface(dynamic degreeU, dynamic degreeV, int p2, int p3, dynamic uClount, dynamic vClount, global::Teigha.Geometry.Point3dCollection controlPoints, object weights, object knotsU, object knotsV) {  }
         public global::Teigha.Geometry.NurbSurfaceDefinition GetDefinition() {  return default(global::Teigha.Geometry.NurbSurfaceDefinition); }
     }
 
