@@ -628,18 +628,18 @@ using Units = Teigha.GraphicsInterface.Units;
                     tmp.AppendVertex( new Teigha.Geometry.Point3d( mypoint.X, mypoint.Y, mypoint.Z ) );
                 }
 
-                ObjectId left;
+                ObjectId leaderArrowhead;
                 // The leader arrowhead is obtained through the style's Dimblk1 name setter. The id
                 // that this produces is kept, and the style's previous Dimblk1 is put back, so the
                 // shared style is left as it was.
                 using( var style = (Teigha.DatabaseServices.DimStyleTableRecord)tmp.DimensionStyle.GetObject( OpenMode.ForWrite ) ) {
-                    var right = style.Dimblk1;
+                    var previousArrowhead = style.Dimblk1;
                     style.Dimblk1s = ReadAutodesk.ArrowheadTypeToName( e.Arrowhead );
-                    left = style.Dimblk1;
-                    style.Dimblk1 = right;
+                    leaderArrowhead = style.Dimblk1;
+                    style.Dimblk1 = previousArrowhead;
                 }
 
-                tmp.Dimldrblk = left;
+                tmp.Dimldrblk = leaderArrowhead;
                 tmp.TransformBy( new Matrix3d( DimensionStyler.PlaneMatrix( e ) ) );
                 tmp.Dimscale = e.Scale;
                 tmp.Dimasz = e.ArrowheadSize;
