@@ -496,11 +496,11 @@ using Units = Teigha.GraphicsInterface.Units;
                 translator.CurrentSpace().AppendEntity( tmp );
                 DimensionStyler.CopyProperties( (IEntity)e, tmp, translator );
 
-                Point3D textmid, chord2;
-                ComputeRadialDimPoints( e, true, out chord2, out textmid );
+                Point3D textmid, chordPoint;
+                ComputeRadialDimPoints( e, true, out chordPoint, out textmid );
 
-                tmp.ChordPoint = new Teigha.Geometry.Point3d( chord2.X, chord2.Y, 0 );
-                tmp.FarChordPoint = new Teigha.Geometry.Point3d( -chord2.X, -chord2.Y, 0 );
+                tmp.ChordPoint = new Teigha.Geometry.Point3d( chordPoint.X, chordPoint.Y, 0 );
+                tmp.FarChordPoint = new Teigha.Geometry.Point3d( -chordPoint.X, -chordPoint.Y, 0 );
                 tmp.LeaderLength = 0;
                 tmp.TextPosition = new Teigha.Geometry.Point3d( textmid.X, textmid.Y, 0 );
                 tmp.Dimcen = e.CenterMarkSize;
@@ -912,11 +912,11 @@ using Units = Teigha.GraphicsInterface.Units;
                 translator.CurrentSpace().AppendEntity( tmp );
                 DimensionStyler.CopyProperties( (IEntity)e, tmp, translator );
 
-                Point3D p1, textmid;
-                ComputeRadialDimPoints( e, false, out p1, out textmid );
+                Point3D chordPoint, textmid;
+                ComputeRadialDimPoints( e, false, out chordPoint, out textmid );
 
                 tmp.Center = Teigha.Geometry.Point3d.Origin;
-                tmp.ChordPoint = new Teigha.Geometry.Point3d( p1.X, p1.Y, 0 );
+                tmp.ChordPoint = new Teigha.Geometry.Point3d( chordPoint.X, chordPoint.Y, 0 );
                 tmp.LeaderLength = 0;
                 tmp.TextPosition = new Teigha.Geometry.Point3d( textmid.X, textmid.Y, 0 );
                 tmp.Dimcen = e.CenterMarkSize;
@@ -927,7 +927,7 @@ using Units = Teigha.GraphicsInterface.Units;
             }
         }
 
-        private static void ComputeRadialDimPoints(RadialDim e, bool diameter, out Point3D p1, out Point3D textMid)
+        private static void ComputeRadialDimPoints(RadialDim e, bool diameter, out Point3D chordPoint, out Point3D textMid)
 		{
 			if(e.Vertices==null) e.Regen(new RegenParams(0,null));
 
@@ -950,7 +950,7 @@ using Units = Teigha.GraphicsInterface.Units;
 
 			if (diameter) dist/=2;
 
-			p1= new Point3D(	dist*Math.Cos(ang),
+			chordPoint= new Point3D(	dist*Math.Cos(ang),
 								dist*Math.Sin(ang),0);
         }    
 
