@@ -39,12 +39,12 @@ namespace devDept.Velsadex.Translators
         /// Builds an AngularDim from a three-point angular dimension, unless TryExplodeDimension
         /// already produced a replacement entity, which is returned as is.
         /// </summary>
-        Entity CreateAngularDimension(Teigha.DatabaseServices.Entity e, ReadEntityData t)
+        Entity CreateAngularDimension(Teigha.DatabaseServices.Entity e, ReadEntityData data)
         {
             Point3AngularDimension at3D = e as Point3AngularDimension;
 
             Entity ret;
-            if (TryExplodeDimension(t, out ret, at3D)) return ret;
+            if (TryExplodeDimension(data, out ret, at3D)) return ret;
 
             var center = new Point3D(at3D.CenterPoint.ToArray());
             var z1 = new Point3D(at3D.XLine1Point.ToArray());
@@ -59,7 +59,7 @@ namespace devDept.Velsadex.Translators
                 ((Dimension)ang3d).LinearScale = dimStyle.Dimlfac;
 
             ApplyDimensionTextOverrides(ang3d, at3D.Prefix, at3D.DimensionText, at3D.Suffix);
-            ApplyEntityAttributes(ang3d, at3D, t);
+            ApplyEntityAttributes(ang3d, at3D, data);
             return ang3d;
         }
 
@@ -67,12 +67,12 @@ namespace devDept.Velsadex.Translators
         /// Builds an AngularDim from a two-line angular dimension; the text position is recomputed
         /// before it is read so the Velsadex text lands where the default placement would put it.
         /// </summary>
-        Entity CreateLineAngularDimension(Teigha.DatabaseServices.Entity e, ReadEntityData t)
+        Entity CreateLineAngularDimension(Teigha.DatabaseServices.Entity e, ReadEntityData data)
         {
             LineAngularDimension2 at2D = e as LineAngularDimension2;
 
             Entity ret;
-            if (TryExplodeDimension(t, out ret, at2D)) return ret;
+            if (TryExplodeDimension(data, out ret, at2D)) return ret;
 
             var arc = new Point3D(at2D.ArcPoint.ToArray());
             var x1st = new Point3D(at2D.XLine1Start.ToArray());
@@ -93,7 +93,7 @@ namespace devDept.Velsadex.Translators
                 ((Dimension)ang2d).LinearScale = dimStyle.Dimlfac;
 
             ApplyDimensionTextOverrides(ang2d, at2D.Prefix, at2D.DimensionText, at2D.Suffix);
-            ApplyEntityAttributes(ang2d, at2D, t);
+            ApplyEntityAttributes(ang2d, at2D, data);
             return ang2d;
         }
 
@@ -101,7 +101,7 @@ namespace devDept.Velsadex.Translators
         /// Turns a four-point solid into a two-triangle mesh. If removing duplicates leaves exactly
         /// two distinct corners, the solid is returned as a Line and an error log entry is written.
         /// </summary>
-        Entity CreateSolidMesh(Teigha.DatabaseServices.Entity e, ReadEntityData t, StringBuilder x)
+        Entity CreateSolidMesh(Teigha.DatabaseServices.Entity e, ReadEntityData data, StringBuilder log)
         {
             Solid solid = e as Solid;
 
@@ -119,7 +119,7 @@ namespace devDept.Velsadex.Translators
                 {
                     errorLog.AppendLine(String.Format(ResourceStrings.GetString(417743973), GetEntityHandle(e)));
                     var line = new Line(DuplPts[0], DuplPts[1]);
-                    ApplyEntityAttributes(line, solid, t);
+                    ApplyEntityAttributes(line, solid, data);
                     return line;
                 }
             }
@@ -189,7 +189,7 @@ namespace devDept.Velsadex.Translators
                 }
             }
 
-            ApplyEntityAttributes(ret, solid, t);
+            ApplyEntityAttributes(ret, solid, data);
 
             return ret;
         }
@@ -199,9 +199,9 @@ namespace devDept.Velsadex.Translators
         /// wrapped in a new block under an unused name and returned as a block reference at the
         /// origin. A single surface is returned directly. No surfaces gives null.
         /// </summary>
-        Entity ConvertBrepToEntity(Teigha.DatabaseServices.Entity e, ReadEntityData t)
+        Entity ConvertBrepToEntity(Teigha.DatabaseServices.Entity e, ReadEntityData data)
         {
-            var blockName = UtilityEx.GetUnusedBlockName(ResourceStrings.GetString(417744231), t.importedBlocks);
+            var blockName = UtilityEx.GetUnusedBlockName(ResourceStrings.GetString(417744231), data.importedBlocks);
             BlockEx block = new BlockEx();
 
             bool hasTransformation;
@@ -241,15 +241,15 @@ namespace devDept.Velsadex.Translators
 
                 if (block.Entities.Count > 1)
                 {
-                    t.importedBlocks.Add(blockName, block);
+                    data.importedBlocks.Add(blockName, block);
 
                     var blRef = new Ent.BlockReference(0, 0, 0, blockName, 1, 1, 1, 0);
-                    ApplyEntityAttributes(blRef, e, t);
+                    ApplyEntityAttributes(blRef, e, data);
                     return blRef;
                 }
                 else if (block.Entities.Count == 1)
                 {
-                    ApplyEntityAttributes(block.Entities[0], e, t);
+                    ApplyEntityAttributes(block.Entities[0], e, data);
                     return block.Entities[0];
                 }
             }
@@ -285,52 +285,52 @@ namespace devDept.Velsadex.Translators
 
         #region Read Entity
 
-        internal void ApplyEntityAttributes(Ent::IEntity e, Teigha.DatabaseServices.Entity t, ReadEntityData x)
+        internal void ApplyEntityAttributes(Ent::IEntity e, Teigha.DatabaseServices.Entity acadEnt, ReadEntityData data)
         {
-            var attributes = new EntityAttributes(t);
-            ApplyCommonProperties(e, attributes, x);
+            var attributes = new EntityAttributes(acadEnt);
+            ApplyCommonProperties(e, attributes, data);
         }
 
         /// <summary>
         /// Copies visibility, layer, line weight, colour, line type and extended data from the
         /// drawing entity onto the Velsadex entity.
         /// </summary>
-        internal void ApplyCommonProperties(Ent::IEntity e, EntityAttributes t, ReadEntityData x)
+        internal void ApplyCommonProperties(Ent::IEntity e, EntityAttributes attributes, ReadEntityData data)
         {
-            e.Visible = t.IsVisible();
+            e.Visible = attributes.IsVisible();
             // The shared testLayer is renamed to serve as a lookup key for IndexOf. This relies on
-            // Layers matching by name, and it is not thread-safe across readers that share x.
-            x.testLayer.Name = t.GetLayer();
+            // Layers matching by name, and it is not thread-safe across readers that share data.
+            data.testLayer.Name = attributes.GetLayer();
 
-            e.LayerIndex = Layers.IndexOf(x.testLayer);
+            e.LayerIndex = Layers.IndexOf(data.testLayer);
             // An unknown layer falls back to layer 0.
             if (e.LayerIndex < 0) e.LayerIndex = 0;
 
             #region Lineweight
-            if (t.GetLineWeight() == LineWeight.ByLayer)
+            if (attributes.GetLineWeight() == LineWeight.ByLayer)
                 e.LineWeight = Layers[e.LayerIndex].LineWeight;
             else
             {
                 e.LineWeightMethod = colorMethodType.byEntity;
-                e.LineWeight = WriteAutodesk.GetNotDefaultEnumValue(t.GetLineWeight());
+                e.LineWeight = WriteAutodesk.GetNotDefaultEnumValue(attributes.GetLineWeight());
             }
             #endregion
 
             #region Color
-            if (t.GetColor().IsByBlock) e.ColorMethod = colorMethodType.byParent;
-            else if (t.GetColor().IsByLayer) e.ColorMethod = colorMethodType.byLayer;
+            if (attributes.GetColor().IsByBlock) e.ColorMethod = colorMethodType.byParent;
+            else if (attributes.GetColor().IsByLayer) e.ColorMethod = colorMethodType.byLayer;
             else
             {
                 e.ColorMethod = colorMethodType.byEntity;
 
-                var c = t.GetColor();
+                var c = attributes.GetColor();
                 // Only RGB is copied, so the result is always fully opaque.
                 e.Color = System.Drawing.Color.FromArgb(c.Red, c.Green, c.Blue);
             }
             #endregion
 
             #region Linetype
-            string ltU = t.GetLinetype().ToUpper();
+            string ltU = attributes.GetLinetype().ToUpper();
             if (ltU == "BYLAYER") e.LineTypeMethod = colorMethodType.byLayer;
             else if (ltU == "BYBLOCK") e.LineTypeMethod = colorMethodType.byParent;
             else if (ltU == "CONTINUOUS")
@@ -338,20 +338,20 @@ namespace devDept.Velsadex.Translators
                 e.LineTypeMethod = colorMethodType.byEntity;
                 e.LineTypeName = null;
             }
-            else if (x.importedLinetypes.ContainsKey(t.GetLinetype()))
+            else if (data.importedLinetypes.ContainsKey(attributes.GetLinetype()))
             {
                 e.LineTypeMethod = colorMethodType.byEntity;
-                e.LineTypeName = t.GetLinetype();
+                e.LineTypeName = attributes.GetLinetype();
             }
 
-            e.LineTypeScale = (float)t.GetLinetypeScale();
+            e.LineTypeScale = (float)attributes.GetLinetypeScale();
             #endregion
 
-            if (t.GetXData() != null)
+            if (attributes.GetXData() != null)
             {
                 // The empty application name is passed as is. A resulting empty list is stored as
                 // null, so XData stays null when there is nothing to keep.
-                var val = t.GetXDataForApplication(string.Empty);
+                var val = attributes.GetXDataForApplication(string.Empty);
                 var xData = new List<KeyValuePair<short, object>>();
                 e.XData = xData;
 

@@ -12,7 +12,7 @@ namespace devDept.Velsadex.Translators
     {
 		/// <summary>Reads an MInsert block as a grid of block references, one for each row and column.</summary>
 		/// <param name="e">Current entity.</param>
-		private IList<Entities.Entity> CreateMInsertCopies(Entity e, ReadEntityData t)
+		private IList<Entities.Entity> CreateMInsertCopies(Entity e, ReadEntityData data)
         {
             // An MInsert is one block reference repeated on a Rows x Columns grid. The result
             // holds Rows*Columns copies, and is empty when either count is zero.
@@ -26,7 +26,7 @@ namespace devDept.Velsadex.Translators
             // The block reference is converted once, and every cell then gets a clone of it. The
             // source entity is never converted again per cell, so each copy shares the same
             // attributes and base transform.
-            Entities.Entity blockOrigEnt0 = ConvertBlockReference(e, t);
+            Entities.Entity blockOrigEnt0 = ConvertBlockReference(e, data);
             // Spacing runs along the axes of the plane built from the insert normal, not along
             // world X/Y, so a tilted MInsert keeps its grid in its own plane.
             Vector3D offsetX = new Vector3D((planeRef.AxisX * b.ColumnSpacing).ToArray());
@@ -55,11 +55,11 @@ namespace devDept.Velsadex.Translators
 
         /// <summary>Reads the BrepFaces that make up a Brep.  These  are returned as a block.</summary>
         /// <param name="e">Current entity.</param>
-        private Entities.Entity ConvertBrepToBlock(Entity e, ReadEntityData t)
+        private Entities.Entity ConvertBrepToBlock(Entity e, ReadEntityData data)
         {
             // The name is chosen before any face is read, so it stays free even if the block ends
             // up unused.
-            string blockName = UtilityEx.GetUnusedBlockName<BlockEx>(ResourceStrings.GetString(417744798), t.importedBlocks);
+            string blockName = UtilityEx.GetUnusedBlockName<BlockEx>(ResourceStrings.GetString(417744798), data.importedBlocks);
             BlockEx block1 = new BlockEx();
             bool transform;
             Transformation brepTransform;
@@ -122,15 +122,15 @@ namespace devDept.Velsadex.Translators
                 // falls through and returns null.
                 if (block1.Entities.Count > 1)
                 {
-                    t.importedBlocks.Add(blockName, block1);
+                    data.importedBlocks.Add(blockName, block1);
                     Entities.BlockReference br = new Entities.BlockReference(0, 0, 0, blockName, 1, 1, 1, 0);
-                    ApplyEntityAttributes(br, e, t);
+                    ApplyEntityAttributes(br, e, data);
                     
                     return br;
                 }
                 else if (block1.Entities.Count == 1)
                 {
-                    ApplyEntityAttributes(block1.Entities[0], e, t);
+                    ApplyEntityAttributes(block1.Entities[0], e, data);
                     return block1.Entities[0];
                 }
             }
@@ -176,7 +176,7 @@ namespace devDept.Velsadex.Translators
 
         /// <summary>Reads the exploded entities, polylines included, and disposes them.</summary>
         /// <param name="objects">Exploded entities.</param>
-        private List<Entities.Entity> ReadExplodedEntities(Teigha.DatabaseServices.DBObjectCollection objects, ReadEntityData t)
+        private List<Entities.Entity> ReadExplodedEntities(Teigha.DatabaseServices.DBObjectCollection objects, ReadEntityData data)
         {
             List<Entities.Entity> result = new List<Entities.Entity>();
 
@@ -187,11 +187,11 @@ namespace devDept.Velsadex.Translators
                 // Polylines are routed to the dedicated readers because they need the extra
                 // arguments. Everything else goes through the generic ReadEntity.
                 if (obj is Teigha.DatabaseServices.Polyline2d)
-                    read = new List<Entities.Entity>(new Entities.Entity[] { ReadPolyline2d((Teigha.DatabaseServices.Polyline2d)obj, 2, t) });
+                    read = new List<Entities.Entity>(new Entities.Entity[] { ReadPolyline2d((Teigha.DatabaseServices.Polyline2d)obj, 2, data) });
                 else if (obj is Teigha.DatabaseServices.Polyline)
-                    read = new List<Entities.Entity>(new Entities.Entity[] { ReadPolyline((Teigha.DatabaseServices.Polyline)obj, 2, t, null) });
+                    read = new List<Entities.Entity>(new Entities.Entity[] { ReadPolyline((Teigha.DatabaseServices.Polyline)obj, 2, data, null) });
                 else
-                    read = ReadEntity((Entity)obj, t);
+                    read = ReadEntity((Entity)obj, data);
 
                 if (read != null && read.Count() > 0)
                     result.AddRange(read);
@@ -206,7 +206,7 @@ namespace devDept.Velsadex.Translators
 
         /// <summary>Reads the exploded entities and disposes them.</summary>
         /// <param name="objects">Exploded entities.</param>
-        private List<Entities.Entity> ReadEntityList(Teigha.DatabaseServices.DBObjectCollection objects, ReadEntityData t)
+        private List<Entities.Entity> ReadEntityList(Teigha.DatabaseServices.DBObjectCollection objects, ReadEntityData data)
         {
             List<Entities.Entity> result = new List<Entities.Entity>();
 
@@ -214,7 +214,7 @@ namespace devDept.Velsadex.Translators
             {
                 // The cast assumes ReadEntity returns a List; any other IEnumerable would throw
                 // here.
-                List<Entities.Entity> read = (List<Entities.Entity>)ReadEntity((Entity)obj, t);
+                List<Entities.Entity> read = (List<Entities.Entity>)ReadEntity((Entity)obj, data);
 
                 if (read != null && read.Count > 0)
                     result.AddRange(read);
@@ -227,14 +227,14 @@ namespace devDept.Velsadex.Translators
 		
 		/// <summary>Reads the actual entity as a compositeCurve (Hatch).</summary>
         /// <param name="e">Current entity.</param>
-        private List<Entities.Entity> ExplodeHatch(Entity e, ReadEntityData t)
+        private List<Entities.Entity> ExplodeHatch(Entity e, ReadEntityData data)
         {
 			Teigha.DatabaseServices.Hatch h = e as Teigha.DatabaseServices.Hatch;
             List<Entities.Entity> result = null;
 			
             // handling solid hatches separately (solid hatches do not have geometry)
             if (h.PatternName == ResourceStrings.GetString(417746605))
-                return ReadSolidHatch(h, t);
+                return ReadSolidHatch(h, data);
 
 
 			#region Explode all entities
@@ -255,7 +255,7 @@ namespace devDept.Velsadex.Translators
                     return null;
                 }
 
-			    result = ReadEntityList(eS, t);
+			    result = ReadEntityList(eS, data);
             }
             finally
             {
@@ -268,10 +268,10 @@ namespace devDept.Velsadex.Translators
             BlockEx b = new BlockEx();
             b.BlockSource = blockSourceType.Exploded;
             b.Entities.AddRange(result);
-            t.importedBlocks.Add(bName, b);
+            data.importedBlocks.Add(bName, b);
 
             Entities.BlockReference br = new Entities.BlockReference(new Identity(), bName);
-            ApplyEntityAttributes(br, e, t);
+            ApplyEntityAttributes(br, e, data);
             List<Entities.Entity> eList = new List<Entities.Entity>() { br };
 
             return eList;
@@ -511,7 +511,7 @@ namespace devDept.Velsadex.Translators
         
         /// <summary>Reads the actual entity as an exploded block. This includes - Proxy entities (explosion).</summary>
         /// <param name="e">Current entity.</param>
-        private Entities.Entity ExplodeProxyEntity(Entity e, ReadEntityData t)
+        private Entities.Entity ExplodeProxyEntity(Entity e, ReadEntityData data)
         {
 			Teigha.DatabaseServices.ProxyEntity r = e as Teigha.DatabaseServices.ProxyEntity;
             List<Entities.Entity> result = null;
@@ -532,7 +532,7 @@ namespace devDept.Velsadex.Translators
                     return null;
                 }
 			
-                result = ReadExplodedEntities(eS, t);
+                result = ReadExplodedEntities(eS, data);
             }
             finally
             {
@@ -545,28 +545,28 @@ namespace devDept.Velsadex.Translators
             BlockEx blk = new BlockEx();
             blk.BlockSource = blockSourceType.Exploded;
             blk.Entities.AddRange(result);
-            t.importedBlocks.Add(name, blk);
+            data.importedBlocks.Add(name, blk);
             Entities.BlockReference bref = new Entities.BlockReference(new Identity(), name);
-            ApplyEntityAttributes(bref, e, t);
+            ApplyEntityAttributes(bref, e, data);
 
             return bref;
         }
 
         /// <summary>Reads the actual entity as a point. This includes - Points.</summary>
         /// <param name="e">Current entity.</param>
-        private Entities.Entity ReadPoint(Entity e, ReadEntityData t)
+        private Entities.Entity ReadPoint(Entity e, ReadEntityData data)
         {
 			Teigha.DatabaseServices.DBPoint p = e as Teigha.DatabaseServices.DBPoint;
 			
 			double[] pt = p.Position.ToArray();
             Entities.Point ep = new Entities.Point(pt[0], pt[1], pt[2]);
-            ApplyEntityAttributes(ep, p, t);
+            ApplyEntityAttributes(ep, p, data);
 
             return ep;
         }
         /// <summary>Reads the actual entity as a line. This includes - Lines.</summary>
         /// <param name="e">Current entity.</param>
-        private Entities.Entity ReadLine(Entity e, ReadEntityData t)
+        private Entities.Entity ReadLine(Entity e, ReadEntityData data)
         {
 			Teigha.DatabaseServices.Line l = (e is Teigha.DatabaseServices.Line) ? (Teigha.DatabaseServices.Line)e : null;
 			
@@ -578,31 +578,31 @@ namespace devDept.Velsadex.Translators
             // thickness, it stays a plain line.
             if (l.Thickness == 0)
             {
-                ApplyEntityAttributes(eLine, l, t);
+                ApplyEntityAttributes(eLine, l, data);
                 return eLine;
             }
             else
             {
 				Vector3D extrusion = new Vector3D(l.Normal.X, l.Normal.Y, l.Normal.Z);
                 Entities.Entity thickLine = eLine.ExtrudeAsMesh(extrusion * l.Thickness, 0, devDept.Velsadex.Entities.Mesh.natureType.Plain);
-                ApplyEntityAttributes(thickLine, l, t);
+                ApplyEntityAttributes(thickLine, l, data);
                 return thickLine;
             }
 		}
 		/// <summary>Reads the actual entity as a xline. This includes - Xlines.</summary>
         /// <param name="e">Current entity.</param>
-        private Entities.Entity ReadXline(Entity e, ReadEntityData t)
+        private Entities.Entity ReadXline(Entity e, ReadEntityData data)
         {
 			Teigha.DatabaseServices.Xline x = (e is Teigha.DatabaseServices.Xline) ? (Teigha.DatabaseServices.Xline)e : null;
 
             Xline ei = new Xline(new Point3D(x.BasePoint.ToArray()), new Vector3D(x.UnitDir.ToArray()));
-            ApplyEntityAttributes(ei, x, t);
+            ApplyEntityAttributes(ei, x, data);
             
             return ei;
 		}
         /// <summary>Reads the actual entity as a arc. This includes - Arcs.</summary>
         /// <param name="e">Current entity.</param>
-        private Entities.Entity ReadArc(Entity e, ReadEntityData t)
+        private Entities.Entity ReadArc(Entity e, ReadEntityData data)
         {
 			Teigha.DatabaseServices.Arc a = e as Teigha.DatabaseServices.Arc;
 			
@@ -621,7 +621,7 @@ namespace devDept.Velsadex.Translators
 
                 if (a.Thickness == 0)
                 {
-                    ApplyEntityAttributes(eArc, a, t);
+                    ApplyEntityAttributes(eArc, a, data);
                     return eArc;
                 }
                 else
@@ -629,7 +629,7 @@ namespace devDept.Velsadex.Translators
                     // The arc is extruded along its plane normal by the thickness, and only the
                     // first surface produced is kept.
                     thickArc = ((Entities.Circle)eArc).ExtrudeAsSurface(eArc.Plane.AxisZ * a.Thickness)[0];
-                    ApplyEntityAttributes(thickArc, a, t);
+                    ApplyEntityAttributes(thickArc, a, data);
                     return thickArc;
                 }
             }
@@ -638,7 +638,7 @@ namespace devDept.Velsadex.Translators
 		}
         /// <summary>Reads the actual entity as a circle. This includes - Circles.</summary>
         /// <param name="e">Current entity.</param>
-        private Entities.Entity ReadCircle(Entity e, ReadEntityData t)
+        private Entities.Entity ReadCircle(Entity e, ReadEntityData data)
         {
 			Teigha.DatabaseServices.Circle c = (e is Teigha.DatabaseServices.Circle) ? (Teigha.DatabaseServices.Circle)e : null;
 			
@@ -652,13 +652,13 @@ namespace devDept.Velsadex.Translators
                 eCir = new Entities.Circle(plane, new Point3D(c.Center.ToArray()), c.Radius);
                 if (c.Thickness == 0)
                 {
-                    ApplyEntityAttributes(eCir, c, t);
+                    ApplyEntityAttributes(eCir, c, data);
                     return eCir;
                 }
                 else
                 {
                     thickCir = eCir.ExtrudeAsSurface(eCir.Plane.AxisZ * c.Thickness)[0];
-                    ApplyEntityAttributes(thickCir, c, t);
+                    ApplyEntityAttributes(thickCir, c, data);
                     return thickCir;
                 }
             }
@@ -667,7 +667,7 @@ namespace devDept.Velsadex.Translators
         }
         /// <summary>Reads the actual entity as an ellipticalArc. This includes Ellipses and Arcs.</summary>
         /// <param name="e">Current entity.</param>
-        private Entities.Entity ReadEllipse(Entity e, ReadEntityData t)
+        private Entities.Entity ReadEllipse(Entity e, ReadEntityData data)
         {
 			Teigha.DatabaseServices.Ellipse el = (e is Teigha.DatabaseServices.Ellipse) ? (Teigha.DatabaseServices.Ellipse)e : null;
 			
@@ -706,7 +706,7 @@ namespace devDept.Velsadex.Translators
 			if (el.MajorRadius > 1e-12 && el.MinorRadius > 1e-12 && Math.Abs(endAngle - el.StartParam) > 1e-12)
             {
 				eEllipse = new Entities.EllipticalArc(ocs, new Point3D(el.Center.X, el.Center.Y, el.Center.Z), el.MajorRadius, el.MinorRadius, el.StartParam , endAngle);
-                ApplyEntityAttributes(eEllipse, el, t);
+                ApplyEntityAttributes(eEllipse, el, data);
                 return eEllipse;
             }
 			
