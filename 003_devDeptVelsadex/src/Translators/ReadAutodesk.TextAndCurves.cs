@@ -62,10 +62,10 @@ namespace devDept.Velsadex.Translators
 				if (i < 0)
 					break;
 
-				string str1 = str.Substring(0, i);
-				string str2 = str.Substring(i + 2, str.Length - i - 2);
+				string before = str.Substring(0, i);
+				string after = str.Substring(i + 2, str.Length - i - 2);
 
-				str = str1 + Environment.NewLine + str2;
+				str = before + Environment.NewLine + after;
 			}
 
 			return str;
@@ -178,13 +178,13 @@ namespace devDept.Velsadex.Translators
 				return (Entity)curve;
 
 			// thicken
-			Entity entity2;
+			Entity extrudedMesh;
 
 			Vector3D v = new Vector3D(polyline.Normal.ToArray());
-			entity2 = curve.ExtrudeAsMesh(v * polyline.Thickness, 0, Mesh.natureType.Smooth);
-			ApplyEntityAttributes(entity2, polyline, rEd);
+			extrudedMesh = curve.ExtrudeAsMesh(v * polyline.Thickness, 0, Mesh.natureType.Smooth);
+			ApplyEntityAttributes(extrudedMesh, polyline, rEd);
 
-			return entity2;
+			return extrudedMesh;
 
 		}
 
@@ -276,13 +276,13 @@ namespace devDept.Velsadex.Translators
 				return (Entity)curve;
 
 			// thicken
-			Entity entity2;
+			Entity extrudedMesh;
 
 			Vector3D v = new Vector3D(polyline2d.Normal.ToArray());
-			entity2 = curve.ExtrudeAsMesh(v * polyline2d.Thickness, 0, Mesh.natureType.Smooth);
+			extrudedMesh = curve.ExtrudeAsMesh(v * polyline2d.Thickness, 0, Mesh.natureType.Smooth);
 
-			ApplyEntityAttributes(entity2, polyline2d, rEd);
-			return entity2;
+			ApplyEntityAttributes(extrudedMesh, polyline2d, rEd);
+			return extrudedMesh;
 		}
 		private ICurve ReadCurve(Teigha.DatabaseServices.Curve curve, int pivot, int numberOfControlPoints, Plane planeOCS, bool curveHasBulge, ReadEntityData rEd)
 		{
