@@ -26,7 +26,7 @@ namespace devDept.Velsadex.Translators
             // The block reference is converted once, and every cell then gets a clone of it. The
             // source entity is never converted again per cell, so each copy shares the same
             // attributes and base transform.
-            Entities.Entity blockOrigEnt0 = ConvertBlockReference(e, data);
+            Entities.Entity blockReference = ConvertBlockReference(e, data);
             // Spacing runs along the axes of the plane built from the insert normal, not along
             // world X/Y, so a tilted MInsert keeps its grid in its own plane.
             Vector3D offsetX = new Vector3D((planeRef.AxisX * b.ColumnSpacing).ToArray());
@@ -39,7 +39,7 @@ namespace devDept.Velsadex.Translators
             {
                 for (j = 0; j < b.Columns; j++)
                 {
-                    enClone = (Entities.Entity)blockOrigEnt0.Clone();
+                    enClone = (Entities.Entity)blockReference.Clone();
                     // Rows step along the plane Y axis and columns along its X axis. For example,
                     // with ColumnSpacing 10 and RowSpacing 5, cell (row 2, column 3) is offset by
                     // 3*10 along X plus 2*5 along Y, which is (30, 10) in plane coordinates.
@@ -60,7 +60,7 @@ namespace devDept.Velsadex.Translators
             // The name is chosen before any face is read, so it stays free even if the block ends
             // up unused.
             string blockName = UtilityEx.GetUnusedBlockName<BlockEx>(ResourceStrings.GetString(417744798), data.importedBlocks);
-            BlockEx block1 = new BlockEx();
+            BlockEx block = new BlockEx();
             bool transform;
             Transformation brepTransform;
 
@@ -101,7 +101,7 @@ namespace devDept.Velsadex.Translators
                                             curve.Reverse();
                                     }
                                     
-                                    block1.Entities.Add(new Entities.Region(entList));
+                                    block.Entities.Add(new Entities.Region(entList));
                                 }
                                 catch { }
                             }
@@ -113,25 +113,25 @@ namespace devDept.Velsadex.Translators
                 // is applied after all faces are built, so each face is moved exactly once.
                 if (transform)
                 {
-                    foreach (Entities.Entity ent in block1.Entities)
+                    foreach (Entities.Entity ent in block.Entities)
                         ent.TransformBy(brepTransform);
                 }
 
                 // Two or more faces are wrapped in a new block plus a reference at the origin. A
                 // single face is returned directly without a block. With no faces, the method
                 // falls through and returns null.
-                if (block1.Entities.Count > 1)
+                if (block.Entities.Count > 1)
                 {
-                    data.importedBlocks.Add(blockName, block1);
+                    data.importedBlocks.Add(blockName, block);
                     Entities.BlockReference br = new Entities.BlockReference(0, 0, 0, blockName, 1, 1, 1, 0);
                     ApplyEntityAttributes(br, e, data);
                     
                     return br;
                 }
-                else if (block1.Entities.Count == 1)
+                else if (block.Entities.Count == 1)
                 {
-                    ApplyEntityAttributes(block1.Entities[0], e, data);
-                    return block1.Entities[0];
+                    ApplyEntityAttributes(block.Entities[0], e, data);
+                    return block.Entities[0];
                 }
             }
 
@@ -319,8 +319,8 @@ namespace devDept.Velsadex.Translators
 						if (b != null)
 							pl.AddVertexAt(hatchLoop.Polyline.Count, b.Vertex, b.Bulge, 0, 0);
 						
-						Entities.ICurve pl1 = ReadPolyline(pl, 2, data, plane) as Entities.ICurve;
-						entList.Add(pl1);
+						Entities.ICurve polylineCurve = ReadPolyline(pl, 2, data, plane) as Entities.ICurve;
+						entList.Add(polylineCurve);
 					}
 					finally
 					{
@@ -400,20 +400,20 @@ namespace devDept.Velsadex.Translators
 						            minor = Vector3D.Subtract(plane.PointAt(minor), plane.Origin);
 						            major.Normalize();
 						            minor.Normalize();
-						            Plane p1 = new Plane(plane.Origin, major, minor);
+						            Plane ellipsePlane = new Plane(plane.Origin, major, minor);
 
-						            // The center is expressed in p1's own coordinates, because the
+						            // The center is expressed in ellipsePlane's own coordinates, because the
 						            // Ellipse and EllipticalArc constructors take it relative to
 						            // that plane.
-						            center = p1.Project(plane.PointAt(center));
+						            center = ellipsePlane.Project(plane.PointAt(center));
 						
 						            if (Utility.AreEqual(ellipsearc.EndAngle - ellipsearc.StartAngle, 2 * Math.PI, 1e-12))
 						            {
-						                curveList.Add(new Entities.Ellipse(p1, center, ellipsearc.MajorRadius, ellipsearc.MinorRadius));
+						                curveList.Add(new Entities.Ellipse(ellipsePlane, center, ellipsearc.MajorRadius, ellipsearc.MinorRadius));
 						            }
 						            else
 						            {
-						                curveList.Add(new Entities.EllipticalArc(p1, center, ellipsearc.MajorRadius, ellipsearc.MinorRadius, ellipsearc.StartAngle, ellipsearc.EndAngle));
+						                curveList.Add(new Entities.EllipticalArc(ellipsePlane, center, ellipsearc.MajorRadius, ellipsearc.MinorRadius, ellipsearc.StartAngle, ellipsearc.EndAngle));
 						            }
 							}
 							else if (typeName == ResourceStrings.GetString(417744880))
@@ -462,10 +462,10 @@ namespace devDept.Velsadex.Translators
 						            // Entities.Curve expects before the curve is built.
 						            GetBrepKnotsAndControlPoints(spline.Degree, knots, controlPoints, out kn, out cps); 
 
-                                    Entities.Curve sp1;
+                                    Entities.Curve splineCurve;
                                     try
                                     {
-                                        sp1 = new Entities.Curve(spline.Degree, kn.ToArray(), cps.ToArray(), true);
+                                        splineCurve = new Entities.Curve(spline.Degree, kn.ToArray(), cps.ToArray(), true);
                                     }
                                     catch (Exception)
                                     {
@@ -474,7 +474,7 @@ namespace devDept.Velsadex.Translators
                                         return null;
                                     }
 
-                                    curveList.Add(sp1);
+                                    curveList.Add(splineCurve);
 							}
 						}
 						finally
