@@ -818,12 +818,12 @@ namespace devDept.Velsadex.Translators
 							using (Layout lt = (Layout)id.GetObject(OpenMode.ForRead, false, true))
 								str = lt.LayoutName;
 
-							List<Entity> tmpEntities2 = new List<Entity>();
-							ReadBlockEntities(btr, tmpEntities2, minExt, maxExt, ed, worker, doWorkEventArgs);
+							List<Entity> layoutEntities = new List<Entity>();
+							ReadBlockEntities(btr, layoutEntities, minExt, maxExt, ed, worker, doWorkEventArgs);
 							// Dictionary.Add throws on a duplicate layout name. Layouts is never
 							// cleared here, so reading twice with the same instance would fail at
 							// this point.
-							Layouts.Add(str, tmpEntities2.ToArray());
+							Layouts.Add(str, layoutEntities.ToArray());
 						}
 					}
 				}
