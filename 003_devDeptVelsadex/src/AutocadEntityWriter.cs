@@ -1067,13 +1067,13 @@ using Units = Teigha.GraphicsInterface.Units;
             var contourCount = e.Trimming.ContourList.Count;
 
             // nurbs with trim
-            var contoursArray = new Teigha.Geometry.NurbCurve3d[ contourCount ][];
-            var contoursArray2 = new Teigha.Geometry.NurbCurve2d[ contourCount ][];
+            var edgeCurves = new Teigha.Geometry.NurbCurve3d[ contourCount ][];
+            var trimCurves = new Teigha.Geometry.NurbCurve2d[ contourCount ][];
             for( int a = 0; a < contourCount; a++ ) {
                 var indCurves = e.Trimming.ContourList[ a ].GetIndividualCurves();
 
-                contoursArray[ a ] = new Teigha.Geometry.NurbCurve3d[ indCurves.Length ];
-                contoursArray2[ a ] = new Teigha.Geometry.NurbCurve2d[ indCurves.Length ];
+                edgeCurves[ a ] = new Teigha.Geometry.NurbCurve3d[ indCurves.Length ];
+                trimCurves[ a ] = new Teigha.Geometry.NurbCurve2d[ indCurves.Length ];
 
                 for( int b = 0; b < indCurves.Length; b++ ) {
                     currentTrimCurve = (TrimCurve)indCurves[ b ];
@@ -1081,49 +1081,49 @@ using Units = Teigha.GraphicsInterface.Units;
                     var ccurve = currentTrimCurve.Edge.GetNurbsForm();
 
                     // 3d Curve
-                    var ccontrolPoints1 = new Teigha.Geometry.Point3dCollection();
-                    var ccontrolWeights1 = new Teigha.Geometry.DoubleCollection();
+                    var edgeControlPoints = new Teigha.Geometry.Point3dCollection();
+                    var edgeWeights = new Teigha.Geometry.DoubleCollection();
                     for( int i = 0; i < ccurve.ControlPoints.Length; i++ ) {
                         var cp = ccurve.ControlPoints[ i ];
-                        ccontrolPoints1.Add( new Teigha.Geometry.Point3d( cp.X / cp.W, cp.Y / cp.W, cp.Z / cp.W ) );
-                        ccontrolWeights1.Add( cp.W );
+                        edgeControlPoints.Add( new Teigha.Geometry.Point3d( cp.X / cp.W, cp.Y / cp.W, cp.Z / cp.W ) );
+                        edgeWeights.Add( cp.W );
                     }
 
-                    var ckn = new Teigha.Geometry.KnotCollection();
+                    var edgeKnots = new Teigha.Geometry.KnotCollection();
                     for( int i = 0; i < ccurve.KnotVector.Length; i++ )
-                        ckn.Add( ccurve.KnotVector[ i ] );
+                        edgeKnots.Add( ccurve.KnotVector[ i ] );
 
-                    contoursArray[ a ][ b ] = new Teigha.Geometry.NurbCurve3d( ccurve.Degree, ckn, ccontrolPoints1, ccontrolWeights1, is3d );
+                    edgeCurves[ a ][ b ] = new Teigha.Geometry.NurbCurve3d( ccurve.Degree, edgeKnots, edgeControlPoints, edgeWeights, is3d );
 
                     // 2d curve in nurb parameter UV domain
-                    var controlPoints2 = new Teigha.Geometry.Point2dCollection();
-                    var controlWeights2 = new Teigha.Geometry.DoubleCollection();
+                    var trimControlPoints = new Teigha.Geometry.Point2dCollection();
+                    var trimWeights = new Teigha.Geometry.DoubleCollection();
                     for( int i = 0; i < currentTrimCurve.ControlPoints.Length; i++ ) {
                         var cp = currentTrimCurve.ControlPoints[ i ];
-                        controlPoints2.Add( new Teigha.Geometry.Point2d( cp.X / cp.W, cp.Y / cp.W ) );
-                        controlWeights2.Add( cp.W );
+                        trimControlPoints.Add( new Teigha.Geometry.Point2d( cp.X / cp.W, cp.Y / cp.W ) );
+                        trimWeights.Add( cp.W );
                     }
 
-                    var kn2 = new Teigha.Geometry.KnotCollection();
-                    double[] xkn2 = new double[ currentTrimCurve.KnotVector.Length ];
-                    System.Array.Copy( currentTrimCurve.KnotVector, xkn2, currentTrimCurve.KnotVector.Length );
+                    var trimKnots = new Teigha.Geometry.KnotCollection();
+                    double[] trimKnotValues = new double[ currentTrimCurve.KnotVector.Length ];
+                    System.Array.Copy( currentTrimCurve.KnotVector, trimKnotValues, currentTrimCurve.KnotVector.Length );
 
                     // Maps the trim curve's knots onto the edge curve's parameter range. The knots
                     // are shifted to start at 0, scaled by the ratio of the domain lengths, and
                     // then shifted to the edge's low value. For example, a domain of [2,4] mapped
                     // onto an edge of [0,10] gives knots 0..10.
-                    KnotVectorExtender.Offset( xkn2, -currentTrimCurve.Domain.Low );
-                    KnotVectorExtender.Scale( xkn2, currentTrimCurve.Edge.Domain.Length / currentTrimCurve.Domain.Length );
-                    KnotVectorExtender.Offset( xkn2, currentTrimCurve.Edge.Domain.Low );
-                    for( int i = 0; i < xkn2.Length; i++ )
-                        kn2.Add( xkn2[ i ] );
+                    KnotVectorExtender.Offset( trimKnotValues, -currentTrimCurve.Domain.Low );
+                    KnotVectorExtender.Scale( trimKnotValues, currentTrimCurve.Edge.Domain.Length / currentTrimCurve.Domain.Length );
+                    KnotVectorExtender.Offset( trimKnotValues, currentTrimCurve.Edge.Domain.Low );
+                    for( int i = 0; i < trimKnotValues.Length; i++ )
+                        trimKnots.Add( trimKnotValues[ i ] );
 
-                    contoursArray2[ a ][ b ] = new Teigha.Geometry.NurbCurve2d( currentTrimCurve.Degree, kn2, controlPoints2, controlWeights2, is3d );
+                    trimCurves[ a ][ b ] = new Teigha.Geometry.NurbCurve2d( currentTrimCurve.Degree, trimKnots, trimControlPoints, trimWeights, is3d );
                 }
             }
 
             var pointOnSurface = new Teigha.Geometry.Point3dCollection();
-            using( var newSurface = Teigha.DatabaseServices.NurbSurface.createNurbSurface( nurbSurf, contoursArray, pointOnSurface, contoursArray2, false ) )
+            using( var newSurface = Teigha.DatabaseServices.NurbSurface.createNurbSurface( nurbSurf, edgeCurves, pointOnSurface, trimCurves, false ) )
             {
                 // The creation call can return null, and then nothing is appended for this
                 // surface.

@@ -506,7 +506,7 @@ namespace Teigha.DatabaseServices
 
     public partial class NurbSurface : Surface
     {
-        public static dynamic createNurbSurface(global::Teigha.Geometry.NurbSurface nurbSurf, global::Teigha.Geometry.NurbCurve3d[][] contoursArray, global::Teigha.Geometry.Point3dCollection pointOnSurface, global::Teigha.Geometry.NurbCurve2d[][] contoursArray2, bool p4) {  return global::Nothing.Value; }
+        public static dynamic createNurbSurface(global::Teigha.Geometry.NurbSurface nurbSurf, global::Teigha.Geometry.NurbCurve3d[][] edgeCurves, global::Teigha.Geometry.Point3dCollection pointOnSurface, global::Teigha.Geometry.NurbCurve2d[][] trimCurves, bool p4) {  return global::Nothing.Value; }
     }
 
     public partial struct ObjectId

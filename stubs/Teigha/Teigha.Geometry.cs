@@ -157,7 +157,7 @@ namespace Teigha.Geometry
     public partial class NurbCurve2d : Curve2d
     {
         public NurbCurve2d() { }
-        public NurbCurve2d(int degree, global::Teigha.Geometry.KnotCollection kn2, global::Teigha.Geometry.Point2dCollection controlPoints2, global::Teigha.Geometry.DoubleCollection controlWeights2, bool is3d) {  }
+        public NurbCurve2d(int degree, global::Teigha.Geometry.KnotCollection knots, global::Teigha.Geometry.Point2dCollection controlPoints, global::Teigha.Geometry.DoubleCollection weights, bool is3d) {  }
         public NurbCurve2d(object degree, global::Teigha.Geometry.KnotCollection kc, global::Teigha.Geometry.Point2dCollection cp2, bool p3) {  }
         public dynamic NumControlPoints = global::Nothing.Value;
         public bool IsRational;
@@ -170,7 +170,7 @@ namespace Teigha.Geometry
     public partial class NurbCurve3d : Curve3d
     {
         public NurbCurve3d() { }
-        public NurbCurve3d(object degree, object ckn, global::Teigha.Geometry.Point3dCollection ccontrolPoints1, object ccontrolWeights1, bool is3d) {  }
+        public NurbCurve3d(object degree, object knots, global::Teigha.Geometry.Point3dCollection controlPoints, object weights, bool is3d) {  }
         public bool IsRational;
         public int NumberOfKnots;
         public dynamic NumberOfControlPoints = global::Nothing.Value;
