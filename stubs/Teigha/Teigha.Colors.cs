@@ -10,7 +10,7 @@ namespace Teigha.Colors
 {
     public partial class Color
     {
-        public static dynamic FromColorIndex(object byBlock, int p1) {  return global::Nothing.Value; }
+        public static dynamic FromColorIndex(object colorMethod, int colorIndex) {  return global::Nothing.Value; }
         public bool IsByBlock;
         public bool IsByLayer;
         public int Red;

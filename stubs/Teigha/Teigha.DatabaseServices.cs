@@ -20,7 +20,7 @@ namespace Teigha.DatabaseServices
     {
         public Arc() { }
         public Arc(dynamic origin, dynamic radius, dynamic t0, dynamic t1) {  }
-        public void TransformBy(global::Teigha.Geometry.Matrix3d p0) { }
+        public void TransformBy(global::Teigha.Geometry.Matrix3d transform) { }
         public dynamic Normal = global::Nothing.Value;
         public double EndAngle;
         public double StartAngle;
@@ -77,7 +77,7 @@ namespace Teigha.DatabaseServices
         public dynamic IsMirroredInY = global::Nothing.Value;
         public double WidthFactor;
         public global::Teigha.DatabaseServices.AttachmentPoint Justify;
-        public void TransformBy(global::Teigha.Geometry.Matrix3d p0) { }
+        public void TransformBy(global::Teigha.Geometry.Matrix3d transform) { }
         public dynamic TextStyleId = global::Nothing.Value;
         public dynamic Normal = global::Nothing.Value;
         public dynamic Rotation = global::Nothing.Value;
@@ -87,7 +87,7 @@ namespace Teigha.DatabaseServices
 
     public partial class AttributeReference : DBText
     {
-        public void SetDatabaseDefaults(object p0) { }
+        public void SetDatabaseDefaults(object database) { }
         public string Tag;
         public dynamic TextString = global::Nothing.Value;
         public double Height;
@@ -96,7 +96,7 @@ namespace Teigha.DatabaseServices
         public dynamic IsMirroredInY = global::Nothing.Value;
         public double WidthFactor;
         public dynamic Justify = global::Nothing.Value;
-        public void TransformBy(global::Teigha.Geometry.Matrix3d p0) { }
+        public void TransformBy(global::Teigha.Geometry.Matrix3d transform) { }
         public dynamic TextStyleId = global::Nothing.Value;
         public dynamic IsConstant = global::Nothing.Value;
         public dynamic IsVerifiable = global::Nothing.Value;
@@ -112,7 +112,7 @@ namespace Teigha.DatabaseServices
     public partial class BlockReference : Entity
     {
         public BlockReference() { }
-        public BlockReference(global::Teigha.Geometry.Point3d p0, dynamic objectId) {  }
+        public BlockReference(global::Teigha.Geometry.Point3d position, dynamic objectId) {  }
         public BlockReference(dynamic origin, object blockId) {  }
         public global::Teigha.Geometry.Scale3d ScaleFactors;
         public void TransformBy(global::Teigha.Geometry.Matrix3d mat) { }
@@ -137,7 +137,7 @@ namespace Teigha.DatabaseServices
         public bool IsAnonymous;
         public dynamic XrefStatus = global::Nothing.Value;
         public string PathName;
-        public global::Teigha.DatabaseServices.Database GetXrefDatabase(bool p0) {  return default(global::Teigha.DatabaseServices.Database); }
+        public global::Teigha.DatabaseServices.Database GetXrefDatabase(bool includeUnresolved) {  return default(global::Teigha.DatabaseServices.Database); }
         public dynamic IsResolved = global::Nothing.Value;
         public global::Teigha.DatabaseServices.ObjectId LayoutId;
         protected readonly List<ObjectId> ids = new List<ObjectId>();
@@ -151,14 +151,14 @@ namespace Teigha.DatabaseServices
     public partial class BulgeVertex
     {
         public BulgeVertex() { }
-        public BulgeVertex(global::Teigha.Geometry.Point2d p0, int p1) {  }
+        public BulgeVertex(global::Teigha.Geometry.Point2d vertex, int bulge) {  }
         public dynamic Vertex = global::Nothing.Value;
         public dynamic Bulge = global::Nothing.Value;
     }
 
     public partial class Circle : Curve
     {
-        public void TransformBy(global::Teigha.Geometry.Matrix3d p0) { }
+        public void TransformBy(global::Teigha.Geometry.Matrix3d transform) { }
         public double Radius;
         public int Thickness;
     }
@@ -193,7 +193,7 @@ namespace Teigha.DatabaseServices
     public partial class DBPoint : Entity
     {
         public DBPoint() { }
-        public DBPoint(global::Teigha.Geometry.Point3d p0) {  }
+        public DBPoint(global::Teigha.Geometry.Point3d position) {  }
         public dynamic Color { get; set; } = global::Nothing.Value;
         public dynamic Position = global::Nothing.Value;
     }
@@ -204,7 +204,7 @@ namespace Teigha.DatabaseServices
         public double WidthFactor;
         public double Height;
         public global::Teigha.DatabaseServices.AttachmentPoint Justify { get; set; } = global::Teigha.DatabaseServices.AttachmentPoint.BaseLeft;
-        public void TransformBy(global::Teigha.Geometry.Matrix3d p0) { }
+        public void TransformBy(global::Teigha.Geometry.Matrix3d transform) { }
         public dynamic TextStyleId = global::Nothing.Value;
         public global::Teigha.Geometry.Point3d AlignmentPoint { get; set; } = new global::Teigha.Geometry.Point3d(0, 0, 0);
         public string TextStyleName;
@@ -220,7 +220,7 @@ namespace Teigha.DatabaseServices
 
     public partial class DiametricDimension : Dimension
     {
-        public void SetDatabaseDefaults(object p0) { }
+        public void SetDatabaseDefaults(object database) { }
         public global::Teigha.Geometry.Point3d ChordPoint;
         public global::Teigha.Geometry.Point3d FarChordPoint;
         public int LeaderLength;
@@ -261,7 +261,7 @@ namespace Teigha.DatabaseServices
         public string DimensionText;
         public string Suffix;
         public bool UsingDefaultTextPosition;
-        public void RecomputeDimensionBlock(bool p0) { }
+        public void RecomputeDimensionBlock(bool forceUpdate) { }
     }
 
     public partial class DwgStreamWrapper
@@ -272,9 +272,9 @@ namespace Teigha.DatabaseServices
     public partial class Ellipse : Curve
     {
         public Ellipse() { }
-        public Ellipse(dynamic origin, global::Teigha.Geometry.Vector3d p1, global::Teigha.Geometry.Vector3d major, double ratio, double sv0, double ev0) {  }
-        public Ellipse(dynamic origin, global::Teigha.Geometry.Vector3d p1, global::Teigha.Geometry.Vector3d major, double ratio, int p4, double p5) {  }
-        public void TransformBy(global::Teigha.Geometry.Matrix3d p0) { }
+        public Ellipse(dynamic origin, global::Teigha.Geometry.Vector3d unitNormal, global::Teigha.Geometry.Vector3d major, double ratio, double startAngle, double endAngle) {  }
+        public Ellipse(dynamic origin, global::Teigha.Geometry.Vector3d unitNormal, global::Teigha.Geometry.Vector3d major, double ratio, int startAngle, double endAngle) {  }
+        public void TransformBy(global::Teigha.Geometry.Matrix3d transform) { }
         public global::Teigha.Geometry.Vector3d Normal;
         public global::Teigha.Geometry.Vector3d MajorAxis;
         public global::Teigha.Geometry.Vector3d MinorAxis;
@@ -312,14 +312,14 @@ namespace Teigha.DatabaseServices
     public partial class Face : Entity
     {
         public Face() { }
-        public Face(global::Teigha.Geometry.Point3d p0, global::Teigha.Geometry.Point3d p1, global::Teigha.Geometry.Point3d p2, global::Teigha.Geometry.Point3d p3, bool p4, bool p5, bool p6, bool p7) {  }
+        public Face(global::Teigha.Geometry.Point3d point0, global::Teigha.Geometry.Point3d point1, global::Teigha.Geometry.Point3d point2, global::Teigha.Geometry.Point3d point3, bool edge0Visible, bool edge1Visible, bool edge2Visible, bool edge3Visible) {  }
         public dynamic GetVertexAt(short i) {  return global::Nothing.Value; }
-        public bool IsEdgeVisibleAt(int p0) {  return default(bool); }
+        public bool IsEdgeVisibleAt(int index) {  return default(bool); }
     }
 
     public partial class FaceRecord : Vertex
     {
-        public int GetVertexAt(int p0) {  return default(int); }
+        public int GetVertexAt(int index) {  return default(int); }
     }
 
     public partial class FeatureControlFrame : Entity
@@ -333,14 +333,14 @@ namespace Teigha.DatabaseServices
 
     public partial class Hatch : Entity
     {
-        public void SetDatabaseDefaults(object p0) { }
+        public void SetDatabaseDefaults(object database) { }
         public bool Associative;
-        public void SetHatchPattern(object preDefined, string p1) { }
+        public void SetHatchPattern(object preDefined, string patternName) { }
         public double PatternScale;
         public double PatternAngle;
         public dynamic Color { get; set; } = global::Nothing.Value;
         public void AppendLoop(global::Teigha.DatabaseServices.HatchLoop hl) { }
-        public void TransformBy(global::Teigha.Geometry.Matrix3d p0) { }
+        public void TransformBy(global::Teigha.Geometry.Matrix3d transform) { }
         public string PatternName;
         public void Explode(global::Teigha.DatabaseServices.DBObjectCollection eS) { }
         public dynamic Id = global::Nothing.Value;
@@ -354,7 +354,7 @@ namespace Teigha.DatabaseServices
     {
         public HatchLoop() { }
         public dynamic Curves = global::Nothing.Value;
-        public HatchLoop(object p0) {  }
+        public HatchLoop(object loopType) {  }
         public dynamic Polyline = global::Nothing.Value;
         public dynamic LoopType = global::Nothing.Value;
     }
@@ -407,11 +407,11 @@ namespace Teigha.DatabaseServices
 
     public partial class Leader : Curve
     {
-        public void SetDatabaseDefaults(object p0) { }
-        public void AppendVertex(global::Teigha.Geometry.Point3d p0) { }
+        public void SetDatabaseDefaults(object database) { }
+        public void AppendVertex(global::Teigha.Geometry.Point3d vertex) { }
         public dynamic DimensionStyle = global::Nothing.Value;
         public global::Teigha.DatabaseServices.ObjectId Dimldrblk;
-        public void TransformBy(global::Teigha.Geometry.Matrix3d p0) { }
+        public void TransformBy(global::Teigha.Geometry.Matrix3d transform) { }
         public dynamic Dimscale = global::Nothing.Value;
         public dynamic Dimasz = global::Nothing.Value;
         public dynamic Annotation = global::Nothing.Value;
@@ -494,7 +494,7 @@ namespace Teigha.DatabaseServices
         public dynamic Normal = global::Nothing.Value;
         public string TextStyleName;
         public dynamic Width = global::Nothing.Value;
-        public void TransformBy(global::Teigha.Geometry.Matrix3d p0) { }
+        public void TransformBy(global::Teigha.Geometry.Matrix3d transform) { }
         public dynamic TextStyleId = global::Nothing.Value;
         public global::Teigha.Geometry.Plane GetPlane() {  return default(global::Teigha.Geometry.Plane); }
         public FlowDirection FlowDirection;
@@ -532,7 +532,7 @@ namespace Teigha.DatabaseServices
 
     public partial class OrdinateDimension : Dimension
     {
-        public void SetDatabaseDefaults(object p0) { }
+        public void SetDatabaseDefaults(object database) { }
         public dynamic UsingXAxis = global::Nothing.Value;
         public global::Teigha.Geometry.Point3d Origin;
         public global::Teigha.Geometry.Point3d DefiningPoint;
@@ -549,7 +549,7 @@ namespace Teigha.DatabaseServices
 
     public partial class Point3AngularDimension : Dimension
     {
-        public void SetDatabaseDefaults(object p0) { }
+        public void SetDatabaseDefaults(object database) { }
         public global::Teigha.Geometry.Point3d CenterPoint;
         public global::Teigha.Geometry.Point3d XLine1Point;
         public global::Teigha.Geometry.Point3d XLine2Point;
@@ -601,17 +601,17 @@ namespace Teigha.DatabaseServices
     public partial class Polyline : Curve
     {
         public Polyline() { }
-        public Polyline(int p0) {  }
-        public void AddVertexAt(int p0, global::Teigha.Geometry.Point2d p1, int p2, int p3, int p4) { }
+        public Polyline(int vertices) {  }
+        public void AddVertexAt(int index, global::Teigha.Geometry.Point2d point, int bulge, int startWidth, int endWidth) { }
         public void SetBulgeAt(int i, double bulge) { }
-        public void TransformBy(global::Teigha.Geometry.Matrix3d p0) { }
+        public void TransformBy(global::Teigha.Geometry.Matrix3d transform) { }
         public global::Teigha.Geometry.Vector3d Normal;
         public double Elevation;
         public double ConstantWidth;
         public int NumberOfVertices;
         public int GetBulgeAt(int k) {  return default(int); }
         public int Thickness;
-        public global::Teigha.Geometry.Point2d GetPoint2dAt(int p0) {  return default(global::Teigha.Geometry.Point2d); }
+        public global::Teigha.Geometry.Point2d GetPoint2dAt(int index) {  return default(global::Teigha.Geometry.Point2d); }
         public void Dispose() { }
     }
 
@@ -648,7 +648,7 @@ namespace Teigha.DatabaseServices
 
     public partial class RadialDimension : Dimension
     {
-        public void SetDatabaseDefaults(object p0) { }
+        public void SetDatabaseDefaults(object database) { }
         public dynamic Center = global::Nothing.Value;
         public global::Teigha.Geometry.Point3d ChordPoint;
         public int LeaderLength;
@@ -667,7 +667,7 @@ namespace Teigha.DatabaseServices
     {
         public string Path;
         public global::Teigha.Geometry.CoordinateSystem3d Orientation;
-        public void SetDatabaseDefaults(object p0) { }
+        public void SetDatabaseDefaults(object database) { }
         public global::Teigha.DatabaseServices.ObjectId ImageDefId;
         public dynamic DisplayOptions = global::Nothing.Value;
     }
@@ -693,7 +693,7 @@ namespace Teigha.DatabaseServices
 
     public partial class RotatedDimension : Dimension
     {
-        public void SetDatabaseDefaults(object p0) { }
+        public void SetDatabaseDefaults(object database) { }
         public int Rotation;
         public global::Teigha.Geometry.Point3d XLine1Point;
         public global::Teigha.Geometry.Point3d XLine2Point;
@@ -724,7 +724,7 @@ namespace Teigha.DatabaseServices
     public partial class Spline : Curve
     {
         public Spline() { }
-        public Spline(object degree, object isRational, bool isClosed, bool p3, global::Teigha.Geometry.Point3dCollection controlPoints, global::Teigha.Geometry.DoubleCollection knots, global::Teigha.Geometry.DoubleCollection controlWeights, double p7, double p8) {  }
+        public Spline(object degree, object isRational, bool isClosed, bool isPeriodic, global::Teigha.Geometry.Point3dCollection controlPoints, global::Teigha.Geometry.DoubleCollection knots, global::Teigha.Geometry.DoubleCollection controlWeights, double controlPointTolerance, double knotTolerance) {  }
         public dynamic NumControlPoints = global::Nothing.Value;
         public bool IsRational;
         public global::Teigha.Geometry.Point3d GetControlPointAt(int i) {  return default(global::Teigha.Geometry.Point3d); }

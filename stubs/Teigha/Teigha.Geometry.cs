@@ -11,10 +11,10 @@ namespace Teigha.Geometry
     public partial class CircularArc2d : Curve2d
     {
         public CircularArc2d() { }
-        public CircularArc2d(global::Teigha.Geometry.Point2d p0, global::Teigha.Geometry.Point2d p1, global::Teigha.Geometry.Point2d p2) {  }
+        public CircularArc2d(global::Teigha.Geometry.Point2d startPoint, global::Teigha.Geometry.Point2d point, global::Teigha.Geometry.Point2d endPoint) {  }
         public global::Teigha.Geometry.Point2d Center;
         public dynamic Radius = global::Nothing.Value;
-        public void SetAngles(int p0, double p1) { }
+        public void SetAngles(int startAngle, double endAngle) { }
         public double StartAngle;
         public double EndAngle;
         public bool IsClockWise;
@@ -37,7 +37,7 @@ namespace Teigha.Geometry
         public global::Teigha.Geometry.Vector3d Xaxis;
         public global::Teigha.Geometry.Vector3d Yaxis;
         public dynamic Origin = global::Nothing.Value;
-        public CoordinateSystem3d(global::Teigha.Geometry.Point3d p0, global::Teigha.Geometry.Vector3d p1, global::Teigha.Geometry.Vector3d p2) {  }
+        public CoordinateSystem3d(global::Teigha.Geometry.Point3d origin, global::Teigha.Geometry.Vector3d xAxis, global::Teigha.Geometry.Vector3d yAxis) {  }
     }
 
     public partial class Curve2d : IDisposable
@@ -74,7 +74,7 @@ namespace Teigha.Geometry
 
     public partial class EllipticalArc2d : Curve2d
     {
-        public void Set(global::Teigha.Geometry.Point2d p0, global::Teigha.Geometry.Vector2d p1, global::Teigha.Geometry.Vector2d p2, dynamic radiusX, dynamic radiusY, dynamic t0, dynamic t1) { }
+        public void Set(global::Teigha.Geometry.Point2d center, global::Teigha.Geometry.Vector2d majorAxis, global::Teigha.Geometry.Vector2d minorAxis, dynamic radiusX, dynamic radiusY, dynamic t0, dynamic t1) { }
         public dynamic Center = global::Nothing.Value;
         public dynamic MajorAxis = global::Nothing.Value;
         public dynamic MinorAxis = global::Nothing.Value;
@@ -137,7 +137,7 @@ namespace Teigha.Geometry
 
     public partial class LineSegment2d : Curve2d
     {
-        public void Set(global::Teigha.Geometry.Point2d p0, global::Teigha.Geometry.Point2d p1) { }
+        public void Set(global::Teigha.Geometry.Point2d startPoint, global::Teigha.Geometry.Point2d endPoint) { }
         public dynamic StartPoint { get; set; } = global::Nothing.Value;
         public dynamic EndPoint { get; set; } = global::Nothing.Value;
     }
@@ -149,7 +149,7 @@ namespace Teigha.Geometry
     public partial class Matrix3d
     {
         public Matrix3d() { }
-        public Matrix3d(object p0) {  }
+        public Matrix3d(object data) {  }
         public bool IsScaledOrtho() {  return default(bool); }
         public double get_ElementAt(int row, int col) {  return default(double); }
     }
@@ -183,7 +183,7 @@ namespace Teigha.Geometry
     public partial class NurbSurface : Surface
     {
         public NurbSurface() { }
-        public NurbSurface(dynamic degreeU, dynamic degreeV, int p2, int p3, dynamic uClount, dynamic vClount, global::Teigha.Geometry.Point3dCollection controlPoints, object weights, object knotsU, object knotsV) {  }
+        public NurbSurface(dynamic degreeU, dynamic degreeV, int propsU, int propsV, dynamic countU, dynamic countV, global::Teigha.Geometry.Point3dCollection controlPoints, object weights, object knotsU, object knotsV) {  }
         public global::Teigha.Geometry.NurbSurfaceDefinition GetDefinition() {  return default(global::Teigha.Geometry.NurbSurfaceDefinition); }
     }
 
@@ -207,9 +207,9 @@ namespace Teigha.Geometry
     public partial class Point2d
     {
         public Point2d() { }
-        public Point2d(dynamic p0, dynamic p1) {  }
-        public Point2d(double[] p0) {  }
-        public Point2d(dynamic p0) {  }
+        public Point2d(dynamic x, dynamic y) {  }
+        public Point2d(double[] coordinates) {  }
+        public Point2d(dynamic coordinates) {  }
         public double X;
         public double Y;
         public dynamic ToArray() {  return global::Nothing.Value; }
@@ -222,9 +222,9 @@ namespace Teigha.Geometry
     public partial class Point3d
     {
         public Point3d() { }
-        public Point3d(dynamic p0) {  }
+        public Point3d(dynamic coordinates) {  }
         public static dynamic Origin = global::Nothing.Value;
-        public Point3d(dynamic p0, dynamic p1, dynamic p2) {  }
+        public Point3d(dynamic x, dynamic y, dynamic z) {  }
         public double X;
         public double Y;
         public double Z;
@@ -269,13 +269,13 @@ namespace Teigha.Geometry
     public partial class Vector2d
     {
         public Vector2d() { }
-        public Vector2d(dynamic p0) {  }
+        public Vector2d(dynamic coordinates) {  }
     }
 
     public partial class Vector3d
     {
         public Vector3d() { }
-        public Vector3d(object p0) {  }
+        public Vector3d(object coordinates) {  }
     }
 
 }

@@ -11,7 +11,7 @@ namespace Teigha.GraphicsInterface
     public partial class GIRasterImageDesc : IDisposable
     {
         public GIRasterImageDesc() { }
-        public GIRasterImageDesc(uint p0, uint p1, object inch) {  }
+        public GIRasterImageDesc(uint width, uint height, object units) {  }
         public dynamic UnmanagedObject = global::Nothing.Value;
         public void Dispose() { }
     }
