@@ -17,12 +17,12 @@ namespace devDept.Velsadex.Translators
     public partial class ReadAutodesk : ReadFileAsyncWithBlocksAndLayers
     {
         /// <summary>
-        /// Returns the same list the loader keeps as its pending entity names, so the getter
-        /// exposes that field under this name and hands back the live list, not a copy.
+        /// The folders searched for an unresolved xref's file; the getter hands back the live
+        /// list, not a copy.
         /// </summary>
         public List<string> SearchFolders
         {
-            get { return pendingEntityNames; }
+            get { return searchFolders; }
         }
 
         private void LoadCurrentView(Teigha.DatabaseServices.Database database)

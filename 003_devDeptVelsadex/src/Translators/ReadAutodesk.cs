@@ -63,7 +63,7 @@ namespace devDept.Velsadex.Translators
 
 		private Point3D basePointValue = Point3D.Origin;
 
-		private List<string> pendingEntityNames = new List<string>();
+		private List<string> searchFolders = new List<string>();
 
 		/// <summary>
 		/// Reads DWG file from the path specified.
