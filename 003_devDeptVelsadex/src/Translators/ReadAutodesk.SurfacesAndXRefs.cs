@@ -611,7 +611,7 @@ namespace devDept.Velsadex.Translators
                 if (!(pair.Value is XRefNamed))
                     throw new VelsadexException("Invalid type in components list. Corrupted Xref?");
 
-                XRefNamed named = (XRefNamed)(object)pair.Value;
+                XRefNamed named = (XRefNamed)pair.Value;
                 if (string.IsNullOrEmpty(named.XRefName))
                     ((IXRefSettable)named).SetXRefName(blockName);
                 else
