@@ -3885,11 +3885,8 @@ Exitfunk:
     ''' do not move the result.
     ''' </summary>
     Private Sub Lekage_RWT(ByRef OACF As Double, ByRef EATR As Double)
-        Dim dDiffPress As Double = iDifferencePressure
-        Dim diam As Double = dDiameter
         Dim purge As Integer = CInt(IIf(udtPurgeAngle = ePurgeAngle.paNone, 0, 1))
         Dim rotorDepthM As Double = iRotorDjup / 1000
-        Dim rpmVal As Double = dRPM
         Dim k0 As Double = 0.6
         Dim k100 As Double = 0.4
         Dim k200 As Double = 0.62
@@ -3910,15 +3907,14 @@ Exitfunk:
         ' 0.7854·2.5/2·1.2 = 1.178.
         Dim massSA As Double = vSA * dDiameter * dDiameter * 3.1416 / 4 / 1000000.0 * 3600 / 2 / 3600 * rhoSA
         dpSA = Math.Round(sSupplyTryckfallVerklig, 2)
-        p23 = dDiffPress
-        Dim purgeFlag As Integer = purge
+        p23 = iDifferencePressure
         ' Rim speed. Example: D 1000 at 12 rpm gives 0.628.
-        Dim periphSpeed As Double = diam / 1000 * rpmVal * 3.1416 / 60
+        Dim periphSpeed As Double = dDiameter / 1000 * dRPM * 3.1416 / 60
         Dim transitTime As Double = rotorDepthM / vEA
         ' Air carried across in the channels during one pass. Example: rim speed 0.628, depth 0.2
         ' at velocity 2.5 (transit 0.08) and D 1000 give 0.628·0.08·1·0.25·2.5·1.2 = 0.0377.
-        Dim carryOverEA As Double = periphSpeed * transitTime * diam / 1000 * 0.25 * vEA * rhoEA
-        Dim carryOverSA As Double = periphSpeed * transitTime * diam / 1000 * 0.25 * vSA * rhoSA
+        Dim carryOverEA As Double = periphSpeed * transitTime * dDiameter / 1000 * 0.25 * vEA * rhoEA
+        Dim carryOverSA As Double = periphSpeed * transitTime * dDiameter / 1000 * 0.25 * vSA * rhoSA
         Dim leakCoeff As Double
         ' Piecewise-linear coefficient over P2-3 with knots at 0, 100, 200, 400 and 800; above 800
         ' it holds at 0.49. Example: 150 gives 0.5·(0.62 − 0.4) + 0.4 = 0.51.
@@ -3938,15 +3934,15 @@ Exitfunk:
         Else
             rho = rhoEA
         End If
-        Dim leakOuter As Double = leakCoeff * p23 * diam / 1000 * rho / 3600
+        Dim leakOuter As Double = leakCoeff * p23 * dDiameter / 1000 * rho / 3600
         If p23 >= 0 Then
             rho = rhoOA
         Else
             rho = rhoWA
         End If
-        Dim leakInner As Double = leakCoeff * (p23 + 2 * dpSA) * diam / 1000 * rhoSA / 3600
+        Dim leakInner As Double = leakCoeff * (p23 + 2 * dpSA) * dDiameter / 1000 * rhoSA / 3600
         ' With any purge sector, exhaust carry-over is dropped from the balance.
-        If purgeFlag = 1 Then
+        If purge = 1 Then
             carryOverEA = 0
         End If
         Dim p23Rel As Double = p23 / 100
