@@ -1768,32 +1768,26 @@ Public Class Rotor
         ' used.
         If udtStyle = RotorStyle.Sectorized Then
 
-            Dim mediumDiameter As Double
-            mediumDiameter = dDiameter
-
-            If mediumDiameter < 2150 Then
+            If dDiameter < 2150 Then
                 purgeSectorLength = 320
-            ElseIf mediumDiameter < 3000 Then
+            ElseIf dDiameter < 3000 Then
                 purgeSectorLength = 420
-            ElseIf mediumDiameter < 3500 Then
+            ElseIf dDiameter < 3500 Then
                 purgeSectorLength = 520
-            ElseIf mediumDiameter < 4250 Then
+            ElseIf dDiameter < 4250 Then
                 purgeSectorLength = 580
-            ElseIf mediumDiameter <= 5050 Then
+            ElseIf dDiameter <= 5050 Then
                 purgeSectorLength = 780
             Else
                 purgeSectorLength = 0
             End If
         Else
 
-            Dim mediumDiameter As Double
-            mediumDiameter = dDiameter
-
-            If mediumDiameter < 1000 Then
+            If dDiameter < 1000 Then
                 purgeSectorLength = 100
-            ElseIf mediumDiameter < 1500 Then
+            ElseIf dDiameter < 1500 Then
                 purgeSectorLength = 160
-            ElseIf mediumDiameter <= 2850 Then
+            ElseIf dDiameter <= 2850 Then
                 purgeSectorLength = 320
             Else
                 purgeSectorLength = 0
