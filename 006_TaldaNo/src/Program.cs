@@ -38,8 +38,8 @@ namespace TaldaNo
 
                     Console.WriteLine(string.Format("Avviato istanza: {0}", InstanceID));
 
-                    // Reset out event
-                    SetSyncronizationHandle();
+                    // Tell the launcher that the host is ready
+                    SignalReady();
 
                     Console.ReadLine();
                 }
@@ -65,7 +65,7 @@ namespace TaldaNo
             return serviceHost;
         }
 
-        private static void SetSyncronizationHandle()
+        private static void SignalReady()
         {
             // A named event does not cross processes on Mono: the launcher reads this line from standard output
             Console.WriteLine(string.Format("Pronto: {0}", ServiceAddress));
