@@ -1579,13 +1579,13 @@ Public Class Rotor
         Dim deltaHumidity_RPM_incr As Double
         Dim EAMcorr As Double
         Dim channelPerimeter As Double
-        Dim svar As Double
-        Dim wheelDepth As Double
-        Dim rotorarea As Double
-        Dim hydraulicDiameter As Double
+        Dim channelWidth As Double
+        Dim channelHeight As Double
+        Dim channelArea As Double
+        Dim equalAreaDiameter As Double
         Dim rotorperimeter As Double
-        Dim openangle As Double
-        Dim surfaceArea As Double
+        Dim hydraulicDiameter As Double
+        Dim channelDiameter As Double
         Dim proportionOfMediumFilled As Double
         Dim proportionOfRotorSealed As Double
         Dim nav As Double
@@ -1594,11 +1594,11 @@ Public Class Rotor
         Dim rotorvikt As Double
         Dim sArea_mellerøky As Double
         Dim purgeSectorLength As Double
-        Dim sectorvolume As Double
+        Dim faceArea As Double
         Dim dMixAbsFukt, dMixTemp, dMixRelFukt, dMixDensitet As Double
         Dim MaterialMæssiginntinnhold_SO, MaterialMæssiginntinnhold_EA, MaterialMæssiginntinnhold_SA, MaterialMæssiginntinnhold_AVO As Double
         Dim nedløpTemp, nedløpRelFukt As Double
-        Dim surfaceArea2, Overflateareal_AVO, Surface_AREAAVO, sorptionRatioSA, sorptionRatioAVO As Double
+        Dim humidityDifference, contentDifferenceSO, contentDifferenceAVO, sorptionRatioSA, sorptionRatioAVO As Double
         Dim SOA, EAAV, SOQcorr, EAQcorr As Double
         Dim reynolds, consideringReynolds, Strålingsfaktor, cost, Strålingsfaktor_n As Double
         Dim PO_SAT, PO_SAa, PO_Ex, PO_ExA As Double
@@ -1702,23 +1702,23 @@ Public Class Rotor
         ' Example: 1.2 / 1.0 = 1.2, where exhaust is the smaller stream.
         EAMcorr = sSupplyLuftMassa / sExhaustLuftMassa
         '
-        wheelDepth = dRotorWellHöjd - dRotorFolietjocklek
-        svar = dRotorWellängd - dRotorFolietjocklek
-        rotorarea = svar * wheelDepth / 2
+        channelHeight = dRotorWellHöjd - dRotorFolietjocklek
+        channelWidth = dRotorWellängd - dRotorFolietjocklek
+        channelArea = channelWidth * channelHeight / 2
         ' Triangle perimeter: base plus two sloping sides. Same example: 4.36 + 2·√(2.18² + 1.93²)
         ' = 10.183.
-        channelPerimeter = svar + 2 * (((svar / 2) ^ 2 + wheelDepth ^ 2) ^ 0.5)
-        hydraulicDiameter = (rotorarea * 4 / 3.14) ^ 0.5
-        openangle = 4 * rotorarea / channelPerimeter
-        ' surfaceArea weights the equal-area circle diameter at 80 % and 4·area/perimeter at 20 %.
-        ' Same example: hydraulicDiameter 2.315, openangle 1.653, surfaceArea 0.8·2.315 +
+        channelPerimeter = channelWidth + 2 * (((channelWidth / 2) ^ 2 + channelHeight ^ 2) ^ 0.5)
+        equalAreaDiameter = (channelArea * 4 / 3.14) ^ 0.5
+        hydraulicDiameter = 4 * channelArea / channelPerimeter
+        ' channelDiameter weights the equal-area circle diameter at 80 % and 4·area/perimeter at 20 %.
+        ' Same example: equalAreaDiameter 2.315, hydraulicDiameter 1.653, channelDiameter 0.8·2.315 +
         ' 0.2·1.653 = 2.183.
-        surfaceArea = 0.8 * hydraulicDiameter + 0.2 * openangle
-        rotorperimeter = surfaceArea * 3.14
+        channelDiameter = 0.8 * equalAreaDiameter + 0.2 * hydraulicDiameter
+        rotorperimeter = channelDiameter * 3.14
         ' Share of the face taken by foil: perimeter times half the foil thickness, over channel
         ' area. Same example: 10.183·0.035/4.207 = 0.0847. proportionOfRotorSealed then becomes
         ' 1/0.9153 = 1.093, the factor that turns free-area velocity into in-channel velocity.
-        proportionOfMediumFilled = channelPerimeter * dRotorFolietjocklek / 2 / rotorarea
+        proportionOfMediumFilled = channelPerimeter * dRotorFolietjocklek / 2 / channelArea
         proportionOfMediumSealed = 1 - proportionOfMediumFilled
         nav = 2 * proportionOfMediumFilled / dRotorFolietjocklek * 1000
         spec_area = nav * rotorperimeter / channelPerimeter
@@ -1735,14 +1735,14 @@ Public Class Rotor
             nedløpTemp = (dMixTemp + sEAtemperatur) / 2.0
             nedløpRelFukt = fRelFukt(sLuftTryck, nedløpTemp, sEAAbsFukt)
             MaterialMæssiginntinnhold_AVO = dRotorAbsorbtionskonstant * fVattenabsorbtion(nedløpRelFukt, nedløpTemp, dRotorAbsorbtionsmaterial)
-            surfaceArea2 = sOAAbsFukt - (dMixAbsFukt + sEAAbsFukt) / 2
-            Overflateareal_AVO = MaterialMæssiginntinnhold_SO - (MaterialMæssiginntinnhold_SA + MaterialMæssiginntinnhold_EA) / 2
+            humidityDifference = sOAAbsFukt - (dMixAbsFukt + sEAAbsFukt) / 2
+            contentDifferenceSO = MaterialMæssiginntinnhold_SO - (MaterialMæssiginntinnhold_SA + MaterialMæssiginntinnhold_EA) / 2
             ' Zero replaced by 0.0001 so the ratios below stay finite.
-            If Overflateareal_AVO = 0 Then Overflateareal_AVO = 0.0001
-            Surface_AREAAVO = MaterialMæssiginntinnhold_AVO - (MaterialMæssiginntinnhold_SA + MaterialMæssiginntinnhold_EA) / 2
-            If Surface_AREAAVO = 0 Then Surface_AREAAVO = 0.0001
-            sorptionRatioSA = Math.Abs(surfaceArea2 / Overflateareal_AVO)
-            sorptionRatioAVO = Math.Abs(surfaceArea2 / Surface_AREAAVO)
+            If contentDifferenceSO = 0 Then contentDifferenceSO = 0.0001
+            contentDifferenceAVO = MaterialMæssiginntinnhold_AVO - (MaterialMæssiginntinnhold_SA + MaterialMæssiginntinnhold_EA) / 2
+            If contentDifferenceAVO = 0 Then contentDifferenceAVO = 0.0001
+            sorptionRatioSA = Math.Abs(humidityDifference / contentDifferenceSO)
+            sorptionRatioAVO = Math.Abs(humidityDifference / contentDifferenceAVO)
             If sorptionRatioAVO < sorptionRatioSA Then
                 correctedHumidity = sorptionRatioAVO
             Else
@@ -1797,17 +1797,17 @@ Public Class Rotor
         ' Example: winded D 1000 with purge 160 gives 3.14·(1 − 0.0256)/4 = 0.765, half 0.382, so
         ' a volume of 1.0 gives a face velocity of 2.61. Face velocity drives all the correction
         ' tables; SOA drives the physical model.
-        sectorvolume = 3.14 * ((dDiameter / 1000) ^ 2 - (purgeSectorLength / 1000) ^ 2) / 4
+        faceArea = 3.14 * ((dDiameter / 1000) ^ 2 - (purgeSectorLength / 1000) ^ 2) / 4
 
-        sSupplyFaceHastighet = sOAVolym / (sectorvolume / 2)
-        sExhaustFaceHastighet = sEAVolym / (sectorvolume / 2)
+        sSupplyFaceHastighet = sOAVolym / (faceArea / 2)
+        sExhaustFaceHastighet = sEAVolym / (faceArea / 2)
 
         ' A term linear in SOQcorr (scaled by depth) plus a quadratic term. Both use the mean of
         ' mix and stream density, and the quadratic term grows with the foil share.
-        sSupplyTryckfall = (32 * iRotorDjup) / 1000 * (dMixDensitet + sOADensitet) / 2 * 15.7 * SOQcorr / surfaceArea ^ 2 + (1 + 4 * proportionOfMediumFilled) * (dMixDensitet + sOADensitet) / 2 / 2 * SOQcorr ^ 2
-        sExhaustTryckfall = (32 * iRotorDjup) / 1000 * (dMixDensitet + sEADensitet) / 2 * 15.7 * EAQcorr / surfaceArea ^ 2 + (1 + 4 * proportionOfMediumFilled) * (dMixDensitet + sEADensitet) / 2 / 2 * EAQcorr ^ 2
+        sSupplyTryckfall = (32 * iRotorDjup) / 1000 * (dMixDensitet + sOADensitet) / 2 * 15.7 * SOQcorr / channelDiameter ^ 2 + (1 + 4 * proportionOfMediumFilled) * (dMixDensitet + sOADensitet) / 2 / 2 * SOQcorr ^ 2
+        sExhaustTryckfall = (32 * iRotorDjup) / 1000 * (dMixDensitet + sEADensitet) / 2 * 15.7 * EAQcorr / channelDiameter ^ 2 + (1 + 4 * proportionOfMediumFilled) * (dMixDensitet + sEADensitet) / 2 / 2 * EAQcorr ^ 2
 
-        reynolds = 0.0159 * SOA ^ 0.085 * (surfaceArea / 1000) ^ (-1.32) * (iRotorDjup / 1000) ^ 0.11
+        reynolds = 0.0159 * SOA ^ 0.085 * (channelDiameter / 1000) ^ (-1.32) * (iRotorDjup / 1000) ^ 0.11
         consideringReynolds = dRotorBetaKonstant * reynolds / 1010 * 3600
         ' Balanced-flow efficiency in the form NTU/(NTU+1). For positive inputs it stays below 1,
         ' and FactorTempEff lowers it further, so the ε/(1−ε) step below never divides by zero.
