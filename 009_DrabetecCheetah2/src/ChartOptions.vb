@@ -107,7 +107,7 @@ Public Class ChartOptions
     Public UseFanChartOptions As Boolean = False
 
     ' Sound
-    Public CustomSoundSpectrums As New List(Of SoundSpectrum) 'csw-8452
+    Public CustomSoundSpectrums As New List(Of SoundSpectrum)
     ''' <summary>
     ''' These three start as Nothing, unlike the empty-string defaults further down, so readers must
     ''' handle Nothing.
@@ -143,7 +143,7 @@ Public Class ChartOptions
     Public DrawSoundVolumeCurve As Boolean = False
     Public ShowSoundVolumeDutyPoint As Boolean = False
 
-    Public SoundVolumeLabel As String = "" 'rfg-1671/1560
+    Public SoundVolumeLabel As String = ""
 
     Public LegendColorBlockCombined As Boolean = False 'setting to tell that the legend is using color code instead of pitch angles
 
@@ -153,11 +153,11 @@ Public Class ChartOptions
     Public AllowPerformAutoScale As Boolean = True
 
     ' combined
-    Public CustomCombinedPaneList As New List(Of Constants.ChartType)     'csw-10896 
+    Public CustomCombinedPaneList As New List(Of Constants.ChartType)
     Public CustomCombinedProportions As New List(Of Single)
-    Public CustomTextLabel As String        'csw-11992
-    Public CustomTextHorizontalPosition As Integer        'csw-11992
-    Public CustomTextVerticalPosition As Integer        'csw-11992
+    Public CustomTextLabel As String
+    Public CustomTextHorizontalPosition As Integer
+    Public CustomTextVerticalPosition As Integer
 
     ''' <summary>
     ''' Both start as Nothing. Any CurveChartOptions assigned is carried through Clone, so it must
@@ -279,12 +279,12 @@ Public Class ChartOptions
     Public LabelBorderWidth As Integer = 0
 
 
-    Public UseRandomColoursForCompare As Boolean = True                      ' cswa-489
-    Public UseNumbersInsteadOfDescriptionForComparison As Boolean = False    ' cswa-4119
+    Public UseRandomColoursForCompare As Boolean = True
+    Public UseNumbersInsteadOfDescriptionForComparison As Boolean = False
 
     Public UseSeparatePaneEfficiencyCurve = False
-    Public PowerLabelAlignment As StringAlignment = StringAlignment.Near     '  csw-10596
-    Public SoundLabelAlignment As StringAlignment = StringAlignment.Near     '  csw - 11578
+    Public PowerLabelAlignment As StringAlignment = StringAlignment.Near
+    Public SoundLabelAlignment As StringAlignment = StringAlignment.Near
 
     ' Select chart language
     Public LangVolumeAxis As String = "Q - Volume Flow"
@@ -292,8 +292,8 @@ Public Class ChartOptions
     Public LangPowerAxis As String = "Absorbed Power"
     Public LangEfficiencyAxis As String = "Static Efficiency"
     Public LangSFPAxis As String = "SFP"
-    Public LangdBAxis As String = "Sound Level dB" 'rfg-875
-    Public LangRPMAxis As String = "Speed" 'rfg-946 renamed from rmp
+    Public LangdBAxis As String = "Sound Level dB"
+    Public LangRPMAxis As String = "Speed"
 
     Public LangStaticPressureLabel As String = "Static Pressure"
     Public LangTotalPressureLabel As String = "Total Pressure"
@@ -316,7 +316,7 @@ Public Class ChartOptions
     Public ShowDutyPoint As Boolean = True
     Public ShowDutyRequestedPoint As Boolean = True
     Public ShowMultiDutyPoints As Boolean = True
-    Public ApplySpectrumCalculation As Boolean = True 'scf-424
+    Public ApplySpectrumCalculation As Boolean = True
 
     Public CurveReferenceSuffix As String      ' no longer in Fan Options
 
@@ -337,7 +337,7 @@ Public Class ChartOptions
     Public ShowRPMCurve As Boolean = True
     Public ShowDynamicPressureCurve As Boolean = True
 
-    Public ShowMinimumMaximumWOVCurves As Boolean = False   ' csw-11638 will display WOV with a percent, and minimum and maximum curves
+    Public ShowMinimumMaximumWOVCurves As Boolean = False   ' will display WOV with a percent, and minimum and maximum curves
 
     Public LimitPressureByWOVCurve As Boolean = False
 
@@ -354,8 +354,8 @@ Public Class ChartOptions
     Public ShowPitchAngleLabelsAllCurves As Boolean = False
     Public ShowCurveReferenceLabels As Boolean = False
 
-    ' cfa-226 added. Uses a fans Fan.DescriptionLabel2.FanOptions.Label as the curve description.
-    Public ShowDescriptionLabels As Boolean = False 'cfa-226 
+    ' Uses a fans Fan.DescriptionLabel2.FanOptions.Label as the curve description.
+    Public ShowDescriptionLabels As Boolean = False
     Public ShowSKULabels As Boolean = False
 
     Public ShowCurveReferenceLabelsAllCurves As Boolean = False
@@ -421,7 +421,6 @@ Public Class ChartOptions
 
     Public LimitSFPByMinumumVolume As Boolean = False 'used for sfp chart
 
-    'wip5195
     Public LabelFontSize As Integer = 9
     Public MultiSpeedRPMThreshold As Integer = 25
 
@@ -431,9 +430,9 @@ Public Class ChartOptions
     Public ShowDynamicPressureAxis As Boolean = False
     Public ExcludeBeltDriveLoss As Boolean = False   ' remove belt and drive losses from power calcs 
     Public ExcludeServiceFactor As Boolean = False   ' remove service factor.
-    Public PreventOverlapOnLabels As Boolean = False 'rfg-13130
-    Public OverridePowerSelectedColorCombined As Boolean = False 'rfg-11637
-    Public OverrideEfficiencySelectedColorCombined As Boolean = False 'rfg-11638
+    Public PreventOverlapOnLabels As Boolean = False
+    Public OverridePowerSelectedColorCombined As Boolean = False
+    Public OverrideEfficiencySelectedColorCombined As Boolean = False
 
     'sound spectrum properties
     Public CustomSpectrumUnitList As New List(Of Constants.SoundUnit)

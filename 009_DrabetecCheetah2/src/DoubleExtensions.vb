@@ -1,5 +1,5 @@
 Module DoubleExtensions
-    'wip4152 here new extension.  Note that ^ is vb for x to the power of y.  Log10 is log of base 10
+    ' Note that ^ is vb for x to the power of y.  Log10 is log of base 10
     <System.Runtime.CompilerServices.Extension()>
     Public Function RoundToSignificantDigits(ByVal d As Double, ByVal digits As Integer) As Double
         ' Log10(0) is negative infinity, so zero must return early.
