@@ -46,7 +46,7 @@ Public Class Selection
         If Result Then
             If AeroDynamic Then
                 If Fan.SelectionInformation.Volume > 0 Then
-                    Result = (New AeroDynamicSelection().AerodynamicSelection(CType(Fan, Fan), Fan.SelectionInformation, Nothing) = Constants.SelectionResult.Success)
+                    Result = (New AeroDynamicSelection().AerodynamicSelection(Fan, Fan.SelectionInformation, Nothing) = Constants.SelectionResult.Success)
                     If Result Then
                         ' Both wide-open volume limits are exclusive.
                         Fan.RecommendedOperatingRange = ((Fan.SelectionWideOpenVolume > Fan.Curves.MinimumWOV) And (Fan.SelectionWideOpenVolume < Fan.Curves.MaximumWOV))
@@ -102,10 +102,10 @@ Public Class Selection
                     End Select
 
                     Dim Energy As New EnergyCalculation(Constants.EnergyCalculationPowerType.LowPowerOverride, 1, True, 0.0, 0.0, ErpType, InstallationType)
-                    Energy.CalculateEnergy(CType(Fan, Fan), Nothing)
+                    Energy.CalculateEnergy(Fan, Nothing)
                     Fan.Energy = Energy.Output
                     Fan.SelectionSpecificFanPower = Fan.Energy.SpecificFanPower
-                    Energy.CalculateErP(CType(Fan, Fan), False, WithInletBox, False, 0.0, 0.0, WithInletBox)
+                    Energy.CalculateErP(Fan, False, WithInletBox, False, 0.0, 0.0, WithInletBox)
                     Fan.ErPCompliance = Energy.ErPOutput
                     ' A fan passes if it complies with the 2015 ErP rules or is exempt from them.
                     Result = Fan.ErPCompliance.ErPComplient2015 Or Fan.ErPCompliance.ErPExempt
