@@ -110,7 +110,7 @@ Public Class AMCA301
 
             ' Converted to actual m3/s first, so it compares with the test points' normalised
             ' volumes.
-            DeterminationVolume = CDbl(ChangeVolumeUnit(Fan.SelectionVolume, _
+            DeterminationVolume = ChangeVolumeUnit(Fan.SelectionVolume, _
                                                         Fan.SelectionInformation.VolumeUnit, _
                                                         Constants.VolumeUnit.vuM3S, _
                                                         Fan.SelectionInformation.VolumeType, _
@@ -118,16 +118,16 @@ Public Class AMCA301
                                                         Fan.SelectionInformation.Conditions, _
                                                         Fan.SelectionInformation.IsEurovent) _
                                         / (Fan.SelectionSpeed / GeneralSpeed) _
-                                        / ((Fan.Diameter / GeneralDiameter) ^ 3.0!))
+                                        / ((Fan.Diameter / GeneralDiameter) ^ 3.0!)
         End If
 
         'Fan Pressure.
-        Dim DeterminationPressure As Double = CDbl(ChangePressureUnit(Fan.SelectionStaticPressure, _
+        Dim DeterminationPressure As Double = ChangePressureUnit(Fan.SelectionStaticPressure, _
                                                                       Fan.SelectionInformation.PressureUnit, _
                                                                       Constants.PressureUnit.puPa, _
                                                                       False) _
                                        / (Fan.SelectionSpeed / GeneralSpeed) ^ 2.0! _
-                                       / (Fan.Diameter / GeneralDiameter) ^ 2.0!)
+                                       / (Fan.Diameter / GeneralDiameter) ^ 2.0!
 
         ' Pressure was scaled by p ~ n^2 * D^2 and is now brought to 1.204 kg/m3. Example: a
         ' density of 1.0 kg/m3 multiplies the pressure by 1.204.
@@ -441,7 +441,7 @@ Public Class AMCA301
                                     / (Fan.SelectionSpeed / GeneralSpeed) _
                                     / ((Fan.Diameter / GeneralDiameter) ^ 3.0!)
         Else
-            DeterminationVolume = CDbl(ChangeVolumeUnit(Fan.SelectionVolume, _
+            DeterminationVolume = ChangeVolumeUnit(Fan.SelectionVolume, _
                                                         Fan.SelectionInformation.VolumeUnit, _
                                                         Constants.VolumeUnit.vuM3S, _
                                                         Fan.SelectionInformation.VolumeType, _
@@ -449,16 +449,16 @@ Public Class AMCA301
                                                         Fan.SelectionInformation.Conditions, _
                                                         Fan.SelectionInformation.IsEurovent) _
                                         / (Fan.SelectionSpeed / GeneralSpeed) _
-                                        / ((Fan.Diameter / GeneralDiameter) ^ 3.0!))
+                                        / ((Fan.Diameter / GeneralDiameter) ^ 3.0!)
         End If
 
         'Fan Pressure.
-        Dim DeterminationPressure As Double = CDbl(ChangePressureUnit(Fan.SelectionPressure, _
+        Dim DeterminationPressure As Double = ChangePressureUnit(Fan.SelectionPressure, _
                                                                       Fan.SelectionInformation.PressureUnit, _
                                                                       Constants.PressureUnit.puPa, _
                                                                       False) _
                                        / (Fan.SelectionSpeed / GeneralSpeed) ^ 2.0! _
-                                       / (Fan.Diameter / GeneralDiameter) ^ 2.0!)
+                                       / (Fan.Diameter / GeneralDiameter) ^ 2.0!
 
         ' Density is taken as stored, with no unit conversion, so it must already be in kg/m3 to
         ' match the 1.2 reference.

@@ -77,7 +77,7 @@ Public Class Pump
             If IncludeDiscount And Price > Nothing Then Price = If(Me.Discount <> Nothing, Price - (Price * (Me.Discount / 100)), Price)
 
             ' Get the price of the motor that is attached to this item.
-            Dim MotorPrice As Decimal = If(Me.Motors.ActiveMotor IsNot Nothing, CType(Me.Motors.ActiveMotor, Motor).Price, 0)
+            Dim MotorPrice As Decimal = If(Me.Motors.ActiveMotor IsNot Nothing, Me.Motors.ActiveMotor.Price, 0)
 
             ' If the motor price is less than zero return -1 and exit
             If MotorPrice < Nothing Then Return -1 ' invalid price
