@@ -129,7 +129,7 @@ Public Class Bezier
         Calculate(NoOfPoints)
 
         Select Case BezierMode
-            Case 0
+            Case eBezierMode.bmEqualDistanceVolume
                 ReDim xAxis(NoOfPoints - 1)
                 ReDim yAxis(NoOfPoints - 1)
                 Dim xMin As Double = Double.MaxValue, xMax As Double = Double.MinValue, xInterval As Double
@@ -155,7 +155,7 @@ Public Class Bezier
                     yAxis(XVal) = getValue(xAxis(XVal))
                     XVal += 1
                 Next
-            Case 1
+            Case eBezierMode.bmEqualDistance
                 ReDim xAxis(BezierCurve.Length - 2)
                 ReDim yAxis(BezierCurve.Length - 2)
 
