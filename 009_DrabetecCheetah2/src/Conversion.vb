@@ -24,22 +24,22 @@ Public Class Conversion
 #Region "Conversions"
     Public Shared Function ChangeForceUnit(ByVal Force As Double, ByVal FromUnit As ForceUnit, ByVal ToUnit As ForceUnit) As Double
         Dim Output As Double
-        Dim Temp As Double
+        Dim ForceN As Double
 
         ' Newtons are the pivot, with 1 lbf = 4.448222 N, so 10 lbf gives 44.48 N. An unlisted
         ' unit yields 0, and no certification rounding applies to force.
         Select Case FromUnit
             Case ForceUnit.Newton
-                Temp = Force
+                ForceN = Force
             Case ForceUnit.PoundForce
-                Temp = Force * 4.448222
+                ForceN = Force * 4.448222
         End Select
 
         Select Case ToUnit
             Case ForceUnit.Newton
-                Output = Temp
+                Output = ForceN
             Case ForceUnit.PoundForce
-                Output = Temp / 4.448222
+                Output = ForceN / 4.448222
         End Select
 
         Return Output
@@ -47,31 +47,31 @@ Public Class Conversion
 
     Public Shared Function ChangeTemperatureUnit(ByVal Temperature As Double, ByVal FromUnit As TemperatureUnit, ByVal ToUnit As TemperatureUnit, Optional ByVal Eurovent As Boolean = False) As Double
         Dim Output As Double
-        Dim Temp As Double
+        Dim TemperatureC As Double
 
         ' Celsius is the pivot for every pair. °R is only scaled by 1.25, with no offset. Example:
         ' 68 °F gives (68 - 32) * 5 / 9 = 20 °C, which becomes 293.15 K. An unlisted FromUnit is
         ' read as 0 °C, and an unlisted ToUnit returns 0 before rounding.
         Select Case FromUnit
             Case TemperatureUnit.DegreeC
-                Temp = Temperature
+                TemperatureC = Temperature
             Case TemperatureUnit.DegreeF
-                Temp = (Temperature - 32) * 5 / 9
+                TemperatureC = (Temperature - 32) * 5 / 9
             Case TemperatureUnit.DegreeR
-                Temp = Temperature * 1.25
+                TemperatureC = Temperature * 1.25
             Case TemperatureUnit.Kelvin
-                Temp = Temperature - 273.15
+                TemperatureC = Temperature - 273.15
         End Select
 
         Select Case ToUnit
             Case TemperatureUnit.DegreeC
-                Output = Temp
+                Output = TemperatureC
             Case TemperatureUnit.DegreeF
-                Output = Temp * 9 / 5 + 32
+                Output = TemperatureC * 9 / 5 + 32
             Case TemperatureUnit.DegreeR
-                Output = Temp / 1.25
+                Output = TemperatureC / 1.25
             Case TemperatureUnit.Kelvin
-                Output = Temp + 273.15
+                Output = TemperatureC + 273.15
         End Select
 
         ' The rounding attribute is taken from the target unit and applied after the Celsius round
@@ -85,55 +85,55 @@ Public Class Conversion
 
     Public Shared Function ChangePressureUnit(ByVal Pressure As Double, ByVal FromUnit As PressureUnit, ByVal ToUnit As PressureUnit, Optional ByVal Eurovent As Boolean = False) As Double
         Dim Output As Double
-        Dim Temp As Double
+        Dim PressurePa As Double
 
         ' Pascal is the pivot. mmwg, mmCE and kgf/m² all share 9.81 Pa per unit. One inwg is 9.81
         ' * 25.4 = 249.174 Pa, the same factor the reverse step divides by, so 1 inwg gives 25.4
         ' mmwg. An unlisted unit on either side gives 0.
         Select Case FromUnit
             Case PressureUnit.puPa
-                Temp = Pressure
+                PressurePa = Pressure
             Case PressureUnit.puNm2 'Same as Pa
-                Temp = Pressure
+                PressurePa = Pressure
             Case PressureUnit.puMMwg, _
                  PressureUnit.pummCE, _
                  PressureUnit.puKgFm2
-                Temp = Pressure * 9.81
+                PressurePa = Pressure * 9.81
             Case PressureUnit.puInwg
-                Temp = Pressure * 9.81 * 25.4
+                PressurePa = Pressure * 9.81 * 25.4
             Case PressureUnit.puMbar
-                Temp = Pressure * 100
+                PressurePa = Pressure * 100
             Case PressureUnit.puKPa
-                Temp = Pressure * 1000
+                PressurePa = Pressure * 1000
             Case PressureUnit.puMMHg
-                Temp = Pressure * 133.322
+                PressurePa = Pressure * 133.322
             Case PressureUnit.puInHg
-                Temp = Pressure * 3386
+                PressurePa = Pressure * 3386
             Case PressureUnit.puBar
-                Temp = Pressure * 100000
+                PressurePa = Pressure * 100000
         End Select
 
         Select Case ToUnit
             Case PressureUnit.puPa
-                Output = Temp
+                Output = PressurePa
             Case PressureUnit.puNm2 'Same as Pa
-                Output = Temp
+                Output = PressurePa
             Case PressureUnit.puMMwg, _
                  PressureUnit.pummCE, _
                  PressureUnit.puKgFm2
-                Output = Temp / 9.81
+                Output = PressurePa / 9.81
             Case PressureUnit.puInwg
-                Output = Temp / 249.174
+                Output = PressurePa / 249.174
             Case PressureUnit.puMbar
-                Output = Temp / 100
+                Output = PressurePa / 100
             Case PressureUnit.puKPa
-                Output = Temp / 1000
+                Output = PressurePa / 1000
             Case PressureUnit.puMMHg
-                Output = Temp / 133.322
+                Output = PressurePa / 133.322
             Case PressureUnit.puInHg
-                Output = Temp / 3386
+                Output = PressurePa / 3386
             Case PressureUnit.puBar
-                Output = Temp / 100000
+                Output = PressurePa / 100000
         End Select
 
         If Eurovent Then
@@ -170,7 +170,7 @@ Public Class Conversion
         'Then Converts from to
         'Then converts from actual to normal
 
-        Dim Output, Temp, Density As Double
+        Dim Output, VolumeM3S, Density As Double
         ' The actual density comes from the supplied conditions. Without them 1.204 is used, which
         ' equals the vtStandard reference, so vtStandard then gives a coefficient of exactly 1.
         If Not Conditions Is Nothing Then
@@ -197,62 +197,62 @@ Public Class Conversion
         End Select
 
         ' Every unit is first brought to actual m³/s. Mass units divide by the actual density, so
-        ' 1.204 kg/s with no conditions is 1 m³/s. An unlisted unit leaves Temp at 0.
+        ' 1.204 kg/s with no conditions is 1 m³/s. An unlisted unit leaves VolumeM3S at 0.
         Select Case FromUnit
             Case VolumeUnit.vuM3S
-                Temp = Volume
+                VolumeM3S = Volume
             Case VolumeUnit.vuM3H
-                Temp = Volume / 3600
+                VolumeM3S = Volume / 3600
             Case VolumeUnit.vuLS
-                Temp = Volume / 1000
+                VolumeM3S = Volume / 1000
             Case VolumeUnit.vuCFM
-                Temp = Volume / 2118
+                VolumeM3S = Volume / 2118
             Case VolumeUnit.vuKGS
-                Temp = Volume / Density
+                VolumeM3S = Volume / Density
             Case VolumeUnit.vuKGH
-                Temp = Volume / 3600 / Density
+                VolumeM3S = Volume / 3600 / Density
             Case VolumeUnit.vuM3M
-                Temp = Volume / 60
+                VolumeM3S = Volume / 60
             Case VolumeUnit.vuLM
-                Temp = Volume / 60000
+                VolumeM3S = Volume / 60000
             Case VolumeUnit.vuLH
-                Temp = Volume / 3600000
+                VolumeM3S = Volume / 3600000
             Case VolumeUnit.vuGPM
-                Temp = Volume / 13198
+                VolumeM3S = Volume / 13198
             Case VolumeUnit.vuUSGPM
-                Temp = Volume / 15850
+                VolumeM3S = Volume / 15850
         End Select
 
         ' This is the step from the source type to actual volume. If FromType matched none of the
         ' four cases above, such as vtUndefined, Coeff is still 0 here and the result is Infinity,
         ' or NaN for a zero volume.
-        Temp = Temp / Coeff
+        VolumeM3S = VolumeM3S / Coeff
 
         ' This converts from actual m³/s to the target unit, with 2118 cfm, 13198 gpm and 15850 US
         ' gpm per m³/s.
         Select Case ToUnit
             Case VolumeUnit.vuM3S
-                Output = Temp
+                Output = VolumeM3S
             Case VolumeUnit.vuM3H
-                Output = Temp * 3600
+                Output = VolumeM3S * 3600
             Case VolumeUnit.vuLS
-                Output = Temp * 1000
+                Output = VolumeM3S * 1000
             Case VolumeUnit.vuCFM
-                Output = Temp * 2118
+                Output = VolumeM3S * 2118
             Case VolumeUnit.vuKGS
-                Output = Temp * Density
+                Output = VolumeM3S * Density
             Case VolumeUnit.vuKGH
-                Output = Temp * 3600 * Density
+                Output = VolumeM3S * 3600 * Density
             Case VolumeUnit.vuM3M
-                Output = Temp * 60
+                Output = VolumeM3S * 60
             Case VolumeUnit.vuLM
-                Output = Temp * 60000
+                Output = VolumeM3S * 60000
             Case VolumeUnit.vuLH
-                Output = Temp * 3600000
+                Output = VolumeM3S * 3600000
             Case VolumeUnit.vuGPM
-                Output = Temp * 13198
+                Output = VolumeM3S * 13198
             Case VolumeUnit.vuUSGPM
-                Output = Temp * 15850
+                Output = VolumeM3S * 15850
         End Select
 
         ' Coeff is reused here, so a ToType not listed keeps the value computed for FromType.
@@ -619,39 +619,39 @@ Public Class Conversion
     Public Shared Function VolumeUnitToString(ByVal VolumeUnit As VolumeUnit _
                                               , Optional ByVal VolumeType As VolumeType = VolumeType.vtUndefined _
                                               , Optional ByVal LanguageUnits As Dictionary(Of VolumeUnit, String) = Nothing) As String
-        Dim Temp As String = ""
-        Dim TempType As String = ""
+        Dim Prefix As String = ""
+        Dim Suffix As String = ""
         ' Normal types prefix the label with "N" and append the reference temperature. Standard
         ' only adds the prefix "S". Actual and undefined add nothing. Example: vuM3H with
         ' vtNormalDIN gives "Nm³/h (DIN - 0°C)". The prefix and suffix are added to translated
         ' labels too.
         Select Case VolumeType
             Case Constants.VolumeType.vtNormalDIN, Constants.VolumeType.vtNormalISO
-                Temp = "N"
+                Prefix = "N"
                 Select Case VolumeType
                     Case Constants.VolumeType.vtNormalDIN
-                        TempType = " (DIN - 0°C)"
+                        Suffix = " (DIN - 0°C)"
                     Case Constants.VolumeType.vtNormalISO
-                        TempType = " (ISO - 15°C)"
+                        Suffix = " (ISO - 15°C)"
                 End Select
             Case Constants.VolumeType.vtStandard
-                Temp = "S"
+                Prefix = "S"
         End Select
         ' When LanguageUnits is given, it must hold a key for the requested unit, or the
         ' Dictionary indexer throws KeyNotFoundException. There is no fallback to the built-in
         ' label. A unit without a case returns the text "error" rather than throwing.
         Select Case VolumeUnit
-            Case Constants.VolumeUnit.vuCFM : Return Temp & If(Not LanguageUnits Is Nothing, LanguageUnits(Constants.VolumeUnit.vuCFM), "cfm") & TempType
-            Case Constants.VolumeUnit.vuKGH : Return Temp & If(Not LanguageUnits Is Nothing, LanguageUnits(Constants.VolumeUnit.vuKGH), "kg/h") & TempType
-            Case Constants.VolumeUnit.vuKGS : Return Temp & If(Not LanguageUnits Is Nothing, LanguageUnits(Constants.VolumeUnit.vuKGS), "kg/s") & TempType
-            Case Constants.VolumeUnit.vuLS : Return Temp & If(Not LanguageUnits Is Nothing, LanguageUnits(Constants.VolumeUnit.vuLS), "l/s") & TempType
-            Case Constants.VolumeUnit.vuM3H : Return Temp & If(Not LanguageUnits Is Nothing, LanguageUnits(Constants.VolumeUnit.vuM3H), "m³/h") & TempType
-            Case Constants.VolumeUnit.vuM3S : Return Temp & If(Not LanguageUnits Is Nothing, LanguageUnits(Constants.VolumeUnit.vuM3S), "m³/s") & TempType
-            Case Constants.VolumeUnit.vuM3M : Return Temp & If(Not LanguageUnits Is Nothing, LanguageUnits(Constants.VolumeUnit.vuM3M), "m³/min") & TempType
-            Case Constants.VolumeUnit.vuLM : Return Temp & If(Not LanguageUnits Is Nothing, LanguageUnits(Constants.VolumeUnit.vuLM), "l/m") & TempType
-            Case Constants.VolumeUnit.vuGPM : Return Temp & If(Not LanguageUnits Is Nothing, LanguageUnits(Constants.VolumeUnit.vuGPM), "gpm") & TempType
-            Case Constants.VolumeUnit.vuNONE : Return Temp & If(Not LanguageUnits Is Nothing, LanguageUnits(Constants.VolumeUnit.vuNONE), "none") & TempType
-            Case Constants.VolumeUnit.vuUSGPM : Return Temp & If(Not LanguageUnits Is Nothing, LanguageUnits(Constants.VolumeUnit.vuUSGPM), "us.gpm") & TempType
+            Case Constants.VolumeUnit.vuCFM : Return Prefix & If(Not LanguageUnits Is Nothing, LanguageUnits(Constants.VolumeUnit.vuCFM), "cfm") & Suffix
+            Case Constants.VolumeUnit.vuKGH : Return Prefix & If(Not LanguageUnits Is Nothing, LanguageUnits(Constants.VolumeUnit.vuKGH), "kg/h") & Suffix
+            Case Constants.VolumeUnit.vuKGS : Return Prefix & If(Not LanguageUnits Is Nothing, LanguageUnits(Constants.VolumeUnit.vuKGS), "kg/s") & Suffix
+            Case Constants.VolumeUnit.vuLS : Return Prefix & If(Not LanguageUnits Is Nothing, LanguageUnits(Constants.VolumeUnit.vuLS), "l/s") & Suffix
+            Case Constants.VolumeUnit.vuM3H : Return Prefix & If(Not LanguageUnits Is Nothing, LanguageUnits(Constants.VolumeUnit.vuM3H), "m³/h") & Suffix
+            Case Constants.VolumeUnit.vuM3S : Return Prefix & If(Not LanguageUnits Is Nothing, LanguageUnits(Constants.VolumeUnit.vuM3S), "m³/s") & Suffix
+            Case Constants.VolumeUnit.vuM3M : Return Prefix & If(Not LanguageUnits Is Nothing, LanguageUnits(Constants.VolumeUnit.vuM3M), "m³/min") & Suffix
+            Case Constants.VolumeUnit.vuLM : Return Prefix & If(Not LanguageUnits Is Nothing, LanguageUnits(Constants.VolumeUnit.vuLM), "l/m") & Suffix
+            Case Constants.VolumeUnit.vuGPM : Return Prefix & If(Not LanguageUnits Is Nothing, LanguageUnits(Constants.VolumeUnit.vuGPM), "gpm") & Suffix
+            Case Constants.VolumeUnit.vuNONE : Return Prefix & If(Not LanguageUnits Is Nothing, LanguageUnits(Constants.VolumeUnit.vuNONE), "none") & Suffix
+            Case Constants.VolumeUnit.vuUSGPM : Return Prefix & If(Not LanguageUnits Is Nothing, LanguageUnits(Constants.VolumeUnit.vuUSGPM), "us.gpm") & Suffix
             Case Else : Return "error"
         End Select
     End Function
