@@ -700,8 +700,8 @@ Public Class AeroDynamicSelection
         Dim sel_P_Amps1 As Double
         Dim sel_P_Amps2 As Double
 
-        Dim interceptVolume1 As Double
-        Dim interceptVolume2 As Double
+        Dim segmentK1 As Double
+        Dim segmentK2 As Double
 
         Curve.InterceptHasStalled = False
         Curve.InterceptText = ""
@@ -711,7 +711,7 @@ Public Class AeroDynamicSelection
 
         ' k of the required duty. A zero InterceptVolume makes it infinite or NaN, so callers
         ' must pass a positive volume. Example: 1200 Pa at 8 m³/s gives k = 18.75.
-        Dim aeroPressure As Double = InterceptPressure / (InterceptVolume ^ 2)
+        Dim systemK As Double = InterceptPressure / (InterceptVolume ^ 2)
 
         For rowIDX As Object = 1 + Curves.MinimumPointOffset To Curve.Volume.Length - 1 - Curves.MaximumPointOffset
 
@@ -819,8 +819,8 @@ Public Class AeroDynamicSelection
             ' These hold p/Q² at each end of the segment, not volumes. A segment matches only
             ' when the duty's k lies between the value at rowIDX − 1 and the value at rowIDX,
             ' so p/Q² must rise with the index.
-            interceptVolume1 = sel_P1 / (selV1 ^ 2)
-            interceptVolume2 = sel_P2 / (selV2 ^ 2)
+            segmentK1 = sel_P1 / (selV1 ^ 2)
+            segmentK2 = sel_P2 / (selV2 ^ 2)
 
             ' When the two corrected volumes are within 2 units in the last place, no slope is
             ' taken. If the duty's k still lies between the two ends, selV2 is used as the
@@ -844,18 +844,18 @@ Public Class AeroDynamicSelection
                 End If
 
                 ' A flat segment (A1 = 0) is never matched here, and the search moves on.
-                If (A1 <> 0 And Not Double.IsInfinity(A1)) AndAlso (aeroPressure >= interceptVolume1 And aeroPressure <= interceptVolume2) Then
+                If (A1 <> 0 And Not Double.IsInfinity(A1)) AndAlso (systemK >= segmentK1 And systemK <= segmentK2) Then
 
                     Curve.InterceptOK = True
 
                     ' With zero duty pressure the system curve is the volume axis, so the
                     ' answer is where the fan line reaches zero pressure.
-                    If aeroPressure = 0 Then
+                    If systemK = 0 Then
                         aeroVolume = -B1 / A1
                         Exit For
                     Else
 
-                        M = -aeroPressure  ' aeroPressure = Actual Pressure, not the test pressure
+                        M = -systemK  ' systemK is from the Actual Pressure, not the test pressure
                         ' in .Cheetah file we will have the actual pressures, just compare the pressures not the intercept pressure
 
                         RT = Math.Sqrt(A1 ^ 2 - 4 * M * B1)
@@ -865,7 +865,7 @@ Public Class AeroDynamicSelection
                         RootV1 = (-A1 + RT) / (2 * M)
                         RootV2 = (-A1 - RT) / (2 * M)
 
-                        ' Each Exit For keeps sel_* and interceptVolume1/2 from the matched
+                        ' Each Exit For keeps sel_* and segmentK1/2 from the matched
                         ' segment, and the interpolation after the loop depends on them.
                         If RootV1 > 0 Then
                             aeroVolume = RootV1
@@ -879,7 +879,7 @@ Public Class AeroDynamicSelection
 
                 End If
 
-            ElseIf aeroPressure >= interceptVolume1 And aeroPressure <= interceptVolume2 Then
+            ElseIf systemK >= segmentK1 And systemK <= segmentK2 Then
 
                 ' We need to look at the intercept volumes not the selection volumes because
                 ' we need them to come out from the ratio and stepping gathered earlier
@@ -917,11 +917,11 @@ Public Class AeroDynamicSelection
 
             ' Pressure is rebuilt from k and the solved volume, so the reported point lies on
             ' the system curve.
-            aeroInterceptPressure = aeroPressure * (aeroVolume ^ 2)
+            aeroInterceptPressure = systemK * (aeroVolume ^ 2)
 
             ' Power, input power, RPM, sound and amps are interpolated on the p/Q² ratio, not
             ' on volume. In the example this is (15 − 10) / (21.875 − 10) ≈ 0.42.
-            Dim a_ram_ratio_i = (aeroPressure - interceptVolume1) / (interceptVolume2 - interceptVolume1)
+            Dim a_ram_ratio_i = (systemK - segmentK1) / (segmentK2 - segmentK1)
 
             If Curve.PowerCurve Then
                 P_power = sel_P_Power1 + (sel_P_Power2 - sel_P_Power1) * a_ram_ratio_i
