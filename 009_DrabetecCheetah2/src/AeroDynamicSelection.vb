@@ -1265,7 +1265,7 @@ Public Class AeroDynamicSelection
 
         Dim tmpVelocityPressure As Double
         Dim tmpVelocity As Double
-        Dim tmpIndex As Integer
+        Dim bestEfficiencyIndex As Integer
 
         Dim interpolatedCurve As Curve
 
@@ -1623,21 +1623,21 @@ Public Class AeroDynamicSelection
                                 ' The speed this curve would need to deliver the duty volume.
                                 ' Example: a 1500 rpm curve intercepting 12 where 10 is needed
                                 ' gives 1250 rpm. With MaximumSpeed at 0 no curve qualifies
-                                ' and tmpIndex stays 0.
+                                ' and bestEfficiencyIndex stays 0.
                                 curveSpeed = selectedCurve.Speed * (preSelectionVolume / selectedCurve.InterceptVolume)
 
                                 If Fan.MaximumSpeed > 0 And curveSpeed <= Fan.MaximumSpeed Then
 
                                     variablePreviousEfficiency = Fan.Curves.Item(search).InterceptEfficiency
 
-                                    tmpIndex = search
+                                    bestEfficiencyIndex = search
 
                                 End If
 
                             End If
                         Next
 
-                        selectedCurveIndex = tmpIndex
+                        selectedCurveIndex = bestEfficiencyIndex
 
                     Case SelectionType.VariableSpeedMinimumPitch
 
@@ -1717,15 +1717,15 @@ Public Class AeroDynamicSelection
                 ' VariableSpeedMinimumPitch.
                 Dim interceptCurveOK As Boolean
 
-                Dim BottomCurve As Curve
+                Dim upperCurve As Curve
                 Dim lowerPresCurve As Curve
 
-                Dim pitcPartAPressure As Double
-                Dim pitchPartBPressure As Double
+                Dim interceptRatio As Double
+                Dim upperCurveK As Double
 
                 Dim EarlyInterceptOK As Boolean
 
-                Dim valuePercent As Double
+                Dim steppedPitchAngle As Double
                 Dim pitchAngleSplits As Int32
                 Dim solveAccepted As Boolean = False
 
@@ -1816,10 +1816,10 @@ Public Class AeroDynamicSelection
                         ' so the selection is rejected.
                         If postIntercepCurveIndex > 0 Then
 
-                            BottomCurve = Fan.Curves.Item(postIntercepCurveIndex)
+                            upperCurve = Fan.Curves.Item(postIntercepCurveIndex)
                             lowerPresCurve = Fan.Curves.Item(postIntercepCurveIndex - 1)
 
-                            If Not BottomCurve.InterceptOK Or Not lowerPresCurve.InterceptOK Then
+                            If Not upperCurve.InterceptOK Or Not lowerPresCurve.InterceptOK Then
                                 selectionData.RejectionText = "800 - Above or Below curve is out of range"
                                 selectionData.RejectionResult = 800
                                 SelectionResult = Constants.SelectionResult.Unselected
@@ -1847,16 +1847,16 @@ Public Class AeroDynamicSelection
 
                             ElseIf Info.SelectionType = SelectionType.FixedSpeedIndexSpecified Or Info.SelectionType = SelectionType.VariableSpeedIndexSpecified Then
 
-                                ' BottomCurve is this same curve here, so the pitch ratio
+                                ' upperCurve is this same curve here, so the pitch ratio
                                 ' below comes out as 1.
                                 selectionData.SelectionPitchAngle = Fan.Curves.Item(Info.IndexSpecified).PitchAngle1
 
                             Else
 
                                 ' Get Intercept ratio between higher and lower pitchangle based on volumes
-                                pitcPartAPressure = (preSelectionVolume * (selectedCurve.Speed / selectionData.SelectionSpeed) * (selectedCurve.Diameter / Fan.Diameter) ^ 3 - lowerPresCurve.InterceptVolume) / (BottomCurve.InterceptVolume - lowerPresCurve.InterceptVolume)
+                                interceptRatio = (preSelectionVolume * (selectedCurve.Speed / selectionData.SelectionSpeed) * (selectedCurve.Diameter / Fan.Diameter) ^ 3 - lowerPresCurve.InterceptVolume) / (upperCurve.InterceptVolume - lowerPresCurve.InterceptVolume)
                                 ' Get Pitchangle based on intercept ratio above
-                                selectionData.SelectionPitchAngle = lowerPresCurve.PitchAngle1 + (BottomCurve.PitchAngle1 - lowerPresCurve.PitchAngle1) * pitcPartAPressure
+                                selectionData.SelectionPitchAngle = lowerPresCurve.PitchAngle1 + (upperCurve.PitchAngle1 - lowerPresCurve.PitchAngle1) * interceptRatio
 
                                 ' If we are given a step then we will adhere to it
                                 ' also ensure we round accordingly to it
@@ -1871,31 +1871,31 @@ Public Class AeroDynamicSelection
                             End If
 
                             ' Get True Intercept Ratio
-                            pitcPartAPressure = (selectionData.SelectionPitchAngle - lowerPresCurve.PitchAngle1) / (BottomCurve.PitchAngle1 - lowerPresCurve.PitchAngle1)
+                            interceptRatio = (selectionData.SelectionPitchAngle - lowerPresCurve.PitchAngle1) / (upperCurve.PitchAngle1 - lowerPresCurve.PitchAngle1)
 
                             ' The ratio is recomputed from the final pitch, so the values
                             ' match the stepped angle. Example: 22° gives (22 − 20) / 5 = 0.4
                             ' and a volume of 9 + 2 × 0.4 = 9.8. Nothing clamps the ratio, so
                             ' a pitch outside the pair extrapolates.
-                            interpolatedVolume = lowerPresCurve.InterceptVolume + (BottomCurve.InterceptVolume - lowerPresCurve.InterceptVolume) * pitcPartAPressure
+                            interpolatedVolume = lowerPresCurve.InterceptVolume + (upperCurve.InterceptVolume - lowerPresCurve.InterceptVolume) * interceptRatio
                             ' 0.2.8262.21129 - fractional part of a calculation was not calculating the intercept pressure
                             '0.2.9235 removed delta from power - must be leftover from the original.
-                            pitchPartBPressure = (BottomCurve.InterceptPressure / (BottomCurve.InterceptVolume ^ 2))
+                            upperCurveK = (upperCurve.InterceptPressure / (upperCurve.InterceptVolume ^ 2))
                             ' Pressure stays on the upper curve's p/Q² line through the
                             ' interpolated volume.
-                            interpolatedPressure = pitchPartBPressure * interpolatedVolume ^ 2
+                            interpolatedPressure = upperCurveK * interpolatedVolume ^ 2
 
-                            interceptPower = lowerPresCurve.InterceptPower + (BottomCurve.InterceptPower - lowerPresCurve.InterceptPower) * pitcPartAPressure
-                            interceptInputPower = lowerPresCurve.InterceptInputPower + (BottomCurve.InterceptInputPower - lowerPresCurve.InterceptInputPower) * pitcPartAPressure
-                            interceptRPM = lowerPresCurve.InterceptRPM + (BottomCurve.InterceptRPM - lowerPresCurve.InterceptRPM) * pitcPartAPressure
-                            interceptdB = lowerPresCurve.InterceptdB + (BottomCurve.InterceptdB - lowerPresCurve.InterceptdB) * pitcPartAPressure
-                            interceptAmp = lowerPresCurve.InterceptAmp + (BottomCurve.InterceptAmp - lowerPresCurve.InterceptAmp) * pitcPartAPressure
+                            interceptPower = lowerPresCurve.InterceptPower + (upperCurve.InterceptPower - lowerPresCurve.InterceptPower) * interceptRatio
+                            interceptInputPower = lowerPresCurve.InterceptInputPower + (upperCurve.InterceptInputPower - lowerPresCurve.InterceptInputPower) * interceptRatio
+                            interceptRPM = lowerPresCurve.InterceptRPM + (upperCurve.InterceptRPM - lowerPresCurve.InterceptRPM) * interceptRatio
+                            interceptdB = lowerPresCurve.InterceptdB + (upperCurve.InterceptdB - lowerPresCurve.InterceptdB) * interceptRatio
+                            interceptAmp = lowerPresCurve.InterceptAmp + (upperCurve.InterceptAmp - lowerPresCurve.InterceptAmp) * interceptRatio
 
-                            interceptPeakPower = lowerPresCurve.MaxPower + (BottomCurve.MaxPower - lowerPresCurve.MaxPower) * pitcPartAPressure
-                            interceptPeakInputPower = lowerPresCurve.MaxInputPower + (BottomCurve.MaxInputPower - lowerPresCurve.MaxInputPower) * pitcPartAPressure
-                            interceptDuty = lowerPresCurve.InterceptDuty + (BottomCurve.InterceptDuty - lowerPresCurve.InterceptDuty) * pitcPartAPressure
+                            interceptPeakPower = lowerPresCurve.MaxPower + (upperCurve.MaxPower - lowerPresCurve.MaxPower) * interceptRatio
+                            interceptPeakInputPower = lowerPresCurve.MaxInputPower + (upperCurve.MaxInputPower - lowerPresCurve.MaxInputPower) * interceptRatio
+                            interceptDuty = lowerPresCurve.InterceptDuty + (upperCurve.InterceptDuty - lowerPresCurve.InterceptDuty) * interceptRatio
 
-                            interceptPressureDuty = lowerPresCurve.InterceptPressureDuty + (BottomCurve.InterceptPressureDuty - lowerPresCurve.InterceptPressureDuty) * pitcPartAPressure
+                            interceptPressureDuty = lowerPresCurve.InterceptPressureDuty + (upperCurve.InterceptPressureDuty - lowerPresCurve.InterceptPressureDuty) * interceptRatio
 
                         Else
                             selectionData.SelectionCurveInterpolationIndex = -1
@@ -1920,9 +1920,9 @@ Public Class AeroDynamicSelection
                         ' When the chosen curve meets 100% volume duty it is paired with the
                         ' curve below, otherwise with the curve above. At either end of the
                         ' list the chosen curve is used alone.
-                        BottomCurve = Fan.Curves.Item(selectedCurveIndex)
+                        upperCurve = Fan.Curves.Item(selectedCurveIndex)
                         ' Duty is > 100% and we discard the bottom curve because because of it
-                        If BottomCurve.InterceptDuty >= 100 Then
+                        If upperCurve.InterceptDuty >= 100 Then
                             If selectedCurveIndex > 0 Then
                                 lowerPresCurve = Fan.Curves.Item(selectedCurveIndex - 1)
 
@@ -1932,10 +1932,10 @@ Public Class AeroDynamicSelection
                             End If
                             ' The intercept is below 100% duty, get the top pitchangle curve
                         Else
-                            lowerPresCurve = BottomCurve
+                            lowerPresCurve = upperCurve
 
                             If selectedCurveIndex < Fan.Curves.Count - 1 Then
-                                BottomCurve = Fan.Curves.Item(selectedCurveIndex + 1)
+                                upperCurve = Fan.Curves.Item(selectedCurveIndex + 1)
 
                             Else
                                 EarlyInterceptOK = True
@@ -1954,9 +1954,9 @@ Public Class AeroDynamicSelection
                                 ' selection is rejected.
                                 Optimisation.Brent(Function(x As Double) As Double
                                                        Dim brentCurve As Curve = Nothing
-                                                       If interceptAndInterpolateDelegate.Invoke(BottomCurve, lowerPresCurve, x, brentCurve) Then solveAccepted = True
+                                                       If interceptAndInterpolateDelegate.Invoke(upperCurve, lowerPresCurve, x, brentCurve) Then solveAccepted = True
                                                        Return brentCurve.InterceptDuty
-                                                   End Function, lowerPresCurve.PitchAngle1, BottomCurve.PitchAngle1, 0.00000000001, 100)
+                                                   End Function, lowerPresCurve.PitchAngle1, upperCurve.PitchAngle1, 0.00000000001, 100)
 
                             Else
 
@@ -1964,24 +1964,24 @@ Public Class AeroDynamicSelection
                                 ' stops at the first one accepted, so the lowest qualifying
                                 ' pitch wins. Example: 20° to 25° in 2° steps gives splits = 3
                                 ' and tries 20, 22, 24 and 26.
-                                pitchAngleSplits = CInt(Math.Floor((BottomCurve.PitchAngle1 - lowerPresCurve.PitchAngle1) / Info.PitchAngleStepping)) + 1
+                                pitchAngleSplits = CInt(Math.Floor((upperCurve.PitchAngle1 - lowerPresCurve.PitchAngle1) / Info.PitchAngleStepping)) + 1
 
                                 For dividerIndex As Int32 = 0 To pitchAngleSplits
 
-                                    valuePercent = lowerPresCurve.PitchAngle1 + (dividerIndex * Info.PitchAngleStepping)
+                                    steppedPitchAngle = lowerPresCurve.PitchAngle1 + (dividerIndex * Info.PitchAngleStepping)
 
                                     ' we need to ensure it follows the step
-                                    valuePercent = Math.Round(valuePercent / Info.PitchAngleStepping) * Info.PitchAngleStepping
+                                    steppedPitchAngle = Math.Round(steppedPitchAngle / Info.PitchAngleStepping) * Info.PitchAngleStepping
 
                                     ' With two locked duty points, the non-active point reuses
                                     ' the active point's pitch on every pass.
                                     If Info.LockSelectedCurveMultiDuties AndAlso Fan.SelectionInformation.Advanced.DutyPoints.Count = 2 AndAlso activeDutyPoint IsNot Fan.SelectionInformation.Advanced.ActiveDutyPoint Then
 
-                                        valuePercent = Fan.SelectionInformation.Advanced.ActiveDutyPoint.SelectionData.SelectionPitchAngle
+                                        steppedPitchAngle = Fan.SelectionInformation.Advanced.ActiveDutyPoint.SelectionData.SelectionPitchAngle
 
                                     End If
 
-                                    If interceptAndInterpolateDelegate(BottomCurve, lowerPresCurve, valuePercent, interpolatedCurve) Then
+                                    If interceptAndInterpolateDelegate(upperCurve, lowerPresCurve, steppedPitchAngle, interpolatedCurve) Then
                                         solveAccepted = True
                                         Exit For
                                     End If
