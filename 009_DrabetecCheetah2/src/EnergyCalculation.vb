@@ -432,7 +432,7 @@ Public Class EnergyCalculation
         Dim DynamicPressure As Double
         Dim ActualFaceVelocity As Double
         Dim Efficiency As Double
-        Dim EfficiencyWithMotorEfficiency As Double
+        Dim FanEfficiency As Double
         Dim MotorEfficiency As Double
         Dim BeltDriveLossFactor As Double = 1
         Dim CurrentEfficiency As Double = -1
@@ -472,7 +472,7 @@ Public Class EnergyCalculation
             Power = SelectedCurve.Power.Clone
 
             Dim CompressibilityProvided As Boolean = Fan.SelectionInformation.ConsiderCompressibility AndAlso SelectedCurve.KpR IsNot Nothing AndAlso SelectedCurve.KpR.Length = SelectedCurve.Volume.Length
-            Dim TPCompressibility As Boolean = SelectedCurve.KfR IsNot Nothing AndAlso SelectedCurve.KfR.Length = SelectedCurve.Volume.Length AndAlso True
+            Dim KfRProvided As Boolean = SelectedCurve.KfR IsNot Nothing AndAlso SelectedCurve.KfR.Length = SelectedCurve.Volume.Length AndAlso True
             Dim CoVProvided As Boolean = SelectedCurve.CoV IsNot Nothing AndAlso SelectedCurve.CoV.Length = SelectedCurve.Volume.Length AndAlso True
             Dim CoPProvided As Boolean = SelectedCurve.CoP IsNot Nothing AndAlso SelectedCurve.CoP.Length = SelectedCurve.Pressure.Length AndAlso True
             Dim CoKProvided As Boolean = SelectedCurve.CoK IsNot Nothing AndAlso SelectedCurve.CoK.Length = SelectedCurve.Power.Length AndAlso True
@@ -549,10 +549,10 @@ Public Class EnergyCalculation
                 ' Efficiency in percent is Q * p / (P * 1000) * 100. For example, 2 m³/s at 500 Pa
                 ' with 1.25 kW gives 80.
                 Efficiency = Volume(Index) * Pressure(Index) / (Power(Index) * 10)
-                ' EfficiencyWithMotorEfficiency keeps the value before motor efficiency is
+                ' FanEfficiency keeps the value before motor efficiency is
                 ' applied. The returned point reports it, while the motor-weighted Efficiency only
                 ' ranks points.
-                EfficiencyWithMotorEfficiency = Efficiency
+                FanEfficiency = Efficiency
 
                 ' Callers that set both flags must also pass a Motor, because CalculateEfficiency
                 ' reads it.
@@ -570,7 +570,7 @@ Public Class EnergyCalculation
                     OptimalEfficiencyPoint.Pressure = Pressure(Index)
                     OptimalEfficiencyPoint.Power = Power(Index)
 
-                    OptimalEfficiencyPoint.Efficiency = EfficiencyWithMotorEfficiency
+                    OptimalEfficiencyPoint.Efficiency = FanEfficiency
 
                     OptimalEfficiencyPoint.PitchAngle = SelectedCurve.PitchAngle1
                     OptimalEfficiencyPoint.Speed = Fan.SelectionSpeed
@@ -899,21 +899,21 @@ Public Class EnergyCalculation
 
             'Check below 10kW (Actually should be below 13.6)
 
-            Dim ConstantsStruct As EnergyCalculation.clsErPConstants
+            Dim BandConstants As EnergyCalculation.clsErPConstants
 
             ' The band is chosen by motor input power: below 10 uses the lower band, 10 and above
             ' uses the upper one. MinimumWatts and MaximumWatts are not consulted.
             If ErPOutput.MotorInputPowerAtOptimal < 10 Then
-                ConstantsStruct = ErPConstantsBelow10K
+                BandConstants = ErPConstantsBelow10K
             Else
-                ConstantsStruct = ErPConstantsAbove10K
+                BandConstants = ErPConstantsAbove10K
             End If
 
-            ErPOutput.Constant1 = ConstantsStruct.Constant1
-            ErPOutput.Constant2 = ConstantsStruct.Constant2
+            ErPOutput.Constant1 = BandConstants.Constant1
+            ErPOutput.Constant2 = BandConstants.Constant2
 
-            ErPOutput.MinimumEfficiencyGrade2013 = ConstantsStruct.MinimumEfficiencyGrade2013
-            ErPOutput.MinimumEfficiencyGrade2015 = ConstantsStruct.MinimumEfficiencyGrade2015
+            ErPOutput.MinimumEfficiencyGrade2013 = BandConstants.MinimumEfficiencyGrade2013
+            ErPOutput.MinimumEfficiencyGrade2015 = BandConstants.MinimumEfficiencyGrade2015
 
             ' High temperature lowers the grades to 90 % and 95 %. For example, 62 becomes 55.8
             ' and 58.9, and the fractions are kept because the output fields are Double.
