@@ -472,10 +472,10 @@ Public Class EnergyCalculation
             Power = SelectedCurve.Power.Clone
 
             Dim CompressibilityProvided As Boolean = Fan.SelectionInformation.ConsiderCompressibility AndAlso SelectedCurve.KpR IsNot Nothing AndAlso SelectedCurve.KpR.Length = SelectedCurve.Volume.Length
-            Dim KfRProvided As Boolean = SelectedCurve.KfR IsNot Nothing AndAlso SelectedCurve.KfR.Length = SelectedCurve.Volume.Length AndAlso True
-            Dim CoVProvided As Boolean = SelectedCurve.CoV IsNot Nothing AndAlso SelectedCurve.CoV.Length = SelectedCurve.Volume.Length AndAlso True
-            Dim CoPProvided As Boolean = SelectedCurve.CoP IsNot Nothing AndAlso SelectedCurve.CoP.Length = SelectedCurve.Pressure.Length AndAlso True
-            Dim CoKProvided As Boolean = SelectedCurve.CoK IsNot Nothing AndAlso SelectedCurve.CoK.Length = SelectedCurve.Power.Length AndAlso True
+            Dim KfRProvided As Boolean = SelectedCurve.KfR IsNot Nothing AndAlso SelectedCurve.KfR.Length = SelectedCurve.Volume.Length
+            Dim CoVProvided As Boolean = SelectedCurve.CoV IsNot Nothing AndAlso SelectedCurve.CoV.Length = SelectedCurve.Volume.Length
+            Dim CoPProvided As Boolean = SelectedCurve.CoP IsNot Nothing AndAlso SelectedCurve.CoP.Length = SelectedCurve.Pressure.Length
+            Dim CoKProvided As Boolean = SelectedCurve.CoK IsNot Nothing AndAlso SelectedCurve.CoK.Length = SelectedCurve.Power.Length
 
             If (Power.Length <> Volume.Length) Then Return OptimalEfficiencyPoint
 
