@@ -138,23 +138,23 @@ Public Class Interpolation
                 Dim Q2 As Double = BCurve.Volume(i)
                 Dim P1 As Double = ACurve.Pressure(i)
                 Dim P2 As Double = BCurve.Pressure(i)
-                Dim Power1 As Double
-                Dim Power2 As Double
-                Dim IpPower As Double
+                Dim Efficiency1 As Double
+                Dim Efficiency2 As Double
+                Dim IpEfficiency As Double
                 ' Each velocity pressure is 0.5 × 1.2 × (Q / area)². Diameter / 2000 is the
                 ' radius in metres when Diameter is in millimetres. All three use
                 ' ACurve.Diameter.
                 Dim VP1 As Double = ((Q1 / (PI * ((ACurve.Diameter / 2000) ^ 2))) ^ 2) * 0.5 * 1.2
                 Dim VP2 As Double = ((Q2 / (PI * ((ACurve.Diameter / 2000) ^ 2))) ^ 2) * 0.5 * 1.2
-                Dim S1P As Double = ((VolArray(i) / (PI * ((ACurve.Diameter / 2000) ^ 2))) ^ 2) * 0.5 * 1.2
+                Dim IpVP As Double = ((VolArray(i) / (PI * ((ACurve.Diameter / 2000) ^ 2))) ^ 2) * 0.5 * 1.2
 
                 ' The ratio Q·(P + VP) / (Power·10) is blended instead of power itself, then
                 ' inverted at the interpolated duty. For example, ratios 50 and 40 at p = 0.5
                 ' give 45; Vol 2 with P + VP = 450 then gives 2 × 450 / 450 = 2.
-                Power1 = Q1 * (P1 + VP1) / (ACurve.Power(i) * 10)
-                Power2 = Q2 * (P2 + VP2) / (BCurve.Power(i) * 10)
-                IpPower = Power2 + (Power1 - Power2) * p
-                PowerArray(i) = VolArray(i) * (PressArray(i) + S1P) / (IpPower * 10)
+                Efficiency1 = Q1 * (P1 + VP1) / (ACurve.Power(i) * 10)
+                Efficiency2 = Q2 * (P2 + VP2) / (BCurve.Power(i) * 10)
+                IpEfficiency = Efficiency2 + (Efficiency1 - Efficiency2) * p
+                PowerArray(i) = VolArray(i) * (PressArray(i) + IpVP) / (IpEfficiency * 10)
               Else
                 PowerArray(i) = BCurve.Power(i) + (ACurve.Power(i) - BCurve.Power(i)) * p
               End If
