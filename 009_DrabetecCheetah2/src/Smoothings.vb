@@ -85,14 +85,14 @@ Public Class Bezier
         Resolution = Ceiling(Resolution / XPoints.Length)
         ReDim Me.BezierCurve(0 To (XPoints.Length - 1) * Resolution)
 
-        Dim IPl1, Ipl2 As Integer
+        Dim SegmentStart, SegmentEnd As Integer
         Dim BezierPosition As Double
 
         Dim TotalIp As Integer = 0
         ' Plots everthing but the end point due to calculatuion
         For i As Integer = 0 To XPoints.Length - 2
-            IPl1 = i
-            Ipl2 = i + 1
+            SegmentStart = i
+            SegmentEnd = i + 1
 
             For j As Integer = 0 To Resolution - 1
 
@@ -104,15 +104,15 @@ Public Class Bezier
                 ' At either end i-1 or i+2 falls outside the array. ComputeBezier4 clamps these
                 ' indices to the end points.
                 Me.BezierCurve(TotalIp) = ComputeBezier4(XPoints, YPoints,
-                                                 IPl1 - 1, IPl1, Ipl2, Ipl2 + 1, BezierPosition)
+                                                 SegmentStart - 1, SegmentStart, SegmentEnd, SegmentEnd + 1, BezierPosition)
 
                 TotalIp += 1
             Next
         Next
-        ' After the loop IPl1 and Ipl2 still hold the last segment, so t = 1 lands exactly on the
+        ' After the loop SegmentStart and SegmentEnd still hold the last segment, so t = 1 lands exactly on the
         ' last input point.
         Me.BezierCurve(TotalIp) = ComputeBezier4(XPoints, YPoints,
-                                                 IPl1 - 1, IPl1, Ipl2, Ipl2 + 1, 1) 'Plot End Point
+                                                 SegmentStart - 1, SegmentStart, SegmentEnd, SegmentEnd + 1, 1) 'Plot End Point
 
     End Sub
 
@@ -204,7 +204,7 @@ Public Class Bezier
     Public Function ComputeBezier4(ByVal X() As Double, ByVal Y() As Double, ByVal i0 As Integer, _
                                     ByVal i1 As Integer, ByVal i2 As Integer, ByVal i3 As Integer, _
                                      ByVal YInterval As Double) As XYPoint
-        Dim Num1, Num2, Alpha As Double
+        Dim Dist01, Dist12, Alpha As Double
         Dim p(0 To 3), cp(0 To 3) As XYPoint
 
         ' Missing neighbours at either end are replaced by the end point itself, which the i0 <>
@@ -219,16 +219,16 @@ Public Class Bezier
         p(2) = CreateXY(X(i2), Y(i2))
         p(3) = CreateXY(X(i3), Y(i3))
 
-        Num1 = XYDist(p(0), p(1))
-        Num2 = XYDist(p(1), p(2))
-        Dim Num3 As Double = XYDist(p(2), p(3))
-        Dim Num4 As Double = XYDist(p(0), p(2))
-        Dim Num5 As Double = XYDist(p(1), p(3))
+        Dist01 = XYDist(p(0), p(1))
+        Dist12 = XYDist(p(1), p(2))
+        Dim Dist23 As Double = XYDist(p(2), p(3))
+        Dim Dist02 As Double = XYDist(p(0), p(2))
+        Dim Dist13 As Double = XYDist(p(1), p(3))
 
         cp(0) = p(1)
         ' When the neighbours are close, handles use the fixed 1/6 tangent, which matches a
         ' Catmull-Rom segment. At an end, 1/3 of the chord is used instead.
-        If Num4 / 6 < Num2 / 2 And Num5 / 6 < Num2 / 2 Then
+        If Dist02 / 6 < Dist12 / 2 And Dist13 / 6 < Dist12 / 2 Then
             If i0 <> i1 Then
                 Alpha = 1 / 6
             Else
@@ -241,17 +241,17 @@ Public Class Bezier
                 Alpha = 1 / 3
             End If
             cp(2) = XYAdd(p(2), XYMult(XYSub(p(1), p(3)), Alpha))
-        ElseIf Num4 / 6 >= Num2 / 2 And Num5 / 6 >= Num2 / 2 Then
-            cp(1) = XYAdd(p(1), XYMult(XYSub(p(2), p(0)), (Num2 / 2) / Num4))
-            cp(2) = XYAdd(p(2), XYMult(XYSub(p(1), p(3)), (Num2 / 2) / Num5))
-        ElseIf Num4 / 6 >= Num2 / 2 Then
-            cp(1) = XYAdd(p(1), XYMult(XYSub(p(2), p(0)), (Num2 / 2) / Num4))
-            ' The factor reduces to (Num2 / 2) / Num4, so both handles share the scale of the span
+        ElseIf Dist02 / 6 >= Dist12 / 2 And Dist13 / 6 >= Dist12 / 2 Then
+            cp(1) = XYAdd(p(1), XYMult(XYSub(p(2), p(0)), (Dist12 / 2) / Dist02))
+            cp(2) = XYAdd(p(2), XYMult(XYSub(p(1), p(3)), (Dist12 / 2) / Dist13))
+        ElseIf Dist02 / 6 >= Dist12 / 2 Then
+            cp(1) = XYAdd(p(1), XYMult(XYSub(p(2), p(0)), (Dist12 / 2) / Dist02))
+            ' The factor reduces to (Dist12 / 2) / Dist02, so both handles share the scale of the span
             ' that exceeded the cap.
-            cp(2) = XYAdd(p(2), XYMult(XYSub(p(1), p(3)), ((Num2 / 2) / Num5) * (Num5 / Num4)))
+            cp(2) = XYAdd(p(2), XYMult(XYSub(p(1), p(3)), ((Dist12 / 2) / Dist13) * (Dist13 / Dist02)))
         Else
-            cp(1) = XYAdd(p(1), XYMult(XYSub(p(2), p(0)), ((Num2 / 2) / Num4) * (Num4 / Num5)))
-            cp(2) = XYAdd(p(2), XYMult(XYSub(p(1), p(3)), (Num2 / 2) / Num5))
+            cp(1) = XYAdd(p(1), XYMult(XYSub(p(2), p(0)), ((Dist12 / 2) / Dist02) * (Dist02 / Dist13)))
+            cp(2) = XYAdd(p(2), XYMult(XYSub(p(1), p(3)), (Dist12 / 2) / Dist13))
         End If
 
         cp(3) = (p(2))
@@ -396,7 +396,7 @@ Public Class CatmullRom
     Sub Calculate(ByVal Points As Integer)
         ' Both axes sit in one array so the inner loop treats x (i = 0) and y (i = 1) the same
         ' way.
-        Dim XAxis() As Array = {XPoints, YPoints}
+        Dim Axes() As Array = {XPoints, YPoints}
 
         ' * Default equal weighting
         Dim weights() As Double = {1, 1}
@@ -428,13 +428,13 @@ Public Class CatmullRom
             ' * Extract p0...p3 and calculate q arrays for both x and y axes
             For i = 0 To 1
                 ' * Fix for negative cycle knots if necessary
-                p(i, 1) = XAxis(i)(f + 1 - 1)
-                p(i, 2) = XAxis(i)(f + 2 - 1)
+                p(i, 1) = Axes(i)(f + 1 - 1)
+                p(i, 2) = Axes(i)(f + 2 - 1)
                 ' On the first segment, p0 becomes 2*X(0) - X(1), the second point mirrored about
                 ' the first.
-                p(i, 0) = XAxis(i)(f - (f = 0) - 1) - (((f = 0)) * (p(i, 1) - p(i, 2)))
+                p(i, 0) = Axes(i)(f - (f = 0) - 1) - (((f = 0)) * (p(i, 1) - p(i, 2)))
                 ' * Fix for overlap cycle knots if necessary
-                p(i, 3) = XAxis(i)(f + 3 + (f = maxIndex) - 1) + (((f = maxIndex)) * (p(i, 1) - p(i, 2)))
+                p(i, 3) = Axes(i)(f + 3 + (f = maxIndex) - 1) + (((f = maxIndex)) * (p(i, 1) - p(i, 2)))
                 ' * Knot 1
                 q(i, 0) = (p(i, 2) - p(i, 1)) / weights(i)
                 ' * Knot 2
