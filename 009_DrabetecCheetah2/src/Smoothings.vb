@@ -204,7 +204,7 @@ Public Class Bezier
     Public Function ComputeBezier4(ByVal X() As Double, ByVal Y() As Double, ByVal i0 As Integer, _
                                     ByVal i1 As Integer, ByVal i2 As Integer, ByVal i3 As Integer, _
                                      ByVal YInterval As Double) As XYPoint
-        Dim Dist01, Dist12, Alpha As Double
+        Dim Dist12, Alpha As Double
         Dim p(0 To 3), cp(0 To 3) As XYPoint
 
         ' Missing neighbours at either end are replaced by the end point itself, which the i0 <>
@@ -219,9 +219,7 @@ Public Class Bezier
         p(2) = CreateXY(X(i2), Y(i2))
         p(3) = CreateXY(X(i3), Y(i3))
 
-        Dist01 = XYDist(p(0), p(1))
         Dist12 = XYDist(p(1), p(2))
-        Dim Dist23 As Double = XYDist(p(2), p(3))
         Dim Dist02 As Double = XYDist(p(0), p(2))
         Dim Dist13 As Double = XYDist(p(1), p(3))
 
