@@ -165,10 +165,10 @@ Public Class SelectionTools
 
           ' Drive efficiency is D·L/(E+L) + F·L, with the last term linear in L rather than
           ' squared. For the 5.5 kW row at L = 1 it gives 0.97807 / 1.02546 - 0.00052 ≈ 0.953.
-          Dim Pump_Part_Load_Perf As Double = ((ValueMotorPerfCoeffVFDNominalD * PartLoad) / (ValueMotorPerfCoeffVFDNominalE + PartLoad) + ValueMotorPerfCoeffVFDNominalF * PartLoad)
+          Dim DrivePartLoadEfficiency As Double = ((ValueMotorPerfCoeffVFDNominalD * PartLoad) / (ValueMotorPerfCoeffVFDNominalE + PartLoad) + ValueMotorPerfCoeffVFDNominalF * PartLoad)
 
           ' The result is the product of motor and drive efficiency, as a fraction.
-          ETAMActual = (ETAM_VSD * Pump_Part_Load_Perf)
+          ETAMActual = (ETAM_VSD * DrivePartLoadEfficiency)
         Else
 
           Dim dtMotorCoeff = CreatePolyphaseInductionMotorCoeffTable()
@@ -568,8 +568,8 @@ Public Class SelectionTools
   ''' percent and power factor as a fraction; phase 3 supplies the √3 factor. Example: 11 kW at 400
   ''' V, phase 3, pf 0.85 and 90 gives 11000 / 530.0 ≈ 20.8 A.
   ''' </summary>
-  Public Shared Function CalculateAirOverFLC(airOverRatingKw As Double, v As Integer, phase As Double, Optional pf100 As Double = 1.0, Optional motereff100 As Double = 100.0) As Double
-    Return airOverRatingKw * 1000 / (v * pf100 * (motereff100 / 100) * Math.Sqrt(phase))
+  Public Shared Function CalculateAirOverFLC(airOverRatingKw As Double, voltage As Integer, phase As Double, Optional powerFactor As Double = 1.0, Optional motorEfficiencyPercent As Double = 100.0) As Double
+    Return airOverRatingKw * 1000 / (voltage * powerFactor * (motorEfficiencyPercent / 100) * Math.Sqrt(phase))
   End Function
 #End Region
 
