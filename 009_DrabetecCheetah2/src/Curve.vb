@@ -216,13 +216,13 @@ Imports System.Drawing
         Get
             If PowerCurve Then
                 If Not Power Is Nothing Then
-                    Dim pe As Double = Double.MinValue
+                    Dim largest As Double = Double.MinValue
                     For c As Integer = 0 To Power.Length - 1
-                        If Power(c) > pe Then
-                            pe = Power(c)
+                        If Power(c) > largest Then
+                            largest = Power(c)
                         End If
                     Next c
-                    Return pe
+                    Return largest
                 Else
                     Return SinglePower
                 End If
@@ -239,13 +239,13 @@ Imports System.Drawing
         Get
             If InputPowerCurve Then
                 If Not InputPower Is Nothing Then
-                    Dim ic As Double = Double.MinValue
+                    Dim largest As Double = Double.MinValue
                     For c As Integer = 0 To InputPower.Length - 1
-                        If InputPower(c) > ic Then
-                            ic = InputPower(c)
+                        If InputPower(c) > largest Then
+                            largest = InputPower(c)
                         End If
                     Next c
-                    Return ic
+                    Return largest
                 Else
                     Return SingleInputPower
                 End If
