@@ -63,9 +63,9 @@ Public Class FEI
 
 
             If P1 / nTrans0 > 1.5 * Conversion.ChangePowerUnit(motor.RatedPower, motor.RatingUnit, Constants.PowerUnit.pukW, False) Then Return -1.0
-            Dim P0_tmp As Double = -1.0
+            Dim ActualInputPower As Double = -1.0
             If Conversion.ChangePowerUnit(motor.RatedPower, motor.RatingUnit, Constants.PowerUnit.pukW, False) <> -1.0 Then
-                P0_tmp = P1 * (1 / nTrans0) * (1 / nMotor0)
+                ActualInputPower = P1 * (1 / nTrans0) * (1 / nMotor0)
             Else
                 Return -1.0
             End If
@@ -73,16 +73,16 @@ Public Class FEI
 
 
             'Calculate FEI
-            fei_result = Hi1 / P0_tmp
+            fei_result = Hi1 / ActualInputPower
 
 
         Else
             'Wire to Air & VSG YES / NO
-            Dim P0_tmp As Double = Conversion.ChangePowerUnit(fan.SelectionInputPower, fan.SelectionInformation.PowerUnit, Constants.PowerUnit.pukW, False)
+            Dim ActualInputPower As Double = Conversion.ChangePowerUnit(fan.SelectionInputPower, fan.SelectionInformation.PowerUnit, Constants.PowerUnit.pukW, False)
 
             ' Wire-to-air divides by the stated input power directly, with no drive or motor loss
             ' applied on the actual side.
-            fei_result = Hi1 / P0_tmp
+            fei_result = Hi1 / ActualInputPower
 
 
         End If
