@@ -256,13 +256,13 @@ Public Class Fan : Inherits SelectionData
                 ' A motor with no second pole count is single speed, so every second-speed
                 ' value returns -1.
                 If Me.Motors.ActiveMotor.Poles2 > 0 Then
-                    Dim dSpeed As Double
+                    Dim SpeedRatio As Double
                     If Me.Motors.ActiveMotor.RatedSpeed2 > 0 Then
-                        dSpeed = Me.Motors.ActiveMotor.RatedSpeed2 / Me.Motors.ActiveMotor.RatedSpeed
+                        SpeedRatio = Me.Motors.ActiveMotor.RatedSpeed2 / Me.Motors.ActiveMotor.RatedSpeed
                     ElseIf Me.Motors.ActiveMotor.Poles2 > 0 Then
-                        dSpeed = Me.Motors.ActiveMotor.Poles / Me.Motors.ActiveMotor.Poles2
+                        SpeedRatio = Me.Motors.ActiveMotor.Poles / Me.Motors.ActiveMotor.Poles2
                     End If
-                    Return (Me.SelectionVolume * dSpeed)
+                    Return (Me.SelectionVolume * SpeedRatio)
                 Else
                     Return -1
                 End If
@@ -276,15 +276,15 @@ Public Class Fan : Inherits SelectionData
         Get
             If Not Me.Motors.ActiveMotor Is Nothing Then
                 If Me.Motors.ActiveMotor.Poles2 > 0 Then
-                    Dim dSpeed As Double
+                    Dim SpeedRatio As Double
                     If Me.Motors.ActiveMotor.RatedSpeed2 > 0 Then
-                        dSpeed = Me.Motors.ActiveMotor.RatedSpeed2 / Me.Motors.ActiveMotor.RatedSpeed
+                        SpeedRatio = Me.Motors.ActiveMotor.RatedSpeed2 / Me.Motors.ActiveMotor.RatedSpeed
                     ElseIf Me.Motors.ActiveMotor.Poles2 > 0 Then
-                        dSpeed = Me.Motors.ActiveMotor.Poles / Me.Motors.ActiveMotor.Poles2
+                        SpeedRatio = Me.Motors.ActiveMotor.Poles / Me.Motors.ActiveMotor.Poles2
                     End If
                     ' Pressure scales with the square of the speed ratio. For example, 0.667
                     ' gives 0.444 of the first-speed pressure.
-                    Return (Me.SelectionStaticPressure * dSpeed ^ 2)
+                    Return (Me.SelectionStaticPressure * SpeedRatio ^ 2)
                 Else
                     Return -1
                 End If
@@ -298,13 +298,13 @@ Public Class Fan : Inherits SelectionData
         Get
             If Not Me.Motors.ActiveMotor Is Nothing Then
                 If Me.Motors.ActiveMotor.Poles2 > 0 Then
-                    Dim dSpeed As Double
+                    Dim SpeedRatio As Double
                     If Me.Motors.ActiveMotor.RatedSpeed2 > 0 Then
-                        dSpeed = Me.Motors.ActiveMotor.RatedSpeed2 / Me.Motors.ActiveMotor.RatedSpeed
+                        SpeedRatio = Me.Motors.ActiveMotor.RatedSpeed2 / Me.Motors.ActiveMotor.RatedSpeed
                     ElseIf Me.Motors.ActiveMotor.Poles2 > 0 Then
-                        dSpeed = Me.Motors.ActiveMotor.Poles / Me.Motors.ActiveMotor.Poles2
+                        SpeedRatio = Me.Motors.ActiveMotor.Poles / Me.Motors.ActiveMotor.Poles2
                     End If
-                    Return (Me.SelectionTotalPressure * dSpeed ^ 2)
+                    Return (Me.SelectionTotalPressure * SpeedRatio ^ 2)
                 Else
                     Return -1
                 End If
@@ -318,13 +318,13 @@ Public Class Fan : Inherits SelectionData
         Get
             If Not Me.Motors.ActiveMotor Is Nothing Then
                 If Me.Motors.ActiveMotor.Poles2 > 0 Then
-                    Dim dSpeed As Double
+                    Dim SpeedRatio As Double
                     If Me.Motors.ActiveMotor.RatedSpeed2 > 0 Then
-                        dSpeed = Me.Motors.ActiveMotor.RatedSpeed2 / Me.Motors.ActiveMotor.RatedSpeed
+                        SpeedRatio = Me.Motors.ActiveMotor.RatedSpeed2 / Me.Motors.ActiveMotor.RatedSpeed
                     ElseIf Me.Motors.ActiveMotor.Poles2 > 0 Then
-                        dSpeed = Me.Motors.ActiveMotor.Poles / Me.Motors.ActiveMotor.Poles2
+                        SpeedRatio = Me.Motors.ActiveMotor.Poles / Me.Motors.ActiveMotor.Poles2
                     End If
-                    Return (Me.SelectionDynamicPressure * dSpeed ^ 2)
+                    Return (Me.SelectionDynamicPressure * SpeedRatio ^ 2)
                 Else
                     Return -1
                 End If
@@ -338,15 +338,15 @@ Public Class Fan : Inherits SelectionData
         Get
             If Not Me.Motors.ActiveMotor Is Nothing Then
                 If Me.Motors.ActiveMotor.Poles2 > 0 Then
-                    Dim dSpeed As Double
+                    Dim SpeedRatio As Double
                     If Me.Motors.ActiveMotor.RatedSpeed2 > 0 Then
-                        dSpeed = Me.Motors.ActiveMotor.RatedSpeed2 / Me.Motors.ActiveMotor.RatedSpeed
+                        SpeedRatio = Me.Motors.ActiveMotor.RatedSpeed2 / Me.Motors.ActiveMotor.RatedSpeed
                     ElseIf Me.Motors.ActiveMotor.Poles2 > 0 Then
-                        dSpeed = Me.Motors.ActiveMotor.Poles / Me.Motors.ActiveMotor.Poles2
+                        SpeedRatio = Me.Motors.ActiveMotor.Poles / Me.Motors.ActiveMotor.Poles2
                     End If
                     ' Power scales with the cube of the speed ratio. For example, 0.667 gives
                     ' 0.296 of the first-speed power.
-                    Return (Me.SelectionPower * dSpeed ^ 3)
+                    Return (Me.SelectionPower * SpeedRatio ^ 3)
                 Else
                     Return -1
                 End If
@@ -360,13 +360,13 @@ Public Class Fan : Inherits SelectionData
         Get
             If Not Me.Motors.ActiveMotor Is Nothing Then
                 If Me.Motors.ActiveMotor.Poles2 > 0 Then
-                    Dim dSpeed As Double
+                    Dim SpeedRatio As Double
                     If Me.Motors.ActiveMotor.RatedSpeed2 > 0 Then
-                        dSpeed = Me.Motors.ActiveMotor.RatedSpeed2 / Me.Motors.ActiveMotor.RatedSpeed
+                        SpeedRatio = Me.Motors.ActiveMotor.RatedSpeed2 / Me.Motors.ActiveMotor.RatedSpeed
                     ElseIf Me.Motors.ActiveMotor.Poles2 > 0 Then
-                        dSpeed = Me.Motors.ActiveMotor.Poles / Me.Motors.ActiveMotor.Poles2
+                        SpeedRatio = Me.Motors.ActiveMotor.Poles / Me.Motors.ActiveMotor.Poles2
                     End If
-                    Return (Me.SelectionInputPower * dSpeed ^ 3)
+                    Return (Me.SelectionInputPower * SpeedRatio ^ 3)
                 Else
                     Return -1
                 End If
@@ -380,14 +380,14 @@ Public Class Fan : Inherits SelectionData
         Get
             If Not Me.Motors.ActiveMotor Is Nothing Then
                 If Me.Motors.ActiveMotor.Poles2 > 0 Then
-                    Dim dSpeed As Double
+                    Dim SpeedRatio As Double
                     If Me.Motors.ActiveMotor.RatedSpeed2 > 0 Then
-                        dSpeed = Me.Motors.ActiveMotor.RatedSpeed2 / Me.Motors.ActiveMotor.RatedSpeed
+                        SpeedRatio = Me.Motors.ActiveMotor.RatedSpeed2 / Me.Motors.ActiveMotor.RatedSpeed
                     ElseIf Me.Motors.ActiveMotor.Poles2 > 0 Then
-                        dSpeed = Me.Motors.ActiveMotor.Poles / Me.Motors.ActiveMotor.Poles2
+                        SpeedRatio = Me.Motors.ActiveMotor.Poles / Me.Motors.ActiveMotor.Poles2
                     End If
                     ' Velocity scales linearly with speed, as volume does.
-                    Return (Me.SelectionVelocity * dSpeed)
+                    Return (Me.SelectionVelocity * SpeedRatio)
                 Else
                     Return -1
                 End If
@@ -401,13 +401,13 @@ Public Class Fan : Inherits SelectionData
         Get
             If Not Me.Motors.ActiveMotor Is Nothing Then
                 If Me.Motors.ActiveMotor.Poles2 > 0 Then
-                    Dim dSpeed As Double
+                    Dim SpeedRatio As Double
                     If Me.Motors.ActiveMotor.RatedSpeed2 > 0 Then
-                        dSpeed = Me.Motors.ActiveMotor.RatedSpeed2 / Me.Motors.ActiveMotor.RatedSpeed
+                        SpeedRatio = Me.Motors.ActiveMotor.RatedSpeed2 / Me.Motors.ActiveMotor.RatedSpeed
                     ElseIf Me.Motors.ActiveMotor.Poles2 > 0 Then
-                        dSpeed = Me.Motors.ActiveMotor.Poles / Me.Motors.ActiveMotor.Poles2
+                        SpeedRatio = Me.Motors.ActiveMotor.Poles / Me.Motors.ActiveMotor.Poles2
                     End If
-                    Return (Me.SelectionInletVelocity * dSpeed)
+                    Return (Me.SelectionInletVelocity * SpeedRatio)
                 Else
                     Return -1
                 End If
@@ -421,13 +421,13 @@ Public Class Fan : Inherits SelectionData
         Get
             If Not Me.Motors.ActiveMotor Is Nothing Then
                 If Me.Motors.ActiveMotor.Poles2 > 0 Then
-                    Dim dSpeed As Double
+                    Dim SpeedRatio As Double
                     If Me.Motors.ActiveMotor.RatedSpeed2 > 0 Then
-                        dSpeed = Me.Motors.ActiveMotor.RatedSpeed2 / Me.Motors.ActiveMotor.RatedSpeed
+                        SpeedRatio = Me.Motors.ActiveMotor.RatedSpeed2 / Me.Motors.ActiveMotor.RatedSpeed
                     ElseIf Me.Motors.ActiveMotor.Poles2 > 0 Then
-                        dSpeed = Me.Motors.ActiveMotor.Poles / Me.Motors.ActiveMotor.Poles2
+                        SpeedRatio = Me.Motors.ActiveMotor.Poles / Me.Motors.ActiveMotor.Poles2
                     End If
-                    Return (Me.SelectionSpeed * dSpeed)
+                    Return (Me.SelectionSpeed * SpeedRatio)
                 Else
                     Return -1
                 End If
@@ -441,13 +441,13 @@ Public Class Fan : Inherits SelectionData
         Get
             If Not Me.Motors.ActiveMotor Is Nothing Then
                 If Me.Motors.ActiveMotor.Poles2 > 0 Then
-                    Dim dSpeed As Double
+                    Dim SpeedRatio As Double
                     If Me.Motors.ActiveMotor.RatedSpeed2 > 0 Then
-                        dSpeed = Me.Motors.ActiveMotor.RatedSpeed2 / Me.Motors.ActiveMotor.RatedSpeed
+                        SpeedRatio = Me.Motors.ActiveMotor.RatedSpeed2 / Me.Motors.ActiveMotor.RatedSpeed
                     ElseIf Me.Motors.ActiveMotor.Poles2 > 0 Then
-                        dSpeed = Me.Motors.ActiveMotor.Poles / Me.Motors.ActiveMotor.Poles2
+                        SpeedRatio = Me.Motors.ActiveMotor.Poles / Me.Motors.ActiveMotor.Poles2
                     End If
-                    Return (Me.SelectionRPM * dSpeed)
+                    Return (Me.SelectionRPM * SpeedRatio)
                 Else
                     Return -1
                 End If
