@@ -109,14 +109,14 @@ Public Class CheetahCollection : Inherits List(Of IndexItem)
                 ' then ordered by RatedPower, again with negative values placed last.
                 If TypeOf ci1 Is Motor And TypeOf ci2 Is Motor Then
                     With CType(ci1, Motor)
-                        Dim mct As Motor = CType(ci2, Motor)
-                        If .RatedPower < 0 And .RatedPower < mct.RatedPower Then
+                        Dim OtherMotor As Motor = CType(ci2, Motor)
+                        If .RatedPower < 0 And .RatedPower < OtherMotor.RatedPower Then
                             Return 1
-                        ElseIf mct.RatedPower < 0 And .RatedPower > mct.RatedPower Then
+                        ElseIf OtherMotor.RatedPower < 0 And .RatedPower > OtherMotor.RatedPower Then
                             Return -1
-                        ElseIf .RatedPower > mct.RatedPower Then
+                        ElseIf .RatedPower > OtherMotor.RatedPower Then
                             Return 1
-                        ElseIf .RatedPower < mct.RatedPower Then
+                        ElseIf .RatedPower < OtherMotor.RatedPower Then
                             Return -1
                         End If
                     End With
