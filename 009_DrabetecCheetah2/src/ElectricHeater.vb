@@ -145,7 +145,7 @@ Public Class ElectricHeater
         ' selected before this heater is calculated.
         Dim selection As SelectionInformation = Me.HRU.SupplyFan.SelectionInformation
 
-        Dim sf As Fan = Me.HRU.SupplyFan
+        Dim supplyFan As Fan = Me.HRU.SupplyFan
 
         Dim Density As Double = selection.Conditions.CalculatedDensity
         ' Specific heat of air in J/(kg·K). With density in kg/m³ and flow in m³/s, the product
@@ -154,7 +154,7 @@ Public Class ElectricHeater
 
         ' Converted to actual m³/s at the selection conditions, so it matches the density it is
         ' multiplied with.
-        Dim flow As Double = Conversion.ChangeVolumeUnit(sf.SelectionVolume, selection.VolumeUnit, Constants.VolumeUnit.vuM3S, selection.VolumeType, Constants.VolumeType.vtActual, selection.Conditions)
+        Dim flow As Double = Conversion.ChangeVolumeUnit(supplyFan.SelectionVolume, selection.VolumeUnit, Constants.VolumeUnit.vuM3S, selection.VolumeType, Constants.VolumeType.vtActual, selection.Conditions)
 
         Dim outletT As Single = Me.WinterAirTemperature_Target
         Dim inletT As Single = Me.WinterAirTemperature_In
