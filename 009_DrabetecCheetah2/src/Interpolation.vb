@@ -6,8 +6,7 @@ Public Class Interpolation
   ''' needs at least as many bands.
   ''' </summary>
   Public Shared Function LinearInterpolateSpectrum(ByVal ABOVE As SoundSpectrum, ByVal BELOW As SoundSpectrum, Ratio As Double) As SoundSpectrum
-    Dim Spec As New SoundSpectrum
-    Spec = Helpers.Clone(ABOVE)
+    Dim Spec As SoundSpectrum = Helpers.Clone(ABOVE)
     For AX = 0 To ABOVE.dB.Length - 1
       Spec.dB(AX) = BELOW.dB(AX) + (ABOVE.dB(AX) - BELOW.dB(AX)) * Ratio
     Next
@@ -23,7 +22,6 @@ Public Class Interpolation
     Dim ATopX As Integer
     Dim ABottomX As Integer
     Dim p As Double
-    Dim Y As Double
 
     If XArray.Length <= 1 Then
       LinearInterpolation = -1
@@ -68,8 +66,7 @@ Public Class Interpolation
     ' Equal X values at the chosen pair make the denominator zero, and Double division then
     ' gives NaN or infinity instead of throwing.
     p = (X - XArray(ABottomX)) / (XArray(ATopX) - XArray(ABottomX))
-    Y = YArray(ABottomX) + (YArray(ATopX) - YArray(ABottomX)) * p
-    LinearInterpolation = Y
+    LinearInterpolation = YArray(ABottomX) + (YArray(ATopX) - YArray(ABottomX)) * p
   End Function
 
   Public Shared Function InterpolateCurve(ACurve As Curve, BCurve As Curve, PitchAngle As Double, Optional InterpolationMethod As Constants.InterpolationType = Constants.InterpolationType.PitchAngleLinear, Optional Fan As Fan = Nothing, Optional UseEfficiency As Boolean = False) As Curve

@@ -78,8 +78,7 @@ Public Class LookUps
     Get
       Dim LookUp As LookUp = (MyBase.Item(Name))
       If LookUp Is Nothing Then Return Nothing
-      Dim Ret As Object = LookUp.Item(Key)
-      Return Ret
+      Return LookUp.Item(Key)
     End Get
   End Property
 
