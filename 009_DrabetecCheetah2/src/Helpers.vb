@@ -13,9 +13,9 @@ Public Class Helpers
     ''' </summary>
     Public Shared Function Clone(source As BaseItem, newGUID As Boolean) As Object
         If source Is Nothing Then Return Nothing
-        Dim newobj As Object = Clone(source)
-        If newGUID Then CType(newobj, BaseItem).Guid = System.Guid.NewGuid.ToString
-        Return newobj
+        Dim copy As Object = Clone(source)
+        If newGUID Then CType(copy, BaseItem).Guid = System.Guid.NewGuid.ToString
+        Return copy
     End Function
 
     Public Shared Function Clone(source As Object) As Object
