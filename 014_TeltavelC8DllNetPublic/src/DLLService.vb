@@ -386,9 +386,7 @@ Friend NotInheritable Class DLLService
     End Function
 
     Friend Function HeatRecovery_CalculateFluidFlow(ByVal inputArray() As String) As Double
-        Dim ayg As Double
         Dim adg As Double
-        Dim aya As Double
         Dim ada As Double
 
         Dim dExchangePower_kW As Double
@@ -400,13 +398,11 @@ Friend NotInheritable Class DLLService
         Dim flowY As Double
         Dim flowD As Double
 
-        ayg = CalculationModule.ValS(inputArray(17))
         adg = CalculationModule.ValS(inputArray(18))
-        aya = CalculationModule.ValS(inputArray(37))
         ada = CalculationModule.ValS(inputArray(38))
 
-        dIntakeFlow_m3s = ayg   'm3/s
-        dRestingFlow_m3s = aya 'm3/s
+        dIntakeFlow_m3s = CalculationModule.ValS(inputArray(17))   'm3/s
+        dRestingFlow_m3s = CalculationModule.ValS(inputArray(37)) 'm3/s
         dExchangePower_kW = 5000
         flowY = dIntakeFlow_m3s * 0.3
         flowD = dRestingFlow_m3s * 0.3
