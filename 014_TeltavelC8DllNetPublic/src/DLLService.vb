@@ -386,33 +386,33 @@ Friend NotInheritable Class DLLService
     End Function
 
     Friend Function HeatRecovery_CalculateFluidFlow(ByVal inputArray() As String) As Double
-        Dim adg As Double
-        Dim ada As Double
+        Dim dIntakeTemperature_C As Double
+        Dim dExhaustTemperature_C As Double
 
         Dim dExchangePower_kW As Double
 
-        Dim dRestingFlow_m3s As Double
+        Dim dExhaustFlow_m3s As Double
         Dim dIntakeFlow_m3s As Double
         Dim minimumFlow_m3s As Double
         Dim maximumFlow_m3s As Double
-        Dim flowY As Double
-        Dim flowD As Double
+        Dim intakeFlowPart_m3s As Double
+        Dim exhaustFlowPart_m3s As Double
 
-        adg = CalculationModule.ValS(inputArray(18))
-        ada = CalculationModule.ValS(inputArray(38))
+        dIntakeTemperature_C = CalculationModule.ValS(inputArray(18))
+        dExhaustTemperature_C = CalculationModule.ValS(inputArray(38))
 
         dIntakeFlow_m3s = CalculationModule.ValS(inputArray(17))   'm3/s
-        dRestingFlow_m3s = CalculationModule.ValS(inputArray(37)) 'm3/s
+        dExhaustFlow_m3s = CalculationModule.ValS(inputArray(37)) 'm3/s
         dExchangePower_kW = 5000
-        flowY = dIntakeFlow_m3s * 0.3
-        flowD = dRestingFlow_m3s * 0.3
-        If flowY <= flowD Then
-            minimumFlow_m3s = flowY
+        intakeFlowPart_m3s = dIntakeFlow_m3s * 0.3
+        exhaustFlowPart_m3s = dExhaustFlow_m3s * 0.3
+        If intakeFlowPart_m3s <= exhaustFlowPart_m3s Then
+            minimumFlow_m3s = intakeFlowPart_m3s
         Else
-            minimumFlow_m3s = flowD
+            minimumFlow_m3s = exhaustFlowPart_m3s
         End If
 
-        maximumFlow_m3s = ((minimumFlow_m3s * (Math.Abs(ada - adg))) * 0.5)
+        maximumFlow_m3s = ((minimumFlow_m3s * (Math.Abs(dExhaustTemperature_C - dIntakeTemperature_C))) * 0.5)
         HeatRecovery_CalculateFluidFlow = Math.Round(((maximumFlow_m3s / dExchangePower_kW) * 1.2), 2)
     End Function
 
@@ -421,7 +421,7 @@ Friend NotInheritable Class DLLService
     End Function
 
     Private Function ControllaOpzioniIni(ByVal nomeOpzione As String, ByVal bCustomer As Boolean) As Integer
-        Dim sResult As Integer = 0
+        Dim iResult As Integer = 0
         Dim sFilePathIni As String = IO.Path.Combine(sPath, "Options.ini")
         If bCustomer Then
             sFilePathIni = IO.Path.Combine(sPath, "Database", "Options.ini")
@@ -434,12 +434,12 @@ Friend NotInheritable Class DLLService
                 For i As Integer = 0 To arrContent.Count - 1
                     arrRow = arrContent(i).Split(CChar("="))
                     If arrRow(0) = nomeOpzione Then
-                        sResult = Convert.ToInt32(arrRow(1))
+                        iResult = Convert.ToInt32(arrRow(1))
                     End If
                 Next
             End If
         End If
-        Return sResult
+        Return iResult
     End Function
 
 
