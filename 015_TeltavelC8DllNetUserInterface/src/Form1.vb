@@ -126,13 +126,13 @@ Partial Class Form1
 
     ' Design
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
-        Dim d As New DllMain.TDesignParams With {
+        Dim designParams As New DllMain.TDesignParams With {
             .PowerReq = Num(txtPowerReq.Text), .PowerReqPosTol = sldPowerReqPosTol.Value, .PowerReqNegTol = sldPowerReqNegTol.Value,
             .MaxPrDpAir = Num(txtMaxPrDpAir.Text), .MaxPrDpAirPosTol = sldMaxPrDpAirPosTol.Value,
             .MaxPrDpFluid = Num(txtMaxPrDpFluid.Text), .MaxPrDpFluidPosTol = sldMaxPrDpFldPosTol.Value,
             .MinRows = CInt(Num(txtMinRows.Text)), .MaxRows = CInt(Num(txtMaxRows.Text)), .ManifoldPos = Math.Max(0, cmbManifoldPos.SelectedIndex)}
         Dim output(,) As Double = Nothing
-        DllMain.CalculateFromArray_Design(InputArray(), d, output)
+        DllMain.CalculateFromArray_Design(InputArray(), designParams, output)
         grdDesignOutput.Rows.Clear()
         If output Is Nothing Then Return
         For i As Integer = 0 To output.GetLength(0) - 1
