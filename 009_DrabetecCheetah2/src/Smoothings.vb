@@ -294,9 +294,7 @@ Public Class Bezier
     End Function
 
     Public Function XYDist(ByVal a As XYPoint, ByVal b As XYPoint) As Double
-        Dim c As Double
-        c = ((a.x - b.x) ^ 2 + (a.y - b.y) ^ 2) ^ 0.5
-        Return c
+        Return ((a.x - b.x) ^ 2 + (a.y - b.y) ^ 2) ^ 0.5
     End Function
 
     ''' <summary>
