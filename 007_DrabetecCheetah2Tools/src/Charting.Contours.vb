@@ -7,8 +7,8 @@ Imports System.Drawing.Drawing2D
 Partial Public Class Charting
 
     ''' <summary>
-    ''' Builds a contour for each pitch angle in the list. A left pass walks each curve from its
-    ''' end, and a right pass walks it from its start. One angle can give several separate segments
+    ''' Builds a contour for each efficiency level in the list. A left pass walks each curve from its
+    ''' end, and a right pass walks it from its start. One level can give several separate segments
     ''' in each pass.
     ''' </summary>
     Public Shared Sub CreateContours(ByVal Fan As Fan)
@@ -29,16 +29,16 @@ Partial Public Class Charting
         Next
 
         'determine these values so that the slope at these values is a nice round number all the way from 90 to the outlet.
-        Dim pitchAngleList() As Double = {90.0, 89.5, 89, 87, 85, 83, 80, 79, 78, 75, 70, 65, 60, 55, 50, 45, 40, 35, 30, 25, 20}
+        Dim efficiencyLevels() As Double = {90.0, 89.5, 89, 87, 85, 83, 80, 79, 78, 75, 70, 65, 60, 55, 50, 45, 40, 35, 30, 25, 20}
 
         Dim spanIndex, j As Integer
         Dim x1, y1, w1, x2, y2, w2 As Double
-        Dim p1 As Double
-        Dim p2 As Double
-        Dim p3, p4 As Double
-        Dim ratioOfPointToTotalPressure As Double
+        Dim efficiency1 As Double
+        Dim dynamic1 As Double
+        Dim efficiency2, dynamic2 As Double
+        Dim fraction As Double
 
-        For Each pitchAngle In pitchAngleList
+        For Each efficiencyLevel In efficiencyLevels
             Dim newCurve As New Curve
 
             'iterate through each curve until we find the two points that span the requested value
@@ -54,19 +54,19 @@ Partial Public Class Charting
                 ' enters the loop and stays at spanIndex = -1.
                 For j = curve.Volume.Count - 2 To 0 Step -1
                     x1 = curve.Volume(j) : y1 = curve.Pressure(j) : w1 = curve.Power(j)
-                    p1 = 0 : p2 = 0
+                    efficiency1 = 0 : dynamic1 = 0
                     x2 = curve.Volume(j + 1) : y2 = curve.Pressure(j + 1) : w2 = curve.Power(j + 1)
-                    p3 = 0 : p4 = 0
-                    ' The value computed for point j ends up in p1, and the value for point j+1 in
-                    ' p3. Both are compared against the angle.
-                    ScalePerformance(Fan, curve, x1, y1, w1, p1, p2, 1, 1, 1, curve.Speed, curve.Diameter, Fan.SelectionInformation.PressureType, Constants.PressureType.Static, False, False)
-                    ScalePerformance(Fan, curve, x2, y2, w2, p3, p4, 1, 1, 1, curve.Speed, curve.Diameter, Fan.SelectionInformation.PressureType, Constants.PressureType.Static, False, False)
+                    efficiency2 = 0 : dynamic2 = 0
+                    ' The efficiency computed for point j ends up in efficiency1, and the one for
+                    ' point j+1 in efficiency2. Both are compared against the level.
+                    ScalePerformance(Fan, curve, x1, y1, w1, efficiency1, dynamic1, 1, 1, 1, curve.Speed, curve.Diameter, Fan.SelectionInformation.PressureType, Constants.PressureType.Static, False, False)
+                    ScalePerformance(Fan, curve, x2, y2, w2, efficiency2, dynamic2, 1, 1, 1, curve.Speed, curve.Diameter, Fan.SelectionInformation.PressureType, Constants.PressureType.Static, False, False)
 
                     'rapidly progress through the curve until you reach the outlet or exceed the value
-                    If p1 < p3 Then Exit For
-                    ' A match needs the value at j at or above the angle and the value at j+1 at
+                    If efficiency1 < efficiency2 Then Exit For
+                    ' A match needs the efficiency at j at or above the level and the one at j+1 at
                     ' or below it.
-                    If p1 >= pitchAngle And p3 <= pitchAngle Then spanIndex = j : Exit For
+                    If efficiency1 >= efficiencyLevel And efficiency2 <= efficiencyLevel Then spanIndex = j : Exit For
                 Next
 
                 'if above located a point pair, add the intermediary point to the contour calculator.
@@ -84,20 +84,20 @@ Partial Public Class Charting
 
                     'step up one point so that the two bounding points for interpolation are defined.
                     x1 = curve.Volume(spanIndex) : y1 = curve.Pressure(spanIndex) : w1 = curve.Power(spanIndex)
-                    p1 = 0 : p2 = 0
+                    efficiency1 = 0 : dynamic1 = 0
                     x2 = curve.Volume(spanIndex + 1) : y2 = curve.Pressure(spanIndex + 1) : w2 = curve.Power(spanIndex + 1)
-                    p3 = 0 : p4 = 0
-                    ScalePerformance(Fan, curve, x1, y1, w1, p1, p2, 1, 1, 1, curve.Speed, curve.Diameter, Fan.SelectionInformation.PressureType, Constants.PressureType.Static, False, False)
-                    ScalePerformance(Fan, curve, x2, y2, w2, p3, p4, 1, 1, 1, curve.Speed, curve.Diameter, Fan.SelectionInformation.PressureType, Constants.PressureType.Static, False, False)
+                    efficiency2 = 0 : dynamic2 = 0
+                    ScalePerformance(Fan, curve, x1, y1, w1, efficiency1, dynamic1, 1, 1, 1, curve.Speed, curve.Diameter, Fan.SelectionInformation.PressureType, Constants.PressureType.Static, False, False)
+                    ScalePerformance(Fan, curve, x2, y2, w2, efficiency2, dynamic2, 1, 1, 1, curve.Speed, curve.Diameter, Fan.SelectionInformation.PressureType, Constants.PressureType.Static, False, False)
 
                     'interpolate between the two bounding points to determine the intermediary point.
                     'add it to the contour calculator.
                     If spanIndex > 0 Then
-                        ' Worked example: p1 = 85, p3 = 80, angle 83 gives a ratio of 3 / 5 = 0.6.
+                        ' Worked example: efficiency 85 at j, 80 at j+1 and level 83 give 3 / 5 = 0.6.
                         ' So the point sits 60% of the way from point j+1 toward point j.
-                        ratioOfPointToTotalPressure = (pitchAngle - p3) / (p1 - p3)
-                        newCurve.Volume(newCurve.Volume.Length - 1) = x2 + (x1 - x2) * ratioOfPointToTotalPressure
-                        newCurve.Pressure(newCurve.Pressure.Length - 1) = y2 + (y1 - y2) * ratioOfPointToTotalPressure
+                        fraction = (efficiencyLevel - efficiency2) / (efficiency1 - efficiency2)
+                        newCurve.Volume(newCurve.Volume.Length - 1) = x2 + (x1 - x2) * fraction
+                        newCurve.Pressure(newCurve.Pressure.Length - 1) = y2 + (y1 - y2) * fraction
                     Else
                         'if we are at the boundary, use the last point
                         newCurve.Volume(newCurve.Volume.Length - 1) = x1
@@ -111,9 +111,9 @@ Partial Public Class Charting
                         ' This pass needs at least two points, as does the right pass below.
                         If newCurve.Volume.Length > 1 Then 'this condition absolutely must hold for the bezier() processor to load AND not cause an overlap exception.
 
-                            'assign the angle to the newCurve Structure and process
-                            newCurve.PitchAngle1 = pitchAngle
-                            ' Smoothing runs on the raw interpolated points. The angle is set
+                            'assign the level to the newCurve Structure and process
+                            newCurve.PitchAngle1 = efficiencyLevel
+                            ' Smoothing runs on the raw interpolated points. The level is set
                             ' beforehand so it stays with the smoothed curve.
                             Dim Bz As New Bezier(newCurve.Volume, newCurve.Pressure, Bezier.eBezierMode.RosenbergXY)
                             Bz.Calculate(50)
@@ -137,7 +137,7 @@ Partial Public Class Charting
             'ascend right side
             newCurve = New Curve
             ' Mirror of the left pass. A curve whose arrays differ in length ends the pass. Points
-            ' already gathered for this angle in that pass are never added.
+            ' already gathered for this level in that pass are never added.
             For i As Integer = 0 To curves.Count - 1
                 curve = curves(i)
 
@@ -148,16 +148,16 @@ Partial Public Class Charting
                 ' Starting at 1 keeps j-1 in range.
                 For j = 1 To curve.Volume.Count - 1
                     x1 = curve.Volume(j) : y1 = curve.Pressure(j) : w1 = curve.Power(j)
-                    p1 = 0 : p2 = 0
+                    efficiency1 = 0 : dynamic1 = 0
                     x2 = curve.Volume(j - 1) : y2 = curve.Pressure(j - 1) : w2 = curve.Power(j - 1)
-                    p3 = 0 : p4 = 0
-                    ScalePerformance(Fan, curve, x1, y1, w1, p1, p2, 1, 1, 1, curve.Speed, curve.Diameter, Fan.SelectionInformation.PressureType, Constants.PressureType.Static, False, False)
-                    ScalePerformance(Fan, curve, x2, y2, w2, p3, p4, 1, 1, 1, curve.Speed, curve.Diameter, Fan.SelectionInformation.PressureType, Constants.PressureType.Static, False, False)
+                    efficiency2 = 0 : dynamic2 = 0
+                    ScalePerformance(Fan, curve, x1, y1, w1, efficiency1, dynamic1, 1, 1, 1, curve.Speed, curve.Diameter, Fan.SelectionInformation.PressureType, Constants.PressureType.Static, False, False)
+                    ScalePerformance(Fan, curve, x2, y2, w2, efficiency2, dynamic2, 1, 1, 1, curve.Speed, curve.Diameter, Fan.SelectionInformation.PressureType, Constants.PressureType.Static, False, False)
 
                     'rapidly progress through the curve until you reach the outlet or exceed the value
-                    If p1 < p3 Then Exit For
+                    If efficiency1 < efficiency2 Then Exit For
                     ' Same bracket test as the left pass, but point j-1 plays the role of j+1.
-                    If p1 >= pitchAngle And p3 <= pitchAngle Then spanIndex = j : Exit For
+                    If efficiency1 >= efficiencyLevel And efficiency2 <= efficiencyLevel Then spanIndex = j : Exit For
                 Next
 
                 'if above located a point pair, add the intermediary point to the contour calculator.
@@ -173,19 +173,19 @@ Partial Public Class Charting
 
                     'step up one point so that the two bounding points for interpolation are defined.
                     x1 = curve.Volume(spanIndex) : y1 = curve.Pressure(spanIndex) : w1 = curve.Power(spanIndex)
-                    p1 = 0 : p2 = 0
+                    efficiency1 = 0 : dynamic1 = 0
                     x2 = curve.Volume(spanIndex - 1) : y2 = curve.Pressure(spanIndex - 1) : w2 = curve.Power(spanIndex - 1)
-                    p3 = 0 : p4 = 0
-                    ScalePerformance(Fan, curve, x1, y1, w1, p1, p2, 1, 1, 1, curve.Speed, curve.Diameter, Fan.SelectionInformation.PressureType, Constants.PressureType.Static, False, False)
-                    ScalePerformance(Fan, curve, x2, y2, w2, p3, p4, 1, 1, 1, curve.Speed, curve.Diameter, Fan.SelectionInformation.PressureType, Constants.PressureType.Static, False, False)
+                    efficiency2 = 0 : dynamic2 = 0
+                    ScalePerformance(Fan, curve, x1, y1, w1, efficiency1, dynamic1, 1, 1, 1, curve.Speed, curve.Diameter, Fan.SelectionInformation.PressureType, Constants.PressureType.Static, False, False)
+                    ScalePerformance(Fan, curve, x2, y2, w2, efficiency2, dynamic2, 1, 1, 1, curve.Speed, curve.Diameter, Fan.SelectionInformation.PressureType, Constants.PressureType.Static, False, False)
 
                     'interpolate between the two bounding points to determine the intermediary point.
                     'add it to the contour calculator.
                     If spanIndex < curve.Volume.Count - 1 Then
                         ' Same ratio as the left pass, with x2 being the earlier point spanIndex-1.
-                        ratioOfPointToTotalPressure = (pitchAngle - p3) / (p1 - p3)
-                        newCurve.Volume(newCurve.Volume.Length - 1) = x2 + (x1 - x2) * ratioOfPointToTotalPressure
-                        newCurve.Pressure(newCurve.Pressure.Length - 1) = y2 + (y1 - y2) * ratioOfPointToTotalPressure
+                        fraction = (efficiencyLevel - efficiency2) / (efficiency1 - efficiency2)
+                        newCurve.Volume(newCurve.Volume.Length - 1) = x2 + (x1 - x2) * fraction
+                        newCurve.Pressure(newCurve.Pressure.Length - 1) = y2 + (y1 - y2) * fraction
                     Else
                         'if we are at the boundary, use the last point
                         newCurve.Volume(newCurve.Volume.Length - 1) = x1
@@ -200,8 +200,8 @@ Partial Public Class Charting
                         ' kept.
                         If newCurve.Volume.Length > 1 Then 'this condition absolutely must hold for the bezier() processor to load AND not cause an overlap exception.
 
-                            'assign the angle to the newCurve Structure and process
-                            newCurve.PitchAngle1 = pitchAngle
+                            'assign the level to the newCurve Structure and process
+                            newCurve.PitchAngle1 = efficiencyLevel
                             Dim Bz As New Bezier(newCurve.Volume, newCurve.Pressure, Bezier.eBezierMode.RosenbergXY)
                             Bz.Calculate(50)
 
