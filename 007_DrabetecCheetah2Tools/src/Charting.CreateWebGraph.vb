@@ -86,8 +86,8 @@ Partial Public Class Charting
 
 
                     Dim LayoutRows(-1) As Integer
-                    Dim LayoutWeightsVolume(-1) As Single
-                    Dim volumecount As Integer = 0
+                    Dim LayoutWeights(-1) As Single
+                    Dim paneCount As Integer = 0
                     For i = 0 To options.CustomCombinedPaneList.Count - 1
 
                         'Skip Efficiency curves and Power curves for fans where they were not calculated.
@@ -101,9 +101,9 @@ Partial Public Class Charting
 
                         ' The layout arrays grow only for panes that are actually added, so their
                         ' indices stay in step with PaneList.
-                        volumecount += 1
-                        ReDim Preserve LayoutWeightsVolume(0 To volumecount - 1)
-                        ReDim Preserve LayoutRows(0 To volumecount - 1)
+                        paneCount += 1
+                        ReDim Preserve LayoutWeights(0 To paneCount - 1)
+                        ReDim Preserve LayoutRows(0 To paneCount - 1)
 
                         CustomCombinedPane = New GraphPane
                         DrawPane(CustomCombinedPane, options.CustomCombinedPaneList(i), Fan, options, Nothing)
@@ -113,9 +113,9 @@ Partial Public Class Charting
                         CustomCombinedPane.XAxis.Title.IsVisible = False
                         CustomCombinedPane.XAxis.Scale.IsVisible = False
                         MasterPane.Add(CustomCombinedPane)
-                        LayoutRows(volumecount - 1) = 1
+                        LayoutRows(paneCount - 1) = 1
 
-                        LayoutWeightsVolume(volumecount - 1) = 1
+                        LayoutWeights(paneCount - 1) = 1
                     Next
 
                     ' Only the last pane added shows the X axis title and scale, since it sits at
@@ -129,12 +129,12 @@ Partial Public Class Charting
                     ' Custom proportions replace the equal weights only when there is exactly one
                     ' value per pane added. Otherwise every row gets weight 1.
                     If options.CustomCombinedProportions.Count = MasterPane.PaneList.Count Then
-                        LayoutWeightsVolume = options.CustomCombinedProportions.ToArray
+                        LayoutWeights = options.CustomCombinedProportions.ToArray
                     End If
                     ' With True, each entry in LayoutRows gives the number of columns in that row.
                     ' One column per row stacks the panes vertically, with row heights taken from
                     ' the weights.
-                    MasterPane.SetLayout(g, True, LayoutRows, LayoutWeightsVolume)
+                    MasterPane.SetLayout(g, True, LayoutRows, LayoutWeights)
 
                     MasterPane.Legend.IsVisible = False 'It seems it is not possible to show True in a combinedpane
 
@@ -608,21 +608,21 @@ Partial Public Class Charting
             'Every pane will have efficiency axes from 0-100. If MajorStep of 10 results
             'into propper axes in first axes, all others will be fine. Take (2*steps)+1
             'values, so from 0 to the last full 10 (cut off)
-            Dim effaxis As Scale = MasterPane.PaneList(0).YAxis.Scale
+            Dim leftScale As Scale = MasterPane.PaneList(0).YAxis.Scale
             ' This is the number of major intervals on the first Y axis. For example, 0 to 100
             ' with a step of 10 gives 10. Each Y2 axis whose Max divided by its MajorStep differs
             ' from this gets a new Max, so that its ticks fall on the same grid lines.
-            Dim axeslabels As Double = (effaxis.Max - effaxis.Min) / effaxis.MajorStep
-            Dim label As Double
+            Dim leftSteps As Double = (leftScale.Max - leftScale.Min) / leftScale.MajorStep
+            Dim steps As Double
             For n = 0 To MasterPane.PaneList(0).Y2AxisList.Count - 1
                 If MasterPane.PaneList(0).Y2AxisList(n).Tag = "Eff" Then Continue For 'Skip efficiency
-                Dim curve As Scale = MasterPane.PaneList(0).Y2AxisList(n).Scale
+                Dim rightScale As Scale = MasterPane.PaneList(0).Y2AxisList(n).Scale
                 ' Auto step is switched off before Max is changed, so the step stays fixed and the
                 ' axis keeps the interval count set here.
-                curve.MajorStepAuto = False
-                label = curve.Max / curve.MajorStep
-                If label <> axeslabels Then
-                    curve.Max = CalcStepSize(curve.Max - curve.Min, axeslabels) * axeslabels
+                rightScale.MajorStepAuto = False
+                steps = rightScale.Max / rightScale.MajorStep
+                If steps <> leftSteps Then
+                    rightScale.Max = CalcStepSize(rightScale.Max - rightScale.Min, leftSteps) * leftSteps
                 End If
             Next
         End If
