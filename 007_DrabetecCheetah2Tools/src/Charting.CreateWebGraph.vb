@@ -581,9 +581,6 @@ Partial Public Class Charting
             Next
         End If
 
-        'Sets scale
-        Dim isautoscale As Boolean = options.AllowPerformAutoScale
-
         'Scale X-axis for combined graph
         'Get max of combined axis
         MasterPane.AxisChange() 'got to change axis once to set auto values on
