@@ -38,7 +38,7 @@ Partial Public Class Charting
         Dim endValue As Double = cubicSpline.getValue(maximumX)
         Dim points As New List(Of PointD)
         For X As Integer = 0 To curve.Count - 1
-            Dim point As PointPair = CType(curve(X), PointPair)
+            Dim point As PointPair = curve(X)
             ' A maximumX of 0 means there is no upper limit.
             If point.X >= minimumX And (point.X <= maximumX Or maximumX = 0) Then
                 points.Add(New PointD(point.X, point.Y))
@@ -47,13 +47,13 @@ Partial Public Class Charting
 
         ' The curve needs at least one point with X ascending. And evaluates both sides, so this
         ' index runs even when minimumX is 0.
-        If minimumX > 0 And CType(curve(curve.Count - 1), PointPair).X < minimumX Then
+        If minimumX > 0 And curve(curve.Count - 1).X < minimumX Then
             points.Add(New PointD(minimumX, startValue))
         End If
 
         ' A boundary point from the spline is added only when the whole curve lies beyond that
         ' bound. Bounds that fall inside the curve just drop the outside points.
-        If maximumX > 0 And CType(curve(0), PointPair).X > maximumX Then
+        If maximumX > 0 And curve(0).X > maximumX Then
             points.Insert(0, New PointD(maximumX, endValue))
         End If
 
