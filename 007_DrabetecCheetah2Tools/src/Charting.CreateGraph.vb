@@ -589,18 +589,18 @@ Partial Public Class Charting
                             PressureScaleMax = ChangePressureUnit(_GraphPane.YAxis.Scale.Max, Fan.SelectionInformation.PressureUnit, Constants.PressureUnit.Pascal, False)
                             Dim CurvePressure As Single = Fan.Curves(0).Pressure(0)
                             Dim CurveRPM As Single = Fan.Curves(0).Speed
-                            Dim CurveUt As Single
-                            CurveUt = CSng(CurveRPM * Sqrt(PressureScaleMax / CurvePressure))
-                            Dim UtMax As Single = ChangeVelocityUnit(Pi * CurveUt * (Fan.Diameter / 1000) / 60, Constants.VelocityUnit.MeterPerSecond, Fan.SelectionInformation.VelocityUnit, False)
+                            Dim ScaleMaxRPM As Single
+                            ScaleMaxRPM = CSng(CurveRPM * Sqrt(PressureScaleMax / CurvePressure))
+                            Dim UtMax As Single = ChangeVelocityUnit(Pi * ScaleMaxRPM * (Fan.Diameter / 1000) / 60, Constants.VelocityUnit.MeterPerSecond, Fan.SelectionInformation.VelocityUnit, False)
                             .Scale.Max = UtMax
 
                             Dim PressureScaleMin As Single
                             ' The same scaling gives the bottom of the axis, so an axis minimum of
                             ' 0 gives a tip speed of 0.
                             PressureScaleMin = ChangePressureUnit(_GraphPane.YAxis.Scale.Min, Fan.SelectionInformation.PressureUnit, Constants.PressureUnit.Pascal, False)
-                            Dim CurveUt2 As Single
-                            CurveUt2 = CSng(CurveRPM * Sqrt(PressureScaleMin / CurvePressure))
-                            Dim UtMin As Single = ChangeVelocityUnit(Pi * CurveUt2 * (Fan.Diameter / 1000) / 60, Constants.VelocityUnit.MeterPerSecond, Fan.SelectionInformation.VelocityUnit, False)
+                            Dim ScaleMinRPM As Single
+                            ScaleMinRPM = CSng(CurveRPM * Sqrt(PressureScaleMin / CurvePressure))
+                            Dim UtMin As Single = ChangeVelocityUnit(Pi * ScaleMinRPM * (Fan.Diameter / 1000) / 60, Constants.VelocityUnit.MeterPerSecond, Fan.SelectionInformation.VelocityUnit, False)
                             .Scale.Min = UtMin
                         End With
 
