@@ -133,7 +133,7 @@ Public Class Tools
 		Dim Volume As Double
 		Dim Pressure As Double
 		Dim Power As Double
-		Dim StaticEfficiency, TotalEfficiency As Double
+		Dim Dynamic, TotalEfficiency As Double
 
 		If Fan.SelectionInformation.InterpolationType = Constants.InterpolationType.Angle And Fan.Curves.InterpolationIndex > -1 Then
 			' Interpolated angle
@@ -152,7 +152,7 @@ Public Class Tools
 				Volume = WorkingCurve.Volume(kk)
 				Pressure = WorkingCurve.Pressure(kk)
 				Power = WorkingCurve.Power(kk)
-				Charting.ScalePerformance(Fan, WorkingCurve, Volume, Pressure, Power, TotalEfficiency, StaticEfficiency, 1, 1, 1, 0, 0, -1, EfficiencyType, False, False)
+				Charting.ScalePerformance(Fan, WorkingCurve, Volume, Pressure, Power, TotalEfficiency, Dynamic, 1, 1, 1, 0, 0, -1, EfficiencyType, False, False)
 				If TotalEfficiency > PeakPoint Then
 					PeakPoint = TotalEfficiency
 				End If
