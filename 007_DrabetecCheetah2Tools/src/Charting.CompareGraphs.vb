@@ -105,7 +105,7 @@ Partial Public Class Charting
         End If
     End Sub
 
-    Public Shared Sub CreateCompareGraph(ByVal Graph As ZedGraphControl, ByVal Fans As CheetahCollection, ByVal ChartOptions As ChartOptions, Optional ByVal ShowSelectedCurveOnly As Boolean = True, Optional ByVal ShowDescriptionLabels As Boolean = True, Optional ByVal ShowSKULabels As Boolean = False, Optional ByVal SoundType As Constants.SoundType = CType(-1, Constants.SoundType), Optional ByVal SoundUnit As Constants.SoundUnit = CType(-1, Constants.SoundUnit))
+    Public Shared Sub CreateCompareGraph(ByVal Graph As ZedGraphControl, ByVal Fans As CheetahCollection, ByVal ChartOptions As ChartOptions, Optional ByVal ShowSelectedCurveOnly As Boolean = True, Optional ByVal ShowDescriptionLabels As Boolean = True, Optional ByVal ShowSKULabels As Boolean = False, Optional ByVal SoundType As Constants.SoundType = Constants.SoundType.None, Optional ByVal SoundUnit As Constants.SoundUnit = Constants.SoundUnit.None)
         Using g As Graphics = Graph.CreateGraphics
             CreateCompareWebGraph(Graph.MasterPane, g, Fans, ChartOptions, ShowSelectedCurveOnly, ShowDescriptionLabels, ShowSKULabels, SoundType, SoundUnit)
         End Using
@@ -195,7 +195,7 @@ Partial Public Class Charting
 
     End Function
 
-    Public Shared Sub CreateCompareWebGraph(ByVal MasterPane As MasterPane, ByVal g As Graphics, ByVal Fans As CheetahCollection, ByVal ChartOptions As ChartOptions, Optional ByVal ShowSelectedCurveOnly As Boolean = True, Optional ByVal ShowDescriptionLabels As Boolean = True, Optional ByVal ShowSKULabels As Boolean = False, Optional ByVal SoundType As Constants.SoundType = CType(-1, Constants.SoundType), Optional ByVal SoundUnit As Constants.SoundUnit = CType(-1, Constants.SoundUnit))
+    Public Shared Sub CreateCompareWebGraph(ByVal MasterPane As MasterPane, ByVal g As Graphics, ByVal Fans As CheetahCollection, ByVal ChartOptions As ChartOptions, Optional ByVal ShowSelectedCurveOnly As Boolean = True, Optional ByVal ShowDescriptionLabels As Boolean = True, Optional ByVal ShowSKULabels As Boolean = False, Optional ByVal SoundType As Constants.SoundType = Constants.SoundType.None, Optional ByVal SoundUnit As Constants.SoundUnit = Constants.SoundUnit.None)
 
         CompareFans = Fans
         MasterPane.PaneList.Clear()

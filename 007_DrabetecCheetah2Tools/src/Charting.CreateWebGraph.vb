@@ -382,7 +382,7 @@ Partial Public Class Charting
                     ' filter alone.
                     DrawSpectrumPane(spectrumpane,
                                      options.ChartType, 'a spectrum filter
-                                     Fan, CType(-1, SoundType), 'filtered A, no spectrum type
+                                     Fan, SoundType.None, 'filtered A, no spectrum type
                                      filter, options, Nothing) 'use passed filter
 
                     ' Only the first spectrum pane may show a legend, depending on ShowLegendKeys.
@@ -451,7 +451,7 @@ Partial Public Class Charting
                     DrawSpectrumPane(spectrumpane,
                                      options.ChartType, 'draws a spectrumtype.
                                      Fan, spectrumtype, 'draw spectrumtpe no filter
-                                     CType(-1, SoundUnit), options, Nothing)
+                                     SoundUnit.None, options, Nothing)
 
                     If firstspectrumpane Then
                         spectrumpane.Legend.IsVisible = options.ShowLegendKeys
@@ -509,7 +509,7 @@ Partial Public Class Charting
                     DrawSpectrumPane(spectrumpane,
                                      options.ChartType, 'draws a spectrumtype.
                                      Fan, spectrum.SoundSpectrumType, 'draw spectrumtpe no filter
-                                     CType(-1, SoundUnit), options, spectrum)
+                                     SoundUnit.None, options, spectrum)
 
                     spectrumpane.Legend.IsVisible = False
                 Next

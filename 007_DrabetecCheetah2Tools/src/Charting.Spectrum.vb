@@ -16,7 +16,7 @@ Partial Public Class Charting
   ''' type. Other types draw one series per custom unit for each spectrum collected.
   ''' OverrideChartOptions takes precedence over Fan.ChartOptions.
   ''' </summary>
-  Private Shared Sub DrawSpectrumPane(ByVal Pane As ZedGraph.GraphPane, ByVal Type As Constants.ChartType, ByVal Fan As Fan, Optional ByVal SoundType As Constants.SoundType = CType(-1, Constants.SoundType), Optional ByVal SoundUnit As Constants.SoundUnit = CType(-1, Constants.SoundUnit), Optional ByVal OverrideChartOptions As ChartOptions = Nothing, Optional ByVal Spectrum As SoundSpectrum = Nothing)
+  Private Shared Sub DrawSpectrumPane(ByVal Pane As ZedGraph.GraphPane, ByVal Type As Constants.ChartType, ByVal Fan As Fan, Optional ByVal SoundType As Constants.SoundType = Constants.SoundType.None, Optional ByVal SoundUnit As Constants.SoundUnit = Constants.SoundUnit.None, Optional ByVal OverrideChartOptions As ChartOptions = Nothing, Optional ByVal Spectrum As SoundSpectrum = Nothing)
     Dim FontSpec As New FontSpec
     Dim FontBorder As LineBase
     Dim FontFill As Fill
@@ -142,7 +142,7 @@ Partial Public Class Charting
           ' Spectrum is not reset between passes. A type other than these three redraws the
           ' spectrum from the previous pass or from the caller.
           If Spectrum IsNot Nothing Then
-            Dim workingSpectrum As SoundSpectrum = Spectrum.CalculateSpectrum(SoundUnit, 0, 0, CType(-1, Constants.DistanceUnit), SoundSpectrum.eDirectivityConstant.Q1, 0)
+            Dim workingSpectrum As SoundSpectrum = Spectrum.CalculateSpectrum(SoundUnit, 0, 0, Constants.DistanceUnit.duNone, SoundSpectrum.eDirectivityConstant.Q1, 0)
 
             If _ChartOptions.ShowOverallSoundSpectrum Then
               ' The overall is appended before clamping, so it is clamped as well.
@@ -200,7 +200,7 @@ Partial Public Class Charting
               Spectrum = Fan.OutletSpectrum
             Case Constants.SoundType.Breakout
               Spectrum = Fan.BreakoutSpectrum
-            Case CType(-1, Constants.SoundType)
+            Case Constants.SoundType.None
               Spectrum = Nothing
           End Select
         End If
@@ -241,11 +241,11 @@ Partial Public Class Charting
           Spectrum = spectrumCollectoin(i)
           ' With several custom spectra and no sound type, colours are picked per spectrum (i)
           ' instead of per unit (k), so each spectrum keeps one colour across its units.
-          Dim CustomSoundSpectrumIsDefault As Boolean = _ChartOptions.CustomSoundSpectrums IsNot Nothing AndAlso _ChartOptions.CustomSoundSpectrums.Count > 1 AndAlso SoundType = CType(-1, Constants.SoundType)
+          Dim CustomSoundSpectrumIsDefault As Boolean = _ChartOptions.CustomSoundSpectrums IsNot Nothing AndAlso _ChartOptions.CustomSoundSpectrums.Count > 1 AndAlso SoundType = Constants.SoundType.None
 
           If Spectrum IsNot Nothing Then
             ' The title is rewritten for each spectrum, so the last drawn spectrum sets it.
-            Pane.YAxis.Title.Text = If(SoundType = CType(-1, Constants.SoundType) And Not String.IsNullOrEmpty(_ChartOptions.CustomLabelYAxisForSoundType), _ChartOptions.CustomLabelYAxisForSoundType, If(String.IsNullOrEmpty(Spectrum.Description), SoundType.ToString, Spectrum.Description))
+            Pane.YAxis.Title.Text = If(SoundType = Constants.SoundType.None And Not String.IsNullOrEmpty(_ChartOptions.CustomLabelYAxisForSoundType), _ChartOptions.CustomLabelYAxisForSoundType, If(String.IsNullOrEmpty(Spectrum.Description), SoundType.ToString, Spectrum.Description))
             ' One series per unit. An empty unit list draws nothing for this spectrum.
             For k As Integer = 0 To _ChartOptions.CustomSpectrumUnitList.Count - 1
               Dim curveSymbol As ZedGraph.SymbolType = ZedGraph.SymbolType.Default
@@ -262,13 +262,13 @@ Partial Public Class Charting
 
               SoundUnit = _ChartOptions.CustomSpectrumUnitList(k)
               ' A unit of -1 means the spectrum's own unit.
-              If SoundUnit = CType(-1, Constants.SoundUnit) Then SoundUnit = Spectrum.SoundUnit
+              If SoundUnit = Constants.SoundUnit.None Then SoundUnit = Spectrum.SoundUnit
               ' The fallback is checked against the same index used to pick the colour.
               OverallColor = If(_ChartOptions.CustomSpectrumColors.Count - 1 < If(CustomSoundSpectrumIsDefault = False, k, i), GenerateRandomColor(Color.Gray), _ChartOptions.CustomSpectrumColors(If(CustomSoundSpectrumIsDefault = False, k, i)))
 
               ' Without ApplySpectrumCalculation the spectrum is drawn as stored. The overall
               ' append and the clamp below work on a copy of its dB values.
-              Dim workingSpectrum As SoundSpectrum = If(_ChartOptions.ApplySpectrumCalculation, Spectrum.CalculateSpectrum(SoundUnit, 0, 0, CType(-1, Constants.DistanceUnit), SoundSpectrum.eDirectivityConstant.Q1, 0), Spectrum)
+              Dim workingSpectrum As SoundSpectrum = If(_ChartOptions.ApplySpectrumCalculation, Spectrum.CalculateSpectrum(SoundUnit, 0, 0, Constants.DistanceUnit.duNone, SoundSpectrum.eDirectivityConstant.Q1, 0), Spectrum)
               Dim workingDB As Double() = CType(workingSpectrum.dB.Clone(), Double())
 
               If _ChartOptions.ShowOverallSoundSpectrum Then
@@ -284,7 +284,7 @@ Partial Public Class Charting
 
               ' The secondary axis appears only when no sound type is given and a Y2 label is
               ' set. The X title is set only in this case.
-              If SoundType = CType(-1, Constants.SoundType) And Not String.IsNullOrEmpty(_ChartOptions.CustomLabelY2AxisForSoundType) Then
+              If SoundType = Constants.SoundType.None And Not String.IsNullOrEmpty(_ChartOptions.CustomLabelY2AxisForSoundType) Then
                 Pane.Y2Axis.IsVisible = True
                 Pane.Y2Axis.Scale.FontSpec = FontSpec.Clone
                 Pane.Y2Axis.Title.FontSpec = FontSpec.Clone
@@ -328,7 +328,7 @@ Partial Public Class Charting
                   Pane.GraphObjList.Add(text)
                 End If
 
-                If SoundType = CType(-1, Constants.SoundType) AndAlso Not String.IsNullOrEmpty(_ChartOptions.CustomLabelY2AxisForSoundType) Then
+                If SoundType = Constants.SoundType.None AndAlso Not String.IsNullOrEmpty(_ChartOptions.CustomLabelY2AxisForSoundType) Then
                   If Spectrum.Description <> "Linear Sound Spectrum Lw" Then
                     ' The label is anchored at the eighth band value on the Y2 scale, so the
                     ' spectrum needs at least eight dB values here.
