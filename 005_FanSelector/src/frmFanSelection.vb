@@ -8,7 +8,7 @@ Public Class frmFanSelection
     Private v As Single
     Private p As Single
 
-    Private Sub btnClose_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles btnBack.ItemClick
+    Private Sub btnBack_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles btnBack.ItemClick
         Close()
     End Sub
     Sub UpdateLanguages()

@@ -15,23 +15,23 @@ Public Class frmHome
         Call clsLanguageEngine.ProcessLanguage(Me)
     End Sub
 
-    Private Sub SimpleButton3_Click(sender As Object, e As System.EventArgs) Handles btnFanSizing.Click
+    Private Sub btnFanSizing_Click(sender As Object, e As System.EventArgs) Handles btnFanSizing.Click
         clsGlobal.SwitchForm(My.Forms.frmFanSizingProducts)
     End Sub
 
-    Private Sub SimpleButton1_Click(sender As Object, e As System.EventArgs) Handles btnFanSelection.Click
+    Private Sub btnFanSelection_Click(sender As Object, e As System.EventArgs) Handles btnFanSelection.Click
         clsGlobal.SwitchForm(My.Forms.frmFanSelection)
     End Sub
 
-    Private Sub SimpleButton5_Click(sender As Object, e As System.EventArgs) Handles btnUserConfiguration.Click
+    Private Sub btnUserConfiguration_Click(sender As Object, e As System.EventArgs) Handles btnUserConfiguration.Click
         clsGlobal.SwitchForm(My.Forms.frmConfiguration)
     End Sub
 
-    Private Sub SimpleButton6_Click(sender As Object, e As System.EventArgs) Handles btnSystemBalance.Click
+    Private Sub btnSystemBalance_Click(sender As Object, e As System.EventArgs) Handles btnSystemBalance.Click
         clsGlobal.SwitchForm(My.Forms.frmSystemBalance)
     End Sub
 
-    Private Sub SimpleButton4_Click(sender As Object, e As System.EventArgs) Handles btnProjectManager.Click
+    Private Sub btnProjectManager_Click(sender As Object, e As System.EventArgs) Handles btnProjectManager.Click
         clsGlobal.SwitchForm(My.Forms.frmProject)
     End Sub
 

@@ -25,7 +25,7 @@ Public Class frmPrintPreview
         End Set
     End Property
 
-    Private Sub frmReports_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPrintPreview_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Set DocumentName before showing; later changes leave the title unchanged.
         Me.Text = myDocName
         clsLanguageEngine.ProcessLanguage(Me)

@@ -319,7 +319,7 @@ Public Class frmSystemBalance
         Me.txtDensity.EditValue = Me.Conditions.ComputeDensity(True)
     End Sub
 
-    Private Sub BarButtonItem2_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles btnBack.ItemClick
+    Private Sub btnBack_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles btnBack.ItemClick
         Me.Close()
     End Sub
 
@@ -590,7 +590,7 @@ Public Class frmSystemBalance
         End If
     End Sub
 
-    Private Sub btnUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnApplySelection.Click
+    Private Sub btnApplySelection_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnApplySelection.Click
         Me.UpdateSelection()
     End Sub
 

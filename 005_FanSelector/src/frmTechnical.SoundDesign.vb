@@ -325,7 +325,7 @@ Partial Public Class frmTechnical
     ''' Builds the full calculation table, one row per stage of the sound path, and shows it in the
     ''' calculation form.
     ''' </summary>
-    Private Sub SimpleButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSoundCalculation.Click
+    Private Sub btnSoundCalculation_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSoundCalculation.Click
         ' Refreshes the model so the table reflects the current inputs.
         RecalculateTreatment()
 
@@ -517,8 +517,8 @@ Partial Public Class frmTechnical
 
         frmCalculationForm.grdCalculation.AutoResizeColumns()
         ' The PDF button opens the report preview for myFan; the handler is joined once, however often the sheet is shown.
-        RemoveHandler frmCalculationForm.btnPDF.Click, AddressOf frmCalculationForm_Button1_Click
-        AddHandler frmCalculationForm.btnPDF.Click, AddressOf frmCalculationForm_Button1_Click
+        RemoveHandler frmCalculationForm.btnPDF.Click, AddressOf frmCalculationForm_btnPDF_Click
+        AddHandler frmCalculationForm.btnPDF.Click, AddressOf frmCalculationForm_btnPDF_Click
 
         ' Shown modally, so the table stays in place until the user closes it.
         frmCalculationForm.ShowDialog()
@@ -528,13 +528,13 @@ Partial Public Class frmTechnical
     ''' Recalculates on every key press in the room and outlet inputs and on a change of outlet
     ''' type. This is skipped while a fan is loading, so half-filled inputs are never calculated.
     ''' </summary>
-    Private Sub txtOutletWidth_EditValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSoundReachingRoom.KeyUp, txtSoundReachingOutlet.KeyUp, txtRoomSizeWidth.KeyUp, txtRoomSizeLength.KeyUp, txtRoomSizeHeight.KeyUp, txtReverberationTime.KeyUp, txtOutletWidth.KeyUp, txtOutletHeight.KeyUp, txtDistanceToListener.KeyUp, ddlOutletType.EditValueChanged
+    Private Sub RoomAndOutletInput_Changed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSoundReachingRoom.KeyUp, txtSoundReachingOutlet.KeyUp, txtRoomSizeWidth.KeyUp, txtRoomSizeLength.KeyUp, txtRoomSizeHeight.KeyUp, txtReverberationTime.KeyUp, txtOutletWidth.KeyUp, txtOutletHeight.KeyUp, txtDistanceToListener.KeyUp, ddlOutletType.EditValueChanged
         If loadingFan = False Then
             RecalculateTreatment()
         End If
     End Sub
 
-    Private Sub frmCalculationForm_Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmCalculationForm_btnPDF_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ' The document is created before preview so the report pages are built from the current
         ' myFan.
         Dim rptSoundDesign As New rptSoundDesign(myFan)

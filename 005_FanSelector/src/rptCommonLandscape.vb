@@ -35,7 +35,7 @@ Public Class rptCommonLandscape
     myProject = Project
   End Sub
 
-  Private Sub rptCommonPortrait_BeforePrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs) Handles Me.BeforePrint
+  Private Sub rptCommonLandscape_BeforePrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs) Handles Me.BeforePrint
     PopulateHeaderFooter()
   End Sub
 

@@ -18,7 +18,7 @@ Public Class rptDrawing
     ''' <summary>
     ''' This runs before every print, so the table is rebuilt each time.
     ''' </summary>
-    Private Sub rptTechInfo_BeforePrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs) Handles Me.BeforePrint
+    Private Sub rptDrawing_BeforePrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs) Handles Me.BeforePrint
         PopulateDimensions()
     End Sub
 
