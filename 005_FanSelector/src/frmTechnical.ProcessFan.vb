@@ -93,14 +93,14 @@ Partial Public Class frmTechnical
 
         UpdateFanTechnical()
 
-        ChartOptions = DirectCast(myFan, Drabetec.Cheetah2.Fan).ChartOptions
+        ChartOptions = myFan.ChartOptions
 
         ChartOptions.MinSpaceRight = 30
         ChartOptions.MinSpace = 60
         ChartOptions.ShowShadedArea = True
         ChartOptions.ShadedAreaColor = Color.FromArgb(220, 220, 220)
 
-        Select Case DirectCast(myFan, Drabetec.Cheetah2.Fan).FanType
+        Select Case myFan.FanType
             Case Drabetec.Cheetah2.Constants.FanType.Jet
                 ChartOptions.ChartType = Drabetec.Cheetah2.Constants.ChartType.STP_WOV
                 ChartOptions.EfficiencyType = Drabetec.Cheetah2.Constants.PressureType.Total
@@ -127,9 +127,9 @@ Partial Public Class frmTechnical
                 ChartOptions.ShowDynamicPressureCurve = False
             Case Else
                 ' The stored setting is cast straight to the enum.
-                DirectCast(myFan, Drabetec.Cheetah2.Fan).ChartOptions.ChartType = CType(My.Settings.ChartType, Drabetec.Cheetah2.Constants.ChartType)
-                DirectCast(myFan, Drabetec.Cheetah2.Fan).ChartOptions.EfficiencyType = Drabetec.Cheetah2.Constants.PressureType.Total
-                DirectCast(myFan, Drabetec.Cheetah2.Fan).ChartOptions.LangEfficiencyAxis = "Total Efficiency"
+                myFan.ChartOptions.ChartType = CType(My.Settings.ChartType, Drabetec.Cheetah2.Constants.ChartType)
+                myFan.ChartOptions.EfficiencyType = Drabetec.Cheetah2.Constants.PressureType.Total
+                myFan.ChartOptions.LangEfficiencyAxis = "Total Efficiency"
         End Select
 
         ' This must run after the chart type is chosen above, because the colours it sets depend
@@ -137,14 +137,14 @@ Partial Public Class frmTechnical
         SetChartOptionsByChartType(myFan)
         ChartOptions = Nothing
         ' The graph is drawn only after all chart options are final.
-        Call Drabetec.Cheetah2.Tools.Charting.CreateGraph(Me.chtPerformance, DirectCast(myFan, Drabetec.Cheetah2.Fan), Nothing)
+        Call Drabetec.Cheetah2.Tools.Charting.CreateGraph(Me.chtPerformance, myFan, Nothing)
 
 
         ' Fan types not listed here leave the buttons and combos unchanged.
-        Select Case DirectCast(Fan, Drabetec.Cheetah2.Fan).FanType
+        Select Case Fan.FanType
             Case Drabetec.Cheetah2.Constants.FanType.Axial, Drabetec.Cheetah2.Constants.FanType.TubeAxial, Drabetec.Cheetah2.Constants.FanType.VaneAxial, Drabetec.Cheetah2.Constants.FanType.Centrifugal
                 ' Drive and isolator options apply only to belt-driven fans.
-                If DirectCast(Fan, Drabetec.Cheetah2.Fan).SelectionInformation.DriveType = Drabetec.Cheetah2.Constants.DriveType.Belt Then
+                If Fan.SelectionInformation.DriveType = Drabetec.Cheetah2.Constants.DriveType.Belt Then
                     btnDrives.Enabled = True
                     btnIsolator.Enabled = True
                 Else
@@ -155,7 +155,7 @@ Partial Public Class frmTechnical
                 Me.cmbChartType.Visible = (frmMain.Licence.Tag("AllowChangeChartType").AsBoolean(True))
                 Me.cmbChartScale.Visible = (frmMain.Licence.Tag("AllowChangeChartType").AsBoolean(True))
 
-                Select Case DirectCast(myFan, Drabetec.Cheetah2.Fan).ChartOptions.ChartType
+                Select Case myFan.ChartOptions.ChartType
                     ' The combo's item order must match these cases: 0 is STP_WOV, 1 is TPT_WOV, 2
                     ' is OEMEurope. Any other chart type leaves the index unchanged.
                     Case Drabetec.Cheetah2.Constants.ChartType.STP_WOV : Me.cmbChartType.SelectedIndex = 0
@@ -165,7 +165,7 @@ Partial Public Class frmTechnical
 
                 ' The scale combo index is the enum's integer value, so its items must follow
                 ' ScaleType's order.
-                Me.cmbChartScale.SelectedIndex = CInt(DirectCast(myFan, Drabetec.Cheetah2.Fan).ChartOptions.ScaleType)
+                Me.cmbChartScale.SelectedIndex = CInt(myFan.ChartOptions.ScaleType)
 
                 ' Handlers are attached only after both indexes are set, so that setting the
                 ' indexes does not raise them.
@@ -185,14 +185,14 @@ Partial Public Class frmTechnical
                 Me.cmbChartScale.Visible = False
                 ' The pitch-angle filter is offered only when there is more than one curve to
                 ' filter.
-                Me.chkShowSelectedPitchangleOnly.Visible = (DirectCast(myFan, Drabetec.Cheetah2.Fan).Curves.Count > 1)
+                Me.chkShowSelectedPitchangleOnly.Visible = (myFan.Curves.Count > 1)
         End Select
 
 
         ClearDrives()
         LoadDriveDefaults()
 
-        SelectionInformation = CType(DirectCast(myFan, Drabetec.Cheetah2.Fan).SelectionInformation, Drabetec.Cheetah2.ObnoNia.RALVOTROSelectionInformation)
+        SelectionInformation = CType(myFan.SelectionInformation, Drabetec.Cheetah2.ObnoNia.RALVOTROSelectionInformation)
 
         ' Top-mounted and horizontal-outlet arrangements use drawing 1. These cases never overlap
         ' with the Underslung ones below, so at most one drawing is applied. If no case matches,

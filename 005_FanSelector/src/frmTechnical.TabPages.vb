@@ -9,23 +9,23 @@ Partial Class frmTechnical
     Private Sub cmbChartType_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs)
         Dim types() As Drabetec.Cheetah2.Constants.ChartType = {Drabetec.Cheetah2.Constants.ChartType.STP_WOV, Drabetec.Cheetah2.Constants.ChartType.TPT_WOV, Drabetec.Cheetah2.Constants.ChartType.OEMEurope}
         If cmbChartType.SelectedIndex < 0 OrElse cmbChartType.SelectedIndex >= types.Length Then Return
-        DirectCast(myFan, Drabetec.Cheetah2.Fan).ChartOptions.ChartType = types(cmbChartType.SelectedIndex)
+        myFan.ChartOptions.ChartType = types(cmbChartType.SelectedIndex)
         SetChartOptionsByChartType(myFan)
-        Drabetec.Cheetah2.Tools.Charting.CreateGraph(Me.chtPerformance, DirectCast(myFan, Drabetec.Cheetah2.Fan), Nothing)
+        Drabetec.Cheetah2.Tools.Charting.CreateGraph(Me.chtPerformance, myFan, Nothing)
     End Sub
 
     ''' <summary>Redraws the chart in the scale chosen (the combo index is the ScaleType value).</summary>
     Private Sub cmbChartScale_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs)
         If cmbChartScale.SelectedIndex < 0 Then Return
-        DirectCast(myFan, Drabetec.Cheetah2.Fan).ChartOptions.ScaleType = CType(cmbChartScale.SelectedIndex, Drabetec.Cheetah2.Constants.ScaleType)
-        Drabetec.Cheetah2.Tools.Charting.CreateGraph(Me.chtPerformance, DirectCast(myFan, Drabetec.Cheetah2.Fan), Nothing)
+        myFan.ChartOptions.ScaleType = CType(cmbChartScale.SelectedIndex, Drabetec.Cheetah2.Constants.ScaleType)
+        Drabetec.Cheetah2.Tools.Charting.CreateGraph(Me.chtPerformance, myFan, Nothing)
     End Sub
 
     ''' <summary>Redraws the chart with only the selected pitch angle's curve, or with all of them.</summary>
     Private Sub chkShowSelectedPitchangleOnly_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles chkShowSelectedPitchangleOnly.CheckedChanged
         If myFan Is Nothing Then Return
-        DirectCast(myFan, Drabetec.Cheetah2.Fan).ChartOptions.ShowSelectedCurvePitchAngleOnly = chkShowSelectedPitchangleOnly.Checked
-        Drabetec.Cheetah2.Tools.Charting.CreateGraph(Me.chtPerformance, DirectCast(myFan, Drabetec.Cheetah2.Fan), Nothing)
+        myFan.ChartOptions.ShowSelectedCurvePitchAngleOnly = chkShowSelectedPitchangleOnly.Checked
+        Drabetec.Cheetah2.Tools.Charting.CreateGraph(Me.chtPerformance, myFan, Nothing)
     End Sub
 
 #End Region
@@ -39,7 +39,7 @@ Partial Class frmTechnical
     ''' the operating limits and the sound spectra.
     ''' </summary>
     Private Sub UpdateFanTechnical()
-        Dim fan As Drabetec.Cheetah2.Fan = DirectCast(myFan, Drabetec.Cheetah2.Fan)
+        Dim fan As Drabetec.Cheetah2.Fan = myFan
         Dim info As RALVOTROSelectionInformation = CType(fan.SelectionInformation, RALVOTROSelectionInformation)
         Dim motor As RALVOTROMotor = TryCast(fan.Motors.ActiveMotor, RALVOTROMotor)
         lblFanTypeValue.Text = myFan.FullDescription
@@ -380,7 +380,7 @@ Partial Class frmTechnical
     ''' CopyHeadingsToClipboard a row of headings first. Columns are tab separated.
     ''' </summary>
     Private Sub btnCopyTechnical_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles btnCopyTechnical.ItemClick
-        Dim fan As Drabetec.Cheetah2.Fan = DirectCast(myFan, Drabetec.Cheetah2.Fan)
+        Dim fan As Drabetec.Cheetah2.Fan = myFan
         Dim info As RALVOTROSelectionInformation = myFan.SelectionInformation
         Dim motor As RALVOTROMotor = TryCast(fan.Motors.ActiveMotor, RALVOTROMotor)
         Dim values As New Dictionary(Of String, String) From {
@@ -432,7 +432,7 @@ Partial Class frmTechnical
 
     ''' <summary>The points of the selected curve at the fan's speed and conditions, one tab separated row each, in the selection's units.</summary>
     Private Sub btnCopyPerformancePoints_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles btnCopyPerformancePoints.ItemClick
-        Dim fan As Drabetec.Cheetah2.Fan = DirectCast(myFan, Drabetec.Cheetah2.Fan)
+        Dim fan As Drabetec.Cheetah2.Fan = myFan
         Dim info As Drabetec.Cheetah2.SelectionInformation = fan.SelectionInformation
         Dim curve As Curve = fan.Curves.SelectedCurve
         Dim lines As New List(Of String) From {"Volume (" & Conversion.VolumeUnitToString(info.VolumeUnit) & ")" & vbTab & "Pressure (" & Conversion.PressureUnitToString(info.PressureUnit) & ")" & vbTab &
