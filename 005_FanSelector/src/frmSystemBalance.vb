@@ -765,10 +765,10 @@ Public Class frmSystemBalance
                 Else
                     ' Find the interest point by Guid, focus its node and open its form, whose
                     ' locks apply during the drag.
-                    For i = 0 To CType(SystemBalance.InterestPoints, List(Of IndexItem)).Count - 1
+                    For i = 0 To SystemBalance.InterestPoints.Count - 1
 
-                        If CType(CType(SystemBalance.InterestPoints, List(Of IndexItem))(i), RALVOTROFan).Guid = sTemp Then
-                            dragFan = CType(CType(SystemBalance.InterestPoints, List(Of IndexItem))(i), RALVOTROFan)
+                        If CType(SystemBalance.InterestPoints(i), RALVOTROFan).Guid = sTemp Then
+                            dragFan = CType(SystemBalance.InterestPoints(i), RALVOTROFan)
                             Exit For
                         End If
                     Next

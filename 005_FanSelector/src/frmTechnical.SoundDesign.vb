@@ -25,7 +25,7 @@ Partial Public Class frmTechnical
         Dim Node As DevExpress.XtraTreeList.Nodes.TreeListNode
         ' All three tests are always evaluated, because And and Or do not short-circuit. None of
         ' them can fail on a value, so the result is the same as with AndAlso.
-        If CDec(txtDuctHeight.Value) > 0 And CDec(txtDuctWidth.Value) > 0 And (CDec(txtDuctLength.Value) > 0 Or txtDuctLength.Enabled = False) Then
+        If txtDuctHeight.Value > 0 And txtDuctWidth.Value > 0 And (txtDuctLength.Value > 0 Or txtDuctLength.Enabled = False) Then
             Dim newDuctworkSection As New Drabetec.Cheetah2.ObnoNia.DuctWorkSection()
             newDuctworkSection.DuctHeight = txtDuctHeight.Value
             newDuctworkSection.DuctLength = txtDuctLength.Value
