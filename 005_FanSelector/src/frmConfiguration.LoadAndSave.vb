@@ -201,15 +201,15 @@ Partial Public Class frmConfiguration
         lblSoundDistanceUnit.Text = cmbDistanceUnit.EditValue
         calSoundDistance.Text = My.Settings.SoundDistance
 
-        ' The stored ChartType and the combo order differ: 4 is index 0, 3 is index 1 and 5 is
-        ' index 2. Any other stored value leaves the combo unchanged. btnSave applies the reverse
-        ' mapping.
+        ' The stored ChartType and the combo order differ: STP_WOV (4) is index 0, TPT_WOV (3) is
+        ' index 1 and OEMEurope (5) is index 2. Any other stored value leaves the combo unchanged.
+        ' btnSave applies the reverse mapping.
         Select Case My.Settings.ChartType
-            Case 3
+            Case Constants.ChartType.TPT_WOV
                 cmbChartType.SelectedIndex = 1
-            Case 4
+            Case Constants.ChartType.STP_WOV
                 cmbChartType.SelectedIndex = 0
-            Case 5
+            Case Constants.ChartType.OEMEurope
                 cmbChartType.SelectedIndex = 2
         End Select
         cmbChartScaleType.SelectedIndex = My.Settings.ChartScaleType
@@ -308,11 +308,11 @@ Partial Public Class frmConfiguration
         ' ChartType is kept.
         Select Case cmbChartType.SelectedIndex
             Case 0
-                My.Settings.ChartType = 4
+                My.Settings.ChartType = Constants.ChartType.STP_WOV
             Case 1
-                My.Settings.ChartType = 3
+                My.Settings.ChartType = Constants.ChartType.TPT_WOV
             Case 2
-                My.Settings.ChartType = 5
+                My.Settings.ChartType = Constants.ChartType.OEMEurope
         End Select
         My.Settings.ChartScaleType = cmbChartScaleType.SelectedIndex
 

@@ -10,7 +10,7 @@ Public Class rptSoundDesign
 #Region " Variable "
     ''' <summary>
     ''' KEY_WIDTH and VALUES_WIDTH must add up to the table width set at the end: 290 + 8 × 50 =
-    ''' 690. AddRow repeats 290 and 50 as literals, so a change here must be made there too.
+    ''' 690. AddRow sizes its cells by them too.
     ''' </summary>
     Private Const KEY_WIDTH As Integer = 290
     Private Const VALUES_WIDTH As Integer = 50
@@ -335,9 +335,9 @@ Public Class rptSoundDesign
     End Sub
 
     ''' <summary>
-    ''' Turns one value array into a table row. Cell 0 is the 290 wide key column and every later
-    ''' cell is 50 wide. Values are printed with plain ToString, so callers format or round first.
-    ''' An element set to Nothing throws at ToString.
+    ''' Turns one value array into a table row. Cell 0 is the KEY_WIDTH wide key column and every
+    ''' later cell is VALUES_WIDTH wide. Values are printed with plain ToString, so callers format
+    ''' or round first. An element set to Nothing throws at ToString.
     ''' </summary>
     Private Function AddRow(ByVal values() As Object) As DevExpress.XtraReports.UI.XRTableRow
 
@@ -345,9 +345,9 @@ Public Class rptSoundDesign
         For i As Integer = 0 To values.Length - 1
             Dim tmpWidth As Single
             If i = 0 Then
-                tmpWidth = 290
+                tmpWidth = KEY_WIDTH
             Else
-                tmpWidth = 50
+                tmpWidth = VALUES_WIDTH
             End If
             oRow.Cells.Add(New DevExpress.XtraReports.UI.XRTableCell With {.Text = values(i).ToString, .WidthF = tmpWidth})
         Next

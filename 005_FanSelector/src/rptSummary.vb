@@ -127,7 +127,7 @@ Public Class rptSummary
                 cellGridLp.Text = "Lp dB(A) @ " & fan.InletSpectrum.Distance & Conversion.DistanceUnitToString(fan.InletSpectrum.DistanceUnit)
             End If
             tblCell = New XRTableCell
-            tblCell.Text = If(fan.InletSpectrum IsNot Nothing, Math.Round(fan.InletSpectrum.Overall(3)), "-")
+            tblCell.Text = If(fan.InletSpectrum IsNot Nothing, Math.Round(fan.InletSpectrum.Overall(Constants.SoundUnit.SoundPressureLpA)), "-")
             tblCell.Size = New Drawing.Size(cellGridLp.SizeF.Width, 10)
             tblWidth += tblCell.Width
             tblCell.TextAlignment = TextAlignment.MiddleLeft
