@@ -98,8 +98,6 @@ Public Class frmFanSelection
         clsGlobal.DisposeChildControls(scrollResults)
         scrollResults.Controls.Clear()
 
-        Dim arr As New ArrayList
-
         Using adp As New dbRALVOTROTableAdapters.tFanTypeSelectionTableAdapter
 
             Using dt As New dbRALVOTRO.tFanTypeSelectionDataTable

@@ -126,8 +126,6 @@ Public Class frmMain
 
         ' The copy beside the program is tried first, then the ClickOnce Start Menu shortcut.
         If System.IO.File.Exists(My.Application.Info.DirectoryPath + "\PressureLoss\PressureLosses.exe") Then
-            Dim process As New System.Diagnostics.Process
-            process.StartInfo.UseShellExecute = True
             Using startedProcess As System.Diagnostics.Process = System.Diagnostics.Process.Start(My.Application.Info.DirectoryPath + "\PressureLoss\PressureLosses.exe")
             End Using
         Else
@@ -136,8 +134,6 @@ Public Class frmMain
             Dim appRefFilePath As String = StartDir + "\Programs\GARVEREL\PressureLosses.appref-ms"
 
             If System.IO.File.Exists(appRefFilePath) Then
-                Dim process As New System.Diagnostics.Process
-                process.StartInfo.UseShellExecute = True
                 System.Diagnostics.Process.Start(appRefFilePath)
             Else
                 MessageBox.Show(lblDuctCalculatorNotInstalled.Text)
