@@ -177,20 +177,20 @@ Public Class frmSystemBalance
                     ' an infinite k; both zero give NaN.
                     Dim k As Single = (.SelectionInformation.Pressure / (Math.Pow(Q, 2)))
 
-                    ' MaxSpeed holds the flow at which the system curve reaches the top pressure
+                    ' VolumeAtMaxY holds the flow at which the system curve reaches the top pressure
                     ' MaxY, since Q = √(P / k). With k = 125 and MaxY = 2000 it is 4, and the
                     ' curve then ends at 4 × 1.015 = 4.06, just past the top of the chart.
-                    Dim MaxSpeed As Double = Math.Sqrt(SystemCurveMaxY / k)
-                    If MaxSpeed < SystemCurveMaxX Then
-                        SystemCurveMaxX = MaxSpeed * 1.015
+                    Dim VolumeAtMaxY As Double = Math.Sqrt(SystemCurveMaxY / k)
+                    If VolumeAtMaxY < SystemCurveMaxX Then
+                        SystemCurveMaxX = VolumeAtMaxY * 1.015
                     End If
                     ' Flow at which the system curve falls to the lowest pressure MinY.
-                    Dim MinSpeed As Double = Math.Sqrt(SystemCurveMinY / k)
+                    Dim VolumeAtMinY As Double = Math.Sqrt(SystemCurveMinY / k)
 
                     ' With k = 0 the quotient is infinite and with k NaN it is NaN. In those cases
                     ' the curve starts at the base chart's minimum instead.
-                    If Not Double.IsInfinity(MinSpeed) And Not Double.IsNaN(MinSpeed) Then
-                        SystemCurveMinX = MinSpeed
+                    If Not Double.IsInfinity(VolumeAtMinY) And Not Double.IsNaN(VolumeAtMinY) Then
+                        SystemCurveMinX = VolumeAtMinY
                     End If
 
                     ' 74 steps give 75 points, index 0 to 74 inclusive.
@@ -206,27 +206,27 @@ Public Class frmSystemBalance
 
                 'Create a volume pressure point - try find the index/guid of it first.
 
-                Dim VolumePressureIndex As Integer = Pane.CurveList.IndexOfTag(CurrentInterestPointFan.Guid & "DUTY")
+                Dim DutyIndex As Integer = Pane.CurveList.IndexOfTag(CurrentInterestPointFan.Guid & "DUTY")
                 ' The dot shows the selection result, not the entered duty. After a drag it
                 ' therefore sits where the selection landed rather than under the mouse.
                 Dim DutyPoint As New PointPairList
                 DutyPoint.Add(CurrentInterestPointFan.SelectionVolume, CurrentInterestPointFan.SelectionPressure)
-                If VolumePressureIndex > -1 Then
+                If DutyIndex > -1 Then
                     ' The duty curve always has one point, so dragIndex 0 stays valid when its
                     ' list is replaced mid-drag.
-                    CType(Pane.CurveList.Item(VolumePressureIndex), LineItem).Points = DutyPoint
+                    CType(Pane.CurveList.Item(DutyIndex), LineItem).Points = DutyPoint
                 Else
                     ' Red marks the base fan, blue the interest points.
-                    Dim VolumePressure As LineItem = Pane.AddCurve("", DutyPoint, If(CurrentInterestPoint = -1, System.Drawing.Color.Red, System.Drawing.Color.Blue), ZedGraph.SymbolType.Circle)
-                    VolumePressure.Symbol.Size = 8
-                    VolumePressure.Symbol.Fill.Color = If(CurrentInterestPoint = -1, System.Drawing.Color.Red, System.Drawing.Color.Blue)
-                    VolumePressure.Symbol.Fill.Brush = If(CurrentInterestPoint = -1, System.Drawing.Brushes.Red, System.Drawing.Brushes.Blue)
-                    VolumePressure.Symbol.Fill.IsVisible = True
-                    VolumePressure.Symbol.IsAntiAlias = True
+                    Dim DutyCurve As LineItem = Pane.AddCurve("", DutyPoint, If(CurrentInterestPoint = -1, System.Drawing.Color.Red, System.Drawing.Color.Blue), ZedGraph.SymbolType.Circle)
+                    DutyCurve.Symbol.Size = 8
+                    DutyCurve.Symbol.Fill.Color = If(CurrentInterestPoint = -1, System.Drawing.Color.Red, System.Drawing.Color.Blue)
+                    DutyCurve.Symbol.Fill.Brush = If(CurrentInterestPoint = -1, System.Drawing.Brushes.Red, System.Drawing.Brushes.Blue)
+                    DutyCurve.Symbol.Fill.IsVisible = True
+                    DutyCurve.Symbol.IsAntiAlias = True
                     ' Chart_MouseDownEvent only picks curves whose tag ends in "DUTY", and strips
                     ' the suffix to get back the fan's Guid.
-                    VolumePressure.Tag = CurrentInterestPointFan.Guid & "DUTY"
-                    VolumePressure.IsSelectable = True
+                    DutyCurve.Tag = CurrentInterestPointFan.Guid & "DUTY"
+                    DutyCurve.IsSelectable = True
                 End If
 
                 'Draw a system curve.
@@ -235,9 +235,9 @@ Public Class frmSystemBalance
                 If SystemIndex > -1 Then
                     CType(Pane.CurveList.Item(SystemIndex), LineItem).Points = CalcPoints
                 Else
-                    Dim CurvePoint As LineItem = Pane.AddCurve("", CalcPoints, System.Drawing.Color.Blue, ZedGraph.SymbolType.None)
-                    CurvePoint.Tag = CurrentInterestPointFan.Guid
-                    CurvePoint.Line.IsAntiAlias = True
+                    Dim SystemCurve As LineItem = Pane.AddCurve("", CalcPoints, System.Drawing.Color.Blue, ZedGraph.SymbolType.None)
+                    SystemCurve.Tag = CurrentInterestPointFan.Guid
+                    SystemCurve.Line.IsAntiAlias = True
                 End If
 
 
@@ -252,9 +252,9 @@ Public Class frmSystemBalance
                         Dim Pressure As Double = .Pressure(index)
                         Dim Power As Double = .Power(index)
                         Dim Efficiency As Double = 0
-                        Dim SpecificSpeed As Double = 0
+                        Dim Dynamic As Double = 0
 
-                        ScalePerformance(CurrentInterestPointFan, CurrentInterestPointFan.Curves.Item(0), Volume, Pressure, Power, Efficiency, SpecificSpeed, 1, 1, 1, CurrentInterestPointFan.SelectionSpeed, 0, Constants.PressureType.NotSpecified, Constants.PressureType.NotSpecified, False)
+                        ScalePerformance(CurrentInterestPointFan, CurrentInterestPointFan.Curves.Item(0), Volume, Pressure, Power, Efficiency, Dynamic, 1, 1, 1, CurrentInterestPointFan.SelectionSpeed, 0, Constants.PressureType.NotSpecified, Constants.PressureType.NotSpecified, False)
 
                         VolumePressurePoints.Add(Volume, Pressure)
 
@@ -334,9 +334,9 @@ Public Class frmSystemBalance
         With cmbVolumeUnit.Properties
             .DataSource = Nothing
             .Columns.Clear()
-            Using tblVolumeUnits As New dbRALVOTROTableAdapters.tUnitsTableAdapter
+            Using UnitsTableAdapter As New dbRALVOTROTableAdapters.tUnitsTableAdapter
 
-                Dim tblUnits As dbRALVOTRO.tUnitsDataTable = tblVolumeUnits.GetDataByUnitType("VOLUME")
+                Dim tblUnits As dbRALVOTRO.tUnitsDataTable = UnitsTableAdapter.GetDataByUnitType("VOLUME")
                 .DataSource = tblUnits
                 ' One visible row per unit, so the whole list shows without scrolling.
                 .DropDownRows = tblUnits.Count
@@ -362,9 +362,9 @@ Public Class frmSystemBalance
         With cmbPressureUnit.Properties
             .DataSource = Nothing
             .Columns.Clear()
-            Using tblVolumeUnits As New dbRALVOTROTableAdapters.tUnitsTableAdapter
+            Using UnitsTableAdapter As New dbRALVOTROTableAdapters.tUnitsTableAdapter
 
-                Dim tblUnits As dbRALVOTRO.tUnitsDataTable = tblVolumeUnits.GetDataByUnitType("PRESSURE")
+                Dim tblUnits As dbRALVOTRO.tUnitsDataTable = UnitsTableAdapter.GetDataByUnitType("PRESSURE")
                 .DataSource = tblUnits
                 .DropDownRows = tblUnits.Count
             End Using
@@ -386,12 +386,12 @@ Public Class frmSystemBalance
 
         End With
 
-        Using tblVolumeUnits As New dbRALVOTROTableAdapters.tUnitsTableAdapter
+        Using UnitsTableAdapter As New dbRALVOTROTableAdapters.tUnitsTableAdapter
             Me.cmbPowerUnit.Properties.DataSource = Nothing
 
             With cmbPowerUnit.Properties
                 .Columns.Clear()
-                .DataSource = tblVolumeUnits.GetDataByUnitType("POWER")
+                .DataSource = UnitsTableAdapter.GetDataByUnitType("POWER")
                 .DisplayMember = "fUnitText"
                 .ValueMember = "fUnitId"
 
@@ -491,8 +491,8 @@ Public Class frmSystemBalance
             Dim currentStyle As String = ddlFanStyle.EditValue
             Dim testStyle As String = ""
 
-            Using DS As New dbRALVOTROTableAdapters.DistinctFanStylesTableAdapter
-                Dim DT As dbRALVOTRO.DistinctFanStylesDataTable = DS.GetDataByFanTestId(FanTestId)
+            Using StylesTableAdapter As New dbRALVOTROTableAdapters.DistinctFanStylesTableAdapter
+                Dim DT As dbRALVOTRO.DistinctFanStylesDataTable = StylesTableAdapter.GetDataByFanTestId(FanTestId)
                 .DataSource = DT
                 .DropDownRows = DT.Count
 
@@ -750,12 +750,12 @@ Public Class frmSystemBalance
             If dragCurve IsNot Nothing AndAlso dragCurve.Points IsNot Nothing AndAlso TypeOf dragCurve.Points Is PointPairList AndAlso dragCurve.YAxisIndex = 0 AndAlso dragCurve.Tag.ToString.EndsWith("DUTY") Then
 
                 dragFan = Nothing
-                Dim sTemp As String = dragCurve.Tag.ToString()
-                sTemp = sTemp.Replace("DUTY", "")
+                Dim dragGuid As String = dragCurve.Tag.ToString()
+                dragGuid = dragGuid.Replace("DUTY", "")
 
                 ' Dragging the base fan closes the interest point form and clears the tree focus,
                 ' since this form's locks then apply.
-                If sTemp = SystemBalance.BaseFan.Guid Then
+                If dragGuid = SystemBalance.BaseFan.Guid Then
                     dragFan = SystemBalance.BaseFan
                     If frmInterestPoints.Visible Then
                         frmInterestPoints.Close()
@@ -767,7 +767,7 @@ Public Class frmSystemBalance
                     ' locks apply during the drag.
                     For i = 0 To SystemBalance.InterestPoints.Count - 1
 
-                        If CType(SystemBalance.InterestPoints(i), RALVOTROFan).Guid = sTemp Then
+                        If CType(SystemBalance.InterestPoints(i), RALVOTROFan).Guid = dragGuid Then
                             dragFan = CType(SystemBalance.InterestPoints(i), RALVOTROFan)
                             Exit For
                         End If
@@ -1024,16 +1024,16 @@ Public Class frmSystemBalance
         frmConditions.Conditions = Me.Conditions
 
         If frmConditions.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            Dim CondTemp As Conditions = frmConditions.Conditions
+            Dim EnteredConditions As Conditions = frmConditions.Conditions
             'Set conditions
-            Me.Conditions.OperatingTemperature = CondTemp.OperatingTemperature
+            Me.Conditions.OperatingTemperature = EnteredConditions.OperatingTemperature
 
             ' Copying fields one by one keeps the same Conditions object that every fan refers to.
-            Me.Conditions.TemperatureUnit = CondTemp.TemperatureUnit
-            Me.Conditions.Altitude = CondTemp.Altitude
-            Me.Conditions.AltitudeUnit = CondTemp.AltitudeUnit
-            Me.Conditions.CalculatedDensityOverride = CondTemp.CalculatedDensityOverride
-            CondTemp = Nothing
+            Me.Conditions.TemperatureUnit = EnteredConditions.TemperatureUnit
+            Me.Conditions.Altitude = EnteredConditions.Altitude
+            Me.Conditions.AltitudeUnit = EnteredConditions.AltitudeUnit
+            Me.Conditions.CalculatedDensityOverride = EnteredConditions.CalculatedDensityOverride
+            EnteredConditions = Nothing
 
             Me.txtDensity.EditValue = Me.Conditions.ComputeDensity(True)
             ' False skips the chart here; RefreshEntireChart redraws everything once at the end.
@@ -1055,8 +1055,8 @@ Public Class frmSystemBalance
         If Me.lokSystemConstant.Checked And Me.txtPressure.EditorContainsFocus And Me.txtSystemConstant.Text <> "" Then
             ' Only runs while the user types in pressure. Q = √(P / k), so with k = 125 and P =
             ' 500 the volume becomes 2.
-            Dim dblSystemConstant As Single = Me.txtSystemConstant.EditValue
-            Me.txtVolume.EditValue = Math.Sqrt(Me.txtPressure.EditValue / dblSystemConstant)
+            Dim SystemConstant As Single = Me.txtSystemConstant.EditValue
+            Me.txtVolume.EditValue = Math.Sqrt(Me.txtPressure.EditValue / SystemConstant)
         End If
 
     End Sub
@@ -1091,8 +1091,8 @@ Public Class frmSystemBalance
         ' and power by its cube. With k = 125 and volume going from 2 to 3, pressure becomes 1125,
         ' speed × 1.5 and power × 3.375.
         If Me.txtVolume.EditorContainsFocus And Me.lokSystemConstant.Checked And Me.txtSystemConstant.Text <> "" Then
-            Dim dblSystemConstant As Single = Me.txtSystemConstant.EditValue
-            Me.txtPressure.EditValue = dblSystemConstant * (e.NewValue ^ 2)
+            Dim SystemConstant As Single = Me.txtSystemConstant.EditValue
+            Me.txtPressure.EditValue = SystemConstant * (e.NewValue ^ 2)
             If e.OldValue > 0 Then
                 Me.txtSpeed.EditValue *= (e.NewValue / e.OldValue)
                 Me.txtPower.EditValue *= (e.NewValue / e.OldValue) ^ 3
