@@ -183,18 +183,18 @@ Partial Public Class frmFanCentrifugalSelect
 
 	Private Sub checkProduct_CheckChanged(ByVal sender As Object, ByVal e As EventArgs)
 
-		Dim checkeditem As Integer
+		Dim checkedCount As Integer
 
 		For i As Integer = 0 To Me.scrollProducts.Controls.Count - 1
 			' DirectCast assumes every control in scrollProducts is a CheckEdit. SetFanGroups
 			' clears the panel and adds only CheckEdits.
 			Dim control As DevExpress.XtraEditors.CheckEdit = DirectCast(Me.scrollProducts.Controls(i), DevExpress.XtraEditors.CheckEdit)
 			If control.Checked Then
-				checkeditem += 1
+				checkedCount += 1
 			End If
 		Next
 
-		If checkeditem = 0 Then
+		If checkedCount = 0 Then
 			' This keeps at least one product checked. Re-checking the sender fires this handler
 			' again, and that inner call rebuilds FanGroups.
 			CType(sender, DevExpress.XtraEditors.CheckEdit).Checked = True
@@ -210,16 +210,16 @@ Partial Public Class frmFanCentrifugalSelect
 			Next
 		End If
 
-		Dim fFanGroupId As String = ""
+		Dim placeholders As String = ""
 		For i As Integer = 0 To FanGroups.Count - 1
 			' SQLite matches the unnamed parameters by position, not by name, so the order of the "?" marks
 			' must match the order of the AddWithValue calls below. For example, three groups give
 			' "?,?,?".
-			fFanGroupId = fFanGroupId & "?"
-			If i <> FanGroups.Count - 1 Then fFanGroupId = fFanGroupId & ","
+			placeholders = placeholders & "?"
+			If i <> FanGroups.Count - 1 Then placeholders = placeholders & ","
 		Next
 
-		Dim sqlQuery As String = String.Format("SELECT * FROM tFanGroups WHERE COMPILE = TRUE AND fFanGroupId IN ({0})", fFanGroupId)
+		Dim sqlQuery As String = String.Format("SELECT * FROM tFanGroups WHERE COMPILE = TRUE AND fFanGroupId IN ({0})", placeholders)
 
 		' All design rows are collapsed first. The loop then reopens any row that at least one
 		' selected group supports, so the visible designs are the union across groups.

@@ -157,7 +157,7 @@ Partial Public Class frmFanCentrifugalSelect
 
     Private Sub SelectFanStyles()
         Using trConfig As New dbRALVOTRO.tClassesDataTable
-            Dim FanObject As String
+            Dim placeholders As String
             Dim strSQL As String
 
             ' With no fan groups the previous style buttons are left in place and MinStyle is not
@@ -165,20 +165,20 @@ Partial Public Class frmFanCentrifugalSelect
             If FanGroups Is Nothing Then Exit Sub
             If FanGroups.Count = 0 Then Exit Sub
 
-            FanObject = ""
+            placeholders = ""
 
             'Build up a list of parameter placeholders for the additional groups
             For i As Integer = 0 To FanGroups.Count - 1
-                FanObject = FanObject & "?"
+                placeholders = placeholders & "?"
                 If i <> FanGroups.Count - 1 Then
-                    FanObject = FanObject & ","
+                    placeholders = placeholders & ","
                 End If
             Next
 
             ' SQLite binds the ? placeholders by position, not by name. The parameters must be
             ' added in this order: drive, construction, then one per fan group, matching the
             ' placeholders built above.
-            strSQL = String.Format("SELECT DISTINCT fFanStyle, fOrder FROM tClasses WHERE (COMPILE = True) AND (fDrive = ?) AND (nConstruction = ?) AND (fFanGroupId IN ({0})) ORDER BY fOrder, fFanStyle", FanObject)
+            strSQL = String.Format("SELECT DISTINCT fFanStyle, fOrder FROM tClasses WHERE (COMPILE = True) AND (fDrive = ?) AND (nConstruction = ?) AND (fFanGroupId IN ({0})) ORDER BY fOrder, fFanStyle", placeholders)
             Dim trAdapter As New Mono.Data.Sqlite.SqliteDataAdapter(strSQL, Global.Drabetec.Cheetah2.ObnoNia.My.MySettings.Default.ConnectionString)
             ' Anything other than direct drive, including radNone, is queried as BELT.
             trAdapter.SelectCommand.Parameters.AddWithValue("@Drive", IIf(radDirect.Checked, "DIRECT", "BELT"))
@@ -373,10 +373,10 @@ Partial Public Class frmFanCentrifugalSelect
             Exit Sub
         End If
 
-        Dim NewRALVOTROFan As RALVOTROFan = Me.trResults.FocusedNode.Tag
+        Dim FocusedFan As RALVOTROFan = Me.trResults.FocusedNode.Tag
 
         Try
-            MessageBox.Show(DataLayer.ShowErPDebug(NewRALVOTROFan))
+            MessageBox.Show(DataLayer.ShowErPDebug(FocusedFan))
         Finally
             ' The cursor is reset even if building the debug text throws.
             Me.Cursor = Cursors.Default

@@ -241,7 +241,7 @@ Public Class frmFanSelection
     ''' velocity, then sizes and speeds, then specific speeds, then search.
     ''' </summary>
     Private Sub CalculateAdvisedVelocity(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtVolume.EditValueChanged, cmbPressureUnit.EditValueChanged, txtPressure.EditValueChanged, cmbVolumeUnit.EditValueChanged
-        Dim vel As Double = 0.0#
+        Dim vol As Double = 0.0#
 
         'First convert back to m3/s
         Dim txt As String = txtVolume.Text
@@ -252,25 +252,25 @@ Public Class frmFanSelection
         If Double.TryParse(txt, dbl) Then
             ' The unit id is cast straight to VolumeUnit, so every fUnitId in the units table must
             ' equal the matching enum value.
-            vel = Drabetec.Cheetah2.Conversion.ChangeVolumeUnit(CDbl(txtVolume.Text), CType(cmbVolumeUnit.EditValue, VolumeUnit), VolumeUnit.m3s)
+            vol = Drabetec.Cheetah2.Conversion.ChangeVolumeUnit(CDbl(txtVolume.Text), CType(cmbVolumeUnit.EditValue, VolumeUnit), VolumeUnit.m3s)
         End If
 
-        'vel = volume in m3/s
-        If vel > 0.0# Then
+        'vol = volume in m3/s
+        If vol > 0.0# Then
             'Advised outlet velocity in m/s
             Dim v As Double = 6
             ' Each later If overrides the earlier ones, so the bands must stay in ascending order
             ' of volume. The segments meet end to end: 1.4 m3/s gives 7.0 m/s, 2.1 gives 7.8 and
             ' 10 gives 11.2. For example, 1.0 m3/s gives 6 + 0.2 * 1.667 = 6.33 m/s.
-            If vel > 0.8 Then v = 6 + ((vel - 0.8) * (1.6666666666666667))
-            If vel > 1.4 Then v = 7 + ((vel - 1.4) * (1.142857142857143))
-            If vel > 2.1 Then v = 7.8 + ((vel - 2.1) * (0.6))
-            If vel > 3.1 Then v = 8.4 + ((vel - 3.1) * (0.5714285714285715))
-            If vel > 4.5 Then v = 9.2 + ((vel - 4.5) * (0.4))
-            If vel > 6.5 Then v = 10 + ((vel - 6.5) * (0.34285714285714286))
-            If vel > 10.0# Then v = 11.2 + ((vel - 10) * (0.16923076923076924))
-            If vel > 23 Then v = 13.4 + ((vel - 23) * (0.1111111111111111))
-            If vel > 50 Then v = 16.0#
+            If vol > 0.8 Then v = 6 + ((vol - 0.8) * (1.6666666666666667))
+            If vol > 1.4 Then v = 7 + ((vol - 1.4) * (1.142857142857143))
+            If vol > 2.1 Then v = 7.8 + ((vol - 2.1) * (0.6))
+            If vol > 3.1 Then v = 8.4 + ((vol - 3.1) * (0.5714285714285715))
+            If vol > 4.5 Then v = 9.2 + ((vol - 4.5) * (0.4))
+            If vol > 6.5 Then v = 10 + ((vol - 6.5) * (0.34285714285714286))
+            If vol > 10.0# Then v = 11.2 + ((vol - 10) * (0.16923076923076924))
+            If vol > 23 Then v = 13.4 + ((vol - 23) * (0.1111111111111111))
+            If vol > 50 Then v = 16.0#
 
             'Can't be higher than 16 anyway
             If v > 16.0# Then v = 16.0#

@@ -427,17 +427,17 @@ Partial Public Class frmTechnical
             txtNC8000.Text = IIf(nrRow.Isf8kNull, "", nrRow.f8k)
         End If
 
-        ' isEditAllowed is True for every criterion except "Custom". It is assigned to ReadOnly,
-        ' so only "Custom" leaves the NC fields editable.
-        Dim isEditAllowed As Boolean = Not (ddlNoiseRatingCriterion.EditValue = "Custom")
-        txtNC63.Properties.ReadOnly = isEditAllowed
-        txtNC125.Properties.ReadOnly = isEditAllowed
-        txtNC250.Properties.ReadOnly = isEditAllowed
-        txtNC500.Properties.ReadOnly = isEditAllowed
-        txtNC1000.Properties.ReadOnly = isEditAllowed
-        txtNC2000.Properties.ReadOnly = isEditAllowed
-        txtNC4000.Properties.ReadOnly = isEditAllowed
-        txtNC8000.Properties.ReadOnly = isEditAllowed
+        ' isReadOnly is True for every criterion except "Custom", so only "Custom" leaves the NC
+        ' fields editable.
+        Dim isReadOnly As Boolean = Not (ddlNoiseRatingCriterion.EditValue = "Custom")
+        txtNC63.Properties.ReadOnly = isReadOnly
+        txtNC125.Properties.ReadOnly = isReadOnly
+        txtNC250.Properties.ReadOnly = isReadOnly
+        txtNC500.Properties.ReadOnly = isReadOnly
+        txtNC1000.Properties.ReadOnly = isReadOnly
+        txtNC2000.Properties.ReadOnly = isReadOnly
+        txtNC4000.Properties.ReadOnly = isReadOnly
+        txtNC8000.Properties.ReadOnly = isReadOnly
 
         ' This requires myFan.SoundDesign to be set before the lookup's value can change.
         myFan.SoundDesign.RequiredNoiseRatingCriteria = ddlNoiseRatingCriterion.EditValue
