@@ -15,18 +15,18 @@ Partial Public Class frmConfiguration
        And lstClipboard.SelectedIndex <> (lstClipboard.Items.Count - 1) Then
 
 
-            Dim strValue As String
+            Dim itemValue As String
             Dim itemCheckState As CheckState
 
             ' Value and check state are swapped together with the next item, so each check mark
             ' stays with its own entry.
-            strValue = CStr(lstClipboard.Items(lstClipboard.SelectedIndex).Value)
+            itemValue = CStr(lstClipboard.Items(lstClipboard.SelectedIndex).Value)
             itemCheckState = lstClipboard.Items(lstClipboard.SelectedIndex).CheckState
             lstClipboard.Items(lstClipboard.SelectedIndex).Value _
             = lstClipboard.Items(lstClipboard.SelectedIndex + 1).Value
             lstClipboard.Items(lstClipboard.SelectedIndex).CheckState _
             = lstClipboard.Items(lstClipboard.SelectedIndex + 1).CheckState
-            lstClipboard.Items(lstClipboard.SelectedIndex + 1).Value = strValue
+            lstClipboard.Items(lstClipboard.SelectedIndex + 1).Value = itemValue
             lstClipboard.Items(lstClipboard.SelectedIndex + 1).CheckState = itemCheckState
             ' The selection follows the moved item, so repeated clicks keep moving it down.
             lstClipboard.SelectedIndex = lstClipboard.SelectedIndex + 1
@@ -77,17 +77,17 @@ Partial Public Class frmConfiguration
                 Me.Cursor = Cursors.WaitCursor
                 ' A new instance of every listed form and report is made so its text can be
                 ' exported. A form or report not in this list is left out of the export.
-                Dim objs() As Object = {New frmMain, New frmCalculationForm, New frmConditions, New frmConfiguration, _
+                Dim formsAndReports() As Object = {New frmMain, New frmCalculationForm, New frmConditions, New frmConfiguration, _
                                         New frmDebug, New frmFanAxialSelect, New frmFanCentrifugalSelect, New frmFanSelection, _
                                         New frmFanSizingProducts, New frmHome, New frmInformation, New frmInterestPoints, _
                                         New frmLicenceKey, New frmPrintOptions, New frmPrintPreview, New frmProject, _
                                         New frmSystemBalance, New frmTechnical, _
                                         New rptCommonLandscape, New rptCommonPortrait, New rptIsolators, New rptSoundDesign, _
                                         New rptSummary, New rptTechInfo}
-                clsLanguageEngine.CreateLanguageExport(objs, dlg.FileName)
+                clsLanguageEngine.CreateLanguageExport(formsAndReports, dlg.FileName)
                 ' The temporary instances are disposed once the export has run.
-                For i As Integer = 0 To objs.Length - 1
-                    objs(i).Dispose()
+                For i As Integer = 0 To formsAndReports.Length - 1
+                    formsAndReports(i).Dispose()
                 Next
                 Me.Cursor = Cursors.Default
             End If

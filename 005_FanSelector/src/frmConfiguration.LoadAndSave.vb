@@ -481,16 +481,16 @@ Partial Public Class frmConfiguration
         ' Nothing happens with no selection or with the top item selected, because there is no
         ' item above to swap with.
         If lstClipboard.SelectedIndex > -1 And lstClipboard.SelectedIndex <> 0 Then
-            Dim NewValue As String = lstClipboard.Items(lstClipboard.SelectedIndex).Value
-            Dim NewCheckState As CheckState = lstClipboard.Items(lstClipboard.SelectedIndex).CheckState
+            Dim itemValue As String = lstClipboard.Items(lstClipboard.SelectedIndex).Value
+            Dim itemCheckState As CheckState = lstClipboard.Items(lstClipboard.SelectedIndex).CheckState
 
             ' The value and check state are swapped between the two entries rather than moving the
             ' item objects.
             lstClipboard.Items(lstClipboard.SelectedIndex).Value = lstClipboard.Items(lstClipboard.SelectedIndex - 1).Value
             lstClipboard.Items(lstClipboard.SelectedIndex).CheckState = lstClipboard.Items(lstClipboard.SelectedIndex - 1).CheckState
 
-            lstClipboard.Items(lstClipboard.SelectedIndex - 1).Value = NewValue
-            lstClipboard.Items(lstClipboard.SelectedIndex - 1).CheckState = NewCheckState
+            lstClipboard.Items(lstClipboard.SelectedIndex - 1).Value = itemValue
+            lstClipboard.Items(lstClipboard.SelectedIndex - 1).CheckState = itemCheckState
             ' The selection follows the moved entry, so repeated clicks keep moving the same
             ' column up.
             lstClipboard.SelectedIndex = lstClipboard.SelectedIndex - 1

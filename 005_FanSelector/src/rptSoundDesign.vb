@@ -115,28 +115,28 @@ Public Class rptSoundDesign
                                                          myFan.SoundDesign.FanSWLdB(6).ToString("f2"), _
                                                          myFan.SoundDesign.FanSWLdB(7).ToString("f2")}))
                 ' Adds one row per ductwork section, in collection order.
-                For Each row In myFan.SoundDesign.DuctWorkSections
-                    Dim s As String
+                For Each ductSection In myFan.SoundDesign.DuctWorkSections
+                    Dim desc As String
                     ' The length is included in the label only when it is positive. Otherwise only
                     ' width and height are printed.
-                    If row.DuctLength > 0 Then
-                        s = row.SubDuctTypeStr & " (" & row.DuctWidth & "mm x " & row.DuctHeight & "mm x " & row.DuctLength & "mm)"
+                    If ductSection.DuctLength > 0 Then
+                        desc = ductSection.SubDuctTypeStr & " (" & ductSection.DuctWidth & "mm x " & ductSection.DuctHeight & "mm x " & ductSection.DuctLength & "mm)"
                     Else
-                        s = row.SubDuctTypeStr & " (" & row.DuctWidth & "mm x " & row.DuctHeight & "mm)"
+                        desc = ductSection.SubDuctTypeStr & " (" & ductSection.DuctWidth & "mm x " & ductSection.DuctHeight & "mm)"
                     End If
                     ' Corrections are printed as negatives, shown as losses. Each value is rounded
                     ' through "f2" and parsed back with CDbl, so AddRow prints it without trailing
                     ' zeros: 3.456 becomes "3.46", then -3.46; 3.0 becomes "3.00", then -3. Both
                     ' steps use the current culture, so the parse reads the text back the way it
                     ' was written.
-                    soundTable.Rows.Add(AddRow(New Object() {s, -CDbl(row.CorrectionsdB(0).ToString("f2")), _
-                                                                    -CDbl(row.CorrectionsdB(1).ToString("f2")), _
-                                                                    -CDbl(row.CorrectionsdB(2).ToString("f2")), _
-                                                                    -CDbl(row.CorrectionsdB(3).ToString("f2")), _
-                                                                    -CDbl(row.CorrectionsdB(4).ToString("f2")), _
-                                                                    -CDbl(row.CorrectionsdB(5).ToString("f2")), _
-                                                                    -CDbl(row.CorrectionsdB(6).ToString("f2")), _
-                                                                    -CDbl(row.CorrectionsdB(7).ToString("f2"))}))
+                    soundTable.Rows.Add(AddRow(New Object() {desc, -CDbl(ductSection.CorrectionsdB(0).ToString("f2")), _
+                                                                    -CDbl(ductSection.CorrectionsdB(1).ToString("f2")), _
+                                                                    -CDbl(ductSection.CorrectionsdB(2).ToString("f2")), _
+                                                                    -CDbl(ductSection.CorrectionsdB(3).ToString("f2")), _
+                                                                    -CDbl(ductSection.CorrectionsdB(4).ToString("f2")), _
+                                                                    -CDbl(ductSection.CorrectionsdB(5).ToString("f2")), _
+                                                                    -CDbl(ductSection.CorrectionsdB(6).ToString("f2")), _
+                                                                    -CDbl(ductSection.CorrectionsdB(7).ToString("f2"))}))
 
                 Next
 
@@ -343,13 +343,13 @@ Public Class rptSoundDesign
 
         Dim oRow As New DevExpress.XtraReports.UI.XRTableRow
         For i As Integer = 0 To values.Length - 1
-            Dim tmpWidth As Single
+            Dim cellWidth As Single
             If i = 0 Then
-                tmpWidth = KEY_WIDTH
+                cellWidth = KEY_WIDTH
             Else
-                tmpWidth = VALUES_WIDTH
+                cellWidth = VALUES_WIDTH
             End If
-            oRow.Cells.Add(New DevExpress.XtraReports.UI.XRTableCell With {.Text = values(i).ToString, .WidthF = tmpWidth})
+            oRow.Cells.Add(New DevExpress.XtraReports.UI.XRTableCell With {.Text = values(i).ToString, .WidthF = cellWidth})
         Next
         Return oRow
     End Function
