@@ -152,7 +152,7 @@ Public Class Tools
 				Volume = WorkingCurve.Volume(kk)
 				Pressure = WorkingCurve.Pressure(kk)
 				Power = WorkingCurve.Power(kk)
-				Charting.ScalePerformance(Fan, WorkingCurve, Volume, Pressure, Power, TotalEfficiency, Dynamic, 1, 1, 1, 0, 0, -1, EfficiencyType, False, False)
+				Charting.ScalePerformance(Fan, WorkingCurve, Volume, Pressure, Power, TotalEfficiency, Dynamic, 1, 1, 1, 0, 0, Constants.PressureType.NotSpecified, EfficiencyType, False, False)
 				If TotalEfficiency > PeakPoint Then
 					PeakPoint = TotalEfficiency
 				End If

@@ -16,7 +16,7 @@ Partial Public Class Charting
 
   Private Const CurveSmooth As Boolean = True
 
-  Public Shared Sub ScalePerformance(Fan As Fan, Curve As Curve, ByRef Volume As Double, ByRef Pressure As Double, ByRef Power As Double, ByRef Efficiency As Double, ByRef Dynamic As Double, Optional VolumeFactor As Double = 1, Optional PressureFactor As Double = 1, Optional PowerFactor As Double = 1, Optional Speed As Double = 0, Optional Size As Double = 0, Optional PressureType As PressureType = -1, Optional EfficiencyType As PressureType = -1, Optional IgnoreCompressibility As Boolean = False, Optional IgnoreAccessoryLoss As Boolean = False)
+  Public Shared Sub ScalePerformance(Fan As Fan, Curve As Curve, ByRef Volume As Double, ByRef Pressure As Double, ByRef Power As Double, ByRef Efficiency As Double, ByRef Dynamic As Double, Optional VolumeFactor As Double = 1, Optional PressureFactor As Double = 1, Optional PowerFactor As Double = 1, Optional Speed As Double = 0, Optional Size As Double = 0, Optional PressureType As PressureType = PressureType.NotSpecified, Optional EfficiencyType As PressureType = PressureType.NotSpecified, Optional IgnoreCompressibility As Boolean = False, Optional IgnoreAccessoryLoss As Boolean = False)
     'Ensure that the DutyPoints are valid
 
     Dim Velocity As Double
@@ -123,7 +123,7 @@ Partial Public Class Charting
       ' Efficiency uses pressure before dynamic pressure is added below; any other
       ' EfficiencyType leaves Efficiency unchanged.
       Select Case EfficiencyType
-        Case -1, PressureType.Static 'Default
+        Case PressureType.NotSpecified, PressureType.Static 'Default
           Efficiency = Volume * (Pressure + If(Fan.SelectionInformation.ExcludeLossesEfficiency, FixedDynamic, 0)) / (Power * 10)
         Case PressureType.Total
           Efficiency = Volume * (Pressure + LocalDynamic + If(Fan.SelectionInformation.ExcludeLossesEfficiency, FixedDynamic, 0)) / (Power * 10)
@@ -133,7 +133,7 @@ Partial Public Class Charting
     Dynamic = LocalDynamic
 
     Select Case PressureType
-      Case -1 'Default
+      Case PressureType.NotSpecified 'Default
         If Fan.SelectionInformation.PressureType = PressureType.Total Then
           Pressure += LocalDynamic
         End If
