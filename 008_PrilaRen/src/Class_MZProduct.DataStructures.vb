@@ -134,7 +134,7 @@ Partial Public Class Class_MZProduct
         End Select
 
         '找出未使用图片的数量
-        PicCount = EXEC_CMD(0, SqlStr1, MyString, ErrString)
+        PicCount = EXEC_CMD(GetData, SqlStr1, MyString, ErrString)
 
         ' Deletion runs only when the select gives a positive number. Zero or a negative result
         ' skips it and is returned unchanged.

@@ -48,7 +48,7 @@ Partial Public Class Class_MZProduct
         Dim sbChangeLog As StringBuilder
         ' A positive result means a FanExtInfo row exists for this product, so only its flag
         ' changes. Otherwise a row is created holding just the name and the flag.
-        If EXEC_CMD(0, strSQL, sbResult, sbErr) > 0 Then
+        If EXEC_CMD(GetData, strSQL, sbResult, sbErr) > 0 Then
             strSQL = "update FanExtInfo set IsChecked=" & CStr(CheckStatus) & " where ProductName='" & SqlStr(ProductName) & "'"
         Else
             strSQL = "Insert into FanExtInfo(ProductName, IsChecked) values('" & SqlStr(ProductName) & "'," & CStr(CheckStatus) & ")"
@@ -56,7 +56,7 @@ Partial Public Class Class_MZProduct
         If EXEC_CMD(1, strSQL, sbResult, sbErr) >= 0 Then
             sbChangeLog = New StringBuilder(4000)
             ' The old log is read so the new entry can go on top, keeping newest entries first.
-            EXEC_CMD(0, "select [ChangeLog] from FanInfo where [Productname]='" & SqlStr(ProductName) & "'", sbChangeLog, sbErr)
+            EXEC_CMD(GetData, "select [ChangeLog] from FanInfo where [Productname]='" & SqlStr(ProductName) & "'", sbChangeLog, sbErr)
             If CheckStatus = 1 Then
                 ChangeLog = Class_Function.MakeChangeLog("Data confirmed.") & vbCrLf & sbChangeLog.ToString()
                 strLog = ProductName & "-->审核通过"
@@ -97,7 +97,7 @@ Partial Public Class Class_MZProduct
             Case 1
                 ' The new ID is the current maximum plus one, e.g. a maximum of 41 gives 42. A
                 ' result of 0 or below, or an empty text, starts at 0.
-                If EXEC_CMD(0, "select max(PhotoID) from FanPhotoLib", sbResult, sbErr) > 0 Then
+                If EXEC_CMD(GetData, "select max(PhotoID) from FanPhotoLib", sbResult, sbErr) > 0 Then
                     If sbResult.ToString() <> "" Then
                         intID = CInt(sbResult.ToString()) + 1
                     Else
@@ -126,7 +126,7 @@ Partial Public Class Class_MZProduct
                     Return intID
                 End If
             Case 2
-                If EXEC_CMD(0, "select max(WiringID) from WiringLib", sbResult, sbErr) > 0 Then
+                If EXEC_CMD(GetData, "select max(WiringID) from WiringLib", sbResult, sbErr) > 0 Then
                     If sbResult.ToString() <> "" Then
                         intID = CInt(sbResult.ToString()) + 1
                     Else
@@ -145,7 +145,7 @@ Partial Public Class Class_MZProduct
                     Return intID
                 End If
             Case 3
-                If EXEC_CMD(0, "select max(DrawingID) from FanDrawingLib", sbResult, sbErr) > 0 Then
+                If EXEC_CMD(GetData, "select max(DrawingID) from FanDrawingLib", sbResult, sbErr) > 0 Then
                     If sbResult.ToString() <> "" Then
                         intID = CInt(sbResult.ToString()) + 1
                     Else
@@ -164,7 +164,7 @@ Partial Public Class Class_MZProduct
                     Return intID
                 End If
             Case 4
-                If EXEC_CMD(0, "select max(SchematicID) from SchematicLib", sbResult, sbErr) > 0 Then
+                If EXEC_CMD(GetData, "select max(SchematicID) from SchematicLib", sbResult, sbErr) > 0 Then
                     If sbResult.ToString() <> "" Then
                         intID = CInt(sbResult.ToString()) + 1
                     Else
@@ -183,7 +183,7 @@ Partial Public Class Class_MZProduct
                     Return intID
                 End If
             Case 5
-                If EXEC_CMD(0, "select max(NamePlateID) from NamePlateLib", sbResult, sbErr) > 0 Then
+                If EXEC_CMD(GetData, "select max(NamePlateID) from NamePlateLib", sbResult, sbErr) > 0 Then
                     If sbResult.ToString() <> "" Then
                         intID = CInt(sbResult.ToString()) + 1
                     Else
@@ -323,7 +323,7 @@ Partial Public Class Class_MZProduct
             Case Else
                 Return ""
         End Select
-        If EXEC_CMD(0, strSQL, sbResult, sbErr) > 0 Then
+        If EXEC_CMD(GetData, strSQL, sbResult, sbErr) > 0 Then
             ' The ID column must hold a number for a found product. CInt raises
             ' InvalidCastException on empty or non-numeric text.
             intID = CInt(sbResult.ToString())
@@ -355,7 +355,7 @@ Partial Public Class Class_MZProduct
             Return "ProductName is NULL!"
         End If
         strSQL = "select * from ECPackSpec where [ProductName]='" & SqlStr(ProductName) & "'"
-        intRet = EXEC_CMD(0, strSQL, sbResult, sbErr)
+        intRet = EXEC_CMD(GetData, strSQL, sbResult, sbErr)
         If intRet > 0 Then
             ' The row comes back as one "#"-joined string in table column order, so index n is the
             ' nth column. A "#" inside any stored value shifts every later index, and fewer than
@@ -446,7 +446,7 @@ Partial Public Class Class_MZProduct
         sbErr = New StringBuilder(4000)
         strLog = ""
         strSQL = "select * from ECPackSpec where ProductName='" & SqlStr(ECSpecData.ProductName) & "'"
-        If EXEC_CMD(0, strSQL, sbResult, sbErr) > 0 Then
+        If EXEC_CMD(GetData, strSQL, sbResult, sbErr) > 0 Then
             strSQL = "update ECPackSpec set "
             strSQL = strSQL & "[MaxCurrent]='" & SqlStr(ECSpecData.MaxCurrent) & "',"
             strSQL = strSQL & "[MaxPower]='" & SqlStr(ECSpecData.MaxPower) & "',"

@@ -399,7 +399,7 @@ Partial Public Class Class_MZProduct
       End If
 
       '取出其他信息
-      EXEC_CMD(0, "select [Phase] from PowerSupplyType where [TypeID]='" & ResultProduct.BaseInfo.Phase & "'", tmp, ErrMsg)
+      EXEC_CMD(GetData, "select [Phase] from PowerSupplyType where [TypeID]='" & ResultProduct.BaseInfo.Phase & "'", tmp, ErrMsg)
       ByRefStrArray = Split(tmp.ToString, ";")
       ResultProduct.PhaseCount = ByRefStrArray(0)
 
@@ -407,7 +407,7 @@ Partial Public Class Class_MZProduct
       ''查询接线方式  出线方式  是否匹配 
       '********************************************** v4.1
       SearchFields = "select [Connection],[CableExit],[IsChecked],[BaseType] from FanExtInfo where [ProductName]='" & Replace(ProductName, "'", "''") & "'"
-      Ret = EXEC_CMD(0, SearchFields, tmp, ErrMsg)
+      Ret = EXEC_CMD(GetData, SearchFields, tmp, ErrMsg)
 
       '********************************************** v4.1
 
@@ -453,7 +453,7 @@ Partial Public Class Class_MZProduct
       '特殊处理 NamePlateID
       If (ResultProduct.BaseInfo.Motortype = "EC" Or ResultProduct.BaseInfo.Motortype = "DC") And ResultProduct.BaseInfo.NamePlateID = 0 Then
         SearchFields = "select [NamePlateID] from ECPackSpec where [ProductName]='" & Replace(ResultProduct.BaseInfo.ProductName, "'", "''") & "'"
-        If EXEC_CMD(0, SearchFields, tmp, ErrMsg) > 0 Then
+        If EXEC_CMD(GetData, SearchFields, tmp, ErrMsg) > 0 Then
           ResultProduct.BaseInfo.NamePlateID = tmp.ToString()
         End If
       End If

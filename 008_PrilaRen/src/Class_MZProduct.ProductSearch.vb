@@ -279,7 +279,7 @@ Partial Public Class Class_MZProduct
                     ProductCollection(intCmp).ProductID = strArr1(20)
                     ' The checked flag lives in FanExtInfo; a product with no row there counts as
                     ' not checked.
-                    If EXEC_CMD(0, "select [IsChecked] from FanExtInfo where [ProductName]='" & Replace(strArr(intCmp), "'", "''") & "'", sb_Dta, sb_Err) > 0 Then
+                    If EXEC_CMD(GetData, "select [IsChecked] from FanExtInfo where [ProductName]='" & Replace(strArr(intCmp), "'", "''") & "'", sb_Dta, sb_Err) > 0 Then
                         ProductCollection(intCmp).isChecked = CBool(sb_Dta.ToString)
                     Else
                         ProductCollection(intCmp).isChecked = False : End If

@@ -100,7 +100,7 @@ Partial Public Class Class_MZProduct
         sSQL = "select [MotorType] from FanInfo where [ProductName]='" & Replace(ProductName, "'", "''") & "'"
         ' If the MotorType lookup returns no row or fails, sMotorType keeps its default "AC" and
         ' the voltage/frequency ordering is used.
-        GetTestIDByName = EXEC_CMD(0, sSQL, ReleaseInfo, errInfo)
+        GetTestIDByName = EXEC_CMD(GetData, sSQL, ReleaseInfo, errInfo)
         If GetTestIDByName > 0 Then
             sMotorType = ReleaseInfo.ToString
         End If
@@ -114,7 +114,7 @@ Partial Public Class Class_MZProduct
             sSQL = "select [TestID] from TestInfo where [ProductName]='" & Replace(ProductName, "'", "''") & "' ORDER BY CAST([Connection] as numeric) DESC"
         End If
 
-        GetTestIDByName = EXEC_CMD(0, sSQL, ReleaseInfo, errInfo)
+        GetTestIDByName = EXEC_CMD(GetData, sSQL, ReleaseInfo, errInfo)
 
         If GetTestIDByName > 0 Then
             TestID = Split(ReleaseInfo.ToString, ";")
@@ -123,7 +123,7 @@ Partial Public Class Class_MZProduct
             ' BaseType row exists, the result stays 0 and ResultInfo stays "OK".
             sSQL = "select [BaseType] from FanExtInfo where [ProductName]='" & Replace(ProductName, "'", "''") & "'"
 
-            If EXEC_CMD(0, sSQL, ReleaseInfo, errInfo) > 0 Then
+            If EXEC_CMD(GetData, sSQL, ReleaseInfo, errInfo) > 0 Then
                 ' A product whose BaseType names itself stops here with 0. Without this check the
                 ' recursive call below would repeat the same lookup forever.
                 If ReleaseInfo.ToString = ProductName Then
@@ -151,14 +151,14 @@ Partial Public Class Class_MZProduct
         ' DISTINCT keeps each TestID once even though testdata holds several points per test.
         sSQL = "select distinct [TestID] from testdata where [TestID] in (select [TestID] from TestInfo where [ProductName]='" & Replace(ProductName, "'", "''") & "') ORDER BY [Speed] DESC"
 
-        GetTestIDByName_SortBySpeed = EXEC_CMD(0, sSQL, ReleaseInfo, errInfo)
+        GetTestIDByName_SortBySpeed = EXEC_CMD(GetData, sSQL, ReleaseInfo, errInfo)
 
         If GetTestIDByName_SortBySpeed > 0 Then
             TestID = Split(ReleaseInfo.ToString, ";")
         ElseIf GetTestIDByName_SortBySpeed = 0 Then
             sSQL = "select [BaseType] from FanExtInfo where [ProductName]='" & Replace(ProductName, "'", "''") & "'"
 
-            If EXEC_CMD(0, sSQL, ReleaseInfo, errInfo) > 0 Then
+            If EXEC_CMD(GetData, sSQL, ReleaseInfo, errInfo) > 0 Then
                 ' The base type's IDs come from GetTestIDByName, so they follow its
                 ' voltage/frequency or Connection order rather than speed. That callee also
                 ' applies the self-reference check. If the BaseType lookup finds nothing, the
@@ -448,7 +448,7 @@ Partial Public Class Class_MZProduct
 
         ' The column order in the select above fixes the field indexes used below. Inserting or
         ' reordering a column shifts every index after it.
-        GetTestDataRowByID = EXEC_CMD(0, sSQL, ReleaseInfo, errInfo)
+        GetTestDataRowByID = EXEC_CMD(GetData, sSQL, ReleaseInfo, errInfo)
 
         If GetTestDataRowByID > 0 Then
             ' Only one row is expected, so the reply is split on "#" without first splitting

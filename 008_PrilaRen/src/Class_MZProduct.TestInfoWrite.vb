@@ -263,7 +263,7 @@ Partial Public Class Class_MZProduct
         ExecCMD = "select [TestDataID] from TestData where [TestDataID]='" & Replace(TestDataID, "'", "''") & "'"
         ' With mode 0 a return above zero means the select found a row. Zero or a failure both
         ' lead to the insert path.
-        If EXEC_CMD(0, ExecCMD, Result, ErrInfo) > 0 Then 'Must exist, then update it
+        If EXEC_CMD(GetData, ExecCMD, Result, ErrInfo) > 0 Then 'Must exist, then update it
             ExecCMD = "update TestData set "
             ' The key column is also rewritten, so TestData.TestDataID may differ from the
             ' TestDataID that selects the row.
@@ -382,7 +382,7 @@ Partial Public Class Class_MZProduct
         Dim ProductRowId As Integer
         'Determin if the ProductRod is exist?
         ExecCMD = "select [Rowid] from FanInfo where [ProductName]='" & Replace(ProductName, "'", "''") & "'"
-        If EXEC_CMD(0, ExecCMD, Result, ErrInfo) <= 0 Then
+        If EXEC_CMD(GetData, ExecCMD, Result, ErrInfo) <= 0 Then
             ResultInfo = ErrInfo.ToString
             Return 0
         End If
@@ -433,7 +433,7 @@ Partial Public Class Class_MZProduct
         ' and needs no quotes.
         ExecCMD = "select [" & myFiled & "] from " & TableName & " where [TypeID]=" & CType(TypeID, String)
 
-        iRetCode = EXEC_CMD(0, ExecCMD, Result, ErrInfo)
+        iRetCode = EXEC_CMD(GetData, ExecCMD, Result, ErrInfo)
 
         If iRetCode > 0 Then
             Return Result.ToString
@@ -458,7 +458,7 @@ Partial Public Class Class_MZProduct
 
         ExecCMD = ""
         ExecCMD = "select [IsChecked] from FanExtInfo where ProductName='" & Replace(ProductName, "'", "''") & "'"
-        If EXEC_CMD(0, ExecCMD, Result, ErrInfo) > 0 AndAlso Result.ToString <> "0" Then
+        If EXEC_CMD(GetData, ExecCMD, Result, ErrInfo) > 0 AndAlso Result.ToString <> "0" Then
             Return True
         Else
             Return False

@@ -45,7 +45,7 @@ Partial Public Class Class_MZProduct
             Sql_Str &= " AND [ProductName] in (select [ProductName] from FanExtInfo where [IsChecked]=1)"
         End If
         Sql_Str &= " ORDER BY [Size],[ProductType] ASC"
-        SearchCount = EXEC_CMD(0, Sql_Str, Ret_Str, Err_Str)
+        SearchCount = EXEC_CMD(GetData, Sql_Str, Ret_Str, Err_Str)
 
         If SearchCount > 0 Then
             Dim SplitInfo_Product() As String = Split(Ret_Str.ToString, ";")
@@ -99,7 +99,7 @@ Partial Public Class Class_MZProduct
 
                     ' A product with no FanExtInfo row is shown as unchecked instead of failing.
                     ' Ret_Str2 is reused for every row.
-                    If EXEC_CMD(0, "select [IsChecked] from FanExtInfo where [ProductName]='" & SqlText(SplitInfo_Product(i)) & "'", Ret_Str2, Err_Str) > 0 Then
+                    If EXEC_CMD(GetData, "select [IsChecked] from FanExtInfo where [ProductName]='" & SqlText(SplitInfo_Product(i)) & "'", Ret_Str2, Err_Str) > 0 Then
                         ProductCollection(i).isChecked = CBool(Ret_Str2.ToString)
                     Else
                         ProductCollection(i).isChecked = False
@@ -144,7 +144,7 @@ Partial Public Class Class_MZProduct
             Sql_Str &= " AND [ProductName] in (select [ProductName] from FanExtInfo where [IsChecked]=1)"
         End If
         Sql_Str &= " ORDER BY [Size],[ProductType] ASC"
-        SearchCount = EXEC_CMD(0, Sql_Str, Ret_Str, Err_Str)
+        SearchCount = EXEC_CMD(GetData, Sql_Str, Ret_Str, Err_Str)
 
         If SearchCount > 0 Then
             Dim SplitInfo_Product() As String = Split(Ret_Str.ToString, ";")
@@ -184,7 +184,7 @@ Partial Public Class Class_MZProduct
                     ProductCollection(i).MotorName = ProductInfo(19)
                     ProductCollection(i).ProductID = CInt(ProductInfo(20))
 
-                    If EXEC_CMD(0, "select [IsChecked] from FanExtInfo where [ProductName]='" & SqlText(SplitInfo_Product(i)) & "'", Ret_Str2, Err_Str) > 0 Then
+                    If EXEC_CMD(GetData, "select [IsChecked] from FanExtInfo where [ProductName]='" & SqlText(SplitInfo_Product(i)) & "'", Ret_Str2, Err_Str) > 0 Then
                         ProductCollection(i).isChecked = CBool(Ret_Str2.ToString)
                     Else
                         ProductCollection(i).isChecked = False
@@ -303,7 +303,7 @@ Partial Public Class Class_MZProduct
         ' On success the function returns the new RowID, not a record count. ProductInfoEx is
         ' ByRef, so the caller also gets ProductID, both dates and any default ChangeLog written
         ' back.
-        If EXEC_CMD(0, "select [rowid] from faninfo where productname='" & SqlText(ProductInfoEx.BaseInfo.ProductName) & "'", Ret_Str, Err_Str) < 0 Then
+        If EXEC_CMD(GetData, "select [rowid] from faninfo where productname='" & SqlText(ProductInfoEx.BaseInfo.ProductName) & "'", Ret_Str, Err_Str) < 0 Then
             ResultInfo = Err_Str.ToString
             Return 0
         Else
@@ -414,7 +414,7 @@ Partial Public Class Class_MZProduct
             ' The lookup and update here use the ProductName argument. The insert branch keys its
             ' new row on BaseInfo.ProductName.
             Sql_Str = "select [ProductName] from FanExtInfo where [ProductName]='" & SqlText(ProductName) & "'"
-            If EXEC_CMD(0, Sql_Str, Ret_Str, Err_Str) > 0 Then
+            If EXEC_CMD(GetData, Sql_Str, Ret_Str, Err_Str) > 0 Then
                 ' Only Connection and CableExit change here. IsChecked and the other FanExtInfo
                 ' columns keep their stored values.
                 Sql_Str = "update FanExtInfo set "

@@ -120,7 +120,7 @@ Partial Public Class Class_MZProduct
 
         ' EXEC_CMD with type 0 runs a query. A return above 0 is success, and the first
         ' ';'-separated field holds the count.
-        If (EXEC_CMD(0, CMDSTR, strrslt, strinfo) > 0) Then
+        If (EXEC_CMD(GetData, CMDSTR, strrslt, strinfo) > 0) Then
 
             ' CInt throws if the first field is not numeric.
             ProductsCount = CInt(Split(strrslt.ToString, ";")(0))
@@ -148,7 +148,7 @@ Partial Public Class Class_MZProduct
 
         ' The return value is not checked. Whatever text the native side left in strrslt is
         ' returned as it is, not split on ';'.
-        EXEC_CMD(0, "select [value] from DBINFO where NAME='DB_ID'", strrslt, strinfo)
+        EXEC_CMD(GetData, "select [value] from DBINFO where NAME='DB_ID'", strrslt, strinfo)
 
         Return strrslt.ToString()
 
@@ -341,7 +341,7 @@ Partial Public Class Class_MZProduct
         ' example, A'B is sent as 'A''B'.
         CMDSTR = "select [Phase] from PowerSupplyType where [TypeID]='" & Replace(TypeID, "'", "''") & "'"
 
-        If (EXEC_CMD(0, CMDSTR, rslt, strinfo) > 0) Then
+        If (EXEC_CMD(GetData, CMDSTR, rslt, strinfo) > 0) Then
 
             ' The phase comes back in the first ';'-separated field and is returned through count.
             ' On failure the method returns 0, and ResultInfo holds the native error text.
@@ -381,7 +381,7 @@ Partial Public Class Class_MZProduct
         ' FieldName is placed into the SQL as written, so it must be a column name of FanInfo.
         CMDSTR = "select distinct(" & FieldName & ") from FanInfo"
 
-        count = CUInt(EXEC_CMD(0, CMDSTR, rslt, strinfo))
+        count = CUInt(EXEC_CMD(GetData, CMDSTR, rslt, strinfo))
 
         ' ResultStr is assigned even when the command fails. Split on an empty string gives a
         ' one-element array holding "", never Nothing.

@@ -534,7 +534,7 @@ Partial Public Class Class_SPecPDF
         Dim strOutErr As New Text.StringBuilder(4000)
         ' The DB_ID value is appended as returned. If the query yields nothing, the mark ends with
         ' "serialNo=" and no value.
-        Class_MZProduct.EXEC_CMD(0, "select [value] from DBINFO where NAME='DB_ID'", strOutput, strOutErr)
+        Class_MZProduct.EXEC_CMD(GetData, "select [value] from DBINFO where NAME='DB_ID'", strOutput, strOutErr)
         ' Now is local time formatted as "yyyy-MM-dd HH:mm". The version string includes all four
         ' parts of the assembly version.
         StdSpecData.ExportMark = Format(Now, "yyyy-MM-dd HH:mm") & " Exported from " & My.Application.Info.ProductName & "(V" & My.Application.Info.Version.ToString & ") DB serialNo=" & strOutput.ToString

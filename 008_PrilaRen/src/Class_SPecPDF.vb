@@ -95,7 +95,7 @@ Partial Public Class Class_SPecPDF
 
         temp = New StringBuilder(4000)
         DB_ID = New StringBuilder(4000)
-        Class_MZProduct.EXEC_CMD(0, "select [value] from DBINFO where NAME='DB_ID'", temp, DB_ID)
+        Class_MZProduct.EXEC_CMD(GetData, "select [value] from DBINFO where NAME='DB_ID'", temp, DB_ID)
 
         str = Format(Now, "yyyy-MM-dd HH:mm") & " Exported from " & My.Application.Info.ProductName & "(V" & My.Application.Info.Version.ToString & ") DB serialNo=" & temp.ToString
         AddSubsettedFont(str)

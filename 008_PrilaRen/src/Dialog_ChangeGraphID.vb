@@ -40,7 +40,7 @@ Public Class Dialog_ChangeGraphID
             Case 1
                 ' The text goes in as a number, so "0042" becomes 42.
                 sSQL = "select [PhotoID] from FanPhotoLib where [PhotoID]=" & CInt(Me.TextBox_ID.Text)
-                RstCode = EXEC_CMD(0, sSQL, sErr, sRst)
+                RstCode = EXEC_CMD(GetData, sSQL, sErr, sRst)
                 ' Typing the current ID again also finds a row and is refused.
                 If RstCode > 0 Then
                     Me.Label_ErrInfo.Text = LangConv("Dialog_ChangeGraphID", "0502", "")     '该ID已存在
@@ -71,7 +71,7 @@ Public Class Dialog_ChangeGraphID
 
             Case 2
                 sSQL = "select [WiringID] from WiringLib where [WiringID]=" & CInt(Me.TextBox_ID.Text)
-                RstCode = EXEC_CMD(0, sSQL, sErr, sRst)
+                RstCode = EXEC_CMD(GetData, sSQL, sErr, sRst)
                 If RstCode > 0 Then
                     Me.Label_ErrInfo.Text = LangConv("Dialog_ChangeGraphID", "0502", "")     '该ID已存在
                     Exit Sub
@@ -97,7 +97,7 @@ Public Class Dialog_ChangeGraphID
 
             Case 3
                 sSQL = "select [DrawingID] from FanDrawingLib where [DrawingID]=" & CInt(Me.TextBox_ID.Text)
-                RstCode = EXEC_CMD(0, sSQL, sErr, sRst)
+                RstCode = EXEC_CMD(GetData, sSQL, sErr, sRst)
                 If RstCode > 0 Then
                     Me.Label_ErrInfo.Text = LangConv("Dialog_ChangeGraphID", "0502", "")     '该ID已存在
                     Exit Sub

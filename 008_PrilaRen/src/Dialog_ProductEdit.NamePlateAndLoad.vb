@@ -97,7 +97,7 @@ Partial Public Class Dialog_ProductEdit
         End If
         ' Doubling single quotes keeps the product name a single SQL string literal.
         sqlStr = "select [ProductName] from FanInfo where [NamePlateID]=" & OldNameplateID & " AND [ProductName]<>'" & Replace(m_OldProductInfo.BaseInfo.ProductName, "'", "''") & "'"
-        iRows = Class_MZProduct.EXEC_CMD(0, sqlStr, lPrdtNames, sErr)
+        iRows = Class_MZProduct.EXEC_CMD(GetData, sqlStr, lPrdtNames, sErr)
         ' Other products share this nameplate, so the user must confirm; Cancel is the default
         ' button.
         If iRows > 0 Then

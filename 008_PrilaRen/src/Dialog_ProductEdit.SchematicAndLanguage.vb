@@ -38,7 +38,7 @@ Partial Public Class Dialog_ProductEdit
         strMySQL = "select [ProductName] from FanInfo where [PhotoID]=" & myPhotoID & " AND [ProductName]<>'" & Replace(Me.m_OldProductInfo.BaseInfo.ProductName, "'", "''") & "'"
         ' A count above zero means other products reference this photo ID, and myStringBuilder
         ' then holds their names for the warning.
-        If Class_MZProduct.EXEC_CMD(0, strMySQL, myStringBuilder, myError) > 0 Then
+        If Class_MZProduct.EXEC_CMD(GetData, strMySQL, myStringBuilder, myError) > 0 Then
             ' DefaultButton2 makes Cancel the default button, so pressing Enter on the
             ' shared-image warning aborts rather than replacing an image that other products also
             ' use.
@@ -118,7 +118,7 @@ Partial Public Class Dialog_ProductEdit
 
         '检查该图片是否已经被其他的产品使用，如果是，显示出使用这些图片的产品
         strMySQL = "select [ProductName] from FanInfo where [DrawingID]=" & myDrawingID & " AND [ProductName]<>'" & Replace(Me.m_OldProductInfo.BaseInfo.ProductName, "'", "''") & "'"
-        If Class_MZProduct.EXEC_CMD(0, strMySQL, myStringBuilder, myError) > 0 Then
+        If Class_MZProduct.EXEC_CMD(GetData, strMySQL, myStringBuilder, myError) > 0 Then
             result = MsgBox(Class_LanguageString.LangConv("Dialog_ProductEdit", "0698", "") + vbLf + myStringBuilder.ToString, MsgBoxStyle.OkCancel + MsgBoxStyle.DefaultButton2)
             If result = MsgBoxResult.Cancel Then
                 Exit Sub
@@ -205,7 +205,7 @@ Partial Public Class Dialog_ProductEdit
 
         '检查该图片是否已经被其他的产品使用，如果是，显示出使用这些图片的产品
         strMySQL = "select [ProductName] from FanInfo where [WiringID]=" & myWiringID & " AND [ProductName]<>'" & Replace(Me.m_OldProductInfo.BaseInfo.ProductName, "'", "''") & "'"
-        If Class_MZProduct.EXEC_CMD(0, strMySQL, myStringBuilder, myError) > 0 Then
+        If Class_MZProduct.EXEC_CMD(GetData, strMySQL, myStringBuilder, myError) > 0 Then
             result = MsgBox(Class_LanguageString.LangConv("Dialog_ProductEdit", "0698", "") + vbLf + myStringBuilder.ToString, MsgBoxStyle.OkCancel + MsgBoxStyle.DefaultButton2)
             If result = MsgBoxResult.Cancel Then
                 Exit Sub
@@ -515,7 +515,7 @@ Partial Public Class Dialog_ProductEdit
 
         '检查该图片是否已经被其他的产品使用，如果是，显示出使用这些图片的产品
         strMySQL = "select [ProductName] from FanInfo where [SchematicID]=" & mySchematicID & " AND [ProductName]<>'" & Replace(Me.m_OldProductInfo.BaseInfo.ProductName, "'", "''") & "'"
-        If Class_MZProduct.EXEC_CMD(0, strMySQL, myStringBuilder, myError) > 0 Then
+        If Class_MZProduct.EXEC_CMD(GetData, strMySQL, myStringBuilder, myError) > 0 Then
             ' Only the first 1000 characters of the product list are shown, so the message box
             ' stays on screen when a schematic is shared by many products.
             result = MsgBox(Class_LanguageString.LangConv("Dialog_ProductEdit", "0698", "") + vbLf + Mid(myStringBuilder.ToString, 1, 1000), MsgBoxStyle.OkCancel + MsgBoxStyle.DefaultButton2)

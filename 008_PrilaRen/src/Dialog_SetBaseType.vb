@@ -37,7 +37,7 @@ Public Class Dialog_SetBaseType
         End If
 
         '检查当前产品是否已存在于数据中
-        g_MZFan.EXEC_CMD(0, "select count(*) from FanExtInfo where ProductName='" & Replace(m_CurrentProduct, "'", "''") & "'", SqlRecord, Record)
+        g_MZFan.EXEC_CMD(GetData, "select count(*) from FanExtInfo where ProductName='" & Replace(m_CurrentProduct, "'", "''") & "'", SqlRecord, Record)
         If SqlRecord.ToString = 0 Then
             '插入新的型号设置
             SqlCmd = "insert into FanExtInfo" & g_MZFan.m_FanExtInfoField & " values('" & Replace(m_CurrentProduct, "'", "''") & "',0,0,0,'" & Replace(m_NewBaseType, "'", "''") & "','N/A',0)"

@@ -62,7 +62,7 @@ Public Class Form_DBChangeLog
         ListView_ChangeLog.Items.Clear()
 
         sql = "select * from DBChangeLog order by ChangeID Desc"
-        nRet = EXEC_CMD(0, sql, res, ErrInfo)
+        nRet = EXEC_CMD(GetData, sql, res, ErrInfo)
         If nRet > 0 Then
             '#分割
             Dim lines() As String = Split(res.ToString, ";")

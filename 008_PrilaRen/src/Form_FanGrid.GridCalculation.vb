@@ -341,7 +341,7 @@ Partial Public Class Form_FanGrid
                 StrSQL = "select Productname from Faninfo where Producttype=6 and MotorType='EC' and FanWidth>0 and FanHeight>0 and FanDeepth>0 and (Productname in (select productname from FanExtInfo where IsChecked=1)) and ((ProductName in (select ProductName from TestInfo)) or (ProductName in (select ProductName from FanExtInfo where BaseType in (select productname from testinfo))))"
             End If
 
-            Result = Class_MZProduct.EXEC_CMD(0, StrSQL, StrBuild, StrBuildInfo)
+            Result = Class_MZProduct.EXEC_CMD(GetData, StrSQL, StrBuild, StrBuildInfo)
             ' A count of zero or less ends the run with message 2473 and leaves m_AllFansGet
             ' False.
             If Result <= 0 Then

@@ -387,7 +387,7 @@ Partial Public Class Form_FanGrid
                 & " and ((ProductName in (select ProductName from TestInfo)) or (ProductName in (select ProductName from FanExtInfo where BaseType <> '')))"
         End If
 
-        ReturnValue = Class_MZProduct.EXEC_CMD(0, sql, ReturnTextLen, ReturnInt)
+        ReturnValue = Class_MZProduct.EXEC_CMD(GetData, sql, ReturnTextLen, ReturnInt)
         ' A count of zero or less is returned as it is, and FanData is left untouched.
         If ReturnValue <= 0 Then
             Return ReturnValue

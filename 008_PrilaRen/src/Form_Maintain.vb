@@ -35,7 +35,7 @@ Public Class Form_Maintain
         Dim FanModel As String
 
         SQL = "select [ProductName],[TestID] from TestInfo where [ProductName] Not in(select ProductName from faninfo)"
-        ret = Class_MZProduct.EXEC_CMD(0, SQL, OutBuf1, BUF1)
+        ret = Class_MZProduct.EXEC_CMD(GetData, SQL, OutBuf1, BUF1)
         If ret > 0 Then
             Cursor = g_WaitCursor
             TestTable = OutBuf1.ToString

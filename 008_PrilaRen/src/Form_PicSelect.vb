@@ -328,7 +328,7 @@ Public Class Form_PicSelect
                 SQLGetTotalNo = "select COUNT(*) from FanPhotolib"
                 ' The count comes back as text in pl_cmd. Assigning it to m_TotalPic converts it
                 ' implicitly and throws if it is not numeric.
-                Class_MZProduct.EXEC_CMD(0, SQLGetTotalNo, pl_cmd, pl_OriginalData)
+                Class_MZProduct.EXEC_CMD(GetData, SQLGetTotalNo, pl_cmd, pl_OriginalData)
                 m_TotalPic = pl_cmd.ToString()
                 ' ReDim without Preserve drops every cached entry of this type. The page flags
                 ' cleared below force each page to be re-read from the database.
@@ -347,7 +347,7 @@ Public Class Form_PicSelect
 
             Case 2
                 SQLGetTotalNo = "select COUNT(*) from WiringLib"
-                Class_MZProduct.EXEC_CMD(0, SQLGetTotalNo, pl_cmd, pl_OriginalData)
+                Class_MZProduct.EXEC_CMD(GetData, SQLGetTotalNo, pl_cmd, pl_OriginalData)
                 m_TotalPic = pl_cmd.ToString()
                 ReDim g_Graph_Wiring(m_TotalPic - 1)
                 If m_TotalPic Mod PAGEITEMS = 0 Then
@@ -361,7 +361,7 @@ Public Class Form_PicSelect
                 Array.Clear(g_Graph_Wiring_PageLoad, 0, g_Graph_Wiring_PageLoad.Length)
             Case 3
                 SQLGetTotalNo = "select COUNT(*) from FanDrawinglib"
-                Class_MZProduct.EXEC_CMD(0, SQLGetTotalNo, pl_cmd, pl_OriginalData)
+                Class_MZProduct.EXEC_CMD(GetData, SQLGetTotalNo, pl_cmd, pl_OriginalData)
                 m_TotalPic = pl_cmd.ToString()
                 ReDim g_Graph_Drawing(m_TotalPic - 1)
                 If m_TotalPic Mod PAGEITEMS = 0 Then
@@ -373,7 +373,7 @@ Public Class Form_PicSelect
                 Array.Clear(g_Graph_Drawing_PageLoad, 0, g_Graph_Drawing_PageLoad.Length)
             Case 4
                 SQLGetTotalNo = "select COUNT(*) from Schematiclib"
-                Class_MZProduct.EXEC_CMD(0, SQLGetTotalNo, pl_cmd, pl_OriginalData)
+                Class_MZProduct.EXEC_CMD(GetData, SQLGetTotalNo, pl_cmd, pl_OriginalData)
                 m_TotalPic = pl_cmd.ToString()
                 ReDim g_Graph_Schematic(m_TotalPic - 1)
                 If m_TotalPic Mod PAGEITEMS = 0 Then
@@ -385,7 +385,7 @@ Public Class Form_PicSelect
                 Array.Clear(g_Graph_Schematic_PageLoad, 0, g_Graph_Schematic_PageLoad.Length)
             Case 5
                 SQLGetTotalNo = "select COUNT(*) from NamePlatelib"
-                Class_MZProduct.EXEC_CMD(0, SQLGetTotalNo, pl_cmd, pl_OriginalData)
+                Class_MZProduct.EXEC_CMD(GetData, SQLGetTotalNo, pl_cmd, pl_OriginalData)
                 m_TotalPic = pl_cmd.ToString()
                 ReDim g_Graph_NamePlate(m_TotalPic - 1)
                 If m_TotalPic Mod PAGEITEMS = 0 Then
@@ -434,7 +434,7 @@ Public Class Form_PicSelect
                 Dim PicDesc() As String
 
                 '************取结果集合******************
-                IntvSQLcmd = Class_MZProduct.EXEC_CMD(0, SQLcmd, pl_cmd, pl_OriginalData)    '取结果集合
+                IntvSQLcmd = Class_MZProduct.EXEC_CMD(GetData, SQLcmd, pl_cmd, pl_OriginalData)    '取结果集合
                 If IntvSQLcmd > 0 Then
                     ' The result is ID#Desc records separated by ';'. Each record must contain '#'
                     ' or index 1 throws. IDs and descriptions must not contain ';' or '#', since
@@ -475,7 +475,7 @@ Public Class Form_PicSelect
                 Dim PicDesc() As String
 
                 '************取结果集合******************
-                IntvSQLcmd = Class_MZProduct.EXEC_CMD(0, SQLcmd, pl_cmd, pl_OriginalData)    '取结果集合
+                IntvSQLcmd = Class_MZProduct.EXEC_CMD(GetData, SQLcmd, pl_cmd, pl_OriginalData)    '取结果集合
                 If IntvSQLcmd > 0 Then
                     CmdbySemilocon = Split(pl_cmd.ToString(), ";")
                     ReDim PicID(CmdbySemilocon.GetUpperBound(0))
@@ -504,7 +504,7 @@ Public Class Form_PicSelect
                 Dim PicDesc() As String
 
                 '************取结果集合******************
-                IntvSQLcmd = Class_MZProduct.EXEC_CMD(0, SQLcmd, pl_cmd, pl_OriginalData)    '取结果集合
+                IntvSQLcmd = Class_MZProduct.EXEC_CMD(GetData, SQLcmd, pl_cmd, pl_OriginalData)    '取结果集合
                 If IntvSQLcmd > 0 Then
                     CmdbySemilocon = Split(pl_cmd.ToString(), ";")
                     ReDim PicID(CmdbySemilocon.GetUpperBound(0))
@@ -533,7 +533,7 @@ Public Class Form_PicSelect
                 Dim PicDesc() As String
 
                 '************取结果集合******************
-                IntvSQLcmd = Class_MZProduct.EXEC_CMD(0, SQLcmd, pl_cmd, pl_OriginalData)    '取结果集合
+                IntvSQLcmd = Class_MZProduct.EXEC_CMD(GetData, SQLcmd, pl_cmd, pl_OriginalData)    '取结果集合
                 If IntvSQLcmd > 0 Then
                     CmdbySemilocon = Split(pl_cmd.ToString(), ";")
                     ReDim PicID(CmdbySemilocon.GetUpperBound(0))
@@ -562,7 +562,7 @@ Public Class Form_PicSelect
                 Dim PicDesc() As String
 
                 '************取结果集合******************
-                IntvSQLcmd = Class_MZProduct.EXEC_CMD(0, SQLcmd, pl_cmd, pl_OriginalData)    '取结果集合
+                IntvSQLcmd = Class_MZProduct.EXEC_CMD(GetData, SQLcmd, pl_cmd, pl_OriginalData)    '取结果集合
                 If IntvSQLcmd > 0 Then
                     CmdbySemilocon = Split(pl_cmd.ToString(), ";")
                     ReDim PicID(CmdbySemilocon.GetUpperBound(0))
@@ -769,7 +769,7 @@ Public Class Form_PicSelect
         Select Case m_GraphType
             Case 1              '1-实景图，2-接线图，3-安装图，4-原理图，5-铭牌
                 SQLcmd = "select [ProductName] from FanInfo where [PhotoID]=" + PictureID
-                If Class_MZProduct.EXEC_CMD(0, SQLcmd, pl_cmd, pl_OriginalData) > 0 Then
+                If Class_MZProduct.EXEC_CMD(GetData, SQLcmd, pl_cmd, pl_OriginalData) > 0 Then
                     ' DefaultButton2 makes Cancel the default, so pressing Enter alone does not
                     ' delete.
                     If MsgBox("该图片关联的产品型号有：" + pl_cmd.ToString() + vbCrLf + "你确定要删除吗？", vbOKCancel + MsgBoxStyle.DefaultButton2) = MsgBoxResult.Ok Then
@@ -811,7 +811,7 @@ Public Class Form_PicSelect
                 End If
             Case 2
                 SQLcmd = "select [ProductName] from FanInfo where [WiringID]=" + PictureID
-                If Class_MZProduct.EXEC_CMD(0, SQLcmd, pl_cmd, pl_OriginalData) > 0 Then
+                If Class_MZProduct.EXEC_CMD(GetData, SQLcmd, pl_cmd, pl_OriginalData) > 0 Then
                     If MsgBox("该图片关联的产品型号有：" + pl_cmd.ToString() + vbCrLf + "你确定要删除吗？", vbOKCancel + MsgBoxStyle.DefaultButton2) = MsgBoxResult.Ok Then
                         SQLcmd = "Delete from WiringLib where [WiringID]=" + PictureID
                         If Class_MZProduct.EXEC_CMD(1, SQLcmd, pl_cmd, pl_OriginalData) >= 0 Then
@@ -855,7 +855,7 @@ Public Class Form_PicSelect
                 End If
             Case 3
                 SQLcmd = "select [ProductName] from FanInfo where [DrawingID]=" + PictureID
-                If Class_MZProduct.EXEC_CMD(0, SQLcmd, pl_cmd, pl_OriginalData) > 0 Then
+                If Class_MZProduct.EXEC_CMD(GetData, SQLcmd, pl_cmd, pl_OriginalData) > 0 Then
                     If MsgBox("该图片关联的产品型号有：" + pl_cmd.ToString() + vbCrLf + "你确定要删除吗？", vbOKCancel + MsgBoxStyle.DefaultButton2) = MsgBoxResult.Ok Then
                         SQLcmd = "Delete from FanDrawingLib where [DrawingID]=" + PictureID
                         If Class_MZProduct.EXEC_CMD(1, SQLcmd, pl_cmd, pl_OriginalData) >= 0 Then
@@ -890,7 +890,7 @@ Public Class Form_PicSelect
                 End If
             Case 4
                 SQLcmd = "select [ProductName] from FanInfo where [SchematicID]=" + PictureID
-                If Class_MZProduct.EXEC_CMD(0, SQLcmd, pl_cmd, pl_OriginalData) > 0 Then
+                If Class_MZProduct.EXEC_CMD(GetData, SQLcmd, pl_cmd, pl_OriginalData) > 0 Then
                     If MsgBox("该图片关联的产品型号有：" + pl_cmd.ToString() + vbCrLf + "你确定要删除吗？", vbOKCancel + MsgBoxStyle.DefaultButton2) = MsgBoxResult.Ok Then
                         SQLcmd = "Delete from SchematicLib where [SchematicID]=" + PictureID
                         If Class_MZProduct.EXEC_CMD(1, SQLcmd, pl_cmd, pl_OriginalData) >= 0 Then
@@ -925,7 +925,7 @@ Public Class Form_PicSelect
                 End If
             Case 5
                 SQLcmd = "select [ProductName] from FanInfo where [NamePlateID]=" + PictureID
-                If Class_MZProduct.EXEC_CMD(0, SQLcmd, pl_cmd, pl_OriginalData) > 0 Then
+                If Class_MZProduct.EXEC_CMD(GetData, SQLcmd, pl_cmd, pl_OriginalData) > 0 Then
                     If MsgBox("该图片关联的产品型号有：" + pl_cmd.ToString() + vbCrLf + "你确定要删除吗？", vbOKCancel + MsgBoxStyle.DefaultButton2) = MsgBoxResult.Ok Then
                         SQLcmd = "Delete from NamePlateLib where [NamePlateID]=" + PictureID
                         If Class_MZProduct.EXEC_CMD(1, SQLcmd, pl_cmd, pl_OriginalData) >= 0 Then
@@ -986,7 +986,7 @@ Public Class Form_PicSelect
         Select Case m_GraphType
             Case 1              '1-实景图，2-接线图，3-安装图，4-原理图，5-铭牌
                 SQLcmd = "select [ProductName] from FanInfo where [PhotoID]=" & CStr(ChangePicID)
-                If Class_MZProduct.EXEC_CMD(0, SQLcmd, pl_cmd, pl_OriginalData) > 0 Then
+                If Class_MZProduct.EXEC_CMD(GetData, SQLcmd, pl_cmd, pl_OriginalData) > 0 Then
                     ' The prompt appears only when at least one product uses the picture, and only
                     ' Cancel aborts.
                     If MsgBox("该图片关联的产品型号有：" + pl_cmd.ToString() + vbCrLf + "你确定要变更吗？如仅需要修改某型号对应图片，请在产品编辑界面选择【新导入图片】", vbOKCancel + MsgBoxStyle.DefaultButton2) = MsgBoxResult.Cancel Then
@@ -995,28 +995,28 @@ Public Class Form_PicSelect
                 End If
             Case 2
                 SQLcmd = "select [ProductName] from FanInfo where [WiringID]=" & CStr(ChangePicID)
-                If Class_MZProduct.EXEC_CMD(0, SQLcmd, pl_cmd, pl_OriginalData) > 0 Then
+                If Class_MZProduct.EXEC_CMD(GetData, SQLcmd, pl_cmd, pl_OriginalData) > 0 Then
                     If MsgBox("该图片关联的产品型号有：" + pl_cmd.ToString() + vbCrLf + "你确定要变更吗？如仅需要修改某型号对应图片，请在产品编辑界面选择【新导入图片】", vbOKCancel + MsgBoxStyle.DefaultButton2) = MsgBoxResult.Cancel Then
                         Exit Sub
                     End If
                 End If
             Case 3
                 SQLcmd = "select [ProductName] from FanInfo where [DrawingID]=" & CStr(ChangePicID)
-                If Class_MZProduct.EXEC_CMD(0, SQLcmd, pl_cmd, pl_OriginalData) > 0 Then
+                If Class_MZProduct.EXEC_CMD(GetData, SQLcmd, pl_cmd, pl_OriginalData) > 0 Then
                     If MsgBox("该图片关联的产品型号有：" + pl_cmd.ToString() + vbCrLf + "你确定要变更吗？如仅需要修改某型号对应图片，请在产品编辑界面选择【新导入图片】", vbOKCancel + MsgBoxStyle.DefaultButton2) = MsgBoxResult.Cancel Then
                         Exit Sub
                     End If
                 End If
             Case 4
                 SQLcmd = "select [ProductName] from FanInfo where [SchematicID]=" & CStr(ChangePicID)
-                If Class_MZProduct.EXEC_CMD(0, SQLcmd, pl_cmd, pl_OriginalData) > 0 Then
+                If Class_MZProduct.EXEC_CMD(GetData, SQLcmd, pl_cmd, pl_OriginalData) > 0 Then
                     If MsgBox("该图片关联的产品型号有：" + pl_cmd.ToString() + vbCrLf + "你确定要变更吗？如仅需要修改某型号对应图片，请在产品编辑界面选择【新导入图片】", vbOKCancel + MsgBoxStyle.DefaultButton2) = MsgBoxResult.Cancel Then
                         Exit Sub
                     End If
                 End If
             Case 5
                 SQLcmd = "select [ProductName] from FanInfo where [NamePlateID]=" & CStr(ChangePicID)
-                If Class_MZProduct.EXEC_CMD(0, SQLcmd, pl_cmd, pl_OriginalData) > 0 Then
+                If Class_MZProduct.EXEC_CMD(GetData, SQLcmd, pl_cmd, pl_OriginalData) > 0 Then
                     If MsgBox("该图片关联的产品型号有：" + pl_cmd.ToString() + vbCrLf + "你确定要变更吗？如仅需要修改某型号对应图片，请在产品编辑界面选择【新导入图片】", vbOKCancel + MsgBoxStyle.DefaultButton2) = MsgBoxResult.Cancel Then
                         Exit Sub
                     End If
@@ -1206,7 +1206,7 @@ Public Class Form_PicSelect
 
         ' DelNo is the row count returned by the select. The IDs listed in the warning come from
         ' sql_cmd.
-        DelNo = Class_MZProduct.EXEC_CMD(0, SQLcmd, sql_cmd, pl_OriginalData)
+        DelNo = Class_MZProduct.EXEC_CMD(GetData, SQLcmd, sql_cmd, pl_OriginalData)
         If DelNo > 0 Then
             '如果计划删除的数量大于0，则说明有需要删除的ID，此时提示将要删除的ID并确认
             If MsgBox("以下ID的图片将被删除，且不可恢复，确定吗？" & "(共计" & CStr(DelNo) & "张图片）" & vbLf & "(" + sql_cmd.ToString() + ")", MsgBoxStyle.Exclamation Or MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2, "警告") = MsgBoxResult.No Then
