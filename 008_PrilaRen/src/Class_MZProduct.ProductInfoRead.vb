@@ -445,10 +445,10 @@ Partial Public Class Class_MZProduct
 
       ' The first argument picks the picture category: 1 photo, 2 wiring, 3 drawing, 4 schematic,
       ' 5 nameplate. The ordinary and English wiring pictures share category 2.
-      ResultProduct.Photo = GetGraphByID(1, ResultProduct.BaseInfo.PhotoID)
+      ResultProduct.Photo = GetGraphByID(EnumGraphType.Photo, ResultProduct.BaseInfo.PhotoID)
       ResultProduct.Wiring = GetGraphByID(2, ResultProduct.BaseInfo.WiringID)
       ResultProduct.Wiring_EN = GetGraphByID(2, ResultProduct.BaseInfo.WiringID_EN)
-      ResultProduct.Drawing = GetGraphByID(3, ResultProduct.BaseInfo.DrawingID)
+      ResultProduct.Drawing = GetGraphByID(EnumGraphType.Drawing, ResultProduct.BaseInfo.DrawingID)
       ResultProduct.Schematic = GetGraphByID(4, ResultProduct.BaseInfo.SchematicID)
       '特殊处理 NamePlateID
       If (ResultProduct.BaseInfo.Motortype = "EC" Or ResultProduct.BaseInfo.Motortype = "DC") And ResultProduct.BaseInfo.NamePlateID = 0 Then

@@ -62,7 +62,7 @@ Partial Public Class Dialog_ProductEdit
             End If
 
             '更新界面
-            If MyGlobal.g_MZFan.ChangeGraph(1, myPhotoID, myGraphFile) Then
+            If MyGlobal.g_MZFan.ChangeGraph(EnumGraphType.Photo, myPhotoID, myGraphFile) Then
                 ' 改变成功，重新选中，显示
                 Class_Function.SetImg(PictureBox_Photo, myGraphFile)
             Else
@@ -138,7 +138,7 @@ Partial Public Class Dialog_ProductEdit
             End If
 
             '更新界面
-            If MyGlobal.g_MZFan.ChangeGraph(3, myDrawingID, myGraphFile) Then
+            If MyGlobal.g_MZFan.ChangeGraph(EnumGraphType.Drawing, myDrawingID, myGraphFile) Then
                 ' 改变成功，重新选中，显示
                 Class_Function.SetImg(PictureBox_Drawing, myGraphFile)
             Else

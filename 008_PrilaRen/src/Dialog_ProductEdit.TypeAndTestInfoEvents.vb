@@ -306,7 +306,7 @@ Partial Public Class Dialog_ProductEdit
             PhotoDesc = "Add for " & TextBox_ProductName.Text & " on " & Now
             ' Graph kind 1 is a photo, 2 a wiring diagram and 3 a drawing. A negative return means
             ' failure, and 0 is accepted as a valid ID.
-            PhotoID = g_MZFan.AddGraph(1, PicFile, PhotoDesc)
+            PhotoID = g_MZFan.AddGraph(EnumGraphType.Photo, PicFile, PhotoDesc)
             If PhotoID >= 0 Then
                 TextBox_PhotoID.Text = CStr(PhotoID)
             Else
@@ -354,7 +354,7 @@ Partial Public Class Dialog_ProductEdit
 
             '将选定的图片文件更新到数据库中，并记录对应的DrawingID
             DrawingDesc = "Add for " & TextBox_ProductName.Text & " on " & Now
-            DrawingID = g_MZFan.AddGraph(3, PicFile, DrawingDesc)
+            DrawingID = g_MZFan.AddGraph(EnumGraphType.Drawing, PicFile, DrawingDesc)
             If DrawingID >= 0 Then
                 TextBox_DrawingID.Text = CStr(DrawingID)
             Else
