@@ -80,16 +80,16 @@ Partial Public Class Class_SPecPDF
             StdSpecData.Intro_Content = StrFanTypeTitle & "(" & FanData.ProductInfo.BaseInfo.Motortype & ")" & LangConv("Class_SPecPDF", "0282") '产品描述
         ElseIf FanData.ProductInfo.BaseInfo.ProductType = 5 Then
             StdSpecData.Intro_Content = StrFanTypeTitle & "(" & FanData.ProductInfo.BaseInfo.Motortype & ")" & LangConv("Class_SPecPDF", "0283") '产品描述
-            If FanData.ProductInfo.BaseInfo.Wheeltype = 1 Then
+            If FanData.ProductInfo.BaseInfo.Wheeltype = WheelTypeID.CX Then
                 StdSpecData.Intro_Content = StrFanTypeTitle & "(" & FanData.ProductInfo.BaseInfo.Motortype & ")" & LangConv("Class_SPecPDF", "0283")
-            ElseIf FanData.ProductInfo.BaseInfo.Wheeltype = 2 Then
+            ElseIf FanData.ProductInfo.BaseInfo.Wheeltype = WheelTypeID.CB Then
                 StdSpecData.Intro_Content = StrFanTypeTitle & "(" & FanData.ProductInfo.BaseInfo.Motortype & ")" & LangConv("Class_SPecPDF", "0283A")
             End If
         ElseIf FanData.ProductInfo.BaseInfo.ProductType = 6 Then
             StdSpecData.Intro_Content = StrFanTypeTitle & "(" & FanData.ProductInfo.BaseInfo.Motortype & ")" & LangConv("Class_SPecPDF", "0284") & LangConv("Class_SPecPDF", "0285") '产品描述
         ElseIf FanData.ProductInfo.BaseInfo.ProductType = 7 Then
             StdSpecData.Intro_Content = StrFanTypeTitle & "(" & FanData.ProductInfo.BaseInfo.Motortype & ")" & LangConv("Class_SPecPDF", "0286") '产品描述
-            If FanData.ProductInfo.BaseInfo.Wheeltype = 1 Then
+            If FanData.ProductInfo.BaseInfo.Wheeltype = WheelTypeID.CX Then
                 StdSpecData.Intro_Content = StrFanTypeTitle & "(" & FanData.ProductInfo.BaseInfo.Motortype & ")" & LangConv("Class_SPecPDF", "0286A")
             End If
         ElseIf FanData.ProductInfo.BaseInfo.ProductType = 8 Or FanData.ProductInfo.BaseInfo.ProductType = 9 Then

@@ -255,7 +255,7 @@ Partial Public Class Form_Curve
                 Chart_Eff_S.Series(m_TestInfoData_Density(i_temp).TestInfo.TestID).Points.AddXY(m_TestInfoData_Density(i_temp).TestData(j).AirFlow, d_Max)
                 ' The order decides the target formula. ProductType 8 wins even when Wheeltype is
                 ' 1, and ProductType 9 is only reached when Wheeltype is neither 1 nor 2.
-                If m_FanInfo.BaseInfo.ProductType = 8 Then
+                If m_FanInfo.BaseInfo.ProductType = ProductTypeID.TT Then
                     ' Power is divided by 1000 because the tooltip gives it in W and the target
                     ' functions take kW. The target is then plotted at the same airflow, so it
                     ' follows the fan's power along the curve.
@@ -263,13 +263,13 @@ Partial Public Class Form_Curve
                     m_Eff_S_ErP2015_Curve.Points.AddXY(m_TestInfoData_Density(i_temp).TestData(j).AirFlow, d_Erp2015)
                     d_Erp2020 = ErP2020_Axial_AC(m_TestInfoData_Density(i_temp).TestData(j).Power / 1000)
                     m_Eff_S_ErP2020_Curve.Points.AddXY(m_TestInfoData_Density(i_temp).TestData(j).AirFlow, d_Erp2020)
-                ElseIf m_FanInfo.BaseInfo.Wheeltype = 1 Or m_FanInfo.BaseInfo.ProductType = 4 Then
+                ElseIf m_FanInfo.BaseInfo.Wheeltype = WheelTypeID.CX Or m_FanInfo.BaseInfo.ProductType = ProductTypeID.CXTJ Then
                     d_Erp2015 = ErP2015_CentrF_AC(m_TestInfoData_Density(i_temp).TestData(j).Power / 1000)
                     m_Eff_S_ErP2015_Curve.Points.AddXY(m_TestInfoData_Density(i_temp).TestData(j).AirFlow, d_Erp2015)
                     d_Erp2020 = ErP2020_CentrF_AC(m_TestInfoData_Density(i_temp).TestData(j).Power / 1000)
                     m_Eff_S_ErP2020_Curve.Points.AddXY(m_TestInfoData_Density(i_temp).TestData(j).AirFlow, d_Erp2020)
-                ElseIf m_FanInfo.BaseInfo.Wheeltype = 2 Or m_FanInfo.BaseInfo.ProductType = 2 Then
-                    If m_FanInfo.BaseInfo.ProductType = 2 Or m_FanInfo.BaseInfo.ProductType = 6 Then '蜗牛
+                ElseIf m_FanInfo.BaseInfo.Wheeltype = WheelTypeID.CB Or m_FanInfo.BaseInfo.ProductType = ProductTypeID.CBT Then
+                    If m_FanInfo.BaseInfo.ProductType = ProductTypeID.CBT Or m_FanInfo.BaseInfo.ProductType = ProductTypeID.TBT Then '蜗牛
                         d_Erp2015 = ErP2015_CentrB_AC(m_TestInfoData_Density(i_temp).TestData(j).Power / 1000)
                         m_Eff_S_ErP2015_Curve.Points.AddXY(m_TestInfoData_Density(i_temp).TestData(j).AirFlow, d_Erp2015)
                         d_Erp2020 = ErP2020_CentrB_AC(m_TestInfoData_Density(i_temp).TestData(j).Power / 1000)
@@ -280,7 +280,7 @@ Partial Public Class Form_Curve
                         d_Erp2020 = ErP2020_CentrBH_AC(m_TestInfoData_Density(i_temp).TestData(j).Power / 1000)
                         m_Eff_S_ErP2020_Curve.Points.AddXY(m_TestInfoData_Density(i_temp).TestData(j).AirFlow, d_Erp2020)
                     End If
-                ElseIf m_FanInfo.BaseInfo.ProductType = 9 Then
+                ElseIf m_FanInfo.BaseInfo.ProductType = ProductTypeID.MX Then
                     d_Erp2015 = ErP2015_Diagonal_AC(m_TestInfoData_Density(i_temp).TestData(j).Power / 1000)
                     m_Eff_S_ErP2015_Curve.Points.AddXY(m_TestInfoData_Density(i_temp).TestData(j).AirFlow, d_Erp2015)
                     d_Erp2020 = ErP2020_Diagonal_AC(m_TestInfoData_Density(i_temp).TestData(j).Power / 1000, 60)
@@ -316,21 +316,21 @@ Partial Public Class Form_Curve
         d_MaxEffpa = t_tempdata.StPressure
         ' These are the same conditions as in the loop. When no branch matches, both targets stay
         ' 0 and the labels read 0.00%.
-        If m_FanInfo.BaseInfo.ProductType = 8 Then
+        If m_FanInfo.BaseInfo.ProductType = ProductTypeID.TT Then
             d_Erp2015 = ErP2015_Axial_AC(t_tempdata.Power / 1000)
             d_Erp2020 = ErP2020_Axial_AC(t_tempdata.Power / 1000)
-        ElseIf m_FanInfo.BaseInfo.Wheeltype = 1 Or m_FanInfo.BaseInfo.ProductType = 4 Then
+        ElseIf m_FanInfo.BaseInfo.Wheeltype = WheelTypeID.CX Or m_FanInfo.BaseInfo.ProductType = ProductTypeID.CXTJ Then
             d_Erp2015 = ErP2015_CentrF_AC(t_tempdata.Power / 1000)
             d_Erp2020 = ErP2020_CentrF_AC(t_tempdata.Power / 1000)
-        ElseIf m_FanInfo.BaseInfo.Wheeltype = 2 Or m_FanInfo.BaseInfo.ProductType = 2 Then
-            If m_FanInfo.BaseInfo.ProductType = 2 Or m_FanInfo.BaseInfo.ProductType = 6 Then
+        ElseIf m_FanInfo.BaseInfo.Wheeltype = WheelTypeID.CB Or m_FanInfo.BaseInfo.ProductType = ProductTypeID.CBT Then
+            If m_FanInfo.BaseInfo.ProductType = ProductTypeID.CBT Or m_FanInfo.BaseInfo.ProductType = ProductTypeID.TBT Then
                 d_Erp2015 = ErP2015_CentrB_AC(t_tempdata.Power / 1000)
                 d_Erp2020 = ErP2020_CentrB_AC(t_tempdata.Power / 1000)
             Else
                 d_Erp2015 = ErP2015_CentrBH_AC(t_tempdata.Power / 1000)
                 d_Erp2020 = ErP2020_CentrBH_AC(t_tempdata.Power / 1000)
             End If
-        ElseIf m_FanInfo.BaseInfo.ProductType = 9 Then
+        ElseIf m_FanInfo.BaseInfo.ProductType = ProductTypeID.MX Then
             d_Erp2015 = ErP2015_Diagonal_AC(t_tempdata.Power / 1000)
             d_Erp2020 = ErP2020_Diagonal_AC(t_tempdata.Power / 1000, 60)
         End If
