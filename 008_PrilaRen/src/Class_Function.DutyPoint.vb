@@ -193,7 +193,7 @@ Partial Public Class Class_Function
         Dim IArr(PointNum), PtArr(PointNum), UArr(PointNum), NArr(PointNum) As Double
         ' Result.Speed first carries the constant-speed check: the mean speed, or 0 when any point
         ' strays more than 2% from it. It is overwritten with the interpolated speed further down.
-        Result.Speed = GetSpeedConstant(MeasureData, 0.02)
+        Result.Speed = GetSpeedConstant(MeasureData, gc_SpeedTolerance)
         If Result.Speed = 0 Then
             Return 0
         End If
@@ -315,8 +315,8 @@ Partial Public Class Class_Function
     ''' 1.1 V returns 0. Reference 6.0 V at ratio 0.8 gives (6.0 - 1.1) × 0.8 + 1.1 = 5.02 V.
     ''' </summary>
     Public Shared Function DPCtrlVoltageCalc(ByVal RefVoltage As Double, ByVal SpeedRation As Double, ByVal RefSpeed As Integer) As Double
-        Dim MinVoltage As Double = 1.1
-        Dim MaxVoltage As Double = 9.5
+        Dim MinVoltage As Double = gc_ECMinControlVoltage
+        Dim MaxVoltage As Double = gc_ECMaxControlVoltage
         Dim RefIVoltage As Double = 0
         Dim DPCtrlVoltage As Double = 0
         RefIVoltage = RefVoltage
@@ -354,7 +354,7 @@ ByVal FanTestData() As Form_Curve.FanTestData, ByVal TestInfoData() As Class_MZP
             ElseIf DPPos >= 0 Then
                 ' Curves whose speed varies more than 2% are skipped, but GetIntersection has
                 ' already stored their crossing in QArray and PArray.
-                If GetSpeedConstant(TestInfoData(N), 0.02) = 0 Then     '转速不恒定的测试场景应该屏蔽
+                If GetSpeedConstant(TestInfoData(N), gc_SpeedTolerance) = 0 Then     '转速不恒定的测试场景应该屏蔽
                     Continue For
                 Else
                     If DPPos = 3 Then  '如果刚好有交点，则选取该场景为比对场景
@@ -377,7 +377,7 @@ ByVal FanTestData() As Form_Curve.FanTestData, ByVal TestInfoData() As Class_MZP
                             ' requested airflow. The previous curve needs its own speed check here
                             ' because it may have been skipped above. Example: crossings at 2100
                             ' and 1850 for 2000 m³/h give 100 against 150, so N - 1 wins.
-                            If QArray(N - 1) - Airflow < Airflow - QArray(N) And Not (GetSpeedConstant(TestInfoData(N - 1), 0.02) = 0) Then
+                            If QArray(N - 1) - Airflow < Airflow - QArray(N) And Not (GetSpeedConstant(TestInfoData(N - 1), gc_SpeedTolerance) = 0) Then
                                 BoundIndex = N - 1
                             Else
                                 BoundIndex = N
@@ -489,7 +489,7 @@ ByVal FanTestData() As Form_Curve.FanTestData, ByVal TestInfoData() As Class_MZP
         InterParas.CtrlVoltage = FanTestData(BoundIndex).CtrlVoltage
         ' The reference voltage is capped at 9.5 V before scaling, the same ceiling
         ' DPCtrlVoltageCalc applies.
-        If InterParas.CtrlVoltage > 9.5 Then InterParas.CtrlVoltage = 9.5
+        If InterParas.CtrlVoltage > gc_ECMaxControlVoltage Then InterParas.CtrlVoltage = gc_ECMaxControlVoltage
         Dim SpeedRation As Double
         Dim TempSpeedRatio As Integer
         ' Fan laws along the system curve: speed scales with the airflow ratio, pressure with its
@@ -537,9 +537,9 @@ ByVal FanTestData() As Form_Curve.FanTestData, ByVal TestInfoData() As Class_MZP
         ' DPCtrlVoltageCalc does not cap its output, so a ratio above 1 can pass 9.5 V: 9.5 V at
         ' ratio 1.2 gives about 11.2 V. A result below 1.1 V, including the 0 returned for a
         ' reference under 1.1 V, fails with DPParas already filled.
-        If DPParas.CtrlVoltage > 9.5 Then
-            DPParas.CtrlVoltage = 9.5
-        ElseIf DPParas.CtrlVoltage < 1.1 Then
+        If DPParas.CtrlVoltage > gc_ECMaxControlVoltage Then
+            DPParas.CtrlVoltage = gc_ECMaxControlVoltage
+        ElseIf DPParas.CtrlVoltage < gc_ECMinControlVoltage Then
             Return -1
         End If
         Return BoundIndex
