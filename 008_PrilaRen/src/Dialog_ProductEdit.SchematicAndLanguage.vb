@@ -75,7 +75,7 @@ Partial Public Class Dialog_ProductEdit
             ' stops at the first entry with this ID.
             If Not IsNothing(MyGlobal.g_Graph_Photo) Then
                 For i = 0 To MyGlobal.g_Graph_Photo.GetUpperBound(0)
-                    If MyGlobal.g_Graph_Photo(i).GraphID = CInt(myPhotoID) Then
+                    If MyGlobal.g_Graph_Photo(i).GraphID = myPhotoID Then
                         MyGlobal.g_Graph_Photo(i).GraphFile = myGraphFile
                         Exit For
                     End If
@@ -148,7 +148,7 @@ Partial Public Class Dialog_ProductEdit
 
             If Not IsNothing(MyGlobal.g_Graph_Drawing) Then
                 For i = 0 To MyGlobal.g_Graph_Drawing.GetUpperBound(0)
-                    If MyGlobal.g_Graph_Drawing(i).GraphID = CInt(myDrawingID) Then
+                    If MyGlobal.g_Graph_Drawing(i).GraphID = myDrawingID Then
                         MyGlobal.g_Graph_Drawing(i).GraphFile = myGraphFile
                         Exit For
                     End If
@@ -234,7 +234,7 @@ Partial Public Class Dialog_ProductEdit
 
             If Not IsNothing(MyGlobal.g_Graph_Wiring) Then
                 For i = 0 To MyGlobal.g_Graph_Wiring.GetUpperBound(0)
-                    If MyGlobal.g_Graph_Wiring(i).GraphID = CInt(myWiringID) Then
+                    If MyGlobal.g_Graph_Wiring(i).GraphID = myWiringID Then
                         MyGlobal.g_Graph_Wiring(i).GraphFile = myGraphFile
                         Exit For
                     End If
@@ -548,7 +548,7 @@ Partial Public Class Dialog_ProductEdit
 
             If Not IsNothing(MyGlobal.g_Graph_Schematic) Then
                 For i = 0 To MyGlobal.g_Graph_Schematic.GetUpperBound(0)
-                    If MyGlobal.g_Graph_Schematic(i).GraphID = CInt(mySchematicID) Then
+                    If MyGlobal.g_Graph_Schematic(i).GraphID = mySchematicID Then
                         MyGlobal.g_Graph_Schematic(i).GraphFile = myGraphFile
                         Exit For
                     End If

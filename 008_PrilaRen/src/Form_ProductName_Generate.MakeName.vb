@@ -136,7 +136,7 @@ Partial Public Class Form_ProductName_Generate
                     ' upper-cased.
                     DesignCodeStr = Format(CType(TextBox_DesignCode_AC.Text.Trim(), Integer), "00")
                 Else
-                    DesignCodeStr = CType(TextBox_DesignCode_AC.Text.Trim(), String).ToUpper
+                    DesignCodeStr = TextBox_DesignCode_AC.Text.Trim().ToUpper
                 End If
 
             End If
