@@ -112,12 +112,9 @@ Partial Public Class Class_Function
 
     Public Shared Function BGNoiseCorrection(ByVal MeasureNoise As Double, ByVal BackNoise As Double) As Double
 
-        Dim Results As Double
-
         ' Energy subtraction. Example: 90 measured and 84 background gives 88.7. MeasureNoise must
         ' exceed BackNoise: equal values give negative infinity and lower values give NaN.
-        Results = 10 * Math.Log10((10 ^ (0.1 * MeasureNoise)) - (10 ^ (0.1 * BackNoise)))
-        Return Results
+        Return 10 * Math.Log10((10 ^ (0.1 * MeasureNoise)) - (10 ^ (0.1 * BackNoise)))
 
     End Function
 

@@ -89,9 +89,7 @@ Partial Public Class Class_Function
 
 
     Public Shared Function GetHostName() As String
-        Dim MyComputerName As String
-        MyComputerName = Dns.GetHostName
-        Return MyComputerName
+        Return Dns.GetHostName
     End Function
 
     Public Shared Function GetHostIP() As String

@@ -318,15 +318,13 @@ Partial Public Class Class_Function
         Dim MinVoltage As Double = gc_ECMinControlVoltage
         Dim MaxVoltage As Double = gc_ECMaxControlVoltage
         Dim RefIVoltage As Double = 0
-        Dim DPCtrlVoltage As Double = 0
         RefIVoltage = RefVoltage
         If RefVoltage < MinVoltage Then
             Return 0
         ElseIf RefVoltage > MaxVoltage Then
             RefIVoltage = MaxVoltage
         End If
-        DPCtrlVoltage = (RefIVoltage - MinVoltage) * SpeedRation + MinVoltage
-        Return DPCtrlVoltage
+        Return (RefIVoltage - MinVoltage) * SpeedRation + MinVoltage
     End Function
 
     ''' <summary>
@@ -550,10 +548,8 @@ ByVal FanTestData() As Form_Curve.FanTestData, ByVal TestInfoData() As Class_MZP
         Dim F2 As Double = 107.7  '分母上的第一个根式项的频率项
         Dim F3 As Double = 737.9  '分母上的第二个根式项的频率项
         Dim F4 As Double = 12194  '分母上单独的频率项
-        Dim A_Value As Double
         ' Standard A-weighting curve with its four pole frequencies. Subtracting A_3dB adds 2 dB,
         ' so 1000 Hz comes out near 0 dB. f must be positive, because 0 gives the log of 0.
-        A_Value = 20 * Math.Log10(F4 ^ 2 * f ^ 4 / ((f ^ 2 + F1 ^ 2) * (f ^ 2 + F2 ^ 2) ^ 0.5 * (f ^ 2 + F3 ^ 2) ^ 0.5 * (f ^ 2 + F4 ^ 2))) - A_3dB
-        Return A_Value
+        Return 20 * Math.Log10(F4 ^ 2 * f ^ 4 / ((f ^ 2 + F1 ^ 2) * (f ^ 2 + F2 ^ 2) ^ 0.5 * (f ^ 2 + F3 ^ 2) ^ 0.5 * (f ^ 2 + F4 ^ 2))) - A_3dB
     End Function
 End Class

@@ -281,9 +281,7 @@ Partial Public Class Class_Function
     End Function
     Public Shared Function StrDecrypt(ByVal str As String) As String
 
-        Dim temp1 As String
-        temp1 = System.Text.Encoding.Default.GetString(Convert.FromBase64String(str))
-        Return temp1
+        Return System.Text.Encoding.Default.GetString(Convert.FromBase64String(str))
     End Function
 
     ''' <summary>
