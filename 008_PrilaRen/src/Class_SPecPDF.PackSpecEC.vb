@@ -76,7 +76,6 @@ Partial Public Class Class_SPecPDF
             ' their right edge lands at 600 - XPos. This mirrors the left margin; with XPos = 50,
             ' the right edge is at 550.
             If _m_fandata.ProductInfo.BaseInfo.Motortype = "AC" Then
-                Dim aaa As String = ""
                 If _m_fandata.ProductInfo.PhaseCount = 1 Then
                     ' A zero capacitance means no capacitor cell is shown, and the test ID cell
                     ' stretches across the row.
@@ -343,7 +342,6 @@ Partial Public Class Class_SPecPDF
 
         ' The rated voltage, current, power, speed and nameplate are always taken from the product
         ' data, even when a stored spec exists.
-        Dim Str As String = ""
         m_Values_PackSpec_EC.ECPackSpecTable.ProductName = ProductName
         m_Values_PackSpec_EC.SupplyVoltage = _m_fandata.ProductInfo.PhaseName & "AC"
         m_Values_PackSpec_EC.Nvoltage = _m_fandata.ProductInfo.BaseInfo.Voltage & " VAC"
@@ -470,7 +468,6 @@ Partial Public Class Class_SPecPDF
         Dim Rows As Integer
         Dim PosX3 As Double
         Dim PosY3 As Integer
-        Dim Str As String = ""
 
         '页面大小，12pt,A4,纸张高度840，宽度595
         QP.SetPageSize("A4 Landscape")
