@@ -18,7 +18,7 @@ Partial Public Class Class_SPecPDF
     Private Sub TestReport_AddTestData(ByRef XPos As Double, ByRef YPos As Double)
 
         Dim i, j, k As Integer
-        Dim ss As String = ""
+        Dim ResultInfo As String = ""
         Dim mClass_MZProduct As Class_MZProduct = New Class_MZProduct
         Dim TestIDs(0) As String
         Dim tmpData()() As TestData
@@ -30,7 +30,7 @@ Partial Public Class Class_SPecPDF
         Dim DataStr As String = ""
         ' Tests come back sorted by speed, so blocks and line colours follow that order. The
         ' returned count sizes every per-test array below.
-        TestNum = mClass_MZProduct.GetTestIDByName_SortBySpeed(_m_fandata.ProductInfo.BaseInfo.ProductName, TestIDs, ss)
+        TestNum = mClass_MZProduct.GetTestIDByName_SortBySpeed(_m_fandata.ProductInfo.BaseInfo.ProductName, TestIDs, ResultInfo)
         If TestNum <= 0 Then
             MsgBox(LangConv("Class_SPecPDF", "0362", "")) '"还没有输入测试数据！")
             Exit Sub
@@ -43,8 +43,8 @@ Partial Public Class Class_SPecPDF
         ' All tests are loaded and checked before anything is drawn. A missing test, or one with
         ' no points, aborts with a message and leaves the page untouched.
         For i = 0 To TestNum - 1
-            mClass_MZProduct.GetTestInfoByID(TestIDs(i), TestInfos(i), ss)
-            DataCount(i) = mClass_MZProduct.GetTestDataByTestID(TestInfos(i).TestID, _m_fandata.ProductInfo.BaseInfo.ProductType, tmpData(i), ss)
+            mClass_MZProduct.GetTestInfoByID(TestIDs(i), TestInfos(i), ResultInfo)
+            DataCount(i) = mClass_MZProduct.GetTestDataByTestID(TestInfos(i).TestID, _m_fandata.ProductInfo.BaseInfo.ProductType, tmpData(i), ResultInfo)
 
             If DataCount(i) <= 0 Then
                 MsgBox(LangConv("Class_SPecPDF", "0363", "") & TestInfos(i).TestID) '"没有找到测试数据，测试_id= ")

@@ -16,7 +16,7 @@ Partial Public Class Class_SPecPDF
 
         StartX = StartPoint.X
         StartY = StartPoint.Y
-        Dim iTem As String = ""
+        Dim CellText As String = ""
 
         ' The two columns split width - 5 in the ratio 1:4, and the 5-point gap between them
         ' restores the full width. For example, width 500 gives 99 + 5 + 396 = 500.
@@ -56,16 +56,16 @@ Partial Public Class Class_SPecPDF
                 QP.SetFillColor(0.9, 0.9, 0.9)
             End If
 
-            iTem = Split(contentAry(i), vbTab)(0)
-            AddSubsettedFont(iTem, 0, "")
+            CellText = Split(contentAry(i), vbTab)(0)
+            AddSubsettedFont(CellText, 0, "")
             QP.DrawBox(StartX, StartY, aryLeftWidth, rowHight, 1)
-            QP.FitTextBox(StartX + 1, StartY, aryLeftWidth, rowHight, iTem, 0)
+            QP.FitTextBox(StartX + 1, StartY, aryLeftWidth, rowHight, CellText, 0)
             QP.DrawBox(StartX + aryLeftWidth + 5, StartY, aryRightWidth, rowHight, 1)
             ' A line without a tab fills only the left cell; its right box is drawn empty.
             If Split(contentAry(i), vbTab).Length > 1 Then
-                iTem = Split(contentAry(i), vbTab)(1)
-                AddSubsettedFont(iTem, 0, "")
-                QP.FitTextBox(StartX + aryLeftWidth + 5, StartY, aryRightWidth, rowHight, iTem, 0)
+                CellText = Split(contentAry(i), vbTab)(1)
+                AddSubsettedFont(CellText, 0, "")
+                QP.FitTextBox(StartX + aryLeftWidth + 5, StartY, aryRightWidth, rowHight, CellText, 0)
             End If
 
 

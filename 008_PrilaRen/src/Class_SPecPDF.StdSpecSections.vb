@@ -327,14 +327,14 @@ Partial Public Class Class_SPecPDF
         Dim TitleStart As Double
         Dim ValueStart As Double
         Dim StartY As Double
-        Dim teststr As String
+        Dim CellText As String
 
         ContentPageStart = m_StdPageContentStart.X          '小于的部分全部用不到
         ContentPageEnd = m_StdPageContentEnd.X
         TitleStart = StartPoint.X
         StartY = StartPoint.Y
         ValueStart = TitleStart
-        teststr = ""
+        CellText = ""
 
         '计算实际列宽
         Col1Width = (m_StdPageMaxWidth - RowBorderSize) / 5
@@ -374,17 +374,17 @@ Partial Public Class Class_SPecPDF
             ' Each line is split at ":": text before the first colon goes in the label column, and
             ' text between the first and second colon goes in the value column. A line without a
             ' colon still gets an empty value box.
-            teststr = Split(ContentPara(i), ":")(0)
-            AddSubsettedFont(teststr, 0, "")                        '必须加，否则不知道字体在何处或者不能正确剪切
-            QP.FitTextBox(ValueStart + 1, StartY, Col1Width - 1, TitleHeight, teststr, 0)
+            CellText = Split(ContentPara(i), ":")(0)
+            AddSubsettedFont(CellText, 0, "")                        '必须加，否则不知道字体在何处或者不能正确剪切
+            QP.FitTextBox(ValueStart + 1, StartY, Col1Width - 1, TitleHeight, CellText, 0)
 
             QP.SetFillColor(0.9, 0.9, 0.9)
             QP.DrawBox(ValueStart + Col1Width + RowBorderSize, StartY, Col2Width, TitleHeight, 1)
 
             If Split(ContentPara(i), ":").Length > 1 Then
-                teststr = Split(ContentPara(i), ":")(1)
-                AddSubsettedFont(teststr, 0, "")                        '必须加，否则不知道字体在何处或者不能正确剪切
-                QP.FitTextBox(ValueStart + Col1Width + RowBorderSize + 1, StartY, Col2Width - 1, TitleHeight, teststr, 0)
+                CellText = Split(ContentPara(i), ":")(1)
+                AddSubsettedFont(CellText, 0, "")                        '必须加，否则不知道字体在何处或者不能正确剪切
+                QP.FitTextBox(ValueStart + Col1Width + RowBorderSize + 1, StartY, Col2Width - 1, TitleHeight, CellText, 0)
             End If
 
             ' Boxes are 20 high and rows advance 21, leaving a 1-unit line between rows.
@@ -415,14 +415,14 @@ Partial Public Class Class_SPecPDF
         Dim TitleStart As Double
         Dim ValueStart As Double
         Dim StartY As Double
-        Dim teststr As String
+        Dim CellText As String
 
         ContentPageStart = m_StdPageContentStart.X          '小于的部分全部用不到
         ContentPageEnd = m_StdPageContentEnd.X
         TitleStart = StartPoint.X
         StartY = StartPoint.Y
         ValueStart = TitleStart
-        teststr = ""
+        CellText = ""
 
         '计算实际列宽
         Col1Width = (m_StdPageMaxWidth - RowBorderSize) / 5
@@ -455,17 +455,17 @@ Partial Public Class Class_SPecPDF
 
             QP.SetFillColor(0.8, 0.8, 0.8)
             QP.DrawBox(ValueStart, StartY, Col1Width, TitleHeight, 1)           '双色填充后添加文字
-            teststr = Split(ContentPara(i), ":")(0)
-            AddSubsettedFont(teststr, 0, "")                        '必须加，否则不知道字体在何处或者不能正确剪切
-            QP.FitTextBox(ValueStart + 1, StartY, Col1Width, TitleHeight, teststr, 0)
+            CellText = Split(ContentPara(i), ":")(0)
+            AddSubsettedFont(CellText, 0, "")                        '必须加，否则不知道字体在何处或者不能正确剪切
+            QP.FitTextBox(ValueStart + 1, StartY, Col1Width, TitleHeight, CellText, 0)
 
             QP.SetFillColor(0.9, 0.9, 0.9)
             QP.DrawBox(ValueStart + Col1Width + RowBorderSize, StartY, Col2Width, TitleHeight, 1)
 
             If Split(ContentPara(i), ":").Length > 1 Then
-                teststr = Split(ContentPara(i), ":")(1)
-                AddSubsettedFont(teststr, 0, "")                        '必须加，否则不知道字体在何处或者不能正确剪切
-                QP.FitTextBox(ValueStart + Col1Width + RowBorderSize, StartY, Col2Width, TitleHeight, teststr, 0)
+                CellText = Split(ContentPara(i), ":")(1)
+                AddSubsettedFont(CellText, 0, "")                        '必须加，否则不知道字体在何处或者不能正确剪切
+                QP.FitTextBox(ValueStart + Col1Width + RowBorderSize, StartY, Col2Width, TitleHeight, CellText, 0)
             End If
 
             StartY = StartY + 1                         '行之间间隔一个行分号，而不是5
@@ -495,14 +495,14 @@ Partial Public Class Class_SPecPDF
         Dim TitleStart As Double
         Dim ValueStart As Double
         Dim StartY As Double
-        Dim teststr As String
+        Dim CellText As String
 
         ContentPageStart = m_StdPageContentStart.X          '小于的部分全部用不到
         ContentPageEnd = m_StdPageContentEnd.X
         TitleStart = StartPoint.X
         StartY = StartPoint.Y
         ValueStart = TitleStart
-        teststr = ""
+        CellText = ""
 
         '计算实际列宽
         Col1Width = (m_StdPageMaxWidth - RowBorderSize) / 5
@@ -535,17 +535,17 @@ Partial Public Class Class_SPecPDF
 
             QP.SetFillColor(0.8, 0.8, 0.8)
             QP.DrawBox(ValueStart, StartY, Col1Width, TitleHeight, 1)           '双色填充后添加文字
-            teststr = Split(ContentPara(i), ":")(0)
-            AddSubsettedFont(teststr, 0, "")                        '必须加，否则不知道字体在何处或者不能正确剪切
-            QP.FitTextBox(ValueStart + 1, StartY, Col1Width, TitleHeight, teststr, 0)
+            CellText = Split(ContentPara(i), ":")(0)
+            AddSubsettedFont(CellText, 0, "")                        '必须加，否则不知道字体在何处或者不能正确剪切
+            QP.FitTextBox(ValueStart + 1, StartY, Col1Width, TitleHeight, CellText, 0)
 
             QP.SetFillColor(0.9, 0.9, 0.9)
             QP.DrawBox(ValueStart + Col1Width + RowBorderSize, StartY, Col2Width, TitleHeight, 1)
 
             If Split(ContentPara(i), ":").Length > 1 Then
-                teststr = Split(ContentPara(i), ":")(1)
-                AddSubsettedFont(teststr, 0, "")                        '必须加，否则不知道字体在何处或者不能正确剪切
-                QP.FitTextBox(ValueStart + Col1Width + RowBorderSize, StartY, Col2Width, TitleHeight, teststr, 0)
+                CellText = Split(ContentPara(i), ":")(1)
+                AddSubsettedFont(CellText, 0, "")                        '必须加，否则不知道字体在何处或者不能正确剪切
+                QP.FitTextBox(ValueStart + Col1Width + RowBorderSize, StartY, Col2Width, TitleHeight, CellText, 0)
             End If
 
             StartY = StartY + 1                         '行之间间隔一个行分号，而不是5
@@ -571,14 +571,14 @@ Partial Public Class Class_SPecPDF
         Dim TitleStart As Double
         Dim ValueStart As Double
         Dim StartY As Double
-        Dim teststr As String
+        Dim CellText As String
 
         ContentPageStart = m_StdPageContentStart.X          '小于的部分全部用不到
         ContentPageEnd = m_StdPageContentEnd.X
         TitleStart = StartPoint.X
         StartY = StartPoint.Y
         ValueStart = TitleStart
-        teststr = ""
+        CellText = ""
 
         '计算实际列宽
         Col1Width = (m_StdPageMaxWidth - RowBorderSize) * 2 / 5
@@ -611,17 +611,17 @@ Partial Public Class Class_SPecPDF
 
             QP.SetFillColor(0.8, 0.8, 0.8)
             QP.DrawBox(ValueStart, StartY, Col1Width, TitleHeight, 1)           '双色填充后添加文字
-            teststr = Split(ContentPara(i), ":")(0)
-            AddSubsettedFont(teststr, 0, "")                        '必须加，否则不知道字体在何处或者不能正确剪切
-            QP.FitTextBox(ValueStart + 1, StartY, Col1Width, TitleHeight, teststr, 0)
+            CellText = Split(ContentPara(i), ":")(0)
+            AddSubsettedFont(CellText, 0, "")                        '必须加，否则不知道字体在何处或者不能正确剪切
+            QP.FitTextBox(ValueStart + 1, StartY, Col1Width, TitleHeight, CellText, 0)
 
             QP.SetFillColor(0.9, 0.9, 0.9)
             QP.DrawBox(ValueStart + Col1Width + RowBorderSize, StartY, Col2Width, TitleHeight, 1)
 
             If Split(ContentPara(i), ":").Length > 1 Then
-                teststr = Split(ContentPara(i), ":")(1)
-                AddSubsettedFont(teststr, 0, "")                        '必须加，否则不知道字体在何处或者不能正确剪切
-                QP.FitTextBox(ValueStart + Col1Width + RowBorderSize, StartY, Col2Width, TitleHeight, teststr, 0)
+                CellText = Split(ContentPara(i), ":")(1)
+                AddSubsettedFont(CellText, 0, "")                        '必须加，否则不知道字体在何处或者不能正确剪切
+                QP.FitTextBox(ValueStart + Col1Width + RowBorderSize, StartY, Col2Width, TitleHeight, CellText, 0)
             End If
 
             StartY = StartY + 1                         '行之间间隔一个行分号，而不是5
@@ -741,7 +741,7 @@ Partial Public Class Class_SPecPDF
         Dim TitleStart As Double
         Dim ValueStart As Double
         Dim StartY As Double
-        Dim teststr As String
+        Dim CellText As String
         Dim ContentArray() As String   '用这个数组进行拆分
         Dim ColCount As Integer        '有几列
         Dim ColorCount As Integer = 0  '第几个颜色
@@ -757,7 +757,7 @@ Partial Public Class Class_SPecPDF
         TitleStart = StartPoint.X
         StartY = StartPoint.Y
         ValueStart = TitleStart
-        teststr = ""
+        CellText = ""
         RowCount = 0
         StartX = StartPoint.X
 
