@@ -14,8 +14,8 @@ Partial Public Class Class_MZProduct
     Class_Function.WriteLog(System.Reflection.MethodBase.GetCurrentMethod().Name)
 
     Dim strMsg As String '存放错误信息
-    Dim tmp As StringBuilder
-    Dim tmp_tmp As StringBuilder
+    Dim Answer As StringBuilder
+    Dim MemoText As StringBuilder
     Dim ProgInfo As StringBuilder
     Dim ErrMsg As StringBuilder
     Dim SQLstring As String
@@ -26,8 +26,8 @@ Partial Public Class Class_MZProduct
 
 
     ' The capacity sets the size of the text buffer that the native call fills.
-    tmp = New StringBuilder(10000)
-    tmp_tmp = New StringBuilder(4000)
+    Answer = New StringBuilder(10000)
+    MemoText = New StringBuilder(4000)
     ErrMsg = New StringBuilder(4000)
     ProgInfo = New StringBuilder(4000)
     SQLstring = ""
@@ -45,13 +45,13 @@ Partial Public Class Class_MZProduct
     & "[MotorStruct][MotorName][CreateDate][LastModified][ChangeLog][WiringID_EN][ImpellerDiameter][KValue][SFPClass][Application][ProductID]"
     Try
       '查询be 返回风机的基本和拓展信息
-      Ret = GET_PRODUCT_INFO(ProductName, SearchFields, tmp, ErrMsg)
+      Ret = GET_PRODUCT_INFO(ProductName, SearchFields, Answer, ErrMsg)
 
       ' The caller gets GET_PRODUCT_INFO's own count even when the memo query fails afterwards. In
       ' that case ResultInfo holds the memo error while the return value is still positive.
       n = Ret
       If Ret > 0 Then
-        ByRefStrArray = Split(tmp.ToString, ";")
+        ByRefStrArray = Split(Answer.ToString, ";")
         i = 0
         Dim tmpstr() As String
         ' Only the first ";"-separated record is read. Its "#"-separated fields are taken by
@@ -184,9 +184,9 @@ Partial Public Class Class_MZProduct
         ResultProduct.ProductID = Val(tmpstr(i))
 
         ' The quotes in the name are doubled so it fits inside the quoted SQL literal.
-        Ret = EXEC_CMD(3, "select [memo] from FanInfo where [ProductName]='" & Replace(ProductName, "'", "''") & "'", tmp_tmp, ErrMsg)
+        Ret = EXEC_CMD(3, "select [memo] from FanInfo where [ProductName]='" & Replace(ProductName, "'", "''") & "'", MemoText, ErrMsg)
         If Ret >= 0 Then '有可能成功返回空值，所以返回值0也是正常的
-          ResultProduct.Memo = tmp_tmp.ToString
+          ResultProduct.Memo = MemoText.ToString
         Else
           ResultInfo = ErrMsg.ToString
           ResultProduct.Memo = ""
@@ -223,8 +223,8 @@ Partial Public Class Class_MZProduct
     Class_Function.WriteLog(System.Reflection.MethodBase.GetCurrentMethod().Name)
 
     Dim strMsg As String '存放错误信息
-    Dim tmp As StringBuilder
-    Dim tmp_tmp As StringBuilder
+    Dim Answer As StringBuilder
+    Dim MemoText As StringBuilder
     Dim ProgInfo As StringBuilder
     Dim ErrMsg As StringBuilder
     Dim SQLstring As String
@@ -236,8 +236,8 @@ Partial Public Class Class_MZProduct
 
     ' The same parsing as GetProductBaseInfoByName, except that the fields go into
     ' ResultProduct.BaseInfo. Keep the field order of the two methods identical.
-    tmp = New StringBuilder(10000)
-    tmp_tmp = New StringBuilder(4000)
+    Answer = New StringBuilder(10000)
+    MemoText = New StringBuilder(4000)
     ErrMsg = New StringBuilder(4000)
     ProgInfo = New StringBuilder(4000)
     SQLstring = ""
@@ -251,11 +251,11 @@ Partial Public Class Class_MZProduct
     & "[MotorStruct][MotorName][CreateDate][LastModified][ChangeLog][WiringID_EN][ImpellerDiameter][KValue][SFPClass][Application][ProductID]"
     Try
       '查询be 返回风机的基本和拓展信息
-      Ret = GET_PRODUCT_INFO(ProductName, SearchFields, tmp, ErrMsg)
+      Ret = GET_PRODUCT_INFO(ProductName, SearchFields, Answer, ErrMsg)
 
       n = Ret
       If Ret > 0 Then
-        ByRefStrArray = Split(tmp.ToString, ";")
+        ByRefStrArray = Split(Answer.ToString, ";")
         i = 0
         Dim tmpstr() As String
         tmpstr = Split(ByRefStrArray(0), "#")
@@ -383,9 +383,9 @@ Partial Public Class Class_MZProduct
         i = i + 1
         ResultProduct.BaseInfo.ProductID = Val(tmpstr(i))
 
-        Ret = EXEC_CMD(3, "select [memo] from FanInfo where [ProductName]='" & Replace(ProductName, "'", "''") & "'", tmp_tmp, ErrMsg)
+        Ret = EXEC_CMD(3, "select [memo] from FanInfo where [ProductName]='" & Replace(ProductName, "'", "''") & "'", MemoText, ErrMsg)
         If Ret >= 0 Then '有可能成功返回空值，所以返回值0也是正常的
-          ResultProduct.BaseInfo.Memo = tmp_tmp.ToString
+          ResultProduct.BaseInfo.Memo = MemoText.ToString
         Else
           ResultInfo = ErrMsg.ToString
           ResultProduct.BaseInfo.Memo = ""
@@ -399,22 +399,22 @@ Partial Public Class Class_MZProduct
       End If
 
       '取出其他信息
-      EXEC_CMD(GetData, "select [Phase] from PowerSupplyType where [TypeID]='" & ResultProduct.BaseInfo.Phase & "'", tmp, ErrMsg)
-      ByRefStrArray = Split(tmp.ToString, ";")
+      EXEC_CMD(GetData, "select [Phase] from PowerSupplyType where [TypeID]='" & ResultProduct.BaseInfo.Phase & "'", Answer, ErrMsg)
+      ByRefStrArray = Split(Answer.ToString, ";")
       ResultProduct.PhaseCount = ByRefStrArray(0)
 
 
       ''查询接线方式  出线方式  是否匹配 
       '********************************************** v4.1
       SearchFields = "select [Connection],[CableExit],[IsChecked],[BaseType] from FanExtInfo where [ProductName]='" & Replace(ProductName, "'", "''") & "'"
-      Ret = EXEC_CMD(GetData, SearchFields, tmp, ErrMsg)
+      Ret = EXEC_CMD(GetData, SearchFields, Answer, ErrMsg)
 
       '********************************************** v4.1
 
       If Ret > 0 Then
         ' Split only on "#": the result is read as one row of four fields in the order of the
         ' select list.
-        ByRefStrArray = Split(tmp.ToString, "#")
+        ByRefStrArray = Split(Answer.ToString, "#")
         ResultProduct.Connection = ByRefStrArray(0)
         ResultProduct.CableExit = Val(ByRefStrArray(1))
         ResultProduct.IsChecked = Val(ByRefStrArray(2))
@@ -453,8 +453,8 @@ Partial Public Class Class_MZProduct
       '特殊处理 NamePlateID
       If (ResultProduct.BaseInfo.Motortype = "EC" Or ResultProduct.BaseInfo.Motortype = "DC") And ResultProduct.BaseInfo.NamePlateID = 0 Then
         SearchFields = "select [NamePlateID] from ECPackSpec where [ProductName]='" & Replace(ResultProduct.BaseInfo.ProductName, "'", "''") & "'"
-        If EXEC_CMD(GetData, SearchFields, tmp, ErrMsg) > 0 Then
-          ResultProduct.BaseInfo.NamePlateID = tmp.ToString()
+        If EXEC_CMD(GetData, SearchFields, Answer, ErrMsg) > 0 Then
+          ResultProduct.BaseInfo.NamePlateID = Answer.ToString()
         End If
       End If
       ResultProduct.NamePlate = GetGraphByID(5, ResultProduct.BaseInfo.NamePlateID)
@@ -484,7 +484,7 @@ CONT:
 
     Class_Function.WriteLog(System.Reflection.MethodBase.GetCurrentMethod().Name)
 
-    Dim tmp As StringBuilder
+    Dim Answer As StringBuilder
     Dim ErrMsg As StringBuilder
     Dim TestDataArray() As String
     Dim SingleTestDataArray() As String
@@ -492,15 +492,15 @@ CONT:
     Dim TestFieldList As StringBuilder
     Dim i As Integer
 
-    tmp = New StringBuilder(10000)
+    Answer = New StringBuilder(10000)
     TestFieldList = New StringBuilder(4000)
     ErrMsg = New StringBuilder(4000)
     ' Each ";"-separated record is one test. Its 30 "#"-separated fields are TestID at index 0,
     ' the items listed below at 1 to 11, sound power at 12 to 20 and sound pressure at 21 to 29.
     ' There is no Try here, so a short record throws to the caller.
-    Ret = GET_PRODUCT_TESTINFO(ProductName, tmp, ErrMsg)
+    Ret = GET_PRODUCT_TESTINFO(ProductName, Answer, ErrMsg)
     If Ret > 0 Then
-      TestDataArray = Split(tmp.ToString, ";")
+      TestDataArray = Split(Answer.ToString, ";")
 
       ' The array gets one entry per test record; for example, 3 records give indices 0 to 2. When
       ' Ret is 0 or less, the caller's array is left as passed in.
