@@ -26,39 +26,39 @@ Public Class Form_Maintain
         Dim SQL As String = ""
         Dim ret As Integer
         Dim DelRet As Integer
-        Dim OutBuf1 As Text.StringBuilder = New Text.StringBuilder(4000000)
-        Dim BUF1 As Text.StringBuilder = New Text.StringBuilder(4000)
+        Dim Answer As Text.StringBuilder = New Text.StringBuilder(4000000)
+        Dim ErrInfo As Text.StringBuilder = New Text.StringBuilder(4000)
         Dim TestTable As String
-        Dim Part1 As String
-        Dim Part2 As String
+        Dim LogText As String
+        Dim TestID As String
         Dim TestIDList As String()
         Dim FanModel As String
 
         SQL = "select [ProductName],[TestID] from TestInfo where [ProductName] Not in(select ProductName from faninfo)"
-        ret = Class_MZProduct.EXEC_CMD(GetData, SQL, OutBuf1, BUF1)
+        ret = Class_MZProduct.EXEC_CMD(GetData, SQL, Answer, ErrInfo)
         If ret > 0 Then
             Cursor = g_WaitCursor
-            TestTable = OutBuf1.ToString
+            TestTable = Answer.ToString
             ' Each entry is expected as name#testid, and an entry without '#' makes the (1) index
             ' throw.
-            TestIDList = Split(OutBuf1.ToString, ";", -1)
+            TestIDList = Split(Answer.ToString, ";", -1)
             For i = 0 To TestIDList.GetUpperBound(0)
                 ' Lets the window repaint between deletes.
                 Application.DoEvents()
                 FanModel = Split(TestIDList(i), "#", -1)(0)
-                Part2 = Split(TestIDList(i), "#", -1)(1)
+                TestID = Split(TestIDList(i), "#", -1)(1)
                 ' Quotes are doubled so a value such as A'1 stays inside the literal as 'A''1'.
                 SQL = "delete from TestInfo where [ProductName]='" & Replace(FanModel, "'", "''") & "'"
-                DelRet = Class_MZProduct.EXEC_CMD(1, SQL, OutBuf1, BUF1)
+                DelRet = Class_MZProduct.EXEC_CMD(1, SQL, Answer, ErrInfo)
 
-                SQL = "delete from TestData where [TestID]='" & Replace(Part2, "'", "''") & "'"
-                DelRet = Class_MZProduct.EXEC_CMD(1, SQL, OutBuf1, BUF1)
+                SQL = "delete from TestData where [TestID]='" & Replace(TestID, "'", "''") & "'"
+                DelRet = Class_MZProduct.EXEC_CMD(1, SQL, Answer, ErrInfo)
             Next
             ' The count reported is the row count from the select, not from the deletes.
-            Part1 = "成功清除未登录产品型号关联测试数据" & ret & "条"
-            m_MzFan.WriteDBLog(Part1)
+            LogText = "成功清除未登录产品型号关联测试数据" & ret & "条"
+            m_MzFan.WriteDBLog(LogText)
             Cursor = DefaultCursor
-            MsgBox(Part1 & vbCrLf & "(" & TestTable & ")")
+            MsgBox(LogText & vbCrLf & "(" & TestTable & ")")
         Else
             MsgBox("很干净，已经不需要再清理了！")
         End If
@@ -126,22 +126,22 @@ Public Class Form_Maintain
     ''' m_VacuumResult for RunWorkerCompleted.
     ''' </summary>
     Private Sub BackgroundWorker_Vacuum_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker_Vacuum.DoWork
-        Dim OutBuf2 As Text.StringBuilder = New Text.StringBuilder(4000)
-        Dim OutBuf1 As Text.StringBuilder = New Text.StringBuilder(4000)
-        m_VacuumResult = Class_MZProduct.EXEC_CMD(1, "VACUUM", OutBuf2, OutBuf1)
+        Dim Answer As Text.StringBuilder = New Text.StringBuilder(4000)
+        Dim ErrInfo As Text.StringBuilder = New Text.StringBuilder(4000)
+        m_VacuumResult = Class_MZProduct.EXEC_CMD(1, "VACUUM", Answer, ErrInfo)
     End Sub
 
     Private Sub BackgroundWorker_Vacuum_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker_Vacuum.RunWorkerCompleted
-        Dim m_NewSize As Long
+        Dim NewSize As Long
 
         ' A negative return from EXEC_CMD means the vacuum failed.
         If m_VacuumResult < 0 Then
             Label_hint.Text = "优化失败！！！"
         Else
             Dim TempFile As IO.FileInfo = New IO.FileInfo(g_CurrentDBName)
-            m_NewSize = TempFile.Length
-            Label_hint.Text = "数据文件优化结束，原数据文件大小：" & m_OldSize & "字节，优化后数据文件大小：" & m_NewSize & "字节"
-            m_MzFan.WriteDBLog("成功执行了一次数据文件优化操作，" & m_OldSize & "字节 -> " & m_NewSize & "字节")
+            NewSize = TempFile.Length
+            Label_hint.Text = "数据文件优化结束，原数据文件大小：" & m_OldSize & "字节，优化后数据文件大小：" & NewSize & "字节"
+            m_MzFan.WriteDBLog("成功执行了一次数据文件优化操作，" & m_OldSize & "字节 -> " & NewSize & "字节")
         End If
 
         ' The timer stops and the form is re-enabled on both success and failure.
