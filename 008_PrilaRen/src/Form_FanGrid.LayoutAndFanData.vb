@@ -413,10 +413,10 @@ Partial Public Class Form_FanGrid
     Private Function GetMaxAirflow(ByVal StPressure As Double, ByVal Data() As Class_MZProduct.TestInfoData) As Double
         Dim Airflow() As Double
         Dim StPressureArr() As Double
-        Dim m_test As Class_MZProduct.TestInfoData
-        Dim m_data As Class_MZProduct.TestData
+        Dim SwapCurve As Class_MZProduct.TestInfoData
+        Dim SwapPoint As Class_MZProduct.TestData
         Dim MaxAirflow As Double
-        Dim m_flag As Boolean
+        Dim Swapped As Boolean
         Dim i, j As Integer
 
         ' Data is passed ByVal, but that copies only the array reference, so this sort reorders
@@ -424,31 +424,31 @@ Partial Public Class Form_FanGrid
         ' first, and only Data(0), the highest-voltage curve, is used below. A pass with no swap
         ' ends the sort early.
         For i = 1 To Data.GetUpperBound(0)  '按照控制电压由大到小排列Data
-            m_flag = False
+            Swapped = False
             For j = 0 To Data.GetUpperBound(0) - i
                 If Val(Data(j).TestInfo.Connection) < Val(Data(j + 1).TestInfo.Connection) Then
-                    m_test = Data(j)
+                    SwapCurve = Data(j)
                     Data(j) = Data(j + 1)
-                    Data(j + 1) = m_test
-                    m_flag = True
+                    Data(j + 1) = SwapCurve
+                    Swapped = True
                 End If
             Next
-            If m_flag = False Then Exit For
+            If Swapped = False Then Exit For
         Next
 
         ' The points must be in ascending static pressure, so that the first and last entries of
         ' StPressureArr are the tested minimum and maximum for the range check.
         For i = 1 To Data(0).TestData.GetUpperBound(0) '按照传入静压大小顺序排列Data.TestData
-            m_flag = False
+            Swapped = False
             For j = 0 To Data(0).TestData.GetUpperBound(0) - i
                 If Data(0).TestData(j).StPressure > Data(0).TestData(j + 1).StPressure Then
-                    m_data = Data(0).TestData(j)
+                    SwapPoint = Data(0).TestData(j)
                     Data(0).TestData(j) = Data(0).TestData(j + 1)
-                    Data(0).TestData(j + 1) = m_data
-                    m_flag = True
+                    Data(0).TestData(j + 1) = SwapPoint
+                    Swapped = True
                 End If
             Next
-            If m_flag = False Then Exit For
+            If Swapped = False Then Exit For
         Next
 
         ReDim Airflow(Data(0).TestData.Length - 1), StPressureArr(Data(0).TestData.Length - 1)
@@ -465,16 +465,16 @@ Partial Public Class Form_FanGrid
         ' The same points are sorted again by static pressure, this time descending. The caller's
         ' Data(0).TestData is left in that order, not in its incoming order.
         For i = 1 To Data(0).TestData.GetUpperBound(0)     '按照传入静压大小顺序排列Data.TestData
-            m_flag = False
+            Swapped = False
             For j = 0 To Data(0).TestData.GetUpperBound(0) - i
                 If Data(0).TestData(j).StPressure < Data(0).TestData(j + 1).StPressure Then
-                    m_data = Data(0).TestData(j)
+                    SwapPoint = Data(0).TestData(j)
                     Data(0).TestData(j) = Data(0).TestData(j + 1)
-                    Data(0).TestData(j + 1) = m_data
-                    m_flag = True
+                    Data(0).TestData(j + 1) = SwapPoint
+                    Swapped = True
                 End If
             Next
-            If m_flag = False Then Exit For
+            If Swapped = False Then Exit For
         Next
 
         Return MaxAirflow

@@ -229,33 +229,33 @@ Partial Public Class Form_FanGrid
     ''' 3000 at the same static pressure.
     ''' </summary>
     Private Function CalcPerformanceData(ByVal TestData() As Class_MZProduct.TestData, ByVal FanCount As Integer) As Class_MZProduct.TestData()
-        Dim a() As Class_MZProduct.TestData
+        Dim GroupData() As Class_MZProduct.TestData
         Dim i As Integer
 
-        ReDim a(TestData.Length - 1)
+        ReDim GroupData(TestData.Length - 1)
 
         For i = 0 To TestData.Length - 1
-            a(i).AirFlow = FanCount * TestData(i).AirFlow
-            a(i).Current = FanCount * TestData(i).Current
-            a(i).DnPressure = TestData(i).DnPressure
-            a(i).Frequency = TestData(i).Frequency
-            a(i).NozzleSize = TestData(i).NozzleSize
-            a(i).Power = FanCount * TestData(i).Power
-            a(i).PressureDifference = TestData(i).PressureDifference
-            a(i).Speed = TestData(i).Speed
-            a(i).StPressure = TestData(i).StPressure
+            GroupData(i).AirFlow = FanCount * TestData(i).AirFlow
+            GroupData(i).Current = FanCount * TestData(i).Current
+            GroupData(i).DnPressure = TestData(i).DnPressure
+            GroupData(i).Frequency = TestData(i).Frequency
+            GroupData(i).NozzleSize = TestData(i).NozzleSize
+            GroupData(i).Power = FanCount * TestData(i).Power
+            GroupData(i).PressureDifference = TestData(i).PressureDifference
+            GroupData(i).Speed = TestData(i).Speed
+            GroupData(i).StPressure = TestData(i).StPressure
             ' The count prefix, such as "3_", keeps IDs of different group sizes apart.
-            a(i).TestDataID = FanCount & "_" & TestData(i).TestDataID
-            a(i).TestID = FanCount & "_" & TestData(i).TestID
-            a(i).TotalPressure = TestData(i).TotalPressure
-            a(i).Voltage = TestData(i).Voltage
+            GroupData(i).TestDataID = FanCount & "_" & TestData(i).TestDataID
+            GroupData(i).TestID = FanCount & "_" & TestData(i).TestID
+            GroupData(i).TotalPressure = TestData(i).TotalPressure
+            GroupData(i).Voltage = TestData(i).Voltage
             '2021.12.17
-            a(i).Lp_In = TestData(i).Lp_In
-            a(i).Lw_In = TestData(i).Lw_In
-            a(i).Lp_Out = TestData(i).Lp_Out
-            a(i).Lw_Out = TestData(i).Lw_Out
+            GroupData(i).Lp_In = TestData(i).Lp_In
+            GroupData(i).Lw_In = TestData(i).Lw_In
+            GroupData(i).Lp_Out = TestData(i).Lp_Out
+            GroupData(i).Lw_Out = TestData(i).Lw_Out
         Next
-        Return a
+        Return GroupData
     End Function
     ''' <summary>
     ''' Reads duty points from the grid into m_DPSet and returns how many were read. Returns 0 with
