@@ -97,7 +97,7 @@ Partial Public Class Main
         Dim sResult As New System.Text.StringBuilder(4000)
 
         Dim MsgString As String = "OK"
-        Dim st As String
+        Dim HintText As String
 
         If BGW_ReadData.IsBusy <> True Then
 
@@ -105,14 +105,14 @@ Partial Public Class Main
             ' mode unchanged.
             m_SelectingMode = 2
 
-            st = Class_LanguageString.LangConv("Main", "0086", "") & """" & TextBox_ProductName.Text & """"
+            HintText = Class_LanguageString.LangConv("Main", "0086", "") & """" & TextBox_ProductName.Text & """"
 
             ''Set result list
             ListView_result.Clear()
             SetResultListColumns()
             ''Set End
 
-            My.Forms.FanSelMain.BottomTip_Hint.Text = st
+            My.Forms.FanSelMain.BottomTip_Hint.Text = HintText
 
             Label_ResultInfo.Text = Class_LanguageString.LangConv("Main", "0082", "")
 
@@ -144,20 +144,20 @@ Partial Public Class Main
 
         Dim MsgString As String = "OK"
 
-        Dim st As String
+        Dim HintText As String
 
         If BGW_ReadData.IsBusy <> True Then
 
             m_SelectingMode = 3
 
-            st = "在备注中搜索:" & """" & TextBox_SearchInMemo.Text & """"
+            HintText = "在备注中搜索:" & """" & TextBox_SearchInMemo.Text & """"
 
             ''Set result list
             ListView_result.Clear()
             SetResultListColumns()
             ''Set End
 
-            My.Forms.FanSelMain.BottomTip_Hint.Text = st
+            My.Forms.FanSelMain.BottomTip_Hint.Text = HintText
 
             Label_ResultInfo.Text = Class_LanguageString.LangConv("Main", "0082", "")
 
