@@ -390,7 +390,7 @@ Partial Public Class Dialog_ProductEdit
         Dim myGraph_Type As Integer
         ' The 100 by 100 size is passed to the picker as maxImageSize.
         Dim maxImageSize As New System.Drawing.Size(100, 100)
-        Dim fsle As Form_PicSelect
+        Dim PicSelectForm As Form_PicSelect
         ' The button stays disabled and the wait cursor shows until the picker closes, so a second
         ' click cannot open another picker.
         Me.Cursor = MyGlobal.g_WaitCursor
@@ -400,13 +400,13 @@ Partial Public Class Dialog_ProductEdit
         ' schematics.
         myGraph_Type = 4
 
-        fsle = New Form_PicSelect(myGraph_Type, maxImageSize)
+        PicSelectForm = New Form_PicSelect(myGraph_Type, maxImageSize)
 
-        If fsle.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+        If PicSelectForm.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             ' Only an OK result updates the ID and the picture; on cancel both keep their current
             ' values.
-            Me.TextBox_SchematicID.Text = fsle.m_SelectedPicID
-            Class_Function.SetImg(Me.PictureBox_Schematic, fsle.m_SelectedPicFile)
+            Me.TextBox_SchematicID.Text = PicSelectForm.m_SelectedPicID
+            Class_Function.SetImg(Me.PictureBox_Schematic, PicSelectForm.m_SelectedPicFile)
         End If
         Me.Button_SelectSchematic.Enabled = True
         Me.Cursor = Cursors.Default
@@ -560,18 +560,18 @@ Partial Public Class Dialog_ProductEdit
     Private Sub Button_NamePlateSelect_Click(sender As System.Object, e As System.EventArgs) Handles Button_SelectNamePlate.Click
         Dim myGraph_Type As Integer
         Dim maxImageSize As New System.Drawing.Size(100, 100)
-        Dim fsle As Form_PicSelect
+        Dim PicSelectForm As Form_PicSelect
         Me.Cursor = MyGlobal.g_WaitCursor
         Me.Button_SelectNamePlate.Enabled = False
 
         ' Type 5 selects nameplate images in the picker.
         myGraph_Type = 5
 
-        fsle = New Form_PicSelect(myGraph_Type, maxImageSize)
+        PicSelectForm = New Form_PicSelect(myGraph_Type, maxImageSize)
 
-        If fsle.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
-            Me.TextBox_NamePlateID.Text = fsle.m_SelectedPicID
-            Class_Function.SetImg(Me.PictureBox_NamePlate, fsle.m_SelectedPicFile)
+        If PicSelectForm.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+            Me.TextBox_NamePlateID.Text = PicSelectForm.m_SelectedPicID
+            Class_Function.SetImg(Me.PictureBox_NamePlate, PicSelectForm.m_SelectedPicFile)
         End If
         Me.Button_SelectNamePlate.Enabled = True
         Me.Cursor = Cursors.Default
