@@ -292,14 +292,14 @@ Partial Public Class Dialog_ProductEdit
             TextBox_Voltage.Focus()
             Return False
         End If
-        Dim TempStr1() As String
+        Dim MotorParts() As String
         ' Voltage may hold several values split by '/', as in "230/400". Each part must be
         ' numeric, and decimals are allowed. An empty part, as in "230/", fails. The trimmed text
         ' is stored, not the parsed numbers.
-        TempStr1 = Split(TextBox_Voltage.Text.Trim, "/")
+        MotorParts = Split(TextBox_Voltage.Text.Trim, "/")
         Dim i As Integer
-        For i = 0 To TempStr1.GetUpperBound(0)
-            If Not IsNumeric(TempStr1(i)) Then
+        For i = 0 To MotorParts.GetUpperBound(0)
+            If Not IsNumeric(MotorParts(i)) Then
                 InfoStr = Class_LanguageString.LangConv("Dialog_ProductEdit", "0592", "")
                 TabControl_Product.SelectTab(TabPage_Motor)
                 TextBox_Voltage.SelectAll()
@@ -317,10 +317,10 @@ Partial Public Class Dialog_ProductEdit
             TextBox_Power.Focus()
             Return False
         End If
-        TempStr1 = Split(TextBox_Power.Text.Trim, "/")
+        MotorParts = Split(TextBox_Power.Text.Trim, "/")
         Dim k As Integer
-        For k = 0 To TempStr1.GetUpperBound(0)
-            If Not IsNumeric(TempStr1(k)) Then
+        For k = 0 To MotorParts.GetUpperBound(0)
+            If Not IsNumeric(MotorParts(k)) Then
                 InfoStr = Class_LanguageString.LangConv("Dialog_ProductEdit", "0595", "")
                 TabControl_Product.SelectTab(TabPage_Motor)
                 TextBox_Power.SelectAll()
@@ -338,10 +338,10 @@ Partial Public Class Dialog_ProductEdit
             TextBox_Current.Focus()
             Return False
         End If
-        TempStr1 = Split(TextBox_Current.Text.Trim, "/")
+        MotorParts = Split(TextBox_Current.Text.Trim, "/")
         Dim j As Integer
-        For j = 0 To TempStr1.GetUpperBound(0)
-            If Not IsNumeric(TempStr1(j)) Then
+        For j = 0 To MotorParts.GetUpperBound(0)
+            If Not IsNumeric(MotorParts(j)) Then
                 InfoStr = Class_LanguageString.LangConv("Dialog_ProductEdit", "0598", "")
                 TabControl_Product.SelectTab(TabPage_Motor)
                 TextBox_Current.SelectAll()
@@ -359,10 +359,10 @@ Partial Public Class Dialog_ProductEdit
             TextBox_Speed.Focus()
             Return False
         End If
-        TempStr1 = Split(TextBox_Speed.Text.Trim, "/")
+        MotorParts = Split(TextBox_Speed.Text.Trim, "/")
         Dim L As Integer
-        For L = 0 To TempStr1.GetUpperBound(0)
-            If Not IsNumeric(TempStr1(L)) Then
+        For L = 0 To MotorParts.GetUpperBound(0)
+            If Not IsNumeric(MotorParts(L)) Then
                 InfoStr = Class_LanguageString.LangConv("Dialog_ProductEdit", "0600", "")
                 TabControl_Product.SelectTab(TabPage_Motor)
                 TextBox_Speed.SelectAll()
@@ -370,7 +370,7 @@ Partial Public Class Dialog_ProductEdit
                 Return False
             End If
             ' Speed parts must also be whole numbers. "1450/2800" passes and "1450.5" fails.
-            If CInt(Val(TempStr1(L))) <> Val(TempStr1(L)) Then
+            If CInt(Val(MotorParts(L))) <> Val(MotorParts(L)) Then
                 InfoStr = Class_LanguageString.LangConv("Dialog_ProductEdit", "0601", "")
                 TabControl_Product.SelectTab(TabPage_Motor)
                 TextBox_Speed.SelectAll()
@@ -447,44 +447,44 @@ Partial Public Class Dialog_ProductEdit
             TextBox_AirFlow.Focus()
             Return False
         End If
-        Dim TempStr2() As String
-        Dim TempStr3 As String
-        Dim TempStr4 As String
+        Dim AirFlowParts() As String
+        Dim AirFlowText As String
+        Dim StPressureText As String
         ' Each part between '/' is either a whole number or two whole numbers joined by '@'. In
         ' "1200@50/980", "1200@50" is checked as 1200 and 50, then "980" is checked alone. An
         ' empty part, as in "1200/", fails IsNumeric. The trimmed text is stored as typed, not the
         ' numbers.
-        TempStr2 = Split(TextBox_AirFlow.Text.Trim, "/")
+        AirFlowParts = Split(TextBox_AirFlow.Text.Trim, "/")
         Dim m As Integer
-        For m = 0 To TempStr2.GetUpperBound(0)
-            If InStr(TempStr2(m), "@") > 0 Then
+        For m = 0 To AirFlowParts.GetUpperBound(0)
+            If InStr(AirFlowParts(m), "@") > 0 Then
                 ' The part is split at the first '@'. For "1@2@3" the right side is "2@3", which
                 ' fails the numeric check. A leading '@' leaves the left side empty, and that
                 ' fails too.
-                TempStr3 = Mid(TempStr2(m), 1, InStr(TempStr2(m), "@") - 1)
-                TempStr4 = Mid(TempStr2(m), InStr(TempStr2(m), "@") + 1)
-                If Not IsNumeric(TempStr3) Then
+                AirFlowText = Mid(AirFlowParts(m), 1, InStr(AirFlowParts(m), "@") - 1)
+                StPressureText = Mid(AirFlowParts(m), InStr(AirFlowParts(m), "@") + 1)
+                If Not IsNumeric(AirFlowText) Then
                     InfoStr = Class_LanguageString.LangConv("Dialog_ProductEdit", "0608", "")
                     TabControl_Product.SelectTab(TabPage_AirFlow)
                     TextBox_AirFlow.SelectAll()
                     TextBox_AirFlow.Focus()
                     Return False
                 End If
-                If CInt(Val(TempStr3)) <> Val(TempStr3) Then
+                If CInt(Val(AirFlowText)) <> Val(AirFlowText) Then
                     InfoStr = Class_LanguageString.LangConv("Dialog_ProductEdit", "0609", "")
                     TabControl_Product.SelectTab(TabPage_AirFlow)
                     TextBox_AirFlow.SelectAll()
                     TextBox_AirFlow.Focus()
                     Return False
                 End If
-                If Not IsNumeric(TempStr4) Then
+                If Not IsNumeric(StPressureText) Then
                     InfoStr = Class_LanguageString.LangConv("Dialog_ProductEdit", "0610", "")
                     TabControl_Product.SelectTab(TabPage_AirFlow)
                     TextBox_AirFlow.SelectAll()
                     TextBox_AirFlow.Focus()
                     Return False
                 End If
-                If CInt(Val(TempStr4)) <> Val(TempStr4) Then
+                If CInt(Val(StPressureText)) <> Val(StPressureText) Then
                     InfoStr = Class_LanguageString.LangConv("Dialog_ProductEdit", "0611", "")
                     TabControl_Product.SelectTab(TabPage_AirFlow)
                     TextBox_AirFlow.SelectAll()
@@ -492,14 +492,14 @@ Partial Public Class Dialog_ProductEdit
                     Return False
                 End If
             Else
-                If Not IsNumeric(TempStr2(m)) Then
+                If Not IsNumeric(AirFlowParts(m)) Then
                     InfoStr = Class_LanguageString.LangConv("Dialog_ProductEdit", "0612", "")
                     TabControl_Product.SelectTab(TabPage_AirFlow)
                     TextBox_AirFlow.SelectAll()
                     TextBox_AirFlow.Focus()
                     Return False
                 End If
-                If CInt(Val(TempStr2(m))) <> Val(TempStr2(m)) Then
+                If CInt(Val(AirFlowParts(m))) <> Val(AirFlowParts(m)) Then
                     InfoStr = Class_LanguageString.LangConv("Dialog_ProductEdit", "0613", "")
                     TabControl_Product.SelectTab(TabPage_AirFlow)
                     TextBox_AirFlow.SelectAll()
@@ -518,11 +518,11 @@ Partial Public Class Dialog_ProductEdit
             TextBox_Noise.Focus()
             Return False
         End If
-        TempStr2 = Split(TextBox_Noise.Text.Trim, "/")
+        AirFlowParts = Split(TextBox_Noise.Text.Trim, "/")
         Dim n As Integer
-        For n = 0 To TempStr2.GetUpperBound(0)
+        For n = 0 To AirFlowParts.GetUpperBound(0)
             ' Noise parts may be fractions, as in "45.5/52".
-            If Not IsNumeric(TempStr2(n)) Then
+            If Not IsNumeric(AirFlowParts(n)) Then
                 InfoStr = Class_LanguageString.LangConv("Dialog_ProductEdit", "0615", "")
                 TabControl_Product.SelectTab(TabPage_AirFlow)
                 TextBox_Noise.SelectAll()
