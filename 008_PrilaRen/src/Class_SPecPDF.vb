@@ -89,19 +89,19 @@ Partial Public Class Class_SPecPDF
     ''' local time as yyyy-MM-dd HH:mm. Text alignment is left as Right after this returns.
     ''' </summary>
     Private Sub AddDBMark(ByVal StartX As Double, ByVal StartY As Double, ByVal width As Double, ByVal height As Double)
-        Dim temp As StringBuilder
-        Dim DB_ID As StringBuilder
-        Dim str As String
+        Dim DBSerialNo As StringBuilder
+        Dim ErrInfo As StringBuilder
+        Dim MarkText As String
 
-        temp = New StringBuilder(4000)
-        DB_ID = New StringBuilder(4000)
-        Class_MZProduct.EXEC_CMD(GetData, "select [value] from DBINFO where NAME='DB_ID'", temp, DB_ID)
+        DBSerialNo = New StringBuilder(4000)
+        ErrInfo = New StringBuilder(4000)
+        Class_MZProduct.EXEC_CMD(GetData, "select [value] from DBINFO where NAME='DB_ID'", DBSerialNo, ErrInfo)
 
-        str = Format(Now, "yyyy-MM-dd HH:mm") & " Exported from " & My.Application.Info.ProductName & "(V" & My.Application.Info.Version.ToString & ") DB serialNo=" & temp.ToString
-        AddSubsettedFont(str)
+        MarkText = Format(Now, "yyyy-MM-dd HH:mm") & " Exported from " & My.Application.Info.ProductName & "(V" & My.Application.Info.Version.ToString & ") DB serialNo=" & DBSerialNo.ToString
+        AddSubsettedFont(MarkText)
         QP.SetTextSize(5)
         QP.SetTextAlign(TextAlign.Right)
-        QP.FitTextBox(StartX, StartY, width, height, str, TextBox.ShrinkToFit)
+        QP.FitTextBox(StartX, StartY, width, height, MarkText, TextBox.ShrinkToFit)
     End Sub
     '设置表格标题格
     Private Sub SetTitleCell(ByVal Title As String, ByVal FontSize As Integer, ByVal X As Double, ByVal Y As Double, ByVal Width As Double, ByVal Height As Double)
