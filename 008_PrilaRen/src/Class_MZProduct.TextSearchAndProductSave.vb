@@ -16,12 +16,12 @@ Partial Public Class Class_MZProduct
     Public Function ProductSearch_MatchName(ByVal NameMatch As String, ByRef ProductCollection() As ProductInfoSearch, ByRef ResultInfo As String) As Integer
         WriteLog(System.Reflection.MethodBase.GetCurrentMethod.Name) 'dll日志。
 
-        Dim i, SearchCount, SearchCount2, InfoCount As Integer
+        Dim i, SearchCount, ShownCount, InfoCount As Integer
         Dim Sql_Str As String
         Dim Ret_Str As New StringBuilder(4000000)
         Dim Err_Str As New StringBuilder(4000)
 
-        Dim Ret_Str2 As New StringBuilder(4000)
+        Dim CheckedText As New StringBuilder(4000)
         Dim ProductBaseInfo_One As New StringBuilder(40000)
 
         Dim ProductBase As New ProductBaseInfo
@@ -50,16 +50,16 @@ Partial Public Class Class_MZProduct
         If SearchCount > 0 Then
             Dim SplitInfo_Product() As String = Split(Ret_Str.ToString, ";")
             Dim SearchCount_New As Integer = SplitInfo_Product.GetUpperBound(0) + 1
-            SearchCount2 = SearchCount_New
+            ShownCount = SearchCount_New
             ' A g_MaxDSPCount of 0 means no cap. For example, 250 matches with a cap of 100 fill
             ' 100 entries.
             If SearchCount_New > g_MaxDSPCount And g_MaxDSPCount <> 0 Then
-                SearchCount2 = g_MaxDSPCount
+                ShownCount = g_MaxDSPCount
             End If
             ' The caller's array is replaced only when the query returns rows. On failure or zero
             ' rows it is left as it was.
-            ReDim ProductCollection(SearchCount2 - 1)
-            For i = 0 To SearchCount2 - 1
+            ReDim ProductCollection(ShownCount - 1)
+            For i = 0 To ShownCount - 1
                 ' This lets the window process messages between the per-row queries. Event
                 ' handlers can therefore run while the loop is still going.
                 Application.DoEvents()  'BUG-120425
@@ -98,9 +98,9 @@ Partial Public Class Class_MZProduct
                     ProductCollection(i).ProductID = CInt(ProductInfo(20))
 
                     ' A product with no FanExtInfo row is shown as unchecked instead of failing.
-                    ' Ret_Str2 is reused for every row.
-                    If EXEC_CMD(GetData, "select [IsChecked] from FanExtInfo where [ProductName]='" & SqlText(SplitInfo_Product(i)) & "'", Ret_Str2, Err_Str) > 0 Then
-                        ProductCollection(i).isChecked = CBool(Ret_Str2.ToString)
+                    ' CheckedText is reused for every row.
+                    If EXEC_CMD(GetData, "select [IsChecked] from FanExtInfo where [ProductName]='" & SqlText(SplitInfo_Product(i)) & "'", CheckedText, Err_Str) > 0 Then
+                        ProductCollection(i).isChecked = CBool(CheckedText.ToString)
                     Else
                         ProductCollection(i).isChecked = False
                     End If
@@ -127,12 +127,12 @@ Partial Public Class Class_MZProduct
     Public Function ProductSearch_MatchMemo(ByVal MemoMatch As String, ByRef ProductCollection() As ProductInfoSearch, ByRef ResultInfo As String) As Integer
         WriteLog(System.Reflection.MethodBase.GetCurrentMethod.Name) 'dll日志。
 
-        Dim i, SearchCount, SearchCount2, InfoCount As Integer
+        Dim i, SearchCount, ShownCount, InfoCount As Integer
         Dim Sql_Str As String
         Dim Ret_Str As New StringBuilder(4000000)
         Dim Err_Str As New StringBuilder(4000)
 
-        Dim Ret_Str2 As New StringBuilder(4000)
+        Dim CheckedText As New StringBuilder(4000)
         Dim ProductBaseInfo_One As New StringBuilder(40000)
 
         Dim ProductBase As New ProductBaseInfo
@@ -149,12 +149,12 @@ Partial Public Class Class_MZProduct
         If SearchCount > 0 Then
             Dim SplitInfo_Product() As String = Split(Ret_Str.ToString, ";")
             Dim SearchCount_New As Integer = SplitInfo_Product.GetUpperBound(0) + 1
-            SearchCount2 = SearchCount_New
+            ShownCount = SearchCount_New
             If SearchCount_New > g_MaxDSPCount And g_MaxDSPCount <> 0 Then
-                SearchCount2 = g_MaxDSPCount
+                ShownCount = g_MaxDSPCount
             End If
-            ReDim ProductCollection(SearchCount2 - 1)
-            For i = 0 To SearchCount2 - 1
+            ReDim ProductCollection(ShownCount - 1)
+            For i = 0 To ShownCount - 1
                 Application.DoEvents()  'BUG-120425
                 InfoCount = GET_PRODUCT_INFO(SplitInfo_Product(i), m_SearchResultField, ProductBaseInfo_One, Err_Str)
                 If InfoCount > 0 Then
@@ -184,8 +184,8 @@ Partial Public Class Class_MZProduct
                     ProductCollection(i).MotorName = ProductInfo(19)
                     ProductCollection(i).ProductID = CInt(ProductInfo(20))
 
-                    If EXEC_CMD(GetData, "select [IsChecked] from FanExtInfo where [ProductName]='" & SqlText(SplitInfo_Product(i)) & "'", Ret_Str2, Err_Str) > 0 Then
-                        ProductCollection(i).isChecked = CBool(Ret_Str2.ToString)
+                    If EXEC_CMD(GetData, "select [IsChecked] from FanExtInfo where [ProductName]='" & SqlText(SplitInfo_Product(i)) & "'", CheckedText, Err_Str) > 0 Then
+                        ProductCollection(i).isChecked = CBool(CheckedText.ToString)
                     Else
                         ProductCollection(i).isChecked = False
                     End If
