@@ -302,7 +302,7 @@ Partial Public Class Form_FanGrid
         ' 获得排列方式
         Dim TypeNumber As Integer = 0   ' 总台数
         Dim LayOut As New InstallLayout
-        Dim B As Boolean
+        Dim DutyPointMissed As Boolean
         ' CalcSpace returning this value means the layout fits the available space.
         Const NilForce As Integer = 0&
         Dim I As Integer
@@ -426,13 +426,13 @@ Partial Public Class Form_FanGrid
                     FanCount = 0
 
                     For N = 0 To m_DPSet.Length - 1
-                        B = False
+                        DutyPointMissed = False
 
                         ' A negative result means this duty point cannot be met, and the whole fan
                         ' is dropped.
                         Select Case Class_Function.DPCalcByNearCurve(m_DPSet(N).AirFlow, m_DPSet(N).StPressure, OneFan, FanTestData, TestResult(N), TestResult_Reg(N), CalcInfo, m_CurrentFanData.ProductInfo.BaseInfo.ProductType)
                             Case Is < 0
-                                B = True
+                                DutyPointMissed = True
                                 FanCount = 0
                                 Exit For
 
@@ -446,7 +446,7 @@ Partial Public Class Form_FanGrid
                     Next
 
                     ' 在范围内，计算能效
-                    If B Then Continue For  ' 任意一个点不满足，都不再考虑
+                    If DutyPointMissed Then Continue For  ' 任意一个点不满足，都不再考虑
                     ' 满足条件，获得最小能耗的那个型号，获取更多的噪音值.将数据放入表单中
                     ReDim Preserve m_ResultFans(Count)
                     ReDim Preserve m_FanList(Count)
