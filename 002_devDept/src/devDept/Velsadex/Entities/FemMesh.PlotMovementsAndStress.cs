@@ -362,18 +362,18 @@ namespace devDept.Velsadex.Entities
                     {
                         for (int i = 0; i < vertices.Length; i++)
                         {
-                            Fem.Node vem = (Fem.Node)vertices[i];
+                            Fem.Node node = (Fem.Node)vertices[i];
                             // Each node's stress component is tracked with its vertex index for
                             // the legend extremes.
-                            TrackExtremesByNode(vem.Sx, i);
+                            TrackExtremesByNode(node.Sx, i);
                         }
 
                         UpdateMinMaxPlot(legend, ResourceStrings.GetString(1484010587), ref beamScale, ref maxPlotValue);
 
                         foreach (Geometry.Point3D item in vertices)
                         {
-                            Fem.Node vem = (Fem.Node)item;
-                            vem.plotValue = vem.Sx;
+                            Fem.Node node = (Fem.Node)item;
+                            node.plotValue = node.Sx;
                         }
 
                         // The flag tells the helper whether to take colours from vertex plotValue
@@ -421,16 +421,16 @@ namespace devDept.Velsadex.Entities
                     {
                         for (int i = 0; i < vertices.Length; i++)
                         {
-                            Fem.Node vem = (Fem.Node)vertices[i];
-                            TrackExtremesByNode(vem.Sy, i);
+                            Fem.Node node = (Fem.Node)vertices[i];
+                            TrackExtremesByNode(node.Sy, i);
                         }
 
                         UpdateMinMaxPlot(legend, ResourceStrings.GetString(1484010594), ref beamScale, ref maxPlotValue);
 
                         foreach (Geometry.Point3D item in vertices)
                         {
-                            Fem.Node vem = (Fem.Node)item;
-                            vem.plotValue = vem.Sy;
+                            Fem.Node node = (Fem.Node)item;
+                            node.plotValue = node.Sy;
                         }
 
                         UpdateQuadraticElementPlots(true, currentPlot);
@@ -470,16 +470,16 @@ namespace devDept.Velsadex.Entities
                     {
                         for (int i = 0; i < vertices.Length; i++)
                         {
-                            Fem.Node vem = (Fem.Node)vertices[i];
-                            TrackExtremesByNode(vem.Sz, i);
+                            Fem.Node node = (Fem.Node)vertices[i];
+                            TrackExtremesByNode(node.Sz, i);
                         }
 
                         UpdateMinMaxPlot(legend, ResourceStrings.GetString(1484010549), ref beamScale, ref maxPlotValue);
 
                         foreach (Geometry.Point3D item in vertices)
                         {
-                            Fem.Node vem = (Fem.Node)item;
-                            vem.plotValue = vem.Sz;
+                            Fem.Node node = (Fem.Node)item;
+                            node.plotValue = node.Sz;
                         }
 
                         UpdateQuadraticElementPlots(true, currentPlot);
@@ -519,16 +519,16 @@ namespace devDept.Velsadex.Entities
                     {
                         for (int i = 0; i < vertices.Length; i++)
                         {
-                            Fem.Node vem = (Fem.Node)vertices[i];
-                            TrackExtremesByNode(vem.Txy, i);
+                            Fem.Node node = (Fem.Node)vertices[i];
+                            TrackExtremesByNode(node.Txy, i);
                         }
 
                         UpdateMinMaxPlot(legend, ResourceStrings.GetString(1484010716), ref beamScale, ref maxPlotValue);
 
                         foreach (Geometry.Point3D item in vertices)
                         {
-                            Fem.Node vem = (Fem.Node)item;
-                            vem.plotValue = vem.Txy;
+                            Fem.Node node = (Fem.Node)item;
+                            node.plotValue = node.Txy;
                         }
 
                         UpdateQuadraticElementPlots(true, currentPlot);
@@ -569,16 +569,16 @@ namespace devDept.Velsadex.Entities
                     {
                         for (int i = 0; i < vertices.Length; i++)
                         {
-                            Fem.Node vem = (Fem.Node)vertices[i];
-                            TrackExtremesByNode(vem.Tyz, i);
+                            Fem.Node node = (Fem.Node)vertices[i];
+                            TrackExtremesByNode(node.Tyz, i);
                         }
 
                         UpdateMinMaxPlot(legend, ResourceStrings.GetString(1484010727), ref beamScale, ref maxPlotValue);
 
                         foreach (Geometry.Point3D item in vertices)
                         {
-                            Fem.Node vem = (Fem.Node)item;
-                            vem.plotValue = vem.Tyz;
+                            Fem.Node node = (Fem.Node)item;
+                            node.plotValue = node.Tyz;
                         }
 
                         UpdateQuadraticElementPlots(true, currentPlot);
@@ -618,16 +618,16 @@ namespace devDept.Velsadex.Entities
                     {
                         for (int i = 0; i < vertices.Length; i++)
                         {
-                            Fem.Node vem = (Fem.Node)vertices[i];
-                            TrackExtremesByNode(vem.Txz, i);
+                            Fem.Node node = (Fem.Node)vertices[i];
+                            TrackExtremesByNode(node.Txz, i);
                         }
 
                         UpdateMinMaxPlot(legend, ResourceStrings.GetString(1484010638), ref beamScale, ref maxPlotValue);
 
                         foreach (Geometry.Point3D item in vertices)
                         {
-                            Fem.Node vem = (Fem.Node)item;
-                            vem.plotValue = vem.Txz;
+                            Fem.Node node = (Fem.Node)item;
+                            node.plotValue = node.Txz;
                         }
 
                         UpdateQuadraticElementPlots(true, currentPlot);
@@ -667,16 +667,16 @@ namespace devDept.Velsadex.Entities
                     {
                         for (int i = 0; i < vertices.Length; i++)
                         {
-                            Fem.Node vem = (Fem.Node)vertices[i];
-                            TrackExtremesByNode(vem.P1, i);
+                            Fem.Node node = (Fem.Node)vertices[i];
+                            TrackExtremesByNode(node.P1, i);
                         }
 
                         UpdateMinMaxPlot(legend, ResourceStrings.GetString(1484011345), ref beamScale, ref maxPlotValue);
 
                         foreach (Geometry.Point3D item in vertices)
                         {
-                            Fem.Node vem = (Fem.Node)item;
-                            vem.plotValue = vem.P1;
+                            Fem.Node node = (Fem.Node)item;
+                            node.plotValue = node.P1;
                         }
 
                         UpdateQuadraticElementPlots(true, currentPlot);
@@ -717,16 +717,16 @@ namespace devDept.Velsadex.Entities
                     {
                         for (int i = 0; i < vertices.Length; i++)
                         {
-                            Fem.Node vem = (Fem.Node)vertices[i];
-                            TrackExtremesByNode(vem.P2, i);
+                            Fem.Node node = (Fem.Node)vertices[i];
+                            TrackExtremesByNode(node.P2, i);
                         }
 
                         UpdateMinMaxPlot(legend, ResourceStrings.GetString(1484011288), ref beamScale, ref maxPlotValue);
 
                         foreach (Geometry.Point3D item in vertices)
                         {
-                            Fem.Node vem = (Fem.Node)item;
-                            vem.plotValue = vem.P2;
+                            Fem.Node node = (Fem.Node)item;
+                            node.plotValue = node.P2;
                         }
 
                         UpdateQuadraticElementPlots(true, currentPlot);
@@ -765,16 +765,16 @@ namespace devDept.Velsadex.Entities
                     {
                         for (int i = 0; i < vertices.Length; i++)
                         {
-                            Fem.Node vem = (Fem.Node)vertices[i];
-                            TrackExtremesByNode(vem.P3, i);
+                            Fem.Node node = (Fem.Node)vertices[i];
+                            TrackExtremesByNode(node.P3, i);
                         }
 
                         UpdateMinMaxPlot(legend, ResourceStrings.GetString(1484011509), ref beamScale, ref maxPlotValue);
 
                         foreach (Geometry.Point3D item in vertices)
                         {
-                            Fem.Node vem = (Fem.Node)item;
-                            vem.plotValue = vem.P3;
+                            Fem.Node node = (Fem.Node)item;
+                            node.plotValue = node.P3;
                         }
 
                         UpdateQuadraticElementPlots(true, currentPlot);
@@ -813,16 +813,16 @@ namespace devDept.Velsadex.Entities
                     {
                         for (int i = 0; i < vertices.Length; i++)
                         {
-                            Fem.Node vem = (Fem.Node)vertices[i];
-                            TrackExtremesByNode(vem.VonMises, i);
+                            Fem.Node node = (Fem.Node)vertices[i];
+                            TrackExtremesByNode(node.VonMises, i);
                         }
 
                         UpdateMinMaxPlot(legend, ResourceStrings.GetString(1484011452), ref beamScale, ref maxPlotValue);
 
                         foreach (Geometry.Point3D item in vertices)
                         {
-                            Fem.Node vem = (Fem.Node)item;
-                            vem.plotValue = vem.VonMises;
+                            Fem.Node node = (Fem.Node)item;
+                            node.plotValue = node.VonMises;
                         }
 
                         UpdateQuadraticElementPlots(true, currentPlot);
@@ -871,8 +871,8 @@ namespace devDept.Velsadex.Entities
 
                         foreach (Geometry.Point3D item in vertices)
                         {
-                            Fem.Node vem = (Fem.Node)item;
-                            vem.plotValue = vem.Tresca;
+                            Fem.Node node = (Fem.Node)item;
+                            node.plotValue = node.Tresca;
                         }
 
                         UpdateQuadraticElementPlots(true, currentPlot);
