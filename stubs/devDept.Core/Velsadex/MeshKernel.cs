@@ -295,8 +295,6 @@ namespace devDept.Geometry
             return IsColor(nature) ? new PointRGB(x, y, z, 0, 0, 0) : new Point3D(x, y, z);
         }
 
-        public static Point3D mhc(Mesh.natureType nature, double x, double y, double z) { return CreateVertex(nature, x, y, z); }
-
         public static Point3D Convert(Mesh.natureType nature, double x, double y, double z) { return CreateVertex(nature, x, y, z); }
 
         /// <summary>A triangle of the kind the mesh nature stores; smooth natures index normals like vertices.</summary>
@@ -324,8 +322,6 @@ namespace devDept.Geometry
                     return new IndexTriangle(v1, v2, v3);
             }
         }
-
-        public static IndexTriangle mhc(Mesh.natureType nature, int v1, int v2, int v3) { return CreateTriangle(nature, v1, v2, v3); }
 
         public static IndexTriangle Convert(Mesh.natureType nature, int v1, int v2, int v3) { return CreateTriangle(nature, v1, v2, v3); }
 

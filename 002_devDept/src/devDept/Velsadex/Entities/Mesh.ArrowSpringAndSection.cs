@@ -332,13 +332,13 @@ namespace devDept.Velsadex.Entities
 				CachedNormals[k + slices] = normal;
 			}
 
-			vertices[k] = UtilityEx.mhc(Nature, 0, cosinus * cylRadius, sinus * cylRadius);
-			vertices[k + slices] = UtilityEx.mhc(Nature, cylLength, cosinus * cylRadius, sinus * cylRadius);
-			vertices[k + 2 * slices] = UtilityEx.mhc(Nature, cylLength, cosinus * coneRadius, sinus * coneRadius);
+			vertices[k] = UtilityEx.CreateVertex(Nature, 0, cosinus * cylRadius, sinus * cylRadius);
+			vertices[k + slices] = UtilityEx.CreateVertex(Nature, cylLength, cosinus * cylRadius, sinus * cylRadius);
+			vertices[k + 2 * slices] = UtilityEx.CreateVertex(Nature, cylLength, cosinus * coneRadius, sinus * coneRadius);
 		}
 
-		vertices[slices * 3] = UtilityEx.mhc(Nature, 0.0, 0, 0);
-		vertices[slices * 3 + 1] = UtilityEx.mhc(Nature, coneLength + cylLength, 0, 0);
+		vertices[slices * 3] = UtilityEx.CreateVertex(Nature, 0.0, 0, 0);
+		vertices[slices * 3 + 1] = UtilityEx.CreateVertex(Nature, coneLength + cylLength, 0, 0);
 
 		// Normal
 		if (normals)

@@ -163,7 +163,7 @@ namespace devDept.Velsadex.Entities
 
 			for (i = previousVerticesNum; i < previousVerticesNum * 2; i++)
 			{
-				this.vertices[i] = UtilityEx.mhc(Nature, this.vertices[i - previousVerticesNum].X + amount.X, this.vertices[i - previousVerticesNum].Y + amount.Y, this.vertices[i - previousVerticesNum].Z + amount.Z);
+				this.vertices[i] = UtilityEx.CreateVertex(Nature, this.vertices[i - previousVerticesNum].X + amount.X, this.vertices[i - previousVerticesNum].Y + amount.Y, this.vertices[i - previousVerticesNum].Z + amount.Z);
 			}
 
 			// Only boundary edges get side walls; interior edges of the face would produce hidden
@@ -194,7 +194,7 @@ namespace devDept.Velsadex.Entities
 					tri = TriangleIndices[i];
 					// V2 and V3 are swapped so the copied cap faces the opposite way from the
 					// original face.
-					TriangleIndices[triNum++] = UtilityEx.mhc(Nature, tri.V1 + previousVerticesNum, tri.V3 + previousVerticesNum, tri.V2 + previousVerticesNum);
+					TriangleIndices[triNum++] = UtilityEx.CreateTriangle(Nature, tri.V1 + previousVerticesNum, tri.V3 + previousVerticesNum, tri.V2 + previousVerticesNum);
 				}
 			}
 
@@ -228,7 +228,7 @@ namespace devDept.Velsadex.Entities
 
 			for (i = 0; i < numPoints; i++)
 			{
-				vertices[i + numPoints] = UtilityEx.mhc(meshNature, points[i].X + amount.X, points[i].Y + amount.Y, points[i].Z + amount.Z);
+				vertices[i + numPoints] = UtilityEx.CreateVertex(meshNature, points[i].X + amount.X, points[i].Y + amount.Y, points[i].Z + amount.Z);
 			}
 
 			int ii, iii;
@@ -525,7 +525,7 @@ namespace devDept.Velsadex.Entities
 					tri = TriangleIndices[j];
 					// The cap copy goes to the last ring (offset slices*npts) with reversed
 					// winding so it faces away from the first cap.
-					TriangleIndices[triNum++] = UtilityEx.mhc(meshNature, tri.V1 + slices * npts, tri.V3 + slices * npts, tri.V2 + slices * npts);
+					TriangleIndices[triNum++] = UtilityEx.CreateTriangle(meshNature, tri.V1 + slices * npts, tri.V3 + slices * npts, tri.V2 + slices * npts);
 
 				}
 			}
@@ -641,7 +641,7 @@ namespace devDept.Velsadex.Entities
 					// Rotates p about the axis by the stack angle: foot of the perpendicular plus
 					// d*(cos*p1 + sin*v1). Points on the axis have d 0 and map to themselves in
 					// every stack.
-					vts[kkk*npts + kk] = UtilityEx.mhc(meshNature, pintersection.X + d*cosx[kkk]*p1.X + d*sinx[kkk]*v1.X, pintersection.Y + d*cosx[kkk]*p1.Y + d*sinx[kkk]*v1.Y, pintersection.Z + d*cosx[kkk]*p1.Z + d*sinx[kkk]*v1.Z);
+					vts[kkk*npts + kk] = UtilityEx.CreateVertex(meshNature, pintersection.X + d*cosx[kkk]*p1.X + d*sinx[kkk]*v1.X, pintersection.Y + d*cosx[kkk]*p1.Y + d*sinx[kkk]*v1.Y, pintersection.Z + d*cosx[kkk]*p1.Z + d*sinx[kkk]*v1.Z);
 				}
 			}
 			return vts;
@@ -652,8 +652,8 @@ namespace devDept.Velsadex.Entities
 			// Two triangles per quad between edge (v1,v2) on ring slice1 and the same edge on ring
 			// slice2; ring k starts at index k*numPoints. Example: numPoints 4, v1 1, v2 2, slices
 			// 0 and 1 give (1,6,2) and (1,5,6).
-			tris[j++] = UtilityEx.mhc(meshNature, v1 + slice1*numPoints, v2 + slice2*numPoints, v2 + slice1*numPoints);
-			tris[j++] = UtilityEx.mhc(meshNature, v1 + slice1*numPoints, v1 + slice2*numPoints, v2 + slice2*numPoints);
+			tris[j++] = UtilityEx.CreateTriangle(meshNature, v1 + slice1*numPoints, v2 + slice2*numPoints, v2 + slice1*numPoints);
+			tris[j++] = UtilityEx.CreateTriangle(meshNature, v1 + slice1*numPoints, v1 + slice2*numPoints, v2 + slice2*numPoints);
 		}
 
 		/// <summary>

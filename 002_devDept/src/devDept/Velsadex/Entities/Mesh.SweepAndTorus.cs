@@ -191,10 +191,10 @@ namespace devDept.Velsadex.Entities
                 // row to form a quad with.
                 if (i % profileCount != profileCount - 1)
                 {
-                    IndexTriangle triangle = UtilityEx.mhc(meshNature, i + profileCount, i, i + 1);
+                    IndexTriangle triangle = UtilityEx.CreateTriangle(meshNature, i + profileCount, i, i + 1);
                     triangles[count] = triangle;
                     count++;
-                    triangle = UtilityEx.mhc(meshNature, i + profileCount, i + 1, i + profileCount + 1);
+                    triangle = UtilityEx.CreateTriangle(meshNature, i + profileCount, i + 1, i + profileCount + 1);
                     triangles[count] = triangle;
                     count++;
                 }
