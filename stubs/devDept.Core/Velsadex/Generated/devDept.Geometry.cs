@@ -321,7 +321,6 @@ namespace devDept.Geometry
         public static bool mhc(global::System.Collections.Generic.IList<global::devDept.Geometry.IndexTriangle> p0, global::System.Collections.Generic.IList<global::devDept.Geometry.Point3D> p1, global::devDept.Geometry.Vector3D outputOrientation) {  return default(bool); }
         public static bool mhc(global::devDept.Geometry.Point3D p0, global::System.Collections.Generic.List<global::devDept.Geometry.Point3D> uvintersect, double diagonal) {  return default(bool); }
         public static global::devDept.Geometry.Plane[] GetSweepFrames(global::devDept.Velsadex.Entities.Curve p0, global::devDept.Geometry.Plane p1, global::devDept.Geometry.sweepMethodType method) {  return default(global::devDept.Geometry.Plane[]); }
-        public static int mhc(global::devDept.Velsadex.Entities.ICurve curve, global::devDept.Velsadex.Entities.ICurve p1, double tol, ref bool reversed) {  return default(int); }
         public static bool mhc(global::System.Collections.Generic.IList<global::devDept.Geometry.Point3D> points, global::devDept.Geometry.Vector3D axis, global::devDept.Geometry.Point3D center, bool calledByPublic) {  return default(bool); }
         public static void GetSegments(global::devDept.Velsadex.Entities.ICurve path3D, double chordLenRatio, bool p2, out global::devDept.Velsadex.Entities.ICurve[] curveSegments) { curveSegments = default(global::devDept.Velsadex.Entities.ICurve[]); }
         public static void IsDefinedAtRuntime() { }

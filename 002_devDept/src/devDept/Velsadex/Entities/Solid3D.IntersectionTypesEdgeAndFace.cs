@@ -362,7 +362,7 @@ namespace devDept.Velsadex.Entities
 											{
 												bool overlap=false;
 
-												if (UtilityEx.mhc(first.Edge,curve,Tolerance,ref overlap)>=0)
+												if (UtilityEx.CompareCurves(first.Edge,curve,Tolerance,ref overlap)>=0)
 												{
 													first.iib=true;
 													first.iic=faceA.coplanarFacesOpposite[k];
@@ -391,7 +391,7 @@ namespace devDept.Velsadex.Entities
 											{
 												bool overlap=false;
 
-												if (UtilityEx.mhc(second.Edge,curve,Tolerance,ref overlap)>=0)
+												if (UtilityEx.CompareCurves(second.Edge,curve,Tolerance,ref overlap)>=0)
 												{
 													second.iib=true;
 													second.iic=faceB.coplanarFacesOpposite[k];

@@ -188,7 +188,7 @@ namespace devDept.Velsadex.Entities
 				// A result of 0 from the comparison counts as a match. The last matching candidate
 				// wins, and a match whose status is none of the three below still updates edge and
 				// edgeIndex while leaving result unchanged.
-				if (UtilityEx.mhc(candidate.Curve, trim.Edge, tol, ref reversed) == 0)
+				if (UtilityEx.CompareCurves(candidate.Curve, trim.Edge, tol, ref reversed) == 0)
 				{
 					edge = candidate;
 					edgeIndex = index;
@@ -290,7 +290,7 @@ namespace devDept.Velsadex.Entities
 				// in opposite directions is stored only once.
 				if (edges[j].StartPointIndex == edge.StartPointIndex && edges[j].EndPointIndex == edge.EndPointIndex || edges[j].StartPointIndex == edge.EndPointIndex && edges[j].EndPointIndex == edge.StartPointIndex)
 				{
-					if (UtilityEx.mhc(edges[j].Curve, edge.Curve, tol, ref reversed) == 0)
+					if (UtilityEx.CompareCurves(edges[j].Curve, edge.Curve, tol, ref reversed) == 0)
 					{
 						result = j;
 						found = true;
