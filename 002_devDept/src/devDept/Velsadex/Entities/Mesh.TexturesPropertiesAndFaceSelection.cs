@@ -854,13 +854,13 @@ namespace devDept.Velsadex.Entities
             lineParts = new Segment3D[Steps];
 
             // First Step (orthogonal)
-            Segment3D cutLine = UtilityEx.mhc(point, axis, point, point, 0);
+            Segment3D cutLine = UtilityEx.ExitPoints(point, axis, point, point, 0);
 
             lineParts[0] = new Segment3D(point, cutLine.P1);
             lineParts[1] = new Segment3D(cutLine.P0, point);
 
             // Second Step (few degrees)
-            Segment3D cutLine10deg = UtilityEx.mhc(point, axis, point, point, Utility.DegToRad(10.0));
+            Segment3D cutLine10deg = UtilityEx.ExitPoints(point, axis, point, point, Utility.DegToRad(10.0));
 
             lineParts[2] = new Segment3D(point, cutLine10deg.P1);
             lineParts[3] = new Segment3D(cutLine10deg.P0, point);
