@@ -352,7 +352,7 @@ namespace devDept.Geometry
         public static global::devDept.Velsadex.Entities.Mesh ConvexHull(global::System.Collections.Generic.List<global::devDept.Geometry.Point3D> parametricVertices, int p1, bool p2) {  return default(global::devDept.Velsadex.Entities.Mesh); }
         public static string GetUnusedBlockName<T0>(string p0, global::devDept.Velsadex.Entities.BlockDictionary blocks) {  return default(string); }
         public static global::devDept.Geometry.Vector3D GetTangent(global::devDept.Velsadex.Entities.ICurve p0, bool p1) {  return default(global::devDept.Geometry.Vector3D); }
-        public static void mhc(int count, ref int degree) { }
+        public static void ClampDegree(int count, ref int degree) { }
         public static void ReverseCurve(global::devDept.Velsadex.Entities.ICurve logicalC, bool p1) { }
         public static bool AreEdgesGeometricallyCoincident(object curve1, object curve2) {  return default(bool); }
         public static global::System.Collections.Concurrent.ConcurrentBag<global::devDept.Velsadex.ViewportLayout> activeViewportLayouts = new global::System.Collections.Concurrent.ConcurrentBag<global::devDept.Velsadex.ViewportLayout>();

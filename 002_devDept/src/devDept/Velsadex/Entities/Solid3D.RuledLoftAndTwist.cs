@@ -569,7 +569,7 @@ namespace devDept.Velsadex.Entities
         public static Solid3D Loft(IList<ICurve> curveList, int degree, bool splitAtCorners = true, bool endCaps = true, double tolerance = 0.001)
         {
             // This may clamp degree according to the number of sections.
-            UtilityEx.mhc(curveList.Count, ref degree);
+            UtilityEx.ClampDegree(curveList.Count, ref degree);
             bool startsWithPoint = curveList[0] is Point;
             bool endsWithPoint = curveList[curveList.Count - 1] is Point;
             bool closed;
