@@ -321,7 +321,7 @@ namespace devDept.Geometry
         public static bool mhc(global::System.Collections.Generic.IList<global::devDept.Geometry.IndexTriangle> p0, global::System.Collections.Generic.IList<global::devDept.Geometry.Point3D> p1, global::devDept.Geometry.Vector3D outputOrientation) {  return default(bool); }
         public static bool mhc(global::devDept.Geometry.Point3D p0, global::System.Collections.Generic.List<global::devDept.Geometry.Point3D> uvintersect, double diagonal) {  return default(bool); }
         public static global::devDept.Geometry.Plane[] GetSweepFrames(global::devDept.Velsadex.Entities.Curve p0, global::devDept.Geometry.Plane p1, global::devDept.Geometry.sweepMethodType method) {  return default(global::devDept.Geometry.Plane[]); }
-        public static bool mhc(global::System.Collections.Generic.IList<global::devDept.Geometry.Point3D> points, global::devDept.Geometry.Vector3D axis, global::devDept.Geometry.Point3D center, bool calledByPublic) {  return default(bool); }
+        public static bool IsClockwise(global::System.Collections.Generic.IList<global::devDept.Geometry.Point3D> points, global::devDept.Geometry.Vector3D axis, global::devDept.Geometry.Point3D center, bool calledByPublic) {  return default(bool); }
         public static void GetSegments(global::devDept.Velsadex.Entities.ICurve path3D, double chordLenRatio, bool p2, out global::devDept.Velsadex.Entities.ICurve[] curveSegments) { curveSegments = default(global::devDept.Velsadex.Entities.ICurve[]); }
         public static void IsDefinedAtRuntime() { }
         public static void CalculateModelBox(object shortenLengthEntities, object layersToSave, out Point3D modelMin, out Point3D modelMax, out bool isBoxEmpty) { modelMin = null; modelMax = null; isBoxEmpty = true; }

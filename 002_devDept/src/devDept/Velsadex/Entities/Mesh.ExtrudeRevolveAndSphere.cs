@@ -308,7 +308,7 @@ namespace devDept.Velsadex.Entities
 
 		internal static T CreateRevolvedWithHoles<T>(IList<Point3D> points, IList<IList<Point3D>> subsetsPoints, double startAngle, double deltaAngle, Vector3D axis, Point3D center, int slices, bool calledByPublic, natureType meshNature) where T : Mesh, new()
 		{
-			bool clockwise = UtilityEx.mhc(points, axis, center, calledByPublic);
+			bool clockwise = UtilityEx.IsClockwise(points, axis, center, calledByPublic);
 
 			return BuildRevolvedMesh<Point3D, T>(null, points, subsetsPoints, startAngle, deltaAngle, axis, center, slices, calledByPublic, clockwise, calledByPublic, meshNature);
 		}
