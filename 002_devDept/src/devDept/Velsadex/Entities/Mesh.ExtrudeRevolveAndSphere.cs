@@ -841,12 +841,12 @@ namespace devDept.Velsadex.Entities
 				{
 					for (j = 0; j < subsetShapesClone.Length; j++)
 					{
-						UtilityEx.mhc(subsetShapesClone[j], currCurve, nextCurve, ref plane, sweepMethod, false);
+						UtilityEx.MoveToNextSegment(subsetShapesClone[j], currCurve, nextCurve, ref plane, sweepMethod, false);
 					}
 				}
 				// The profile is moved to the start of the next segment after the current one is
 				// swept; plane carries state between segments.
-				UtilityEx.mhc(profileClone, currCurve, nextCurve, ref plane, sweepMethod, true);
+				UtilityEx.MoveToNextSegment(profileClone, currCurve, nextCurve, ref plane, sweepMethod, true);
 
 				// After the last segment the cloned profile sits at the path end, where the end
 				// cap is built facing against the end tangent.

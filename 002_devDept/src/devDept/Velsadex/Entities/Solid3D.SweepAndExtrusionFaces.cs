@@ -239,7 +239,7 @@ namespace devDept.Velsadex.Entities
                 // This runs after the segment is built and before the next one. It receives the
                 // following rail segment, or null on the last segment of an open rail; on a closed
                 // rail the last segment wraps to the first.
-                UtilityEx.mhc(profile, railCurves[k], hasNext ? railCurves[(k + 1) % railCurves.Length] : null, ref plane, sweepMethod, true);
+                UtilityEx.MoveToNextSegment(profile, railCurves[k], hasNext ? railCurves[(k + 1) % railCurves.Length] : null, ref plane, sweepMethod, true);
                 // The outer contour's start cap loop comes from the first segment and its end cap
                 // loop from the last. Hole loops follow at index l + 1.
                 if (k == 0)
@@ -286,7 +286,7 @@ namespace devDept.Velsadex.Entities
                     }
                     Plane plane = null;
                     bool hasNext = rail.IsClosed || k < railCurves.Length - 1;
-                    UtilityEx.mhc(holes[l], railCurves[k], hasNext ? railCurves[(k + 1) % railCurves.Length] : null, ref plane, sweepMethod, false);
+                    UtilityEx.MoveToNextSegment(holes[l], railCurves[k], hasNext ? railCurves[(k + 1) % railCurves.Length] : null, ref plane, sweepMethod, false);
                     if (k == 0)
                     {
                         startLoops[l + 1] = new Solid3D.Loop(startSegments, false);
