@@ -725,7 +725,7 @@ namespace devDept.Velsadex.Entities
 				var next = curves[j];
 				var nextTrim = trims[j];
 				var nextCurve3D = curves3D[j];
-				UtilityEx.CurveSide overlap = UtilityEx.mhc(current, next, val1_len_scaled_tol);
+				UtilityEx.CurveSide overlap = UtilityEx.GetOverlap(current, next, val1_len_scaled_tol);
 				if (overlap == UtilityEx.CurveSide.Equal)
 				{
 					d_side_merged_list_copy.Add(current);
