@@ -37,7 +37,7 @@ namespace devDept.Velsadex.Entities
 			if (Utility.IsClosedProfile(points) && createInvertedNormals) // Planar mesh can't be build on open profiles
 			{
 				meshObj = isStandard3DPoint ? CreatePlanar<T>((IList<Point3D>)(object)points, (IList<IList<Point3D>>)(object)subsetsPoints, meshNature) : CreatePlanar<T>(plane, (IList<Point2D>)(object)points, (IList<IList<Point2D>>)(object)subsetsPoints, meshNature);
-				mustFlip = meshObj != null && UtilityEx.mhc((IList<IndexTriangle>)meshObj.TriangleIndices, (IList<Point3D>)meshObj.vertices, outputOrientation);
+				mustFlip = meshObj != null && UtilityEx.CheckOrientation((IList<IndexTriangle>)meshObj.TriangleIndices, (IList<Point3D>)meshObj.vertices, outputOrientation);
 				// The orientation test result is inverted, so mustFlip holds when the face does
 				// not already test as matching the output direction.
 				mustFlip = !mustFlip;
@@ -200,7 +200,7 @@ namespace devDept.Velsadex.Entities
 
 			// If the orientation test on the result says the winding opposes the extrusion
 			// direction, all triangles are flipped so the solid faces outward.
-			if (flipNormals && UtilityEx.mhc((IList<IndexTriangle>)TriangleIndices, (IList<Point3D>)this.vertices, amount))
+			if (flipNormals && UtilityEx.CheckOrientation((IList<IndexTriangle>)TriangleIndices, (IList<Point3D>)this.vertices, amount))
 			{
 				FlipNormal();
 			}
@@ -387,7 +387,7 @@ namespace devDept.Velsadex.Entities
 				meshObj = isStandard3DPoint ? CreatePlanar<M>((IList<Point3D>)(object)points2, (IList<IList<Point3D>>)(object)subsetsPoints, meshNature) : CreatePlanar<M>(plane, (IList<Point2D>)(object)points2, (IList<IList<Point2D>>)(object)subsetsPoints, meshNature);
 				// The planar face is built first only to find its winding relative to the axis;
 				// that result decides whether the final triangles are flipped.
-				mustFlip = meshObj != null && UtilityEx.mhc((IList<IndexTriangle>)meshObj.TriangleIndices, (IList<Point3D>)meshObj.vertices, meshObj.vertices.Length, axis, center, isStandard3DPoint);
+				mustFlip = meshObj != null && UtilityEx.CheckOrientation((IList<IndexTriangle>)meshObj.TriangleIndices, (IList<Point3D>)meshObj.vertices, meshObj.vertices.Length, axis, center, isStandard3DPoint);
 			}
 
 			// With caps, the planar face itself is revolved in place; otherwise the side surface
@@ -530,7 +530,7 @@ namespace devDept.Velsadex.Entities
 				}
 			}
 
-			if (calledByPublicMethod && UtilityEx.mhc((IList<IndexTriangle>)TriangleIndices, (IList<Point3D>)this.vertices, this.vertices.Length, axis, center, true))
+			if (calledByPublicMethod && UtilityEx.CheckOrientation((IList<IndexTriangle>)TriangleIndices, (IList<Point3D>)this.vertices, this.vertices.Length, axis, center, true))
 			{
 				FlipNormal();
 			}
@@ -785,7 +785,7 @@ namespace devDept.Velsadex.Entities
 				T firstPolygon = CreatePlanar<T>(points2D, subsetRegions, chordLenRatio, meshNature);
 				// The start cap is flipped when its orientation test against the path start
 				// tangent holds, so it faces the right way at the path start.
-				if (UtilityEx.mhc((IList<IndexTriangle>)firstPolygon.TriangleIndices, (IList<Point3D>)firstPolygon.vertices, path3D.StartTangent)) // Check if vertical orientation match
+				if (UtilityEx.CheckOrientation((IList<IndexTriangle>)firstPolygon.TriangleIndices, (IList<Point3D>)firstPolygon.vertices, path3D.StartTangent)) // Check if vertical orientation match
 				{
 					firstPolygon.FlipNormal();
 				}
@@ -855,7 +855,7 @@ namespace devDept.Velsadex.Entities
 					T lastPolygon = CreatePlanar<T>(profileClone, (IList<ICurve>)subsetShapesClone, chordLenRatio, meshNature);
 					Vector3D tanEnd = currCurve.EndTangent;
 					tanEnd.Negate();
-					if (UtilityEx.mhc((IList<IndexTriangle>)lastPolygon.Triangles, (IList<Point3D>)lastPolygon.vertices, tanEnd))
+					if (UtilityEx.CheckOrientation((IList<IndexTriangle>)lastPolygon.Triangles, (IList<Point3D>)lastPolygon.vertices, tanEnd))
 					{
 						UtilityEx.FlipTriangles((IList<IndexTriangle>)lastPolygon.TriangleIndices);
 					}

@@ -97,7 +97,7 @@ namespace devDept.Velsadex.Entities
 
                 // The start cap's orientation against the path start tangent decides whether the
                 // sweep's triangles are processed again.
-                if (startCap != null && !UtilityEx.mhc((IList<IndexTriangle>)startCap.TriangleIndices, (IList<Point3D>)startCap.vertices, path[index].StartTangent))
+                if (startCap != null && !UtilityEx.CheckOrientation((IList<IndexTriangle>)startCap.TriangleIndices, (IList<Point3D>)startCap.vertices, path[index].StartTangent))
                     UtilityEx.FlipTriangles((IList<IndexTriangle>)result.TriangleIndices);
             }
 
