@@ -1105,7 +1105,7 @@ namespace devDept.Velsadex.Entities
 				{
 					var tessellationMesh=(TessellationMesh)partialMesh;
 
-					var tempMesh=devDept.Geometry.UtilityEx.mhc(tessellationMesh.Vertices,tessellationMesh.Triangles,meshNature,tessellationMesh.TextureOffsetU,tessellationMesh.TextureScaleU,tessellationMesh.TextureOffsetV,tessellationMesh.TextureScaleV,parent,Color,skipEdges);
+					var tempMesh=devDept.Geometry.UtilityEx.CreateMesh(tessellationMesh.Vertices,tessellationMesh.Triangles,meshNature,tessellationMesh.TextureOffsetU,tessellationMesh.TextureScaleU,tessellationMesh.TextureOffsetV,tessellationMesh.TextureScaleV,parent,Color,skipEdges);
 
 					if (parent!=null)
 						tempMesh.CopyAttributes(parent);
