@@ -53,7 +53,7 @@ internal sealed partial class ConicEntity : ss
 	/// </summary>
 	internal override void ParseFields(string line, List<IgesEntity> entities)
 	{
-		string[] array = IgesEntity.esl(line);
+		string[] array = IgesEntity.SplitParameters(line);
 		this.coefficientA = Utility.DoubleParse(array[1]);
 		this.coefficientB = Utility.DoubleParse(array[2]);
 		this.coefficientC = Utility.DoubleParse(array[3]);

@@ -31,7 +31,7 @@ internal sealed class DirectionEntity : IgesEntity
     internal override void ReadParameters(string param, List<IgesEntity> entities)
     {
         // Field 0 holds the entity type, so the components are read from fields 1 to 3.
-        string[] data = esl(param);
+        string[] data = SplitParameters(param);
 
         this.direction = new devDept.Geometry.Vector3D(devDept.Geometry.Utility.DoubleParse(data[1]), devDept.Geometry.Utility.DoubleParse(data[2]), devDept.Geometry.Utility.DoubleParse(data[3]));
     }

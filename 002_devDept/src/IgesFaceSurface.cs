@@ -113,7 +113,7 @@ internal sealed class IgesFaceSurface : IgesEntity
 
 	internal override void ReadText(string text, List<IgesEntity> entities)
 	{
-		string[] parameters = IgesEntity.esl(text);
+		string[] parameters = IgesEntity.SplitParameters(text);
 		this.surfaceId = ReadIGES.ParseIntegerField(parameters[1]);
 		base.esg(this.surfaceId, entities);
 		int count = ReadIGES.ParseIntegerField(parameters[2]);

@@ -12,7 +12,7 @@ internal sealed class IgesViewEntity : IgesEntity
 
   internal override void ReadFromIges(string a, List<IgesEntity> b)
   {
-    string[] strArray = IgesEntity.esl(a);
+    string[] strArray = IgesEntity.SplitParameters(a);
     ReadIGES.ParseIntegerField(strArray[1]);
     Utility.DoubleParse(strArray[2]);
     for (int index = 0; index < 6; ++index)

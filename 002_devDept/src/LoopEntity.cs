@@ -59,7 +59,7 @@ internal sealed class LoopEntity : IgesEntity
     internal override void ReadParameters(string param, List<IgesEntity> entities)
     {
         int t;
-        string[] data = IgesEntity.esl(param);
+        string[] data = IgesEntity.SplitParameters(param);
 
         int amount = devDept.Velsadex.Translators.ReadIGES.ParseIntegerField(data[1]);
         this.edges = new nz[amount];

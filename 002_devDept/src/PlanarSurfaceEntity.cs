@@ -79,7 +79,7 @@ internal sealed class PlanarSurfaceEntity : IgesEntity
 
     internal override void ReadParameters(String parameters, List<IgesEntity> p2)
     {
-        String[] param = IgesEntity.esl(parameters);
+        String[] param = IgesEntity.SplitParameters(parameters);
 
         this.originPointer = ReadIGES.ParseIntegerField(param[1]);
         esg(this.originPointer, p2);

@@ -52,7 +52,7 @@ internal sealed class RevolutionSurfaceEntity : IgesEntity
 
   internal override void ReadFromIges(string a, List<IgesEntity> b)
   {
-    string[] strArray = IgesEntity.esl(a);
+    string[] strArray = IgesEntity.SplitParameters(a);
     this.axisId = ReadIGES.ParseIntegerField(strArray[1]);
     this.esg(this.axisId, b);
     this.generatrixId = ReadIGES.ParseIntegerField(strArray[2]);

@@ -55,7 +55,7 @@ internal sealed class SolidEntity : IgesEntity
 
     internal override void ReadParameters(string parameters, List<IgesEntity> p2)
     {
-        String[] param = IgesEntity.esl(parameters);
+        String[] param = IgesEntity.SplitParameters(parameters);
 
         int PD = ReadIGES.ParseIntegerField(param[1]);
         // The count is clamped to the pairs actually present: with 7 fields, (7-2)/2 gives 2

@@ -1194,7 +1194,7 @@ internal sealed class Placement : IgesEntity
 	{
 		// Field 0 is skipped; fields 1 to 12 fill the top three rows in row order. The bottom row
 		// becomes 0 0 0 1.
-		string[] strArrays = IgesEntity.esl(parameters);
+		string[] strArrays = IgesEntity.SplitParameters(parameters);
 		this.matrix = new double[4, 4];
 		this.matrix[0, 0] = Utility.DoubleParse(strArrays[1]);
 		this.matrix[0, 1] = Utility.DoubleParse(strArrays[2]);

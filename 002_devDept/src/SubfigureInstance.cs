@@ -55,7 +55,7 @@ internal sealed class SubfigureInstance : ss{
 		this.AddParameter( this.scale, ';' );
 	}
 	internal override void __nd14c62869dd840d956c0a53a( string parameters, List<IgesEntity> entities ) {
-		string[] fields = IgesEntity.esl( parameters );
+		string[] fields = IgesEntity.SplitParameters( parameters );
 		this.subfigureId = ReadIGES.ParseIntegerField( fields[ 1 ] );
 		this.insertX = Utility.DoubleParse( fields[ 2 ] );
 		this.insertY = Utility.DoubleParse( fields[ 3 ] );

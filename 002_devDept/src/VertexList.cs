@@ -44,7 +44,7 @@ internal sealed class VertexList : IgesEntity{
 		this.AddParameter( last.Z, ';' );
 	}
 	internal override void __nd14c62869dd840d956c0a53a( string parameters, List<IgesEntity> entities ) {
-		string[] fields = IgesEntity.esl( parameters );
+		string[] fields = IgesEntity.SplitParameters( parameters );
 		int count = ReadIGES.ParseIntegerField( fields[ 1 ] );
 		// count is clamped to the triples actually present. With 9 fields, (9 - 2) / 3 = 2, so a
 		// declared 5 reads 2 and a negative count reads 0.

@@ -325,7 +325,6 @@ public partial class IgesEntity
     public virtual void WriteMatrix(Dictionary<string, int> blockIds) { }
     internal virtual void ReadMatrix(string parameters, List<IgesEntity> entities) { }
     internal virtual Entity BuildSurface(List<IgesEntity> entities, Dictionary<string, Block> blocks, bool flag) { return default(Entity); }
-    public static string[] esl(string line) {  return default(string[]); }
     public int eru;
     public string erv;
     public IgesEntity(int entityIndex, int p1, int p2, int p3, bool p4, bool p5, int parameterIndex) {  }

@@ -45,7 +45,7 @@ namespace devDept.Velsadex.Translators
         internal override void ReadParameters(string line, List<IgesEntity> entities)
         {
             // Field 0 is the type number, so the parameters start at index 1.
-            string[] fields = IgesEntity.esl(line);
+            string[] fields = IgesEntity.SplitParameters(line);
             firstCurveIndex = ReadIGES.ParseIntegerField(fields[1]);
             this.esg(firstCurveIndex, entities);
             secondCurveIndex = ReadIGES.ParseIntegerField(fields[2]);
