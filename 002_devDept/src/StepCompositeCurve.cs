@@ -120,7 +120,7 @@ internal sealed class StepCompositeCurve : StepEntity
     string ids = string.Empty;
     StepTextParser.cvl(intList, ref ids);
     line = line + ids + "'UNKNOWN',.T.";
-    line = line + StepTextParser.cvg;
+    line = line + StepTextParser.RecordEnd;
     ReportWriter.bsm().WriteLine(line);
     return entityId;
   }

@@ -132,7 +132,7 @@ internal sealed class StepQuasiUniformCurve : StepTranslator.StepEntity {
 		entry = string.Empty;
 		entry = string.Format( StringLookup.fiz( 1484115788 ), idText, pointList, flags, first, second );
 		line += entry;
-		line += StepTextParser.cvg;
+		line += StepTextParser.RecordEnd;
 		ReportWriter.bsm().WriteLine( line );
 		return index;
 	}

@@ -23,7 +23,7 @@ internal sealed class StepStyleWriter
         strSave = string.Format(StringLookup.fiz(1484117132), mdValue[0].ToString(StringLookup.fiz(1484117195), CultureInfo.InvariantCulture.NumberFormat), mdValue[1].ToString(StringLookup.fiz(1484117195), CultureInfo.InvariantCulture.NumberFormat), mdValue[2].ToString(StringLookup.fiz(1484117195), CultureInfo.InvariantCulture.NumberFormat));
 
         strTag += strSave;
-        strTag += StepTextParser.cvg;
+        strTag += StepTextParser.RecordEnd;
         sw.WriteLine(strTag);
 
         string strTagMD41 = string.Empty;
@@ -32,35 +32,35 @@ internal sealed class StepStyleWriter
         // sets the values shown.
         strSave = string.Format(StringLookup.fiz(1484117849), nSaveResult1);
         strTagMD41 += strSave;
-        strTagMD41 += StepTextParser.cvg;
+        strTagMD41 += StepTextParser.RecordEnd;
         sw.WriteLine(strTagMD41);
 
         string strTagMD42 = string.Empty;
         int nSaveResult3 = ReportWriter.bsh(StringLookup.fiz(1484117826), ref strTagMD42);
         strSave = string.Format(StringLookup.fiz(1484117863), nSaveResult2);
         strTagMD42 += strSave;
-        strTagMD42 += StepTextParser.cvg;
+        strTagMD42 += StepTextParser.RecordEnd;
         sw.WriteLine(strTagMD42);
 
         string strTagMD43 = string.Empty;
         int nSaveResult4 = ReportWriter.bsh(StringLookup.fiz(1484117867), ref strTagMD43);
         strSave = string.Format(StringLookup.fiz(1484117849), nSaveResult3);
         strTagMD43 += strSave;
-        strTagMD43 += StepTextParser.cvg;
+        strTagMD43 += StepTextParser.RecordEnd;
         sw.WriteLine(strTagMD43);
 
         string strTagMD44 = string.Empty;
         int nSaveResult5 = ReportWriter.bsh(StringLookup.fiz(1484117768), ref strTagMD44);
         strSave = string.Format(StringLookup.fiz(1484117807), nSaveResult4);
         strTagMD44 += strSave;
-        strTagMD44 += StepTextParser.cvg;
+        strTagMD44 += StepTextParser.RecordEnd;
         sw.WriteLine(strTagMD44);
 
         string strTagMD45 = string.Empty;
         int nSaveResult6 = ReportWriter.bsh(StringLookup.fiz(1484117970), ref strTagMD45);
         strSave = string.Format(StringLookup.fiz(1484117849), nSaveResult5);
         strTagMD45 += strSave;
-        strTagMD45 += StepTextParser.cvg;
+        strTagMD45 += StepTextParser.RecordEnd;
         sw.WriteLine(strTagMD45);
 
         string strTagMD46 = string.Empty;
@@ -68,7 +68,7 @@ internal sealed class StepStyleWriter
         int nOutput = ReportWriter.bsh(StringLookup.fiz(1484118012), ref strTagMD46);
         strSave = string.Format(StringLookup.fiz(1484117807), nSaveResult6);
         strTagMD46 += strSave;
-        strTagMD46 += StepTextParser.cvg;
+        strTagMD46 += StepTextParser.RecordEnd;
         sw.WriteLine(strTagMD46);
 
         return nOutput;
@@ -86,7 +86,7 @@ internal sealed class StepStyleWriter
         // Same three-value line as the vector report, but written with a different number format.
         strSave = string.Format(StringLookup.fiz(1484117132), mdValue[0].ToString(StringLookup.fiz(1484117915), CultureInfo.InvariantCulture.NumberFormat), mdValue[1].ToString(StringLookup.fiz(1484117915), CultureInfo.InvariantCulture.NumberFormat), mdValue[2].ToString(StringLookup.fiz(1484117915), CultureInfo.InvariantCulture.NumberFormat));
         strTag += strSave;
-        strTag += StepTextParser.cvg;
+        strTag += StepTextParser.RecordEnd;
         sw.WriteLine(strTag);
 
         int nSaveResult2, nSaveResult3;
@@ -98,7 +98,7 @@ internal sealed class StepStyleWriter
         // never written.
         strSave = string.Format(StringLookup.fiz(1484117622), nSaveResult2, nSaveResult1);
         strTagMD4111 += strSave;
-        strTagMD4111 += StepTextParser.cvg;
+        strTagMD4111 += StepTextParser.RecordEnd;
         sw.WriteLine(strTagMD4111);
 
         string strTagMD4112 = string.Empty;
@@ -106,7 +106,7 @@ internal sealed class StepStyleWriter
         int nOutput = ReportWriter.bsh(StringLookup.fiz(1484118012), ref strTagMD4112);
         strSave = string.Format(StringLookup.fiz(1484117807), nSaveResult3);
         strTagMD4112 += strSave;
-        strTagMD4112 += StepTextParser.cvg;
+        strTagMD4112 += StepTextParser.RecordEnd;
         sw.WriteLine(strTagMD4112);
 
         return nOutput;
@@ -123,7 +123,7 @@ internal sealed class StepStyleWriter
         int nSaveResult1 = ReportWriter.bsh(StringLookup.fiz(1484117515), ref strTag);
         strSave = string.Format(StringLookup.fiz(1484117718), strLabel, nValue);
         strTag += strSave;
-        strTag += StepTextParser.cvg;
+        strTag += StepTextParser.RecordEnd;
         sw.WriteLine(strTag);
 
         return nSaveResult1;

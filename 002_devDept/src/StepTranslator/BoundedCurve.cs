@@ -685,7 +685,7 @@ namespace StepTranslator
                 firstStr = string.Format(StringLookup.fiz(1484106608), stringDegree, cpList, closedString, spcStr1, spcStr2, strWeights);
             }
             // The record terminator is appended to every layout.
-            firstStr += StepTextParser.cvg;
+            firstStr += StepTextParser.RecordEnd;
 
             tempStr += firstStr;
 
@@ -702,7 +702,7 @@ namespace StepTranslator
                 ReportWriter.bsh(StringLookup.fiz(1484106728), ref knotsStr);
                 knotsV = string.Format(StringLookup.fiz(1484106667), styleId, -1);
                 knotsStr += knotsV;
-                knotsStr += StepTextParser.cvg;
+                knotsStr += StepTextParser.RecordEnd;
                 sw.WriteLine(knotsStr);
             }
             return tempId;
@@ -719,7 +719,7 @@ namespace StepTranslator
             int retident = ReportWriter.bsh(StringLookup.fiz(1484106331), ref firstStr);
             rezStr = string.Format(StringLookup.fiz(1484106353), laId, pcId);
             firstStr += rezStr;
-            firstStr += StepTextParser.cvg;
+            firstStr += StepTextParser.RecordEnd;
             sw.WriteLine(firstStr);
             return retident;
         }

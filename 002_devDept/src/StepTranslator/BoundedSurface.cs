@@ -693,7 +693,7 @@ namespace StepTranslator
                 backString = string.Format(StringLookup.fiz(1484117405), lineContent, cmnt, backTemp, truefalse, truefalse2, truefalse3, to);
             }
 
-            backString += StepTextParser.cvg;
+            backString += StepTextParser.RecordEnd;
 
             limits += backString;
 

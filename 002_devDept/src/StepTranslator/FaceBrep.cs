@@ -158,7 +158,7 @@ namespace StepTranslator
             string cbl = string.Empty;
             StepTextParser.cvl(mListOfSurfaceID, ref cbl);
             cbm += cbl;
-            cbm += StepTextParser.cvg;
+            cbm += StepTextParser.RecordEnd;
             ReportWriter.bsm().WriteLine(cbm);
         }
 

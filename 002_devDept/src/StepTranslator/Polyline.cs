@@ -129,7 +129,7 @@ namespace StepTranslator
             itemStr = string.Empty;
             StepTextParser.cvl(idlist, ref itemStr);
             wrString += itemStr;
-            wrString += StepTextParser.cvg;
+            wrString += StepTextParser.RecordEnd;
             ReportWriter.bsm().WriteLine(wrString);
             return newIndex;
         }

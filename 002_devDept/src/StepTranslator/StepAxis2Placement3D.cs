@@ -183,7 +183,7 @@ namespace StepTranslator
             string bdRemove = axisvalStr;
             axisvalStr = bdRemove.Remove(bdRemove.Length - 1, 1);
             wrString += axisvalStr;
-            wrString += StepTextParser.cvg;
+            wrString += StepTextParser.RecordEnd;
             ReportWriter.bsm().WriteLine(wrString);
             return newIndex;
 

@@ -1205,7 +1205,7 @@ namespace StepTranslator {
 			}
 			string shellText = String.Format(" ('$', (#{0}))", ids[0]);
 			hLiteral += shellText;
-			hLiteral += StepTextParser.cvg;
+			hLiteral += StepTextParser.RecordEnd;
 			ReportWriter.bsm().WriteLine(hLiteral);
 		}
 		/// <summary>
@@ -1229,7 +1229,7 @@ namespace StepTranslator {
 			t = string.Empty;
 			StepTextParser.cvl(surrsIDs, ref t);
 			PresStringMCNTN += t;
-			PresStringMCNTN += StepTextParser.cvg;
+			PresStringMCNTN += StepTextParser.RecordEnd;
 			ReportWriter.bsm().WriteLine(PresStringMCNTN);
 		}
 		void Register(Hashtable table) {

@@ -191,8 +191,7 @@ public partial class ReportWriter
 public partial class StepTextParser
 {
     /// <summary>The end of a record.</summary>
-    public static string cvg = ");";
-    public static string RecordEnd = cvg;
+    public static string RecordEnd = ");";
 
     /// <summary>Record numbers as a list: (#1,#2,#3).</summary>
     public static void cvl(List<int> ids, ref string text) { text = "(" + string.Join(",", ids.Select(id => "#" + id)) + ")"; }
