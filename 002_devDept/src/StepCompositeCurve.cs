@@ -118,7 +118,7 @@ internal sealed class StepCompositeCurve : StepEntity
     string line = string.Empty;
     int entityId = ReportWriter.bsh("COMPOSITE_CURVE", ref line);
     string ids = string.Empty;
-    StepTextParser.cvl(intList, ref ids);
+    StepTextParser.FormatIdList(intList, ref ids);
     line = line + ids + "'UNKNOWN',.T.";
     line = line + StepTextParser.RecordEnd;
     ReportWriter.bsm().WriteLine(line);

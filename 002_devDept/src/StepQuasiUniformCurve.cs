@@ -145,7 +145,7 @@ internal sealed class StepQuasiUniformCurve : StepTranslator.StepEntity {
 			ids.Add( id );
 		}
 		string joined = string.Empty;
-		StepTextParser.cvl( ids, ref joined );
+		StepTextParser.FormatIdList( ids, ref joined );
 		text += joined;
 	}
 }

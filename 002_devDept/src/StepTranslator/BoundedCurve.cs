@@ -660,7 +660,7 @@ namespace StepTranslator
                     }
 
                     string curveList = string.Empty;
-                    StepTextParser.cvl(curve_IDS, ref curveList);
+                    StepTextParser.FormatIdList(curve_IDS, ref curveList);
 
                     defType = string.Format(StringLookup.fiz(1484105798), defId, curveList);
                     knotsStr += StringLookup.fiz(1484105850) + defType;
@@ -740,7 +740,7 @@ namespace StepTranslator
                 tempCP.Add(elemCP);
             }
             string tempSp = string.Empty;
-            StepTextParser.cvl(tempCP, ref tempSp);
+            StepTextParser.FormatIdList(tempCP, ref tempSp);
             cpList = cpList + tempSp;
         }
 

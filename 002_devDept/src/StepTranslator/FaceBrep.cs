@@ -156,7 +156,7 @@ namespace StepTranslator
             cbm = string.Empty;
             shellNumber = ReportWriter.bsh(StringLookup.fiz(1484116232), ref cbm);
             string cbl = string.Empty;
-            StepTextParser.cvl(mListOfSurfaceID, ref cbl);
+            StepTextParser.FormatIdList(mListOfSurfaceID, ref cbl);
             cbm += cbl;
             cbm += StepTextParser.RecordEnd;
             ReportWriter.bsm().WriteLine(cbm);

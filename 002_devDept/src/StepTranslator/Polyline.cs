@@ -127,7 +127,7 @@ namespace StepTranslator
             string wrString = string.Empty;
             int newIndex = ReportWriter.bsh(StringLookup.fiz(1484116463), ref wrString);
             itemStr = string.Empty;
-            StepTextParser.cvl(idlist, ref itemStr);
+            StepTextParser.FormatIdList(idlist, ref itemStr);
             wrString += itemStr;
             wrString += StepTextParser.RecordEnd;
             ReportWriter.bsm().WriteLine(wrString);

@@ -282,7 +282,7 @@ namespace StepTranslator
                 }
             }
             string idStr = string.Empty;
-            StepTextParser.cvl(idlist, ref idStr);
+            StepTextParser.FormatIdList(idlist, ref idStr);
             itemStr = itemStr + idStr;
         }
 

@@ -134,7 +134,7 @@ namespace StepTranslator
             Localid.Add(localRef);
             Localid.Add(axiswref);
             axisvalStr = string.Empty;
-            StepTextParser.cvl(Localid, ref axisvalStr);
+            StepTextParser.FormatIdList(Localid, ref axisvalStr);
             // The brackets added around the list are removed again, since the two references are
             // written as plain fields.
             axisvalStr = axisvalStr.Remove(0, 1);

@@ -176,7 +176,7 @@ namespace StepTranslator
             Localid.Add(axiswref);
             Localid.Add(refDirref);
             axisvalStr = string.Empty;
-            StepTextParser.cvl(Localid, ref axisvalStr);
+            StepTextParser.FormatIdList(Localid, ref axisvalStr);
             // The brackets placed around the id list are removed, so the three ids are written as
             // plain fields.
             axisvalStr = axisvalStr.Remove(0, 1);

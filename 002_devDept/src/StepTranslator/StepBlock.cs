@@ -1227,7 +1227,7 @@ namespace StepTranslator {
 			compGenIDCntr = ReportWriter.bsh("Closed_Shell", ref PresStringMCNTN);
 			string t;
 			t = string.Empty;
-			StepTextParser.cvl(surrsIDs, ref t);
+			StepTextParser.FormatIdList(surrsIDs, ref t);
 			PresStringMCNTN += t;
 			PresStringMCNTN += StepTextParser.RecordEnd;
 			ReportWriter.bsm().WriteLine(PresStringMCNTN);

@@ -108,7 +108,7 @@ namespace StepTranslator
 
                 string ifcCartPnts = string.Empty;
 
-                StepTextParser.cvl(cartesPointList, ref ifcCartPnts);
+                StepTextParser.FormatIdList(cartesPointList, ref ifcCartPnts);
 
                 msg = string.Empty;
                 geomReprId = ReportWriter.bsh(StringLookup.fiz(1484115182), ref msg);

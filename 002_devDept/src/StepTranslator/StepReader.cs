@@ -1064,9 +1064,9 @@ namespace StepTranslator
 			}
 
 			string strTrim = string.Empty;
-			// The collected ids are formatted by StepTextParser.cvl and appended to whatever the
+			// The collected ids are formatted by StepTextParser.FormatIdList and appended to whatever the
 			// caller already put in newstr.
-			StepTextParser.cvl(newTrimmingIndexList, ref strTrim);
+			StepTextParser.FormatIdList(newTrimmingIndexList, ref strTrim);
 
 			newstr = newstr + strTrim;
 		}

@@ -194,8 +194,7 @@ public partial class StepTextParser
     public static string RecordEnd = ");";
 
     /// <summary>Record numbers as a list: (#1,#2,#3).</summary>
-    public static void cvl(List<int> ids, ref string text) { text = "(" + string.Join(",", ids.Select(id => "#" + id)) + ")"; }
-    public static void FormatIdList(List<int> ids, ref string text) { cvl(ids, ref text); }
+    public static void FormatIdList(List<int> ids, ref string text) { text = "(" + string.Join(",", ids.Select(id => "#" + id)) + ")"; }
 }
 
 namespace devDept.Velsadex.Entities
