@@ -14,53 +14,53 @@ namespace devDept.Velsadex {
 	public partial class ViewportLayout:ViewportLayoutBase {
 		internal sealed partial class LabelEntity : Entity
 		{
-			protected internal override void Draw(DrawParams dpa)
+			protected internal override void Draw(DrawParams data)
 			{
-				this.RenderInParentContext<DrawParams>(new DrawCallback<DrawParams>(InnerEntity.Draw), dpa);
+				this.RenderInParentContext<DrawParams>(new DrawCallback<DrawParams>(InnerEntity.Draw), data);
 			}
 
-			protected internal override void DrawEdges(DrawParams dpa) {
-				this.RenderInParentContext<DrawParams>(new DrawCallback<DrawParams>(InnerEntity.DrawEdges), dpa);
+			protected internal override void DrawEdges(DrawParams data) {
+				this.RenderInParentContext<DrawParams>(new DrawCallback<DrawParams>(InnerEntity.DrawEdges), data);
 			}
 
-			protected internal override void DrawSilhouettes(DrawSilhouettesParams dpa) {
-				Transformation transformation = dpa.Transformation;
+			protected internal override void DrawSilhouettes(DrawSilhouettesParams data) {
+				Transformation transformation = data.Transformation;
 				// The inner entity draws silhouettes with the label's local transformation
 				// appended to the caller's. The original is put back afterwards so later entities
 				// see the caller's value.
-				dpa.Transformation = dpa.Transformation * LocalTransformation;
-				this.RenderInParentContext<DrawSilhouettesParams>(new DrawCallback<DrawSilhouettesParams>(InnerEntity.DrawSilhouettes), dpa);
-				dpa.Transformation = transformation;
+				data.Transformation = data.Transformation * LocalTransformation;
+				this.RenderInParentContext<DrawSilhouettesParams>(new DrawCallback<DrawSilhouettesParams>(InnerEntity.DrawSilhouettes), data);
+				data.Transformation = transformation;
 			}
 
 			protected internal override void Render(RenderParams rParams) {
 				this.RenderInParentContext<RenderParams>(new DrawCallback<RenderParams>(InnerEntity.Render), rParams);
 			}
 
-			protected internal override void DrawIsocurves(DrawParams dpa) {
-				this.RenderInParentContext<DrawParams>(new DrawCallback<DrawParams>(InnerEntity.DrawIsocurves), dpa);
+			protected internal override void DrawIsocurves(DrawParams data) {
+				this.RenderInParentContext<DrawParams>(new DrawCallback<DrawParams>(InnerEntity.DrawIsocurves), data);
 			}
 
-			protected internal override void DrawFlatSelected(DrawParams dpa) {
-				this.RenderInParentContext<DrawParams>(new DrawCallback<DrawParams>(InnerEntity.DrawFlatSelected), dpa);
+			protected internal override void DrawFlatSelected(DrawParams data) {
+				this.RenderInParentContext<DrawParams>(new DrawCallback<DrawParams>(InnerEntity.DrawFlatSelected), data);
 			}
 
-			protected internal override void DrawForSelectionFaces(GfxDrawForSelectionParams dpa)
+			protected internal override void DrawForSelectionFaces(GfxDrawForSelectionParams data)
 			{
-				this.RenderInParentContext<GfxDrawForSelectionParams>(new DrawCallback<GfxDrawForSelectionParams>(InnerEntity.DrawForSelectionFaces), dpa);
+				this.RenderInParentContext<GfxDrawForSelectionParams>(new DrawCallback<GfxDrawForSelectionParams>(InnerEntity.DrawForSelectionFaces), data);
 			}
 
-			protected internal override void DrawForSelectionEdges(GfxDrawForSelectionParams dpa) {
-				this.RenderInParentContext<GfxDrawForSelectionParams>(new DrawCallback<GfxDrawForSelectionParams>(InnerEntity.DrawForSelectionEdges), dpa);
+			protected internal override void DrawForSelectionEdges(GfxDrawForSelectionParams data) {
+				this.RenderInParentContext<GfxDrawForSelectionParams>(new DrawCallback<GfxDrawForSelectionParams>(InnerEntity.DrawForSelectionEdges), data);
 			}
 
-			protected internal override void DrawForSelectionVertices(GfxDrawForSelectionParams dpa)
+			protected internal override void DrawForSelectionVertices(GfxDrawForSelectionParams data)
 			{
-				this.RenderInParentContext<GfxDrawForSelectionParams>(new DrawCallback<GfxDrawForSelectionParams>(InnerEntity.DrawForSelectionVertices), dpa);
+				this.RenderInParentContext<GfxDrawForSelectionParams>(new DrawCallback<GfxDrawForSelectionParams>(InnerEntity.DrawForSelectionVertices), data);
 			}
 
-			protected internal override void DrawSelectedVertices(DrawParams dpa) {
-				this.RenderInParentContext<DrawParams>(new DrawCallback<DrawParams>(InnerEntity.DrawSelectedVertices), dpa);
+			protected internal override void DrawSelectedVertices(DrawParams data) {
+				this.RenderInParentContext<DrawParams>(new DrawCallback<DrawParams>(InnerEntity.DrawSelectedVertices), data);
 			}
 
 			protected internal override void SetLineWeightForSilhouettes(DrawSilhouettesParams dfsp)
@@ -105,7 +105,7 @@ namespace devDept.Velsadex {
 			/// <summary>
 			/// Restricted to DrawParams so every drawing method above can share one wrapper.
 			/// </summary>
-			internal delegate void DrawCallback<T>(T dpa) where T : DrawParams;
+			internal delegate void DrawCallback<T>(T data) where T : DrawParams;
 		}
 		private struct ViewportState
 		{

@@ -468,8 +468,8 @@ namespace devDept.Velsadex.Entities
         internal virtual SelectionInfoItem GetSelectionInfoItem() { return default(SelectionInfoItem); }
         internal virtual List<SelectionInfoItem> GetSelectionInfoItems() { return default(List<SelectionInfoItem>); }
         internal virtual bool CheckSelectedInStack(Stack<BlockReference> parents, selectionStatusType status) { return default(bool); }
-        protected internal virtual void DrawFlatSelected(DrawParams dpa) { }
-        protected internal virtual void DrawSelectedVertices(DrawParams dpa) { }
+        protected internal virtual void DrawFlatSelected(DrawParams data) { }
+        protected internal virtual void DrawSelectedVertices(DrawParams data) { }
         protected internal virtual bool IsVisibleAndInFrustum(Stack<BlockReference> parents, LayerList layers, attributeReferenceVisibilityType visibility) { return default(bool); }
         protected internal virtual bool IsVisible(LayerList layers, attributeReferenceVisibilityType visibility) { return default(bool); }
         public global::System.Collections.Generic.List<global::IgesEntity> __na8980738c67fc0ecfd0969ad() {  return default(global::System.Collections.Generic.List<global::IgesEntity>); }
