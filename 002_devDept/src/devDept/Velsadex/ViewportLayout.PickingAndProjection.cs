@@ -516,10 +516,10 @@ namespace devDept.Velsadex
 			return PickEntities(viewportCollection[ActiveViewport], mousePos, EntityCache, SelectionPass.VisibleLabels, selectableOnly, false, AssemblySelectionMode == assemblySelectionType.Leaf, false, out dum);
 		}
 
-		internal SelectedItem PickItem<T>(Viewport viewport, Point mousePos, IList<T> entList, displayType mode, SelectionPass obm, bool selectableOnly, bool returnSilhouette, bool selectLeafBlockReference) where T : Entity
+		internal SelectedItem PickItem<T>(Viewport viewport, Point mousePos, IList<T> entList, displayType mode, SelectionPass pass, bool selectableOnly, bool returnSilhouette, bool selectLeafBlockReference) where T : Entity
 		{
 			Dictionary<int, SelectedItem> idItemsMap;
-			var r = PickEntities(viewport, mousePos, entList, obm, selectableOnly, returnSilhouette, selectLeafBlockReference, false, out idItemsMap);
+			var r = PickEntities(viewport, mousePos, entList, pass, selectableOnly, returnSilhouette, selectLeafBlockReference, false, out idItemsMap);
 
 			// A negative result means nothing was hit.
 			if (r < 0)
@@ -532,7 +532,7 @@ namespace devDept.Velsadex
 		/// Returns the first id found in a small box around the mouse, or -1. Nothing is drawn when
 		/// the mouse is outside the viewport, unless selectThroughHiddenAllowed is set.
 		/// </summary>
-		private int PickEntities<T>(Viewport viewport, Point mousePos, IList<T> entList, SelectionPass obm, bool selectableOnly, bool returnSilhouette, bool selectLeafBlockReference, bool selectThroughHiddenAllowed, out Dictionary<int, SelectedItem> idItemsMap) where T : Entity
+		private int PickEntities<T>(Viewport viewport, Point mousePos, IList<T> entList, SelectionPass pass, bool selectableOnly, bool returnSilhouette, bool selectLeafBlockReference, bool selectThroughHiddenAllowed, out Dictionary<int, SelectedItem> idItemsMap) where T : Entity
 		{
 			CheckViewports();
 
@@ -547,8 +547,8 @@ namespace devDept.Velsadex
 				var c = PickBoxSize;
 				// Points and triangles use a 2-pixel box instead of PickBoxSize.
 				if (
-					obm == SelectionPass.VisiblePoints ||
-					obm == SelectionPass.VisibleTriangles
+					pass == SelectionPass.VisiblePoints ||
+					pass == SelectionPass.VisibleTriangles
 				)
 					c = 2;
 
@@ -557,7 +557,7 @@ namespace devDept.Velsadex
 				var d = new Rectangle(mousePos.X - c / 2, mousePos.Y - c / 2, c, c);
 
 				// returnIfOneEntityFound is true, so the search stops at the first id.
-				var e = GetSelectionIndices(viewport, d, true, entList, obm, selectableOnly, returnSilhouette, selectLeafBlockReference, out idItemsMap);
+				var e = GetSelectionIndices(viewport, d, true, entList, pass, selectableOnly, returnSilhouette, selectLeafBlockReference, out idItemsMap);
 
 				if (e != null && e.Length > 0)
 					entIndex = e[0];
@@ -888,17 +888,17 @@ namespace devDept.Velsadex
 		}
 
 		private int[] GetVisibleIndices<T>(Viewport viewport, Rectangle selectionBox, bool returnIfOneEntityFound, IList<T> entList,
-			SelectionPass obm, bool selectableOnly, bool returnSilhouette, bool isLeafSelection) where T : Entity
+			SelectionPass pass, bool selectableOnly, bool returnSilhouette, bool isLeafSelection) where T : Entity
 		{
 			Dictionary<int, SelectedItem> dum;
-			return GetSelectionIndices(viewport, selectionBox, returnIfOneEntityFound, entList, obm, selectableOnly, returnSilhouette, isLeafSelection, out dum);
+			return GetSelectionIndices(viewport, selectionBox, returnIfOneEntityFound, entList, pass, selectableOnly, returnSilhouette, isLeafSelection, out dum);
 		}
 
 		private SelectedItem[] GetVisibleItems<T>(Viewport viewport, Rectangle selectionBox, bool returnIfOneEntityFound, IList<T> entList,
-			SelectionPass obm, bool selectableOnly, bool returnSilhouette, bool isLeafSelection) where T : Entity
+			SelectionPass pass, bool selectableOnly, bool returnSilhouette, bool isLeafSelection) where T : Entity
 		{
 			Dictionary<int, SelectedItem> idItemsMap;
-			var r = GetSelectionIndices(viewport, selectionBox, returnIfOneEntityFound, entList, obm, selectableOnly, returnSilhouette, isLeafSelection, out idItemsMap);
+			var r = GetSelectionIndices(viewport, selectionBox, returnIfOneEntityFound, entList, pass, selectableOnly, returnSilhouette, isLeafSelection, out idItemsMap);
 
 			// A null result from GetSelectionIndices becomes an empty array.
 			if (r == null)
@@ -913,7 +913,7 @@ namespace devDept.Velsadex
 		/// treat that as no hit. Throws if another selection is already in progress.
 		/// </summary>
 		private int[] GetSelectionIndices<T>(Viewport viewport, Rectangle selectionBox, bool returnIfOneEntityFound, IList<T> entList,
-			SelectionPass obm, bool selectableOnly, bool returnSilhouette, bool isLeafSelection, out Dictionary<int, SelectedItem> idItemsMap) where T : Entity
+			SelectionPass pass, bool selectableOnly, bool returnSilhouette, bool isLeafSelection, out Dictionary<int, SelectedItem> idItemsMap) where T : Entity
 		{
 			if (isFrameRateLocked)
 				throw new VelsadexException("Already inside a selection method.");
@@ -922,7 +922,7 @@ namespace devDept.Velsadex
 			int nEnt;
 			byte[] rgbValues;
 
-			if (obm == SelectionPass.VisibleLabels)
+			if (pass == SelectionPass.VisibleLabels)
 				nEnt = viewport.Labels.Count;
 			else
 				nEnt = entList.Count;
@@ -932,11 +932,11 @@ namespace devDept.Velsadex
 			if (nEnt == 0)
 				return null;
 
-			var nA = RequiresPickBuffer(obm);
+			var nA = RequiresPickBuffer(pass);
 			// f is true for inner-geometry passes: neither a pick-buffer pass nor the plain entity
 			// pass. These keep a separate cached image.
 			var f = !nA &&
-					obm != SelectionPass.VisibleEntities;
+					pass != SelectionPass.VisibleEntities;
 			int stride = 0, bpp = 0;
 
 			// Redraws when the pass always needs a fresh buffer, the inner image has not been
@@ -949,11 +949,11 @@ namespace devDept.Velsadex
 				viewport.Camera.GetSelectionCache().ChangedView(viewport.Camera.GetModelViewProjectionMatrix(false), isLeafSelection) ||
 				!f && selectableOnly != viewport.Camera.GetSelectionCache().SelectionImage.SelectableOnly)
 			{
-				DrawForSelection2(viewport, entList, DisplayMode, obm, ref idItemsMap, selectableOnly, returnSilhouette, isLeafSelection);
+				DrawForSelection2(viewport, entList, DisplayMode, pass, ref idItemsMap, selectableOnly, returnSilhouette, isLeafSelection);
 
 				// Entity and inner-geometry passes capture the whole viewport so later picks can
 				// reuse the image.
-				if (obm == SelectionPass.VisibleEntities || f)
+				if (pass == SelectionPass.VisibleEntities || f)
 				{
 					var mvp = viewport.Camera.GetModelViewProjectionMatrix(false);
 
