@@ -777,12 +777,12 @@ namespace devDept.Velsadex
             }
         }
 
-        private static void RefreshDesignSurface(ViewportLayout cvl)
+        private static void RefreshDesignSurface(ViewportLayout viewportLayout)
         {
-            if (cvl.IsDesignMode())
+            if (viewportLayout.IsDesignMode())
             {
-                cvl.UpdateDesignModeScene();
-                cvl.Invalidate();
+                viewportLayout.UpdateDesignModeScene();
+                viewportLayout.Invalidate();
             }
         }
 
