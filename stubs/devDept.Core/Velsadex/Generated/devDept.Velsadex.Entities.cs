@@ -538,12 +538,12 @@ namespace devDept.Velsadex.Entities
         public void MergeNearbyNodes() { }
         public global::devDept.Geometry.Point3D[] verticesArray;
         public void ApplyForce(int[] nodeIndices, global::devDept.Geometry.Vector3D amount) { }
-        public double inr;
+        public double symbolSize;
         public dynamic uniqueEdges = global::Nothing.Value;
         public dynamic cachedData = global::Nothing.Value;
-        public double ino;
+        public double maxLoad;
         public EntityGraphicsData drawData;
-        public dynamic inf = global::Nothing.Value;
+        public dynamic amplificationFactor = global::Nothing.Value;
         public static global::devDept.Velsadex.Entities.Solid3D iys(global::devDept.Velsadex.Entities.Surface[] surfaces, global::devDept.Geometry.Plane plane, global::devDept.Geometry.Plane plane2, global::devDept.Velsadex.Entities.Solid3D.OrientedEdge[][] capEdges, bool endCaps, bool closed, bool flipped, bool startsWithPoint, bool endsWithPoint) {  return default(global::devDept.Velsadex.Entities.Solid3D); }
         public global::devDept.Velsadex.Entities.FemMesh.plotType inl;
         public dynamic imr = global::Nothing.Value;

@@ -65,14 +65,14 @@ namespace devDept.Velsadex.Entities
 		/// </summary>
 		public double SymbolSize
 		{
-			get { return inr; }
+			get { return symbolSize; }
 			// Only the upper bound is enforced: values above 1 become 1, while zero or negative
 			// values pass through. The value multiplies plotOffset in every symbol draw.
 			set
 			{
-				inr = value;
-				if (inr > 1)
-					inr = 1;
+				symbolSize = value;
+				if (symbolSize > 1)
+					symbolSize = 1;
 			}
 		}
 
@@ -91,7 +91,7 @@ namespace devDept.Velsadex.Entities
 			renderContext.MultMatrixModelView(new Rotation(Math.PI / 2, Vector3D.AxisY));
 			// plotOffset is 1% of the model diagonal, set in ComputeBoundingBox, so symbols follow
 			// the model size. E.g. a 200-unit diagonal with SymbolSize 0.5 gives a scale of 1.
-			var symbolScale = plotOffset * inr;
+			var symbolScale = plotOffset * symbolSize;
 			renderContext.MultMatrixModelView(new Scaling(symbolScale, symbolScale, symbolScale));
 			renderContext.Draw(cd, primitiveType.TriangleStrip);
 			renderContext.PopModelView();
@@ -105,7 +105,7 @@ namespace devDept.Velsadex.Entities
 				renderContext.MultMatrixModelView(matrixModelView);
 
 			renderContext.MultMatrixModelView(new Rotation(Geometry.Utility.DegToRad(270), Vector3D.AxisX));
-			var symbolScale = plotOffset * inr;
+			var symbolScale = plotOffset * symbolSize;
 			renderContext.MultMatrixModelView(new Scaling(symbolScale, symbolScale, symbolScale));
 			renderContext.Draw(cd, primitiveType.TriangleStrip);
 			renderContext.PopModelView();
@@ -117,7 +117,7 @@ namespace devDept.Velsadex.Entities
 			renderContext.MultMatrixModelView(new Translation(vertices[i].X, vertices[i].Y, vertices[i].Z));
 			if (hasMatrixModelView)
 				renderContext.MultMatrixModelView(matrixModelView);
-			var symbolScale = plotOffset * inr;
+			var symbolScale = plotOffset * symbolSize;
 			renderContext.MultMatrixModelView(new Scaling(symbolScale, symbolScale, symbolScale));
 			renderContext.Draw(cd, primitiveType.TriangleStrip);
 			renderContext.PopModelView();
@@ -131,7 +131,7 @@ namespace devDept.Velsadex.Entities
 				renderContext.MultMatrixModelView(matrixModelView);
 			if (transformation != null)
 				renderContext.MultMatrixModelView(transformation);
-			var symbolScale = plotOffset * inr;
+			var symbolScale = plotOffset * symbolSize;
 			renderContext.MultMatrixModelView(new Scaling(symbolScale, symbolScale, symbolScale));
 			renderContext.Draw(cd, primitiveType.TriangleStrip);
 			renderContext.PopModelView();
@@ -157,9 +157,9 @@ namespace devDept.Velsadex.Entities
 			renderContext.MultMatrixModelView(new Rotation(n.AngleFromXY + Math.PI / 2, -1 * Vector3D.AxisY));
 
 			var load = new Vector3D(no.load).Length;
-			// Arrow size is this load relative to the largest load ino, so the largest load gets
-			// the full symbol size. E.g. plotOffset 2, load 50, ino 100, inr 1 gives 1.
-			var symbolScale = plotOffset * load / ino * inr;
+			// Arrow size is this load relative to the largest load (maxLoad), so the largest load gets
+			// the full symbol size. E.g. plotOffset 2, load 50, maxLoad 100, symbolSize 1 gives 1.
+			var symbolScale = plotOffset * load / maxLoad * symbolSize;
 			renderContext.MultMatrixModelView(new Scaling(symbolScale, symbolScale, symbolScale));
 			renderContext.Draw(cd, primitiveType.TriangleStrip);
 			renderContext.PopModelView();
@@ -176,7 +176,7 @@ namespace devDept.Velsadex.Entities
 			renderContext.MultMatrixModelView(new Rotation(n.AngleInXY, Vector3D.AxisZ));
 			renderContext.MultMatrixModelView(new Rotation(n.AngleFromXY + Math.PI / 2, -1 * Vector3D.AxisY));
 			
-			var symbolScale = plotOffset * inr;
+			var symbolScale = plotOffset * symbolSize;
 			renderContext.MultMatrixModelView(new Scaling(symbolScale, symbolScale, symbolScale));
 			renderContext.Draw(cd, primitiveType.TriangleStrip);
 			renderContext.PopModelView();
@@ -353,7 +353,7 @@ namespace devDept.Velsadex.Entities
 		internal override void ExportEntityRecords(System.Collections.Generic.IList<IgesEntity> entities, System.Collections.Generic.IDictionary<string, Block> blocks, ref int index)
 		{
 			// Exports go through the deformed mesh, so the written geometry includes displacements
-			// scaled by inf.
+			// scaled by amplificationFactor.
 			MeshWithDisplacements().WriteSubEntities(entities, blocks, ref index);
 		}
 
@@ -400,11 +400,11 @@ namespace devDept.Velsadex.Entities
 			// vertices must be a Fem.Node.
 			for (int i = 0; i < mesh.vertices.Length; i++)
 			{
-				// Each coordinate moves by its displacement times inf. E.g. Ux 0.002 with inf 500
+				// Each coordinate moves by its displacement times amplificationFactor. E.g. Ux 0.002 with amplificationFactor 500
 				// moves X by 1.
-				mesh.vertices[i].X += (((Fem.Node)(object)BodyMesh.vertices[i]).Ux) * inf;
-				mesh.vertices[i].Y += (((Fem.Node)(object)BodyMesh.vertices[i]).Uy) * inf;
-				mesh.vertices[i].Z += (((Fem.Node)(object)BodyMesh.vertices[i]).Uz) * inf;
+				mesh.vertices[i].X += (((Fem.Node)(object)BodyMesh.vertices[i]).Ux) * amplificationFactor;
+				mesh.vertices[i].Y += (((Fem.Node)(object)BodyMesh.vertices[i]).Uy) * amplificationFactor;
+				mesh.vertices[i].Z += (((Fem.Node)(object)BodyMesh.vertices[i]).Uz) * amplificationFactor;
 			}
 
 			return mesh;
@@ -438,9 +438,9 @@ namespace devDept.Velsadex.Entities
 		protected internal override bool ComputeBoundingBox(TraversalParams data, out Geometry.Point3D boxMin, out Geometry.Point3D boxMax)
 		{
 			// In Mesh plot mode no deformation is added. Otherwise the box also takes in each node
-			// moved by inf times its displacement, so both the undeformed and the deformed shape
+			// moved by amplificationFactor times its displacement, so both the undeformed and the deformed shape
 			// fit.
-			double scaleDeformation = inl == plotType.Mesh ? 0 : inf;
+			double scaleDeformation = inl == plotType.Mesh ? 0 : amplificationFactor;
 			// Starting from MaxValue/MinValue lets the first update set both corners. If vertices
 			// is null or empty, the box stays inverted and unenlarged, and true is still returned.
 			boxMin = Geometry.Point3D.MaxValue;
@@ -509,17 +509,17 @@ namespace devDept.Velsadex.Entities
 					plotOffset = diag * 0.01;
 				}
 
-				// ino becomes the largest load magnitude among loaded nodes and is the reference
+				// maxLoad becomes the largest load magnitude among loaded nodes and is the reference
 				// for arrow length. It stays 0 when no node is loaded. Every vertex is cast to
 				// Fem.Node.
-				ino = 0;
+				maxLoad = 0;
 				foreach (Fem.Node currentNode in vertices)
 				{
 					if (currentNode.Loaded)
 					{
 						double magnitude = new Vector3D(currentNode.load).Length;
-						if (magnitude > ino)
-							ino = magnitude;
+						if (magnitude > maxLoad)
+							maxLoad = magnitude;
 					}
 				}
 
