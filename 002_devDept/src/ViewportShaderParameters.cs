@@ -23,17 +23,17 @@ sealed class ViewportShaderParameters : ShaderParameters
     /// </summary>
     public ViewportShaderParameters(Viewport viewport, float factor, System.Drawing.RectangleF bounds) 
         : base(
-            viewport.lgg.renderContext,
+            viewport.ViewportLayout.renderContext,
             viewport.GetViewFrame(),
             (CameraBase)viewport.Camera,
-            viewport.lgg.luz() ? default(shadowType) : viewport.lgg.Rendered.ShadowMode,
-            viewport.lgg.Rendered.RealisticShadowQuality,
+            viewport.ViewportLayout.luz() ? default(shadowType) : viewport.ViewportLayout.Rendered.ShadowMode,
+            viewport.ViewportLayout.Rendered.RealisticShadowQuality,
             viewport.Background,
-            viewport.lgg.Backface,
-            viewport.lgg.Rendered.EnvironmentMapping,
+            viewport.ViewportLayout.Backface,
+            viewport.ViewportLayout.Rendered.EnvironmentMapping,
             factor,
             bounds,
-            viewport.lgg.Entities.CurrentTransformation ?? new Identity()
+            viewport.ViewportLayout.Entities.CurrentTransformation ?? new Identity()
         )
     {}
 

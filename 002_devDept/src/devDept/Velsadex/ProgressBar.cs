@@ -973,7 +973,7 @@ namespace devDept.Velsadex
 		public override Rectangle GetBounds(Viewport viewport)
         {
             // Other viewports get an empty rectangle, matching Draw, which skips them.
-            if (viewport != viewport.lgg.Viewports[ViewportIndex])
+            if (viewport != viewport.ViewportLayout.Viewports[ViewportIndex])
                 return Rectangle.Empty;
 
             // Bounds come from a full Draw pass, so a first call or a style change triggers
@@ -996,7 +996,7 @@ namespace devDept.Velsadex
             var myParams = new ViewportLayout.DrawSceneParams()
             {
                 Viewport = viewport,
-                RenderContext = viewport.lgg.renderContext
+                RenderContext = viewport.ViewportLayout.renderContext
             };
 
             Draw(myParams);

@@ -1063,7 +1063,7 @@ namespace devDept.Velsadex
 
     public partial class Viewport
     {
-        public ViewportLayout lgg;
+        public ViewportLayout ViewportLayout;
         public int[] GetViewFrame() {  return default(int[]); }
         public Camera Camera;
         public BackgroundSettings Background;

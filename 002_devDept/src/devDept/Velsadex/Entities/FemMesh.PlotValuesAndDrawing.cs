@@ -1080,8 +1080,8 @@ namespace devDept.Velsadex.Entities
             // when one was swapped in.
             if (ClippingPlane != null && !clippingByFace && RegenMode != regenType.RegenAndCompile)
             {
-                data.Viewport.lgg.ClippingPlane1 = previousRenderingPlane;
-                data.RenderContext.ProcessClippingPlanes(data.Viewport.lgg.lre, true);
+                data.Viewport.ViewportLayout.ClippingPlane1 = previousRenderingPlane;
+                data.RenderContext.ProcessClippingPlanes(data.Viewport.ViewportLayout.lre, true);
             }
         }
 
@@ -1099,9 +1099,9 @@ namespace devDept.Velsadex.Entities
             // so it can be put back.
             if (ClippingPlane != null && !clippingByFace && RegenMode != regenType.RegenAndCompile)
             {
-                previousRenderingPlane = data.Viewport.lgg.ClippingPlane1;
-                data.Viewport.lgg.ClippingPlane1 = new ClippingPlane(ClippingPlane, true);
-                data.RenderContext.ProcessClippingPlanes(data.Viewport.lgg.lre, true);
+                previousRenderingPlane = data.Viewport.ViewportLayout.ClippingPlane1;
+                data.Viewport.ViewportLayout.ClippingPlane1 = new ClippingPlane(ClippingPlane, true);
+                data.RenderContext.ProcessClippingPlanes(data.Viewport.ViewportLayout.lre, true);
             }
         }
 
