@@ -36,17 +36,17 @@ internal sealed class StepLinkEntity : StepTranslator.StepEntity
         switch (this.State)
         {
             case ParseState.Unparsed:
-                string hbg = this.valueStr;
+                string text = this.valueStr;
                 String parameter = String.Empty;
                 Int32 answer = -1;
 
-                StepTextParser.cvk(ref hbg, ref parameter);
+                StepTextParser.cvk(ref text, ref parameter);
                 parameter = parameter.Trim();
                 // The first field is trimmed and its leading character dropped, but only the
                 // second field is used as the reference.
                 parameter = parameter.Remove(0, 1);
 
-                StepTextParser.cvk(ref hbg, ref parameter);
+                StepTextParser.cvk(ref text, ref parameter);
 
                 parameter = parameter.Trim();
                 parameter = parameter.Remove(0, 1);

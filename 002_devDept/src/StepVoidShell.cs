@@ -41,25 +41,25 @@ internal sealed class StepVoidShell : StepTranslator.StepEntity
         switch (this.State)
         {
             case ParseState.Unparsed:
-                string hbg = this.valueStr;
+                string text = this.valueStr;
 
                 // Every '(' removes the first character of the string rather than the bracket
                 // itself; with leading brackets such as "((x" this strips them from the front.
-                while (hbg.IndexOf('(') > -1)
+                while (text.IndexOf('(') > -1)
                 {
-                    hbg = hbg.Remove(0, 1);
+                    text = text.Remove(0, 1);
                 }
 
-                while (hbg.IndexOf(')') > -1)
+                while (text.IndexOf(')') > -1)
                 {
-                    hbg = hbg.Remove(hbg.IndexOf(')'), 1);
+                    text = text.Remove(text.IndexOf(')'), 1);
                 }
 
                 String parameter = String.Empty;
 
-                StepTextParser.cvk(ref hbg, ref parameter);
+                StepTextParser.cvk(ref text, ref parameter);
                 // Two calls are made, so the parameter holds the second field of the value text.
-                StepTextParser.cvk(ref hbg, ref parameter);
+                StepTextParser.cvk(ref text, ref parameter);
 
                 parameter = parameter.Trim();
                 // The first character, expected to be the '#' of a reference, is dropped before
@@ -72,7 +72,7 @@ internal sealed class StepVoidShell : StepTranslator.StepEntity
                     this.referenceId = -1;
                 }
 
-                if (hbg == ".NOT_KNOWN.")
+                if (text == ".NOT_KNOWN.")
                 {
                     this.notKnown = true;
                 }
