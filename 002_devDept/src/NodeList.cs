@@ -16,9 +16,9 @@ internal sealed class NodeList
 	{
 		if (this.tail != null)
 		{
-			this.tail.amo = node;
+			this.tail.Next = node;
 		}
-		node.amn = this.tail;
+		node.Previous = this.tail;
 		this.tail = node;
 		if (this.head == null)
 		{
@@ -32,24 +32,24 @@ internal sealed class NodeList
 	/// </summary>
 	public void Remove(o node)
 	{
-		if (node.amn != null)
+		if (node.Previous != null)
 		{
-			node.amn.amo = node.amo;
+			node.Previous.Next = node.Next;
 		}
-		else if (node.amn == null)
+		else if (node.Previous == null)
 		{
-			this.head = node.amo;
+			this.head = node.Next;
 		}
-		if (node.amo != null)
+		if (node.Next != null)
 		{
-			node.amo.amn = node.amn;
+			node.Next.Previous = node.Previous;
 		}
-		else if (node.amo == null)
+		else if (node.Next == null)
 		{
-			this.tail = node.amn;
+			this.tail = node.Previous;
 		}
-		node.amo = null;
-		node.amn = null;
+		node.Next = null;
+		node.Previous = null;
 	}
 
 	private o head;

@@ -801,8 +801,8 @@ public partial class nz
 
 public partial class o
 {
-    public global::o amo;
-    public global::o amn;
+    public global::o Next;
+    public global::o Previous;
 }
 
 public partial class sw : ap
