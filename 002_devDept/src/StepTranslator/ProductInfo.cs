@@ -23,33 +23,33 @@ namespace StepTranslator
             foreach (ProductInfoItem attr in attrList)
             {
                 // The checks are independent ifs, so each attribute is compared against every key.
-                if (attr.ghk == StringLookup.fiz(1484110508))
+                if (attr.Key == StringLookup.fiz(1484110508))
                 {
-                    this.Person = attr.ghl;
+                    this.Person = attr.Value;
                 }
-                if (attr.ghk == StringLookup.fiz(1484105043))
+                if (attr.Key == StringLookup.fiz(1484105043))
                 {
-                    this.Organisation = attr.ghl;
+                    this.Organisation = attr.Value;
                 }
-                if (attr.ghk == StringLookup.fiz(1484105080))
+                if (attr.Key == StringLookup.fiz(1484105080))
                 {
-                    this.ApprovalStatus = attr.ghl;
+                    this.ApprovalStatus = attr.Value;
                 }
-                if (attr.ghk == StringLookup.fiz(1484105107))
+                if (attr.Key == StringLookup.fiz(1484105107))
                 {
-                    this.LocalTime = attr.ghl;
+                    this.LocalTime = attr.Value;
                 }
-                if (attr.ghk == StringLookup.fiz(1484105183))
+                if (attr.Key == StringLookup.fiz(1484105183))
                 {
-                    this.CalenderDate = attr.ghl;
+                    this.CalenderDate = attr.Value;
                 }
-                if (attr.ghk == StringLookup.fiz(1484104982))
+                if (attr.Key == StringLookup.fiz(1484104982))
                 {
-                    this.PersonAndOrganizationRole = attr.ghl;
+                    this.PersonAndOrganizationRole = attr.Value;
                 }
-                if (attr.ghk == StringLookup.fiz(1484105011))
+                if (attr.Key == StringLookup.fiz(1484105011))
                 {
-                    this.SecurityClassificationLevel = attr.ghl;
+                    this.SecurityClassificationLevel = attr.Value;
                 }
             }
 

@@ -168,8 +168,8 @@ namespace StepTranslator
     {
         public ProductInfoItem() { }
         public ProductInfoItem(global::StepRecord record) {  }
-        public dynamic ghk = global::Nothing.Value;
-        public string ghl;
+        public dynamic Key = global::Nothing.Value;
+        public string Value;
     }
 
     public partial class RepresentationRelation : StepEntity
