@@ -46,7 +46,7 @@ internal sealed class StepCompositeCurve : StepEntity
     else if (fde is Trimmed_Curve)
     {
       Trimmed_Curve trimmedCurve = fde as Trimmed_Curve;
-      stepCurve.hpq = trimmedCurve;
+      stepCurve.TrimmedCurve = trimmedCurve;
       stepCurve.CurveType = CurveGeomType.Trimmed_Curve;
     }
     return stepCurve;

@@ -32,7 +32,7 @@ namespace StepTranslator
         /// </summary>
         internal Seam_Curve(StepCurve CurveVal, List<StepEntity> itemVal)
         {
-            baseCurve = CurveVal.hpq;
+            baseCurve = CurveVal.TrimmedCurve;
             trimEntities = new List<StepEntity>();
             foreach (StepEntity ent in itemVal)
                 trimEntities.Add(ent);

@@ -439,7 +439,7 @@ namespace StepTranslator
 		/// </summary>
 		public SurfaceOfLinearExtrusion(StepCurve stepCurve, StepVector stepVector)
 		{
-			this.SweptCurve = stepCurve.hpq;
+			this.SweptCurve = stepCurve.TrimmedCurve;
 			this.ExtrusionDirection = stepVector;
 		}
 
@@ -592,7 +592,7 @@ namespace StepTranslator
 		/// </summary>
 		public SurfaceOfRevolution(StepCurve stpCurve, StepAxis1Placement axisplacement)
 		{
-			this.SweptCurve = stpCurve.hpq;
+			this.SweptCurve = stpCurve.TrimmedCurve;
 			this.AxisPlacement = axisplacement;
 		}
 
@@ -769,7 +769,7 @@ namespace StepTranslator
 		/// </summary>
 		public Surface_Curve(StepCurve stpCurve, List<StepEntity> curvesList)
 		{
-			this.Curve = stpCurve.hpq;
+			this.Curve = stpCurve.TrimmedCurve;
 
 			this.Curves = new List<StepEntity>();
 			foreach(StepEntity entity in curvesList)

@@ -222,7 +222,7 @@ namespace StepTranslator
     public partial class StepCurve
     {
         public void hpr(global::StepTranslator.StepEntity p0) { }
-        public global::StepTranslator.Trimmed_Curve hpq;
+        public global::StepTranslator.Trimmed_Curve TrimmedCurve;
         public dynamic CurveType = global::Nothing.Value;
         public int hpt() {  return default(int); }
         public global::StepTranslator.StepEntity curve;
