@@ -18,8 +18,8 @@ internal sealed class ColorSortComparer : EntityComparerBase
     /// </summary>
     public override int Compare(Entity x, Entity y)
     {
-      Color xc = ViewportLayout.GetEntityColor(x, null, this.dec);
-      Color yc = ViewportLayout.GetEntityColor(y, null, this.dec);
+      Color xc = ViewportLayout.GetEntityColor(x, null, this.Layers);
+      Color yc = ViewportLayout.GetEntityColor(y, null, this.Layers);
 
       return this.dee(x, y, xc, yc);
     }

@@ -12,8 +12,8 @@ internal sealed class EntityComparer : EntityComparerBase
     {
         // Both colours are resolved with materials applied, so entities are ordered by their
         // displayed colour rather than their raw colour property.
-        Color xColor = devDept.Velsadex.ViewportLayout.GetEntityColorWithMaterials(x, null, this.dec, this.ded);
-        Color yColor = devDept.Velsadex.ViewportLayout.GetEntityColorWithMaterials(y, null, this.dec, this.ded);
+        Color xColor = devDept.Velsadex.ViewportLayout.GetEntityColorWithMaterials(x, null, this.Layers, this.Materials);
+        Color yColor = devDept.Velsadex.ViewportLayout.GetEntityColorWithMaterials(y, null, this.Layers, this.Materials);
         return this.dee(x, y, xColor, yColor);
     }
 }

@@ -198,9 +198,9 @@ public partial class EntityComparerBase : IComparer<Entity>
     public EntityComparerBase() { }
     public virtual int Compare(Entity x, Entity y) { return default(int); }
     public EntityComparerBase(global::devDept.Geometry.Point3D cameraAxis, global::devDept.Velsadex.LayerList layers, global::System.Collections.Generic.IDictionary<string, global::devDept.Graphics.Material> materials) {  }
-    public global::devDept.Velsadex.LayerList dec;
+    public global::devDept.Velsadex.LayerList Layers;
     public int dee(global::devDept.Velsadex.Entities.Entity x, global::devDept.Velsadex.Entities.Entity y, global::System.Drawing.Color xc, global::System.Drawing.Color yc) {  return default(int); }
-    public global::System.Collections.Generic.IDictionary<string, global::devDept.Graphics.Material> ded;
+    public global::System.Collections.Generic.IDictionary<string, global::devDept.Graphics.Material> Materials;
 }
 
 public partial class ErrorLog
