@@ -550,7 +550,7 @@ namespace StepTranslator
 
         /// <summary>
         /// Turns a full knot list into (value, multiplicity) pairs. Consecutive knots closer than
-        /// StepTextParser.cvh count as one value. For example, 0,0,0,1,1,1 gives (0,3),(1,3). The
+        /// StepTextParser.Tolerance count as one value. For example, 0,0,0,1,1,1 gives (0,3),(1,3). The
         /// last knot is compared with the first. An empty list adds nothing.
         /// </summary>
         private void GroupKnots(List<double> knots, ref List<MeasuredValue> a)
@@ -571,8 +571,8 @@ namespace StepTranslator
                     nextKnot = knots[(i + 1)];
                 }
 
-                // Knots closer than cvh are treated as equal.
-                if (Math.Abs(currKnot - nextKnot) < StepTextParser.cvh)
+                // Knots closer than Tolerance are treated as equal.
+                if (Math.Abs(currKnot - nextKnot) < StepTextParser.Tolerance)
                 {
                     nKeyVal++;
                     continue;
@@ -791,7 +791,7 @@ namespace StepTranslator
                     nextKnot = knots[(i + 1)];
                 }
 
-                if (Math.Abs(currKnot - nextKnot) < StepTextParser.cvh)
+                if (Math.Abs(currKnot - nextKnot) < StepTextParser.Tolerance)
                 {
                     nKeyVal++;
                     continue;

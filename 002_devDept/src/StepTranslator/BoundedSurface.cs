@@ -758,7 +758,7 @@ namespace StepTranslator
 
         /// <summary>
         /// Compresses expanded knots into (value, multiplicity) runs; p picks 0 for u, 1 for v, any
-        /// other value gives an empty list. Values closer than StepTextParser.cvh count as equal.
+        /// other value gives an empty list. Values closer than StepTextParser.Tolerance count as equal.
         /// </summary>
         private void CollectKnots(int p, ref List<MeasuredValue> l)
         {
@@ -793,7 +793,7 @@ namespace StepTranslator
                 {
                     nextV = mlts[i + 1];
                 }
-                if (System.Math.Abs(currentV - nextV) < StepTextParser.cvh)
+                if (System.Math.Abs(currentV - nextV) < StepTextParser.Tolerance)
                 {
                     k++;
                 }

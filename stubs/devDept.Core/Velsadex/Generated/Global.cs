@@ -673,7 +673,6 @@ public partial class StepTextParser
     public static void Split_1(ref string tmp1, ref string line) { }
     public static void toWrite(global::System.Collections.Generic.List<int> idPoints, ref string value_cs) { }
     public static bool cvi;
-    public static double cvh;
     public static string EntityEnd;
     public static string cvf;
     public static void WriteList(global::System.Collections.Generic.List<global::System.Collections.Generic.List<int>> pointIds, ref string listText) { }
