@@ -726,7 +726,7 @@ namespace StepTranslator
 
             m = string.Empty;
             StepTextParser.FormatList(mlpCount1, ref m);
-            m += StepTextParser.cvf;
+            m += StepTextParser.ListSeparator;
             valueString += m;
 
             List<MeasuredValue> lstKnt2 = new List<MeasuredValue>();
@@ -742,12 +742,12 @@ namespace StepTranslator
 
             n = string.Empty;
             StepTextParser.FormatList(mlpCount2, ref n);
-            n += StepTextParser.cvf;
+            n += StepTextParser.ListSeparator;
             valueString += n;
 
             o = string.Empty;
             StepTextParser.FormatList(knots1, ref o);
-            o += StepTextParser.cvf;
+            o += StepTextParser.ListSeparator;
             valueString += o;
 
             string p = string.Empty;
@@ -840,7 +840,7 @@ namespace StepTranslator
             int i;
             string keystr0 = string.Empty;
             i = 0;
-            // Rows are joined with the separator cvf placed between them only, not after the last
+            // Rows are joined with the separator ListSeparator placed between them only, not after the last
             // one.
             foreach (List<double> currentList in this.weights)
             {
@@ -854,7 +854,7 @@ namespace StepTranslator
                 StepTextParser.FormatList(cd, ref temp0);
                 if (this.weights.Count > i)
                 {
-                    temp0 = temp0 + StepTextParser.cvf;
+                    temp0 = temp0 + StepTextParser.ListSeparator;
                 }
                 keystr0 = keystr0 + temp0;
             }

@@ -674,7 +674,6 @@ public partial class StepTextParser
     public static void toWrite(global::System.Collections.Generic.List<int> idPoints, ref string value_cs) { }
     public static bool cvi;
     public static string EntityEnd;
-    public static string cvf;
     public static void WriteList(global::System.Collections.Generic.List<global::System.Collections.Generic.List<int>> pointIds, ref string listText) { }
     public static void WriteList(global::System.Collections.Generic.List<int> uMultiplicityValues, ref string uMultiplicityText) { }
     public static void WriteList(global::System.Collections.Generic.List<double> uKnotValues, ref string uKnotText) { }
