@@ -65,8 +65,6 @@ public partial class IgesEntity
         list.Add(this);
     }
 
-    public void esg(List<IgesEntity> list) { Serialize(list); }
-
     /// <summary>Starts the parameters with the entity type; the entity class adds the rest.</summary>
     public virtual void __nd14c62869dd840d956c0a53a(Dictionary<string, int> blockIds)
     {

@@ -333,7 +333,7 @@ namespace devDept.Velsadex.Translators
                     var symbol = new IgesLayer(i, layer.Name, layer.Color);
                     symbol.__n2927c204363d29dd6b89ef01(ref sequence);
                     symbol.AssignSequenceNumber(ref sequence);
-                    symbol.esg(globalEntities);
+                    symbol.Serialize(globalEntities);
                 }
 
                 var blockToDirectoryEntry = new Dictionary<string, int>();
