@@ -38,7 +38,7 @@ internal sealed class IgesCompositeCurve : IgesEntity
 		for (int i = 0; i < count; i++)
 		{
 			this.CurveIndices[i] = ReadIGES.ParseIntegerField(array[2 + i]);
-			base.esg(this.CurveIndices[i], entities);
+			base.ResolvePointer(this.CurveIndices[i], entities);
 		}
 	}
 	/// <summary>

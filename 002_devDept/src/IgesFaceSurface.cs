@@ -115,7 +115,7 @@ internal sealed class IgesFaceSurface : IgesEntity
 	{
 		string[] parameters = IgesEntity.SplitParameters(text);
 		this.surfaceId = ReadIGES.ParseIntegerField(parameters[1]);
-		base.esg(this.surfaceId, entities);
+		base.ResolvePointer(this.surfaceId, entities);
 		int count = ReadIGES.ParseIntegerField(parameters[2]);
 		// The count is clamped to the fields that remain after the four header fields.
 		count = Math.Max(0, Math.Min(count, parameters.Length - 4));

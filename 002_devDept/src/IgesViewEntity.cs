@@ -22,7 +22,7 @@ internal sealed class IgesViewEntity : IgesEntity
       {
         int kqw2 = ReadIGES.ParseIntegerField(s);
         if (kqw2 != 0)
-          this.esg(kqw2, b);
+          this.ResolvePointer(kqw2, b);
       }
     }
   }

@@ -84,7 +84,7 @@ internal sealed class LoopEntity : IgesEntity
                 {
                     devDept.Velsadex.Translators.ReadIGES.ParseIntegerField(data[t++]);
                     int allin = devDept.Velsadex.Translators.ReadIGES.ParseIntegerField(data[t++]);
-                    esg(allin, entities);
+                    ResolvePointer(allin, entities);
                 }
             }
 

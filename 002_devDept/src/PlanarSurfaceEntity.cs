@@ -82,7 +82,7 @@ internal sealed class PlanarSurfaceEntity : IgesEntity
         String[] param = IgesEntity.SplitParameters(parameters);
 
         this.originPointer = ReadIGES.ParseIntegerField(param[1]);
-        esg(this.originPointer, p2);
+        ResolvePointer(this.originPointer, p2);
 
         this.normalPointer = ReadIGES.ParseIntegerField(param[2]);
 

@@ -54,9 +54,9 @@ internal sealed class RevolutionSurfaceEntity : IgesEntity
   {
     string[] strArray = IgesEntity.SplitParameters(a);
     this.axisId = ReadIGES.ParseIntegerField(strArray[1]);
-    this.esg(this.axisId, b);
+    this.ResolvePointer(this.axisId, b);
     this.generatrixId = ReadIGES.ParseIntegerField(strArray[2]);
-    this.esg(this.generatrixId, b);
+    this.ResolvePointer(this.generatrixId, b);
     this.startAngle = Utility.DoubleParse(strArray[3]);
     this.endAngle = Utility.DoubleParse(strArray[4]);
   }

@@ -328,7 +328,6 @@ public partial class IgesEntity
     public int eru;
     public string erv;
     public IgesEntity(int entityIndex, int p1, int p2, int p3, bool p4, bool p5, int parameterIndex) {  }
-    public void esg(int kqw2, global::System.Collections.Generic.List<global::IgesEntity> b) { }
     public void AddParameter(bool p0, char p1) { }
     internal global::devDept.Geometry.Transformation bqh() {  return default(global::devDept.Geometry.Transformation); }
     public int esa;

@@ -47,9 +47,9 @@ namespace devDept.Velsadex.Translators
             // Field 0 is the type number, so the parameters start at index 1.
             string[] fields = IgesEntity.SplitParameters(line);
             firstCurveIndex = ReadIGES.ParseIntegerField(fields[1]);
-            this.esg(firstCurveIndex, entities);
+            this.ResolvePointer(firstCurveIndex, entities);
             secondCurveIndex = ReadIGES.ParseIntegerField(fields[2]);
-            this.esg(secondCurveIndex, entities);
+            this.ResolvePointer(secondCurveIndex, entities);
             directionFlag = ReadIGES.ParseIntegerField(fields[3]);
             developableFlag = ReadIGES.ParseIntegerField(fields[4]);
         }
