@@ -253,7 +253,6 @@ namespace devDept.Velsadex.Entities
         public global::devDept.Velsadex.Entities.TrimCurve ToTrimCurve(object p0) {  return default(global::devDept.Velsadex.Entities.TrimCurve); }
         public global::devDept.Velsadex.Entities.TrimCurve GetTrimCurve() {  return default(global::devDept.Velsadex.Entities.TrimCurve); }
         public global::devDept.Velsadex.Entities.ICurve[] SplitAtDiscontinuities(bool p0) {  return default(global::devDept.Velsadex.Entities.ICurve[]); }
-        public global::devDept.Velsadex.Entities.ICurve iie(global::devDept.Velsadex.Entities.ICurve p0) { return null; }
         public global::devDept.Velsadex.Entities.ICurve ReversedIfNecessary(global::devDept.Velsadex.Entities.ICurve p0) {  return default(global::devDept.Velsadex.Entities.ICurve); }
         public bool FromBooleanIntersection { get; set; }
         public dynamic realStart = global::Nothing.Value;

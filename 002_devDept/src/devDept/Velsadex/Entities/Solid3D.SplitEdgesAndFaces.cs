@@ -155,7 +155,7 @@ namespace devDept.Velsadex.Entities
 			for (index = 0; index < trimPieces.Count; index++)
 			{
 				edgePieces[index].EdgeIndex = trim.EdgeIndex;
-				trimPieces[index] = ((Curve)trimPieces[index]).iie((ICurve)edgePieces[index]);
+				trimPieces[index] = ((Curve)trimPieces[index]).ReversedIfNecessary((ICurve)edgePieces[index]);
 				if (index == 0)
 				{
                     // The first piece takes the original curve's slot and the later pieces are
