@@ -1256,7 +1256,6 @@ namespace devDept.Velsadex.Entities
         public dynamic ConvertToSolid3D(int p0) {  return global::Nothing.Value; }
         public global::devDept.Geometry.AnalyticSurf ToPlanarSurf() {  return default(global::devDept.Geometry.AnalyticSurf); }
         public static bool jcj(global::devDept.Velsadex.Entities.Surface jec, out dynamic jee, out dynamic jef, out global::devDept.Velsadex.Entities.Surface jed) { jee = global::Nothing.Value; jef = global::Nothing.Value; jed = default(global::devDept.Velsadex.Entities.Surface);  return default(bool); }
-        public bool jcj(global::devDept.Velsadex.Entities.ICurve p0, double p1, out bool projected, out int index) { projected = default(bool); index = default(int);  return default(bool); }
         public bool jcj(global::System.Collections.Generic.List<global::devDept.Velsadex.Entities.ICurve> curves, bool p1, global::System.Collections.Generic.List<global::devDept.Velsadex.Entities.Surface> surfacesParam) {  return default(bool); }
         public partial struct ParametricSurfaceData
         {

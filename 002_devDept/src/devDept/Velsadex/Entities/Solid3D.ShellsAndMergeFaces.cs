@@ -229,7 +229,7 @@ namespace devDept.Velsadex.Entities
                 for (i = 0; i < childrenCurves.Count; i++)
                 {
                     bool projected;
-                    if (data.jed.jcj(childrenCurves[i], tol * Tolerance, out projected, out index))
+                    if (data.jed.ContainsCurve(childrenCurves[i], tol * Tolerance, out projected, out index))
                     {
                         // Only curves that map to a known edge and carry an edge index mark that
                         // edge as new. The first mapping recorded for an index is kept, and later
