@@ -182,7 +182,7 @@ namespace devDept.Velsadex
                 // With a shell array, shell N uses array element N - 1. For example, ShellIndex 2
                 // reads element 1, and shell 0 uses the per-entity array.
                 if (((SelectedFace)subItem).ShellIndex > 0)
-                    return subItemsArray.mea()[((SelectedFace)subItem).ShellIndex - 1];
+                    return subItemsArray.GetSubItemsArray()[((SelectedFace)subItem).ShellIndex - 1];
             }
 
             return subItems.mdv;

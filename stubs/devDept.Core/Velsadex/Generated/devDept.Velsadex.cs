@@ -1903,7 +1903,6 @@ namespace devDept.Velsadex
             internal global::devDept.Velsadex.ViewportLayout.SelectionState[][] GetSubItemStatesArray() {  return default(global::devDept.Velsadex.ViewportLayout.SelectionState[][]); }
             public global::System.Collections.Generic.Stack<global::devDept.Velsadex.Entities.BlockReference> Parents = new global::System.Collections.Generic.Stack<global::devDept.Velsadex.Entities.BlockReference>();
             public void InitSubItemsArray(global::devDept.Velsadex.Entities.Solid3D.Face[][] inners) { }
-            public dynamic mea() {  return global::Nothing.Value; }
             internal global::System.Collections.Generic.List<global::devDept.Velsadex.ViewportLayout.SelectionState[]> GetSelectedSubItemLevels() {  return default(global::System.Collections.Generic.List<global::devDept.Velsadex.ViewportLayout.SelectionState[]>); }
             public SelectionInfoSubItemsArray(global::System.Collections.Generic.Stack<global::devDept.Velsadex.Entities.BlockReference> parents, global::devDept.Velsadex.Entities.Solid3D p1) {  }
             public static bool SelectionMatches(object p0, global::devDept.Velsadex.selectionStatusType selectionState) {  return default(bool); }
