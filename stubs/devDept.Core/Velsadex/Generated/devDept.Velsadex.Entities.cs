@@ -1069,7 +1069,6 @@ namespace devDept.Velsadex.Entities
         public Region(global::devDept.Velsadex.Entities.HexagonalCompositeCurve p0, global::devDept.Geometry.Plane xY, bool p2) {  }
         public global::devDept.Velsadex.Entities.Surface ConvertToSurface() {  return default(global::devDept.Velsadex.Entities.Surface); }
         public global::System.Collections.Generic.List<ICurve> ContourList = new global::System.Collections.Generic.List<ICurve>();
-        public void iun(out global::devDept.Velsadex.Entities.ICurve outputContour, out global::System.Collections.Generic.IList<global::devDept.Velsadex.Entities.ICurve> toolContours) { outputContour = default(global::devDept.Velsadex.Entities.ICurve); toolContours = default(global::System.Collections.Generic.IList<global::devDept.Velsadex.Entities.ICurve>); }
         public void Regen(double p0) { }
         public dynamic BoxMin = global::Nothing.Value;
         public void Translate(global::devDept.Geometry.Vector3D p0) { }

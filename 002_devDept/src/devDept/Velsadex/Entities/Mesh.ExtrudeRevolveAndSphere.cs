@@ -332,7 +332,7 @@ namespace devDept.Velsadex.Entities
 		internal static T CreateFromRegion<T>(Region region, double chordLenRatio, double startAngle, double deltaAngle, Vector3D axis, Point3D center, int slices, natureType meshNature) where T : Mesh, new()
 		{
 			ICurve outputContour; IList<ICurve> toolContours;
-			region.iun(out outputContour, out toolContours);
+			region.RemoveShelledContours(out outputContour, out toolContours);
 
 			return CreateSwept2<T>(outputContour, toolContours, chordLenRatio, startAngle, deltaAngle, axis, center, slices, true, meshNature);
 		}
