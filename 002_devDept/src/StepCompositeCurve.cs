@@ -112,7 +112,7 @@ internal sealed class StepCompositeCurve : StepEntity
     int iD = -1;
     foreach (StepCurve stepCurve in a)
     {
-      iD = stepCurve.hpt();
+      iD = stepCurve.WriteEdge();
       intList.Add(iD);
     }
     string line = string.Empty;

@@ -224,7 +224,6 @@ namespace StepTranslator
         public void hpr(global::StepTranslator.StepEntity p0) { }
         public global::StepTranslator.Trimmed_Curve TrimmedCurve;
         public dynamic CurveType = global::Nothing.Value;
-        public int hpt() {  return default(int); }
         public global::StepTranslator.StepEntity curve;
         public StepCurve(global::StepTranslator.StepEdge edge) {  }
         public StepCurve(global::StepTranslator.StepEntity sweptCurve) {  }
