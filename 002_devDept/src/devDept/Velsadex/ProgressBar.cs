@@ -629,12 +629,12 @@ namespace devDept.Velsadex
 					{
 						case styleType.Linear:
                             int barHeight = (int)(totalBarHeight + marginDist + lineWidth + vp.ButtonStyle.Size);
-							posX = (int)(viewport.Size.Width - CancelButton.kop.Width - marginDist);
+							posX = (int)(viewport.Size.Width - CancelButton.Bounds.Width - marginDist);
 							posY = viewport.Size.Height - barHeight;
 							break;
 						case styleType.Circular:
 							posX = (int)(viewport.Size.Width - horRightMargin - vp.ButtonStyle.Size / 2d);
-							posY = (int)(viewport.Size.Height - vertDWinStdMargin + CancelButton.kop.Height / 2d - vp.ButtonStyle.Size);
+							posY = (int)(viewport.Size.Height - vertDWinStdMargin + CancelButton.Bounds.Height / 2d - vp.ButtonStyle.Size);
 							break;
 						case styleType.Docked:
 							posX = (int)(viewport.Size.Width - 3*vp.ButtonStyle.Size / 2d * DrawScale - vp.ButtonStyle.Size / 2);
@@ -648,7 +648,7 @@ namespace devDept.Velsadex
 					// The layout position is in viewport coordinates; the button rectangle is kept
 					// in screen coordinates so that hit-testing against mouse positions works.
 					Point p11 = myParams.Viewport.ViewportToScreen(new Point((int)posX, (int)posY));
-					this.CancelButton.kop = new Rectangle(p11.X, p11.Y, vp.ButtonStyle.Size, vp.ButtonStyle.Size);
+					this.CancelButton.Bounds = new Rectangle(p11.X, p11.Y, vp.ButtonStyle.Size, vp.ButtonStyle.Size);
 
 					vp.renderContext.SetState(ButtonRasterizerState);
 					vp.renderContext.SetShader(ButtonShader, null, false);
@@ -658,7 +658,7 @@ namespace devDept.Velsadex
 					if (StyleMode != styleType.CircularWin10)
 					{
 						CancelButton.__nbd256bf4b334133e8e235f45(viewport, vp.renderContext, htf(), false, viewport.Size.Height);
-						var bounds = CancelButton.kop;
+						var bounds = CancelButton.Bounds;
 						// Flips Y back to the bottom-up space used by the other bounds points.
 						boundsPts.AddRange(GetCornerPoints(new Rectangle((int) posX, viewport.Size.Height - (int) posY - bounds.Height, bounds.Width, bounds.Height)));
 					}

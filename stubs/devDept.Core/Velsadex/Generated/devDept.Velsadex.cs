@@ -950,7 +950,7 @@ namespace devDept.Velsadex
         public void kpu() { }
         public static dynamic ToolBarButtonState = global::Nothing.Value;
         public void kpe(bool p0) { }
-        public global::System.Drawing.Rectangle kop;
+        public global::System.Drawing.Rectangle Bounds;
         public void __nbd256bf4b334133e8e235f45(global::devDept.Velsadex.Viewport viewport, object renderContext, object p2, bool p3, object height) { }
         public static int kox;
         public dynamic kpm() {  return global::Nothing.Value; }
