@@ -1237,7 +1237,7 @@ namespace devDept.Velsadex.Entities
         public bool IsOnSeamV(object edge, double p1) {  return default(bool); }
         public static global::devDept.Velsadex.Entities.Surface[] Loft(global::System.Collections.Generic.IList<global::devDept.Velsadex.Entities.ICurve> curveList, int degree, bool splitAtCorners) {  return default(global::devDept.Velsadex.Entities.Surface[]); }
         public global::devDept.Velsadex.Entities.ICurve IsocurveU(object low) {  return default(global::devDept.Velsadex.Entities.ICurve); }
-        public static int jcj(object p0, global::devDept.Geometry.Point3D center, double angle, double tol) {  return default(int); }
+        public static int GetNumberOfSections(object p0, global::devDept.Geometry.Point3D center, double angle, double tol) {  return default(int); }
         public static void jcj(object jec, out dynamic jee, out dynamic jef, out dynamic jed) { jee = global::Nothing.Value; jef = global::Nothing.Value; jed = global::Nothing.Value; }
         public static global::devDept.Velsadex.Entities.Surface[] ExtrudeWithTwist(global::devDept.Velsadex.Entities.ICurve curve, global::devDept.Geometry.Vector3D direction, global::devDept.Geometry.Point3D center, double angle, int numberOfSections) {  return default(global::devDept.Velsadex.Entities.Surface[]); }
         public void SwapUV() { }

@@ -643,7 +643,7 @@ namespace devDept.Velsadex.Entities
         }
         public static Solid3D ExtrudeWithTwist(ICurve curve, Vector3D direction, Point3D center, double angle, double tol, bool endCaps = true)
         {
-            int numberOfSections = Surface.jcj(curve.GetNurbsForm(), center, angle, tol);
+            int numberOfSections = Surface.GetNumberOfSections(curve.GetNurbsForm(), center, angle, tol);
             return Solid3D.ExtrudeWithTwist(curve, direction, center, angle, numberOfSections, endCaps, tol);
         }
         /// <summary>
