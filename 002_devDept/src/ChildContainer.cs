@@ -16,7 +16,7 @@ internal sealed class ChildContainer : StepEntity
     internal ChildContainer(StepRecord rec, Hashtable stepListHTable)
         : base(rec.asl, rec.ask, string.Empty, stepListHTable)
     {
-        List<StepRecord> tmpList = rec.asm;
+        List<StepRecord> tmpList = rec.Children;
         StepRecord tmp_SKR_PROPERTY = null;
         // Stops at the first match; later sub-records with the same key are ignored.
         for (int i = 0; i < tmpList.Count; i++)

@@ -481,7 +481,7 @@ internal sealed class StepFileParser
 	private void SetSurfaceKind(StepRecord record)
 	{
 		bool flag = false;
-		foreach (StepRecord item in record.asm)
+		foreach (StepRecord item in record.Children)
 		{
 			if (!item.ask.Contains(StringLookup.fiz(1484107167)))
 			{
@@ -543,7 +543,7 @@ internal sealed class StepFileParser
 
 	private void LinkAllChildren(StepRecord record, StepEntity entity)
 	{
-		foreach (StepRecord child in record.asm)
+		foreach (StepRecord child in record.Children)
 		{
 			StepEntity childEntity = this.CreateRecordEntity(child);
 			if (childEntity != null)
@@ -559,7 +559,7 @@ internal sealed class StepFileParser
 
 	private void LinkChildren(StepRecord record, StepEntity entity)
 	{
-		foreach (StepRecord child in record.asm)
+		foreach (StepRecord child in record.Children)
 		{
 			// Nested container records are skipped here; LinkAllChildren has no such filter.
 			if (child.ask != StringLookup.fiz(1484107186))

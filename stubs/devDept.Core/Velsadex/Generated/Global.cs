@@ -619,7 +619,7 @@ public partial class StepRecord
     public StepRecord() { }
     public int asl;
     public string ask;
-    public global::System.Collections.Generic.List<global::StepRecord> asm = new global::System.Collections.Generic.List<global::StepRecord>();
+    public global::System.Collections.Generic.List<global::StepRecord> Children = new global::System.Collections.Generic.List<global::StepRecord>();
     public string GetString(int p0) {  return default(string); }
     public void asr(string line) { }
     public int ass(int p0, int p1) {  return default(int); }
