@@ -15,17 +15,17 @@ internal class NormalCone
 
     public static NormalCone FromSegment(tr source)
     {
-        // Returns null when ebw exceeds sqrt(2)/2, about 0.7071, so callers must handle a missing
+        // Returns null when Radius exceeds sqrt(2)/2, about 0.7071, so callers must handle a missing
         // cone.
-        if (source.ebw > 0.7071067811865476)
+        if (source.Radius > 0.7071067811865476)
             return null;
         var cone = new NormalCone();
-        cone.Direction = new Vector3D(source.ebv.X, source.ebv.Y, source.ebv.Z);
-        var segment = new Segment3D(Point3D.Origin, source.ebv);
-        // Normalized only after the segment is built, so segment.Length is the raw length of ebv;
-        // the angle is atan(ebw / |ebv|). For example ebw 1 and |ebv| 1 give pi/4.
+        cone.Direction = new Vector3D(source.Center.X, source.Center.Y, source.Center.Z);
+        var segment = new Segment3D(Point3D.Origin, source.Center);
+        // Normalized only after the segment is built, so segment.Length is the raw length of Center;
+        // the angle is atan(Radius / |Center|). For example Radius 1 and |Center| 1 give pi/4.
         cone.Direction.Normalize();
-        cone.Angle = Math.Atan2(source.ebw, segment.Length);
+        cone.Angle = Math.Atan2(source.Radius, segment.Length);
         return cone;
     }
 

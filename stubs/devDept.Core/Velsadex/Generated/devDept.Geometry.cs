@@ -485,8 +485,8 @@ namespace devDept.Geometry
 
     public partial class tr
     {
-        public double ebw;
-        public global::devDept.Geometry.Point3D ebv;
+        public double Radius;
+        public global::devDept.Geometry.Point3D Center;
     }
 
 }
