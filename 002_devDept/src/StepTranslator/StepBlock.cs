@@ -165,8 +165,8 @@ namespace StepTranslator {
 					StepSolidWithVoids mWV = value as StepSolidWithVoids;
 					block = new StepBlock();
 					block.IsSolid = true;
-					StepEntityList outerShell = mWV.fnd;
-					List<StepVoidShell> innerSh = mWV.fnf;
+					StepEntityList outerShell = mWV.OuterShell;
+					List<StepVoidShell> innerSh = mWV.Voids;
 					solidData SDo = new solidData();
 					if (outerShell != null) {
 						FaceBound[] faceSet;
@@ -474,9 +474,9 @@ namespace StepTranslator {
 										}
 										if (solidList.Count > 0) {
 											foreach (StepSolidWithVoids solid in solidList) {
-												StepEntityList clSh = solid.fnd;
+												StepEntityList clSh = solid.OuterShell;
 												mWVsb.IsSolid = true;
-												List<StepVoidShell> shelList = solid.fnf;
+												List<StepVoidShell> shelList = solid.Voids;
 												solidData advFace = new solidData();
 												if (clSh != null) {
 													FaceBound[] shelFaceSet;
@@ -810,9 +810,9 @@ namespace StepTranslator {
 									shaeRepres = (StepBlock)pendingBlocks[pID];
 									OnreferenceAF = true;
 								}
-								StepEntityList clSh = af.fnd;
+								StepEntityList clSh = af.OuterShell;
 								shaeRepres.IsSolid = true;
-								List<StepVoidShell> shelList = af.fnf;
+								List<StepVoidShell> shelList = af.Voids;
 								if (clSh != null) {
 									FaceBound[] shelFaceSet;
 									clSh.GetItems( out shelFaceSet);

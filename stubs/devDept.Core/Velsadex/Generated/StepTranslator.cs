@@ -308,8 +308,8 @@ namespace StepTranslator
     {
         public StepSolidWithVoids() { }
         public StepSolidWithVoids(int id, string name, string parameters, global::System.Collections.Hashtable table) {  }
-        internal global::StepEntityList fnd;
-        internal global::System.Collections.Generic.List<global::StepVoidShell> fnf = new global::System.Collections.Generic.List<global::StepVoidShell>();
+        internal global::StepEntityList OuterShell;
+        internal global::System.Collections.Generic.List<global::StepVoidShell> Voids = new global::System.Collections.Generic.List<global::StepVoidShell>();
         public bool HasColor;
         public dynamic ColorValues = global::Nothing.Value;
         public string ColorName;
