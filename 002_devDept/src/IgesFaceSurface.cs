@@ -83,7 +83,7 @@ internal sealed class IgesFaceSurface : IgesEntity
 			{
 				for (int j = 0; j < loopEntity.edges.Length; j++)
 				{
-					loopEntity.edges[j].dez = !loopEntity.edges[j].dez;
+					loopEntity.edges[j].Sense = !loopEntity.edges[j].Sense;
 				}
 				Array.Reverse(loopEntity.edges);
 			}

@@ -40,18 +40,18 @@ internal sealed class LoopEntity : IgesEntity
         for (n = 0; n < (cAmount - 1); n++)
         {
             c = edges[n];
-            AddParameter(c.dew, ',');
-            AddParameter(c.dex, ',');
-            AddParameter(c.dey, ',');
-            AddParameter(c.dez, ',');
+            AddParameter(c.Type, ',');
+            AddParameter(c.EdgeListPointer, ',');
+            AddParameter(c.EdgeIndex, ',');
+            AddParameter(c.Sense, ',');
             AddParameter(0, ',');
         }
 
         c = edges[(cAmount - 1)];
-        AddParameter(c.dew, ',');
-        AddParameter(c.dex, ',');
-        AddParameter(c.dey, ',');
-        AddParameter(c.dez, ',');
+        AddParameter(c.Type, ',');
+        AddParameter(c.EdgeListPointer, ',');
+        AddParameter(c.EdgeIndex, ',');
+        AddParameter(c.Sense, ',');
         AddParameter(0, ';');
     }
 

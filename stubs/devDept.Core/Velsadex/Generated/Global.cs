@@ -789,11 +789,11 @@ public partial class nb
 public partial class nz
 {
     public nz() { }
-    public bool dez;
+    public bool Sense;
     public nz(int p0, int ptro, int p2, bool sense) {  }
-    public dynamic dew = global::Nothing.Value;
-    public dynamic dex = global::Nothing.Value;
-    public dynamic dey = global::Nothing.Value;
+    public dynamic Type = global::Nothing.Value;
+    public dynamic EdgeListPointer = global::Nothing.Value;
+    public dynamic EdgeIndex = global::Nothing.Value;
 }
 
 public partial class o
