@@ -437,8 +437,8 @@ namespace StepTranslator {
 											throw new Exception("User defined Error: There are copied entities." +
 												" The translator checks for unique names as there is no unique ID in STEP.");
 										}
-										List<StepSurfaceModel> ClosedShellSet = representation.erg;
-										List<StepSolidWithVoids> solidList = representation.eri;
+										List<StepSurfaceModel> ClosedShellSet = representation.SurfaceModels;
+										List<StepSolidWithVoids> solidList = representation.SolidsWithVoids;
 										if (ClosedShellSet.Count > 0) {
 											foreach (StepSurfaceModel shellsh in ClosedShellSet) {
 												if (shellsh != null) {
@@ -692,10 +692,10 @@ namespace StepTranslator {
 				StepRepresentation shpR = value as StepRepresentation;
 				if (shpR != null) {
 					StepBlock shaeRepres = new StepBlock();
-					List<StepSurfaceModel> surfaceModelList = shpR.erg;
+					List<StepSurfaceModel> surfaceModelList = shpR.SurfaceModels;
 					List<AxisPlacementEntity> placementList = shpR.erj;
-					List<StepSolidWithVoids> solidList = shpR.eri;
-					List<FaceBrep> faceBrepList = shpR.erh;
+					List<StepSolidWithVoids> solidList = shpR.SolidsWithVoids;
+					List<FaceBrep> faceBrepList = shpR.FaceBreps;
 					if (surfaceModelList.Count > 0) {
 						foreach (StepSurfaceModel surfaceModel in surfaceModelList) {
 							solidData polyLoopSolid = new solidData();

@@ -639,10 +639,10 @@ public partial class StepRepresentation : StepEntity
     public string Label;
     public global::StepTranslator.StepEntity ContextEntity;
     public global::System.Collections.Generic.List<global::StepTranslator.StepEntity> eqz = new global::System.Collections.Generic.List<global::StepTranslator.StepEntity>();
-    public global::System.Collections.Generic.List<global::StepTranslator.StepSurfaceModel> erg = new global::System.Collections.Generic.List<global::StepTranslator.StepSurfaceModel>();
-    public global::System.Collections.Generic.List<global::StepTranslator.StepSolidWithVoids> eri = new global::System.Collections.Generic.List<global::StepTranslator.StepSolidWithVoids>();
+    public global::System.Collections.Generic.List<global::StepTranslator.StepSurfaceModel> SurfaceModels = new global::System.Collections.Generic.List<global::StepTranslator.StepSurfaceModel>();
+    public global::System.Collections.Generic.List<global::StepTranslator.StepSolidWithVoids> SolidsWithVoids = new global::System.Collections.Generic.List<global::StepTranslator.StepSolidWithVoids>();
     internal global::System.Collections.Generic.List<global::AxisPlacementEntity> erj = new global::System.Collections.Generic.List<global::AxisPlacementEntity>();
-    public global::System.Collections.Generic.List<global::StepTranslator.FaceBrep> erh = new global::System.Collections.Generic.List<global::StepTranslator.FaceBrep>();
+    public global::System.Collections.Generic.List<global::StepTranslator.FaceBrep> FaceBreps = new global::System.Collections.Generic.List<global::StepTranslator.FaceBrep>();
     public global::StepTranslator.StepSurfaceModel erb;
 }
 
