@@ -141,7 +141,7 @@ namespace devDept.Velsadex
 		internal sealed class DirectionEntitiesParams: DrawEntitiesParams {
 			#region Constructor
 
-			public DirectionEntitiesParams(ViewportLayout vpl, Viewport vp, float depth, float measureFactor, IList<Entity> ents, GfxAttributes gfxAttrib, bool sel, bool parentSel, ShaderParameters sp, bool transpPhase, Transformation trans, selectionStatusType selStatus, bool simplify): base(vpl, vp, depth, measureFactor, ents, new DrawDirectionParams(), gfxAttrib, sel, parentSel, sp, transpPhase, trans, selStatus, simplify) { }
+			public DirectionEntitiesParams(ViewportLayout viewportLayout, Viewport vp, float depth, float measureFactor, IList<Entity> ents, GfxAttributes gfxAttrib, bool sel, bool parentSel, ShaderParameters sp, bool transpPhase, Transformation trans, selectionStatusType selStatus, bool simplify): base(viewportLayout, vp, depth, measureFactor, ents, new DrawDirectionParams(), gfxAttrib, sel, parentSel, sp, transpPhase, trans, selStatus, simplify) { }
 
 			#endregion
 		}
@@ -172,18 +172,18 @@ namespace devDept.Velsadex
 				materialName = ((MaterialNamedGfxAttributes)other).materialName;
 			}
 
-			internal override Material ResolveGrayMaterial(MaterialDictionary materials, Material fallback, bool gray, ViewportLayout vpl, Entity entity) {
+			internal override Material ResolveGrayMaterial(MaterialDictionary materials, Material fallback, bool gray, ViewportLayout viewportLayout, Entity entity) {
 				// In gray mode the stored material name is ignored and null is passed instead.
 				if (gray) {
-					return GetMaterial(materials, null, Color, fallback, gray, vpl, entity);
+					return GetMaterial(materials, null, Color, fallback, gray, viewportLayout, entity);
 				}
-				return GetMaterial(materials, materialName, Color, fallback, gray, vpl, entity);
+				return GetMaterial(materials, materialName, Color, fallback, gray, viewportLayout, entity);
 			}
 
-			internal override int GetAlpha(MaterialDictionary materials, Material fallback, bool gray, ViewportLayout vpl, Entity entity) {
+			internal override int GetAlpha(MaterialDictionary materials, Material fallback, bool gray, ViewportLayout viewportLayout, Entity entity) {
 				// Alpha comes from the resolved material's diffuse colour, not from Color as in
 				// the base class.
-				return ResolveGrayMaterial(materials, fallback, gray, vpl, entity).Diffuse.A;
+				return ResolveGrayMaterial(materials, fallback, gray, viewportLayout, entity).Diffuse.A;
 			}
 		}
 
@@ -236,7 +236,7 @@ namespace devDept.Velsadex
 		internal sealed class FlatIsocurveArgs: DrawEntitiesParams {
 			#region Constructor
 
-			public FlatIsocurveArgs(ViewportLayout vpl, Viewport vp, float depth, float measureFactor, IList<Entity> ents, GfxAttributes gfxAttrib, bool sel, bool parentSel, ShaderParameters sp, bool transpPhase, Transformation trans, selectionStatusType selStatus, bool simplify): base(vpl, vp, depth, measureFactor, ents, new DrawParams(), gfxAttrib, sel, parentSel, sp, transpPhase, trans, selStatus, simplify) { }
+			public FlatIsocurveArgs(ViewportLayout viewportLayout, Viewport vp, float depth, float measureFactor, IList<Entity> ents, GfxAttributes gfxAttrib, bool sel, bool parentSel, ShaderParameters sp, bool transpPhase, Transformation trans, selectionStatusType selStatus, bool simplify): base(viewportLayout, vp, depth, measureFactor, ents, new DrawParams(), gfxAttrib, sel, parentSel, sp, transpPhase, trans, selStatus, simplify) { }
 
 			#endregion
 		}
@@ -264,7 +264,7 @@ namespace devDept.Velsadex
 		internal class WireEntitiesParams: DrawEntitiesParams {
 			#region Constructor
 
-			public WireEntitiesParams(ViewportLayout vpl, Viewport vp, float depth, float measureFactor, IList<Entity> ents, GfxAttributesWire gfxAttrib, bool sel, bool parentSel, ShaderParameters sp, bool transpPhase, Transformation trans, selectionStatusType selStatus, bool simplify): base(vpl, vp, depth, measureFactor, ents, new DrawParams(), gfxAttrib, sel, parentSel, sp, transpPhase, trans, selStatus, simplify) { }
+			public WireEntitiesParams(ViewportLayout viewportLayout, Viewport vp, float depth, float measureFactor, IList<Entity> ents, GfxAttributesWire gfxAttrib, bool sel, bool parentSel, ShaderParameters sp, bool transpPhase, Transformation trans, selectionStatusType selStatus, bool simplify): base(viewportLayout, vp, depth, measureFactor, ents, new DrawParams(), gfxAttrib, sel, parentSel, sp, transpPhase, trans, selStatus, simplify) { }
 
 			#endregion
 		}
@@ -273,13 +273,13 @@ namespace devDept.Velsadex
 			/// <summary>
 			/// Silhouettes always use depth 0 and never run in the transparent phase.
 			/// </summary>
-			public SilhouetteArgs(ViewportLayout vpl, Viewport vp, float measureFactor, IList<Entity> ents, GfxAttributes gfxAttrib, bool sel, bool parentSel, ShaderParameters sp, Transformation trans, double[] modelViewProj, int[] viewFrame, selectionStatusType selStatus, bool simplify, float silhoThickness, float edgeThickness): base(vpl, vp, 0f, measureFactor, ents, new DrawSilhouettesParams(), gfxAttrib, sel, parentSel, sp, false, trans, selStatus, simplify) {
+			public SilhouetteArgs(ViewportLayout viewportLayout, Viewport vp, float measureFactor, IList<Entity> ents, GfxAttributes gfxAttrib, bool sel, bool parentSel, ShaderParameters sp, Transformation trans, double[] modelViewProj, int[] viewFrame, selectionStatusType selStatus, bool simplify, float silhoThickness, float edgeThickness): base(viewportLayout, vp, 0f, measureFactor, ents, new DrawSilhouettesParams(), gfxAttrib, sel, parentSel, sp, false, trans, selStatus, simplify) {
 				// This cast is valid only because the base constructor above was given a new
 				// DrawSilhouettesParams.
 				var silhouetteParams = (DrawSilhouettesParams)GfxParams;
 				silhouetteParams.ModelViewProj = modelViewProj;
 				silhouetteParams.ViewFrame = viewFrame;
-				silhouetteParams.Blocks = vpl.GetAllBlocks();
+				silhouetteParams.Blocks = viewportLayout.GetAllBlocks();
 				silhouetteParams.ProjectionMode = vp.Camera.ProjectionMode;
 				silhouetteParams.SilhoThickness = silhoThickness;
 				silhouetteParams.EdgeThickness = edgeThickness;
@@ -323,20 +323,20 @@ namespace devDept.Velsadex
 			internal bool LastToggle;
 			internal bool IsHovering;
 
-			internal void UpdateCursorForHover(ViewportLayout vpl, bool hovering) {
+			internal void UpdateCursorForHover(ViewportLayout viewportLayout, bool hovering) {
 				// The default cursor is set only on entering hover while the view is not moving.
 				// The action cursor is restored on leaving only if an action is active.
-				if (!vpl.Moving && hovering && !IsHovering) {
-					vpl.ApplyCursorType(cursorType.Default);
-				} else if (!hovering && vpl.ActionMode != actionType.None && IsHovering) {
-					vpl.ApplyCursorType(vpl.GetCursorForAction());
+				if (!viewportLayout.Moving && hovering && !IsHovering) {
+					viewportLayout.ApplyCursorType(cursorType.Default);
+				} else if (!hovering && viewportLayout.ActionMode != actionType.None && IsHovering) {
+					viewportLayout.ApplyCursorType(viewportLayout.GetCursorForAction());
 				}
 				// This is updated on every call, so each transition triggers the cursor change
 				// only once.
 				IsHovering = hovering;
 			}
 
-			internal void ToggleChanged(ViewportLayout vpl, bool value, out bool changed) {
+			internal void ToggleChanged(ViewportLayout viewportLayout, bool value, out bool changed) {
 				// The XOR is true only when value differs from the previous call. The first call
 				// compares against false.
 				changed = value ^ LastToggle;
@@ -418,8 +418,8 @@ namespace devDept.Velsadex
 
 			#region Constructor
 
-			public HiddenLinesArgs(ViewportLayout vpl, Viewport vp, float depth, float measureFactor, IList<Entity> ents, HiddenLinesAttributes gfxAttrib, bool sel, bool parentSel, ShaderParameters sp, bool transpPhase, Transformation trans, selectionStatusType selStatus, bool simplify)
-				: base(vpl, vp, depth, measureFactor, ents, new RenderParams(), gfxAttrib, sel, parentSel, sp, transpPhase, trans, selStatus, simplify) { }
+			public HiddenLinesArgs(ViewportLayout viewportLayout, Viewport vp, float depth, float measureFactor, IList<Entity> ents, HiddenLinesAttributes gfxAttrib, bool sel, bool parentSel, ShaderParameters sp, bool transpPhase, Transformation trans, selectionStatusType selStatus, bool simplify)
+				: base(viewportLayout, vp, depth, measureFactor, ents, new RenderParams(), gfxAttrib, sel, parentSel, sp, transpPhase, trans, selStatus, simplify) { }
 			#endregion
 
 			public bool DrawFlag;
@@ -451,7 +451,7 @@ namespace devDept.Velsadex
 			}
 
 			[Obsolete("Use the constructor with the default color instead.")]
-			public MaterialEnvironmentAttributes(LayerList l, ViewportLayout vpl): this(System.Drawing.Color.Black, l, vpl) { }
+			public MaterialEnvironmentAttributes(LayerList l, ViewportLayout viewportLayout): this(System.Drawing.Color.Black, l, viewportLayout) { }
 
 			protected internal void CopyFrom(MaterialEnvironmentAttributes other) {
 				Init(other);
@@ -555,7 +555,7 @@ namespace devDept.Velsadex
 			public ShadedColorHandler TransparentBuffer;
 			public alm SelectionBuffer;
 
-			public FlatDrawArgs(ViewportLayout vpl, Viewport vp, float depth, float measureFactor, IList<Entity> ents, GfxAttributesWire gfxAttrib, bool sel, bool parentSel, ShaderParameters sp, ShadedColorHandler opaqueBuffer, bool transpPhase, Transformation trans, selectionStatusType selStatus, bool simplify): base(vpl, vp, depth, measureFactor, ents, gfxAttrib, sel, parentSel, sp, transpPhase, trans, selStatus, simplify) {
+			public FlatDrawArgs(ViewportLayout viewportLayout, Viewport vp, float depth, float measureFactor, IList<Entity> ents, GfxAttributesWire gfxAttrib, bool sel, bool parentSel, ShaderParameters sp, ShadedColorHandler opaqueBuffer, bool transpPhase, Transformation trans, selectionStatusType selStatus, bool simplify): base(viewportLayout, vp, depth, measureFactor, ents, gfxAttrib, sel, parentSel, sp, transpPhase, trans, selStatus, simplify) {
 				OpaqueBuffer = opaqueBuffer;
 			}
 
@@ -595,7 +595,7 @@ namespace devDept.Velsadex
 		internal sealed class IsocurveArgs<T0>: DrawEntitiesParams where T0: GfxAttributes {
 			#region Constructor
 
-			public IsocurveArgs(ViewportLayout vpl, Viewport vp, float depth, float measureFactor, IList<Entity> ents, T0 gfxAttrib, bool sel, bool parentSel, ShaderParameters sp, bool transpPhase, Transformation trans, selectionStatusType selStatus, bool simplify): base(vpl, vp, depth, measureFactor, ents, new DrawParams(), gfxAttrib, sel, parentSel, sp, transpPhase, trans, selStatus, simplify) { }
+			public IsocurveArgs(ViewportLayout viewportLayout, Viewport vp, float depth, float measureFactor, IList<Entity> ents, T0 gfxAttrib, bool sel, bool parentSel, ShaderParameters sp, bool transpPhase, Transformation trans, selectionStatusType selStatus, bool simplify): base(viewportLayout, vp, depth, measureFactor, ents, new DrawParams(), gfxAttrib, sel, parentSel, sp, transpPhase, trans, selStatus, simplify) { }
 
 			#endregion
 		}
@@ -644,24 +644,24 @@ namespace devDept.Velsadex
 			/// The material dictionary and entity are not consulted here; only the gray flag picks
 			/// the material.
 			/// </summary>
-			internal override Material ResolveGrayMaterial(MaterialDictionary materials, Material fallback, bool gray, ViewportLayout vpl, Entity entity) {
+			internal override Material ResolveGrayMaterial(MaterialDictionary materials, Material fallback, bool gray, ViewportLayout viewportLayout, Entity entity) {
 				if (gray) {
 					return defaultMaterial;
 				}
 				return DefaultMaterial2;
 			}
 
-			internal virtual int GetAlpha(MaterialDictionary materials, Material fallback, bool gray, ViewportLayout vpl, Entity entity) {
-				return GetColor(gray, vpl, entity).A;
+			internal virtual int GetAlpha(MaterialDictionary materials, Material fallback, bool gray, ViewportLayout viewportLayout, Entity entity) {
+				return GetColor(gray, viewportLayout, entity).A;
 			}
 
-			internal Color ResolveWireColor(bool nonCurrent, ViewportLayout vpl, Entity entity) {
+			internal Color ResolveWireColor(bool nonCurrent, ViewportLayout viewportLayout, Entity entity) {
 				if (!nonCurrent) {
 					return BaseWireColor;
 				}
 				// Non-current entities get a colour computed by the viewport from the base wire
 				// colour.
-				return vpl.ComputeNonCurrentEntityColor(entity, BaseWireColor);
+				return viewportLayout.ComputeNonCurrentEntityColor(entity, BaseWireColor);
 			}
 		}
 
@@ -688,7 +688,7 @@ namespace devDept.Velsadex
 		}
 
 		internal sealed class EdgeArgs: DrawEntitiesParams {
-			public EdgeArgs(ViewportLayout vpl, Viewport vp, float edgeThickness, float depth, float measureFactor, IList<Entity> ents, GfxAttributes gfxAttrib, bool sel, bool parentSel, ShaderParameters sp, bool transpPhase, Transformation trans, selectionStatusType selStatus, bool simplify): base(vpl, vp, depth, measureFactor, ents, new DrawEdgesParams(edgeThickness), gfxAttrib, sel, parentSel, sp, transpPhase, trans, selStatus, simplify) { }
+			public EdgeArgs(ViewportLayout viewportLayout, Viewport vp, float edgeThickness, float depth, float measureFactor, IList<Entity> ents, GfxAttributes gfxAttrib, bool sel, bool parentSel, ShaderParameters sp, bool transpPhase, Transformation trans, selectionStatusType selStatus, bool simplify): base(viewportLayout, vp, depth, measureFactor, ents, new DrawEdgesParams(edgeThickness), gfxAttrib, sel, parentSel, sp, transpPhase, trans, selStatus, simplify) { }
 		}
 
 		internal sealed class ShadedDrawArgs: WireEntitiesParams {
@@ -696,7 +696,7 @@ namespace devDept.Velsadex
 
 			#region Constructor
 
-			public ShadedDrawArgs(ViewportLayout vpl, Viewport vp, float depth, float measureFactor, IList<Entity> ents, GfxAttributesWire gfxAttrib, bool sel, bool parentSel, ShaderParameters sp, bool transpPhase, Transformation trans, selectionStatusType selStatus, bool simplify): base(vpl, vp, depth, measureFactor, ents, gfxAttrib, sel, parentSel, sp, transpPhase, trans, selStatus, simplify) { }
+			public ShadedDrawArgs(ViewportLayout viewportLayout, Viewport vp, float depth, float measureFactor, IList<Entity> ents, GfxAttributesWire gfxAttrib, bool sel, bool parentSel, ShaderParameters sp, bool transpPhase, Transformation trans, selectionStatusType selStatus, bool simplify): base(viewportLayout, vp, depth, measureFactor, ents, gfxAttrib, sel, parentSel, sp, transpPhase, trans, selStatus, simplify) { }
 			#endregion
 		}
 

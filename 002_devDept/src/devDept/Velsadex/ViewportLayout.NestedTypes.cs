@@ -119,18 +119,18 @@ namespace devDept.Velsadex {
 			/// Snapshot of the rotation and action settings. Restore writes them back: rotation
 			/// mode, then rotation center, then action mode.
 			/// </summary>
-			public ViewportState(ViewportLayout vpl)
+			public ViewportState(ViewportLayout viewportLayout)
 			{
-				SavedRotationMode = vpl.Rotate.RotationMode;
-				SavedActionMode = vpl.ActionMode;
-				SavedRotationCenter = vpl.Rotate.RotationCenter;
+				SavedRotationMode = viewportLayout.Rotate.RotationMode;
+				SavedActionMode = viewportLayout.ActionMode;
+				SavedRotationCenter = viewportLayout.Rotate.RotationCenter;
 			}
 
-			internal void Restore(ViewportLayout vpl)
+			internal void Restore(ViewportLayout viewportLayout)
 			{
-				vpl.Rotate.RotationMode = SavedRotationMode;
-				vpl.Rotate.RotationCenter = SavedRotationCenter;
-				vpl.ActionMode = SavedActionMode;
+				viewportLayout.Rotate.RotationMode = SavedRotationMode;
+				viewportLayout.Rotate.RotationCenter = SavedRotationCenter;
+				viewportLayout.ActionMode = SavedActionMode;
 			}
 		}
 
