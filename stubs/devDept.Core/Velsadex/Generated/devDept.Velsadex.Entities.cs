@@ -590,7 +590,6 @@ namespace devDept.Velsadex.Entities
         public void RenderFast(global::devDept.Velsadex.RenderParams renderParams) { }
         public void DrawHiddenLinesMaterialFast(global::devDept.Velsadex.RenderParams p0) { }
         public void DrawHiddenLinesFast(global::devDept.Velsadex.RenderParams renderParams) { }
-        public static void iys(global::devDept.Geometry.Point3D[] sortedVertices, global::devDept.Velsadex.Entities.Solid3D.Edge[] sortedEdges, global::devDept.Velsadex.Entities.Solid3D.Face[] sortedFaces, global::devDept.Velsadex.Entities.Solid3D.Face[][] p3, bool p4) { }
         public dynamic GetPrimitiveType() {  return global::Nothing.Value; }
         public int[,] graphData;
         public global::devDept.Velsadex.Entities.ICurve[] iys(global::devDept.Velsadex.Entities.Solid3D.Face p0, global::devDept.Velsadex.Entities.Solid3D.Edge[] edgeArray) {  return default(global::devDept.Velsadex.Entities.ICurve[]); }

@@ -392,7 +392,7 @@ namespace devDept.Velsadex.Entities
 
                 try
                 {
-                    iys(sortedVertices, sortedEdges, sortedFaces, new Face[0][], true);
+                    FinalizeTopology(sortedVertices, sortedEdges, sortedFaces, new Face[0][], true);
                     var solidToAdd = new Solid3D(sortedVertices, sortedEdges, sortedFaces, null, false, aSolid.RebuildTolerance);
                     solidToAdd.CopyAttributes(aSolid);
                     newSolids.Add(solidToAdd);
