@@ -141,7 +141,7 @@ namespace devDept.Velsadex.Entities
                                                 int bIndex = Edges[uneEdge.CurveIndex].Parents[0] == iFace ? Edges[uneEdge.CurveIndex].Parents[1] : Edges[uneEdge.CurveIndex].Parents[0];
                                                 try
                                                 {
-                                                    iys(bIndex, fNew, dChildrenParent, true, vNew, newToSplit, edgesSplit, dTrimmedSplit, boolNewEdges);
+                                                    AddUnsplitFace(bIndex, fNew, dChildrenParent, true, vNew, newToSplit, edgesSplit, dTrimmedSplit, boolNewEdges);
                                                 }
                                                 catch (Exception exep)
                                                 {
