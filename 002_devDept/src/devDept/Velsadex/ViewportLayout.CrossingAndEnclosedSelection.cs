@@ -843,7 +843,7 @@ namespace devDept.Velsadex
             // The selection camera setup changed the camera, so its state is marked dirty. The
             // polygon pass leaves it unmarked.
             if (pass != SelectionPass.SelectByPolygon)
-                viewport.Camera.hxg().Dirty = true;
+                viewport.Camera.GetSelectionCache().Dirty = true;
 
             renderContext.EndDrawForSelection();
         }
@@ -978,7 +978,7 @@ namespace devDept.Velsadex
                     }
                 }
                 else
-                    drawParams.GfxParams.Viewport.Camera.hxg().Dirty = true;
+                    drawParams.GfxParams.Viewport.Camera.GetSelectionCache().Dirty = true;
 
                 // The id advances even for skipped entities, keeping ids aligned with list
                 // positions at top level or in leaf selection. Labels take no id.
@@ -1010,7 +1010,7 @@ namespace devDept.Velsadex
                     }
                 }
                 else
-                    drawParams.GfxParams.Viewport.Camera.hxg().Dirty = true;
+                    drawParams.GfxParams.Viewport.Camera.GetSelectionCache().Dirty = true;
 
                 // In the instanced path the id advances only once selection is resolved. Labels
                 // never take an id.

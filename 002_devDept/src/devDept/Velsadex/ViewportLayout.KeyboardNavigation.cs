@@ -286,7 +286,7 @@ namespace devDept.Velsadex
             AdjustNearAndFarPlanes();
 
             if (prepareBufferStaticPanRotation)            
-                Viewports[ActiveViewport].Camera.hxg().Dirty = true;
+                Viewports[ActiveViewport].Camera.GetSelectionCache().Dirty = true;
         }
 
         #endregion

@@ -40,7 +40,6 @@ namespace devDept.Graphics
     {
         public global::devDept.Geometry.Vector3D ViewNormal;
         public dynamic GetSelectionData() {  return global::Nothing.Value; }
-        public dynamic hxg() {  return global::Nothing.Value; }
         public void SetupModelViewProjection(global::System.Drawing.RectangleF empty, bool p1, bool p2, bool p3, global::devDept.Velsadex.CameraEyePosType center, bool p5) { }
         public dynamic GetSelectionCache() {  return global::Nothing.Value; }
         public double[] GetModelViewProjectionMatrix(bool p0) {  return default(double[]); }
