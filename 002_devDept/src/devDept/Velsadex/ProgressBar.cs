@@ -1051,7 +1051,7 @@ namespace devDept.Velsadex
                 Hover(viewportLayout, CancelButton);
                 notHandled = true;
             }
-            else if (CancelButton.kpm() == ToolBarButton.ToolBarButtonState.Hovered)
+            else if (CancelButton.GetState() == ToolBarButton.ToolBarButtonState.Hovered)
             {
                 CancelButton.kpe(false);
                 notHandled = true;
@@ -1122,7 +1122,7 @@ namespace devDept.Velsadex
 
 			// Cancel fires only when the press started on the button and the release is also on
 			// it; releasing elsewhere resets the button instead.
-			if ( CancelButton.kpm() == ToolBarButton.ToolBarButtonState.Pushed && Contains(e.Location))
+			if ( CancelButton.GetState() == ToolBarButton.ToolBarButtonState.Pushed && Contains(e.Location))
             {
                 // cancelAction is not null-checked here, so a pushed button with no callback
                 // throws.

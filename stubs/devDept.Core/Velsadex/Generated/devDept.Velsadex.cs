@@ -953,7 +953,6 @@ namespace devDept.Velsadex
         public global::System.Drawing.Rectangle Bounds;
         public void __nbd256bf4b334133e8e235f45(global::devDept.Velsadex.Viewport viewport, object renderContext, object p2, bool p3, object height) { }
         public static int kox;
-        public dynamic kpm() {  return global::Nothing.Value; }
         public bool Contains(global::System.Drawing.Point mousePos) {  return default(bool); }
         public void kpv() { }
         public void kpw() { }
