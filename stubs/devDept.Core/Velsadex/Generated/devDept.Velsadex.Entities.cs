@@ -1215,7 +1215,6 @@ namespace devDept.Velsadex.Entities
         public void Offset(double surfaceOffset, double trimTolerance, out global::devDept.Velsadex.Entities.Surface offSurf) { offSurf = default(global::devDept.Velsadex.Entities.Surface); }
         public dynamic Offset(double p0, double trimTolerance) {  return global::Nothing.Value; }
         public global::System.Collections.Generic.List<global::devDept.Geometry.InitialPoint> IntersectWith(global::devDept.Velsadex.Entities.ICurve p0, double p1) {  return default(global::System.Collections.Generic.List<global::devDept.Geometry.InitialPoint>); }
-        public dynamic jdb() {  return global::Nothing.Value; }
         public global::devDept.Geometry.Point3D[] GetUvLimitCorners(out global::devDept.Geometry.Point3D centroid1, out global::devDept.Geometry.Point3D min, out global::devDept.Geometry.Point3D max) { centroid1 = default(global::devDept.Geometry.Point3D); min = default(global::devDept.Geometry.Point3D); max = default(global::devDept.Geometry.Point3D);  return default(global::devDept.Geometry.Point3D[]); }
         public void CopyAttributes(global::devDept.Velsadex.Entities.Entity parent) { }
         public bool IsTrimmed;

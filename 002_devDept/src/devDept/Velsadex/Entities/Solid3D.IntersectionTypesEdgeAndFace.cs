@@ -109,7 +109,7 @@ namespace devDept.Velsadex.Entities
 						error=true;
 						return;
 					}
-					else if (((Surface)surf).Trimming.IsPointOnContour(new Point3D(uvRefPoint.s,uvRefPoint.t,0),surf.jdb().Diagonal*0.001))
+					else if (((Surface)surf).Trimming.IsPointOnContour(new Point3D(uvRefPoint.s,uvRefPoint.t,0),surf.GetBoxSize().Diagonal*0.001))
 					{
 						error=true;
 						return;

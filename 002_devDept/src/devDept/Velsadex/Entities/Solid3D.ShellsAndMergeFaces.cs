@@ -216,7 +216,7 @@ namespace devDept.Velsadex.Entities
             Surface.jcj(data.jec, out data.jee, out data.jef, out data.jed);
             // The tolerance scales with the size of the parameter domain. For example, a diagonal
             // of 200 gives a tol of 0.002.
-            tol = data.jed.jdb().Diagonal * 1E-5;
+            tol = data.jed.GetBoxSize().Diagonal * 1E-5;
             surfacesParam = new List<Surface>();
             int flag = 0;
             int index;
