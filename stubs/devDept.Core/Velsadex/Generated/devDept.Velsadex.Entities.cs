@@ -299,8 +299,8 @@ namespace devDept.Velsadex.Entities
         public CurveEntity() { }
         public global::devDept.Velsadex.Entities.ICurve Build(global::System.Collections.Generic.List<global::IgesEntity> a, global::System.Collections.Generic.Dictionary<string, global::devDept.Velsadex.Block> b, bool c) {  return default(global::devDept.Velsadex.Entities.ICurve); }
         public CurveEntity(int nDirEntry, int nStrings, int nParent, int nColor, bool independent, bool blank, int nResponsive) {  }
-        public dynamic fry() {  return global::Nothing.Value; }
-        public dynamic frz() {  return global::Nothing.Value; }
+        public dynamic GetStartPoint() {  return global::Nothing.Value; }
+        public dynamic GetEndPoint() {  return global::Nothing.Value; }
     }
 
     public partial class CurveSampler

@@ -67,7 +67,7 @@ namespace devDept.Velsadex.Translators
             if (firstEntity.GetType() == typeof(CurveEntity))
             {
                 CurveEntity firstSegment = (CurveEntity)firstEntity;
-                Line firstLine = new Line(firstSegment.fry(), firstSegment.frz());
+                Line firstLine = new Line(firstSegment.GetStartPoint(), firstSegment.GetEndPoint());
                 firstCurve = firstLine.GetNurbsForm();
             }
             else if (firstEntity.GetType() == typeof(CircleEntity))
@@ -92,7 +92,7 @@ namespace devDept.Velsadex.Translators
             if (secondEntity.GetType() == typeof(CurveEntity))
             {
                 CurveEntity secondSegment = (CurveEntity)secondEntity;
-                Line secondLine = new Line(secondSegment.fry(), secondSegment.frz());
+                Line secondLine = new Line(secondSegment.GetStartPoint(), secondSegment.GetEndPoint());
                 secondCurve = secondLine.GetNurbsForm();
             }
             else if (secondEntity.GetType() == typeof(CircleEntity))
