@@ -1087,7 +1087,7 @@ namespace devDept.Velsadex
 
             if (Contains(e.Location))
             {
-                CancelButton.kpv();
+                CancelButton.SetPushed();
                 Repaint(viewportLayout);
                 return true;
             }
@@ -1133,7 +1133,7 @@ namespace devDept.Velsadex
             }
             else
             {
-                CancelButton.kpw();
+                CancelButton.ResetState();
                 return false;
             }
         }

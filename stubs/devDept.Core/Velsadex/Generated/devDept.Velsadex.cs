@@ -954,8 +954,8 @@ namespace devDept.Velsadex
         public void __nbd256bf4b334133e8e235f45(global::devDept.Velsadex.Viewport viewport, object renderContext, object p2, bool p3, object height) { }
         public static int kox;
         public bool Contains(global::System.Drawing.Point mousePos) {  return default(bool); }
-        public void kpv() { }
-        public void kpw() { }
+        public void SetPushed() { }
+        public void ResetState() { }
         public void CreateTextures(object renderContext, global::devDept.Velsadex.ViewportLayout a, global::System.Drawing.Drawing2D.GraphicsPath path, object p3, object size, object p5, object width, object height, object p8) { }
         public dynamic GetState() {  return global::Nothing.Value; }
         public void SetState(object normal) { }
