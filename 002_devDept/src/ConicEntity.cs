@@ -191,7 +191,7 @@ internal sealed partial class ConicEntity : ss
 		int colorIndex = 0;
 		if (this.dyj != null)
 		{
-			colorMethodType colorMethod = this.esb;
+			colorMethodType colorMethod = this.ColorMethod;
 			if (colorMethod != colorMethodType.byLayer)
 			{
 				colorIndex = this.ery[0].esk();

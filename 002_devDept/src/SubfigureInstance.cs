@@ -77,7 +77,7 @@ internal sealed class SubfigureInstance : ss{
 	public override void __nd14c62869dd840d956c0a53a( TextWriter writer, ref int line ) {
 		int colorIndex = 0;
 		if( this.dyj != null ) {
-			switch( this.esb ) {
+			switch( this.ColorMethod ) {
 			case colorMethodType.byLayer:
 				// Needs ery to hold a second entry for byLayer and a first entry otherwise.
 				colorIndex = this.ery[ 1 ].esk();

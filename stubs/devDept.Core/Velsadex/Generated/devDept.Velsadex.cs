@@ -1735,7 +1735,7 @@ namespace devDept.Velsadex
         public void AddParameter(int p0, char p1) { }
         public int ers;
         public dynamic dyj = global::Nothing.Value;
-        public global::devDept.Velsadex.Entities.colorMethodType esb;
+        public global::devDept.Velsadex.Entities.colorMethodType ColorMethod;
         public dynamic ery = global::Nothing.Value;
         public dynamic erw = global::Nothing.Value;
         public void esg(global::System.IO.TextWriter writer, object erw, int p2, int p3, int p4, int colorIndex, int p6, int line, int p8, int p9) { }
