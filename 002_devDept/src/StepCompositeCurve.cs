@@ -36,12 +36,12 @@ internal sealed class StepCompositeCurve : StepEntity
     if (fde is BoundedCurve)
     {
       BoundedCurve a1 = fde as BoundedCurve;
-      stepCurve.hpr((StepEntity) a1);
+      stepCurve.SetCurve((StepEntity) a1);
     }
     else if (fde is ArcEntity)
     {
       ArcEntity a1 = fde as ArcEntity;
-      stepCurve.hpr((StepEntity) a1);
+      stepCurve.SetCurve((StepEntity) a1);
     }
     else if (fde is Trimmed_Curve)
     {

@@ -221,7 +221,7 @@ namespace StepTranslator
 
     public partial class StepCurve
     {
-        public void hpr(global::StepTranslator.StepEntity p0) { }
+        public void SetCurve(global::StepTranslator.StepEntity p0) { }
         public global::StepTranslator.Trimmed_Curve TrimmedCurve;
         public dynamic CurveType = global::Nothing.Value;
         public global::StepTranslator.StepEntity curve;
