@@ -34,12 +34,12 @@ internal sealed class SubfigureInstance : ss{
 	internal SubfigureInstance( int sequence, int parameterIndex, int lineCount, int matrixIndex, bool visible, bool subordinate, int form )
 		: base( sequence, parameterIndex, lineCount, matrixIndex, visible, subordinate, form ) { }
 	
-	public override void __n2927c204363d29dd6b89ef01( ref int index ) {
+	public override void NumberSubEntities( ref int index ) {
 		this.esj( ref index );
 		// Scale comes out of the transform. The Placement's index is stored in ers before its own
 		// write moves index on.
 		Placement placement = new Placement( this.transform ).bqh( out this.scale );
-		placement.__n2927c204363d29dd6b89ef01( ref index );
+		placement.NumberSubEntities( ref index );
 		this.ers = index;
 		placement.AssignSequenceNumber( ref index );
 		this.ery.Add( placement );

@@ -37,14 +37,12 @@ public partial class IgesEntity
     }
 
     /// <summary>Numbers the entities this one makes to point to.</summary>
-    public void __n2927c204363d29dd6b89ef01(ref int index)
+    public void NumberSubEntities(ref int index)
     {
         AssignIds(ref index);
         AddSubEntities(ref index);
         AssignDirectoryPointers(ref index);
     }
-
-    public void CalculateNormal(ref int index) { __n2927c204363d29dd6b89ef01(ref index); }
 
     /// <summary>Gives the entity the next directory number (an entry takes two lines).</summary>
     public void AssignSequenceNumber(ref int sequence)

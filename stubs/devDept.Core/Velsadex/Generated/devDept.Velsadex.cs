@@ -1722,7 +1722,7 @@ namespace devDept.Velsadex
         public virtual void WriteFields(Dictionary<string, int> map) { }
         internal virtual Entity BuildEntity(List<IgesEntity> entities, Dictionary<string, Block> blocks, bool asCircle) { return default(Entity); }
         public virtual void WriteRecord(TextWriter writer, ref int line) { }
-        public virtual void __n2927c204363d29dd6b89ef01( ref int index ) { }
+        public virtual void NumberSubEntities( ref int index ) { }
         public virtual void __nd14c62869dd840d956c0a53a( Dictionary<string, int> blockIds ) { }
         internal virtual void __nd14c62869dd840d956c0a53a( string parameters, List<IgesEntity> entities ) { }
         public virtual void __nd14c62869dd840d956c0a53a( TextWriter writer, ref int line ) { }

@@ -216,7 +216,7 @@ namespace devDept.Velsadex.Entities
 		{
 			foreach (IgesEntity item in ExplodeToTriangles())
 			{
-				item.CalculateNormal(ref validFaces);
+				item.NumberSubEntities(ref validFaces);
 				item.Serialize(ref validFaces);
 				item.Serialize(serFaces);
 			}

@@ -331,7 +331,7 @@ namespace devDept.Velsadex.Translators
                 {
                     var layer = layersToSave[i];
                     var symbol = new IgesLayer(i, layer.Name, layer.Color);
-                    symbol.__n2927c204363d29dd6b89ef01(ref sequence);
+                    symbol.NumberSubEntities(ref sequence);
                     symbol.AssignSequenceNumber(ref sequence);
                     symbol.Serialize(globalEntities);
                 }
