@@ -51,8 +51,6 @@ public partial class IgesEntity
         sequence += 2;
     }
 
-    public void Serialize(ref int sequence) { AssignSequenceNumber(ref sequence); }
-
     public void esg(string status) { this.status = status; }
 
     /// <summary>Adds the entities this one points to, then itself, in the order they were numbered.</summary>

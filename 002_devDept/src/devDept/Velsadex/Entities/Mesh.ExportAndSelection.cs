@@ -217,7 +217,7 @@ namespace devDept.Velsadex.Entities
 			foreach (IgesEntity item in ExplodeToTriangles())
 			{
 				item.NumberSubEntities(ref validFaces);
-				item.Serialize(ref validFaces);
+				item.AssignSequenceNumber(ref validFaces);
 				item.Serialize(serFaces);
 			}
 		}
