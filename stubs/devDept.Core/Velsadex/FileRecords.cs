@@ -103,7 +103,7 @@ public partial class IgesEntity
     }
 
     /// <summary>Writes the parameter lines, each with the entity's directory number.</summary>
-    public void __n2927c204363d29dd6b89ef01(TextWriter writer, ref int parameterData)
+    public void WriteParameterLines(TextWriter writer, ref int parameterData)
     {
         foreach (string line in parameterLines)
             writer.WriteLine("{0,-64} {1,7}P{2,7}", line, directoryPointer, parameterData++);

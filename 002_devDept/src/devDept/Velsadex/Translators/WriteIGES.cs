@@ -403,7 +403,7 @@ namespace devDept.Velsadex.Translators
 
                 for (var i = 0; i < totalEntities; i++)
                 {
-                    globalEntities[i].__n2927c204363d29dd6b89ef01(writer, ref parameterData);
+                    globalEntities[i].WriteParameterLines(writer, ref parameterData);
                     if (!UpdateWorkerStatus(totalEntities + i + 1, totalProgress, SavingEntitiesText, worker, e))
                     {
                         writer.Close();
