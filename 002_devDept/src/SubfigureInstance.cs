@@ -74,7 +74,7 @@ internal sealed class SubfigureInstance : ss{
 		return reference;
 	}
 	
-	public override void __nd14c62869dd840d956c0a53a( TextWriter writer, ref int line ) {
+	public override void WriteDirectoryEntry( TextWriter writer, ref int line ) {
 		int colorIndex = 0;
 		if( this.dyj != null ) {
 			switch( this.ColorMethod ) {

@@ -95,7 +95,7 @@ public partial class IgesEntity
     }
 
     /// <summary>Writes the two directory lines; a status longer than its 8 columns is cut.</summary>
-    public void __nd14c62869dd840d956c0a53a(TextWriter writer, ref int directoryEntry)
+    public void WriteDirectoryEntry(TextWriter writer, ref int directoryEntry)
     {
         string statusField = (status ?? "").PadLeft(8).Substring(0, 8);
         writer.WriteLine("{0,8}{1,8}{2,8}{3,8}{4,8}{5,8}{6,8}{7,8}{8,8}D{9,7}", eru, parameterPointer, 0, 0, esc, 0, 0, 0, statusField, directoryEntry++);

@@ -1725,7 +1725,7 @@ namespace devDept.Velsadex
         public virtual void NumberSubEntities( ref int index ) { }
         public virtual void __nd14c62869dd840d956c0a53a( Dictionary<string, int> blockIds ) { }
         internal virtual void __nd14c62869dd840d956c0a53a( string parameters, List<IgesEntity> entities ) { }
-        public virtual void __nd14c62869dd840d956c0a53a( TextWriter writer, ref int line ) { }
+        public virtual void WriteDirectoryEntry( TextWriter writer, ref int line ) { }
         public ss(double[,] transform, global::devDept.Velsadex.Entities.colorMethodType colorMethod, int colorNumber, global::System.Drawing.Color color) {  }
         public int eru;
         public dynamic erv = global::Nothing.Value;

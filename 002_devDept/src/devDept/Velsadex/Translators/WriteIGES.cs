@@ -391,7 +391,7 @@ namespace devDept.Velsadex.Translators
                 var i1 = 0;
                 for (; i1 < totalEntities; i1++)
                 {
-                    globalEntities[i1].__nd14c62869dd840d956c0a53a(writer, ref directoryEntry);
+                    globalEntities[i1].WriteDirectoryEntry(writer, ref directoryEntry);
                     // When the user cancels, the writer is closed and the method returns without
                     // writing the terminate line, which leaves a truncated file.
                     if (!UpdateWorkerStatus(i1 + 1, totalProgress, SavingEntitiesText, worker, e))
