@@ -44,8 +44,8 @@ internal sealed class SubfigureInstance : ss{
 		placement.AssignSequenceNumber( ref index );
 		this.ery.Add( placement );
 	}
-	public override void __nd14c62869dd840d956c0a53a( Dictionary<string, int> blockIds ) {
-		base.__nd14c62869dd840d956c0a53a( blockIds );
+	public override void BuildParameters( Dictionary<string, int> blockIds ) {
+		base.BuildParameters( blockIds );
 		// blockName must be a key in blockIds. The insertion point is written as the origin; the
 		// position goes in the referenced Placement.
 		this.AddParameter( blockIds[ this.blockName ], ',' );

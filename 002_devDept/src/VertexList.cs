@@ -27,8 +27,8 @@ internal sealed class VertexList : IgesEntity{
 	internal VertexList( int sequence, int form )
 		: base( sequence, 0, 0, 0, true, false, form ) { }
 	
-	public override void __nd14c62869dd840d956c0a53a( Dictionary<string, int> blockIds ) {
-		base.__nd14c62869dd840d956c0a53a( blockIds );
+	public override void BuildParameters( Dictionary<string, int> blockIds ) {
+		base.BuildParameters( blockIds );
 		// At least one vertex is required; the last triple ends with ';' instead of ','.
 		int count = this.Vertices.Length;
 		this.AddParameter( count, ',' );

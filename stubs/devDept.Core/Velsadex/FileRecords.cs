@@ -62,7 +62,7 @@ public partial class IgesEntity
     }
 
     /// <summary>Starts the parameters with the entity type; the entity class adds the rest.</summary>
-    public virtual void __nd14c62869dd840d956c0a53a(Dictionary<string, int> blockIds)
+    public virtual void BuildParameters(Dictionary<string, int> blockIds)
     {
         fields.Clear();
         AddParameter(eru, ',');

@@ -1723,7 +1723,7 @@ namespace devDept.Velsadex
         internal virtual Entity BuildEntity(List<IgesEntity> entities, Dictionary<string, Block> blocks, bool asCircle) { return default(Entity); }
         public virtual void WriteRecord(TextWriter writer, ref int line) { }
         public virtual void NumberSubEntities( ref int index ) { }
-        public virtual void __nd14c62869dd840d956c0a53a( Dictionary<string, int> blockIds ) { }
+        public virtual void BuildParameters( Dictionary<string, int> blockIds ) { }
         internal virtual void __nd14c62869dd840d956c0a53a( string parameters, List<IgesEntity> entities ) { }
         public virtual void WriteDirectoryEntry( TextWriter writer, ref int line ) { }
         public ss(double[,] transform, global::devDept.Velsadex.Entities.colorMethodType colorMethod, int colorNumber, global::System.Drawing.Color color) {  }

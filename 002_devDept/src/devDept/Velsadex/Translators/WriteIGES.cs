@@ -372,7 +372,7 @@ namespace devDept.Velsadex.Translators
                 // reference needs the directory entry of its block from the map.
                 foreach (var globalEntity in globalEntities)
                 {
-                    globalEntity.__nd14c62869dd840d956c0a53a(blockToDirectoryEntry);
+                    globalEntity.BuildParameters(blockToDirectoryEntry);
                 }
                 //saves geometries : End
 
