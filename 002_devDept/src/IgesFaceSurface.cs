@@ -137,7 +137,7 @@ internal sealed class IgesFaceSurface : IgesEntity
 		}
 		if (entities[index] is RationalBSplineSurface)
 		{
-			trimSurf = ((Surface)(((RationalBSplineSurface)entities[index]).BuildEntity(entities, blocks, flag))).__neefc3674d4031635e149c67d();
+			trimSurf = ((Surface)(((RationalBSplineSurface)entities[index]).BuildEntity(entities, blocks, flag))).ToAnalyticSurf();
 		}
 		else if (entities[index] is RevolutionSurfaceEntity)
 		{
@@ -145,7 +145,7 @@ internal sealed class IgesFaceSurface : IgesEntity
 		}
 		else if (entities[index] is RuledSurfaceEntity)
 		{
-			trimSurf = ((Surface)((RuledSurfaceEntity)entities[index]).BuildSurface(entities, blocks, flag)).__neefc3674d4031635e149c67d();
+			trimSurf = ((Surface)((RuledSurfaceEntity)entities[index]).BuildSurface(entities, blocks, flag)).ToAnalyticSurf();
 		}
 		else if (entities[index] is EntityFactory)
 		{

@@ -1227,7 +1227,6 @@ namespace devDept.Velsadex.Entities
         public void ClosestPointTo(global::devDept.Geometry.Point3D point, out double num, out double num2) { num = default(double); num2 = default(double); }
         public void Evaluate(double num, double num2, out global::devDept.Geometry.Point3D point3D, out global::devDept.Geometry.Vector3D vector3D, out global::devDept.Geometry.Vector3D vector3D3, out global::devDept.Geometry.Vector3D vector3D2) { point3D = default(global::devDept.Geometry.Point3D); vector3D = default(global::devDept.Geometry.Vector3D); vector3D3 = default(global::devDept.Geometry.Vector3D); vector3D2 = default(global::devDept.Geometry.Vector3D); }
         public static dynamic BuildGenericSurface(global::devDept.Velsadex.Entities.ICurve[] p0) {  return global::Nothing.Value; }
-        public global::devDept.Geometry.AnalyticSurf __neefc3674d4031635e149c67d() {  return default(global::devDept.Geometry.AnalyticSurf); }
         public void PointInversion(object startPoint, double tolerance, out global::devDept.Geometry.Point2D point2D) { point2D = default(global::devDept.Geometry.Point2D); }
         public global::devDept.Geometry.Vector3D Normal(global::devDept.Geometry.Point2D point2D) {  return default(global::devDept.Geometry.Vector3D); }
         public bool IsOnSeamU(object edge, double p1) {  return default(bool); }

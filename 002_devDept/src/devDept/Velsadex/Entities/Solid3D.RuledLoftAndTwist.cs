@@ -221,7 +221,7 @@ namespace devDept.Velsadex.Entities
                     }
                     else
                     {
-                        analyticSurf = surfaces[0].__neefc3674d4031635e149c67d();
+                        analyticSurf = surfaces[0].ToAnalyticSurf();
                     }
                 }
             }
@@ -410,10 +410,10 @@ namespace devDept.Velsadex.Entities
             Solid3D.Loop[] bottomLoops;
             Solid3D.Loop[] topLoops;
             Solid3D.BuildRuledTopology(outerBottom.ToArray(), innerBottom.ToArray(), outerTop.ToArray(), innerTop.ToArray(), out vertices, out edges, out faces, out bottomLoops, out topLoops);
-            AnalyticSurf analyticSurf = bottom.__neefc3674d4031635e149c67d();
+            AnalyticSurf analyticSurf = bottom.ToAnalyticSurf();
             analyticSurf.Index = faces.Count;
             faces.Add(new Solid3D.Face(analyticSurf, bottomLoops, false, null));
-            AnalyticSurf analyticSurf2 = top.__neefc3674d4031635e149c67d();
+            AnalyticSurf analyticSurf2 = top.ToAnalyticSurf();
             analyticSurf2.Index = faces.Count;
             faces.Add(new Solid3D.Face(analyticSurf2, topLoops, true, null));
             Solid3D solid3D = new Solid3D(vertices, edges.ToArray(), faces.ToArray(), (Solid3D.Face[][])null, false, tolerance);
@@ -534,7 +534,7 @@ namespace devDept.Velsadex.Entities
             int faceIndex = 0;
             for (int j = 0; j < bottomOuter.Length; j++)
             {
-                AnalyticSurf value = Surface.Ruled(bottomOuter[j], topOuter[j]).__neefc3674d4031635e149c67d();
+                AnalyticSurf value = Surface.Ruled(bottomOuter[j], topOuter[j]).ToAnalyticSurf();
                 // faceIndex advances per side face, so each side face gets its own Index.
                 value.Index = faceIndex++;
                 faces.Add(new Solid3D.Face(value, new Solid3D.Loop(outerFaceEdges[j].ToArray()), true, null));
@@ -543,7 +543,7 @@ namespace devDept.Velsadex.Entities
             {
                 for (int k = 0; k < bottomInner[j].Length; k++)
                 {
-                    AnalyticSurf value2 = Surface.Ruled(bottomInner[j][k], topInner[j][k]).__neefc3674d4031635e149c67d();
+                    AnalyticSurf value2 = Surface.Ruled(bottomInner[j][k], topInner[j][k]).ToAnalyticSurf();
                     value2.Index = faceIndex++;
                     faces.Add(new Solid3D.Face(value2, new Solid3D.Loop(innerFaceEdges[j][k].ToArray(), false), true, null));
                 }

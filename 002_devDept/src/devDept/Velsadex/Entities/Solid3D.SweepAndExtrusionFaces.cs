@@ -498,7 +498,7 @@ namespace devDept.Velsadex.Entities
                 }
                 else
                 {
-                    analyticSurface = surfaces[faceIndex].__neefc3674d4031635e149c67d();
+                    analyticSurface = surfaces[faceIndex].ToAnalyticSurf();
                 }
                 analyticSurface.Index = faceIndex;
 
