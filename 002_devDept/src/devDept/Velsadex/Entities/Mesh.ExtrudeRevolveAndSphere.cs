@@ -21,7 +21,7 @@ namespace devDept.Velsadex.Entities
 			IList<Point3D> points;
 			IList<IList<Point3D>> subsetsPoints;
 			
-			UtilityEx.mhc(region, subsetRegions, chordLenRatio, out points, out subsetsPoints, calledByPublic);
+			UtilityEx.Discretize(region, subsetRegions, chordLenRatio, out points, out subsetsPoints, calledByPublic);
 
 			return BuildPlanarMesh<Point3D, T>(null, points, subsetsPoints, outputOrientation, calledByPublic, createInvertedNormals, meshNature);
 		}
