@@ -324,7 +324,7 @@ namespace devDept.Velsadex.Entities
 			IList<IList<Point3D>> subsetsPoints;
 			bool clockwise;
 
-			UtilityEx.mhc(region, subsetRegions, axis, center, chordLenRatio, out points, out subsetsPoints, out clockwise, calledByPublic);
+			UtilityEx.Discretize(region, subsetRegions, axis, center, chordLenRatio, out points, out subsetsPoints, out clockwise, calledByPublic);
 
 			return BuildRevolvedMesh<Point3D, T>(null, points, subsetsPoints, startAngle, deltaAngle, axis, center, slices, calledByPublic, clockwise, calledByPublic, meshNature);
 		}

@@ -580,7 +580,7 @@ namespace devDept.Velsadex.Entities
             IList<Point3D> outerPoints;
             IList<IList<Point3D>> innerPoints;
             bool reversed;
-            UtilityEx.mhc(profile, innerLoops, arc.Plane.AxisZ, arc.Center, chordalErr, out outerPoints, out innerPoints, out reversed, capped);
+            UtilityEx.Discretize(profile, innerLoops, arc.Plane.AxisZ, arc.Center, chordalErr, out outerPoints, out innerPoints, out reversed, capped);
             Plane[] cutPlanes = new Plane[] { startPlane, endPlane };
 
             T mesh = BuildRevolvedMesh<Point3D, T>(null, outerPoints, innerPoints, 0d, arc.AngleInRadians, arc.Plane.AxisZ, arc.Center, segments, false, reversed, capped, meshNature);
