@@ -10,12 +10,12 @@ using System.Collections.Generic;
 /// </summary>
 internal sealed class StepQuasiUniformCurve : StepTranslator.StepEntity {
 	private bool closed;
-	private int entityId;
+	private int degree;
 	private List<int> pointIds;
 	private List<StepTranslator.CartesianPoint> points;
 	
 	public StepQuasiUniformCurve() {
-		this.entityId = -1;
+		this.degree = -1;
 		this.points = null;
 		this.closed = false;
 	}
@@ -23,7 +23,7 @@ internal sealed class StepQuasiUniformCurve : StepTranslator.StepEntity {
 	
 	internal StepQuasiUniformCurve( int id, string keyword, string valueText, System.Collections.Hashtable entities )
 		: base( id, keyword, valueText, entities ) {
-		this.entityId = -1;
+		this.degree = -1;
 		this.pointIds = null;
 		this.points = null;
 		this.closed = false;
@@ -31,11 +31,11 @@ internal sealed class StepQuasiUniformCurve : StepTranslator.StepEntity {
 	}
 	
 	/// <summary>
-	/// This constructor leaves pointIds null and closed false; only points and entityId are set,
+	/// This constructor leaves pointIds null and closed false; only points and degree are set,
 	/// which is what writing uses.
 	/// </summary>
 	public StepQuasiUniformCurve( int id, List<StepTranslator.CartesianPoint> pointList ) {
-		this.entityId = id;
+		this.degree = id;
 		this.points = pointList;
 	}
 	
@@ -48,7 +48,7 @@ internal sealed class StepQuasiUniformCurve : StepTranslator.StepEntity {
 	}
 	
     internal int GetEntityId() {
-		return this.entityId;
+		return this.degree;
 	}
 	
 	internal override void ResolveValue() {
@@ -58,8 +58,8 @@ internal sealed class StepQuasiUniformCurve : StepTranslator.StepEntity {
 				string text = this.valueStr;
 				string token = string.Empty;
 				StepTextParser.cvk( ref text, ref token );
-				// A failed parse sets entityId to 0, not -1.
-				Int32.TryParse( token, out this.entityId );
+				// A failed parse sets degree to 0, not -1.
+				Int32.TryParse( token, out this.degree );
 				int open = text.IndexOf( StringLookup.fiz( 1484106139 ) );
 				int close = text.IndexOf( StringLookup.fiz( 1484106115 ) );
 				this.pointIds = new List<int>();
@@ -119,7 +119,7 @@ internal sealed class StepQuasiUniformCurve : StepTranslator.StepEntity {
 	/// </summary>
 	internal int WriteDescription() {
 		string line, first, second, entry;
-		string idText = Convert.ToString( this.entityId );
+		string idText = Convert.ToString( this.degree );
 		string pointList = string.Empty;
 		this.AppendPointIds( ref pointList );
 		string flags = StringLookup.fiz( 1484106123 );
