@@ -10,9 +10,9 @@ internal sealed class PendingReferenceEntity : StepEntity
     private int secondRefId;
     private int thirdRefId;
     internal StepEntity resolvedEntity;
-    internal StepShellBasedSurfaceModel curveEntity;
+    internal StepShellBasedSurfaceModel shellSurfaceModel;
     internal StepSurfaceModel surfaceEntity;
-    internal List<StepShellBasedSurfaceModel> relatedCurves;
+    internal List<StepShellBasedSurfaceModel> shellSurfaceModels;
     internal int ownerId;
 
     /// <summary>
@@ -24,9 +24,9 @@ internal sealed class PendingReferenceEntity : StepEntity
         secondRefId = -1;
         thirdRefId = -1;
         resolvedEntity = null;
-        curveEntity = null;
+        shellSurfaceModel = null;
         ownerId = -1;
-        relatedCurves = new List<StepShellBasedSurfaceModel>();
+        shellSurfaceModels = new List<StepShellBasedSurfaceModel>();
         ResolveValue();
     }
 
@@ -89,19 +89,19 @@ internal sealed class PendingReferenceEntity : StepEntity
                     {
                         surfaceEntity = (object)FindEntity(refIds[1], stepListHTable) as StepSurfaceModel;
                     }
-                    curveEntity = (object)FindEntity(refIds[0], stepListHTable) as StepShellBasedSurfaceModel;
+                    shellSurfaceModel = (object)FindEntity(refIds[0], stepListHTable) as StepShellBasedSurfaceModel;
                 }
-                // This loop overwrites curveEntity, so afterwards it holds the lookup for the last
+                // This loop overwrites shellSurfaceModel, so afterwards it holds the lookup for the last
                 // reference, which may be null.
                 for (int i = 0; i < refIds.Count; i++)
                 {
-                    curveEntity = (object)FindEntity(refIds[i], stepListHTable) as StepShellBasedSurfaceModel;
-                    if (curveEntity != null)
+                    shellSurfaceModel = (object)FindEntity(refIds[i], stepListHTable) as StepShellBasedSurfaceModel;
+                    if (shellSurfaceModel != null)
                     {
-                        relatedCurves.Add(curveEntity);
+                        shellSurfaceModels.Add(shellSurfaceModel);
                     }
                 }
-                if (surfaceEntity != null || curveEntity != null || relatedCurves.Count > 0)
+                if (surfaceEntity != null || shellSurfaceModel != null || shellSurfaceModels.Count > 0)
                 {
                     solved = true;
                     State = ParseState.Resolved;

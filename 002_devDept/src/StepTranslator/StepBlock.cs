@@ -317,8 +317,8 @@ namespace StepTranslator {
 				PendingReferenceEntity pending = value as PendingReferenceEntity;
 				if (pending != null) {
 					StepSurfaceModel bgt = pending.surfaceEntity;
-					StepShellBasedSurfaceModel curveEntity = pending.curveEntity;
-					List<StepShellBasedSurfaceModel> relatedCurves = pending.relatedCurves;
+					StepShellBasedSurfaceModel curveEntity = pending.shellSurfaceModel;
+					List<StepShellBasedSurfaceModel> relatedCurves = pending.shellSurfaceModels;
 					// With a surface model that has no faces, this path neither returns nor adds a
 					// block; the name is already in nameTable, so a later registration under the
 					// same block_name would throw.
