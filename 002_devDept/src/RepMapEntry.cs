@@ -13,7 +13,7 @@ internal sealed class RepMapEntry : StepTranslator.StepEntity {
 	private int secondId;
 	internal StepRepresentation SurfaceRef;
 	internal PendingReferenceEntity CurveRef;
-	internal StepShellBasedSurfaceModel PointRef;
+	internal StepShellBasedSurfaceModel ShellSurfaceModelRef;
 	internal StepShellModel LineRef;
 	internal zp PlaneRef;
 	internal hz FaceRef;
@@ -24,7 +24,7 @@ internal sealed class RepMapEntry : StepTranslator.StepEntity {
 		this.secondId = -1;
 		this.CurveRef = null;
 		this.SurfaceRef = null;
-		this.PointRef = null;
+		this.ShellSurfaceModelRef = null;
 		this.FaceRef = null;
 		ResolveValue();
 	}
@@ -63,7 +63,7 @@ internal sealed class RepMapEntry : StepTranslator.StepEntity {
 					this.firstId = swap;
 				}
 				this.SurfaceRef = this.FindEntity( this.secondId, this.stepListHTable ) as StepRepresentation;
-				this.PointRef = this.FindEntity( this.secondId, this.stepListHTable ) as StepShellBasedSurfaceModel;
+				this.ShellSurfaceModelRef = this.FindEntity( this.secondId, this.stepListHTable ) as StepShellBasedSurfaceModel;
 				this.LineRef = this.FindEntity( this.secondId, this.stepListHTable ) as StepShellModel;
 				this.PlaneRef = this.FindEntity( this.secondId, this.stepListHTable ) as zp;
 				this.FaceRef = this.FindEntity( this.secondId, this.stepListHTable ) as hz;
@@ -75,7 +75,7 @@ internal sealed class RepMapEntry : StepTranslator.StepEntity {
 					this.State = ParseState.Resolved;
 					break;
 				}
-				if( this.CurveRef != null && this.PointRef != null ) {
+				if( this.CurveRef != null && this.ShellSurfaceModelRef != null ) {
 					this.solved = true;
 					this.State = ParseState.Resolved;
 					break;

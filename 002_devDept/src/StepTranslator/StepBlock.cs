@@ -412,7 +412,7 @@ namespace StepTranslator {
 								PendingReferenceEntity mapped = entry.CurveRef;
 								if (mapped != null && mapped.Id == pending.Id) {
 									StepRepresentation representation = entry.SurfaceRef;
-									StepShellBasedSurfaceModel curveSet = entry.PointRef;
+									StepShellBasedSurfaceModel curveSet = entry.ShellSurfaceModelRef;
 									StepShellModel shellModel = entry.LineRef;
 									if (representation != null) {
 										representation.eqz = new List<StepEntity>();
