@@ -388,7 +388,7 @@ static class MeshBuilder
             boundaryHalfEdge.dns = boundary[boundaryHalfEdge.Parent.Entity.dsc];
         }
         mesh.GetVertices().AddRange(vertices);
-        mesh.GetEdges().AddRange(edges);
+        mesh.GetFaces().AddRange(edges);
         return mesh;
     }
 }

@@ -8,7 +8,7 @@ class TopologyGraph
 {
     protected List<TopoVertex> Vertices;
     protected List<TopoNode> HalfEdges;
-    protected List<TopoFace> Edges;
+    protected List<TopoFace> Faces;
 
     #region Constructors
     public TopologyGraph()
@@ -22,7 +22,7 @@ class TopologyGraph
         {
             Vertices = new List<TopoVertex>();
             HalfEdges = new List<TopoNode>();
-            Edges = new List<TopoFace>();
+            Faces = new List<TopoFace>();
         }
     }
     #endregion
@@ -38,9 +38,9 @@ class TopologyGraph
         return HalfEdges;
     }
 
-    public List<TopoFace> GetEdges()
+    public List<TopoFace> GetFaces()
     {
-        return Edges;
+        return Faces;
     }
     #endregion
     #region TBL
@@ -65,7 +65,7 @@ class TopologyGraph
                     return false;
             }
         }
-        foreach (TopoFace edge in Edges)
+        foreach (TopoFace edge in Faces)
         {
             if (edge.GetIndex() >= 0)
             {
@@ -115,7 +115,7 @@ class TopologyGraph
         }
         if (mainTest && depth > 0)
         {
-            foreach (TopoFace edge in Edges)
+            foreach (TopoFace edge in Faces)
             {
                 TopoNode start;
                 if (edge.Index >= 0)
