@@ -4,24 +4,24 @@ using devDept.Velsadex.Entities;
 using devDept.Velsadex.Translators;
 
 /// <summary>
-/// Subfigure definition record (type 308) that writes a depth, a name and a list of segment directory
+/// Subfigure definition record (type 308) that writes a depth, a name and a list of member directory
 /// pointers, and reads them back.
 /// </summary>
 sealed class SubfigureDefinition : IgesEntity
 {
-    private List<int> segmentIds;
-    private string curveName;
+    private List<int> memberIds;
+    private string name;
     private IList<Entity> entities;
     private int depth;
 
     #region Constructors
-    public SubfigureDefinition(string name, int depth, IList<Entity> csls)
+    public SubfigureDefinition(string name, int depth, IList<Entity> members)
         : base(StringLookup.Get(1484014973), colorMethodType.byEntity, 0, System.Drawing.Color.Empty)
     {
         TypeNumber = 308;
         TypeName = StringLookup.Get(1484014946);
-        curveName = name;
-        entities = csls;
+        this.name = name;
+        entities = members;
         this.depth = depth;
     }
 
@@ -34,18 +34,18 @@ sealed class SubfigureDefinition : IgesEntity
 
     #region Methods
 
-    public IList<int> GetSegmentIds()
+    public IList<int> GetMemberIds()
     {
-        return segmentIds;
+        return memberIds;
     }
 
-    public string GetCurveName()
+    public string GetName()
     {
-        return curveName;
+        return name;
     }
 
     /// <summary>
-    /// Gives each part of each member entity its id and records which ids become segments; parts
+    /// Gives each part of each member entity its id and records which ids become members; parts
     /// are added to Children in the same order they are numbered.
     /// </summary>
     public override void AssignIds(ref int newId)
@@ -53,7 +53,7 @@ sealed class SubfigureDefinition : IgesEntity
         IgesEntity[] parts;
         int previousId, i;
         int count = entities.Count;
-        segmentIds = new List<int>(count);
+        memberIds = new List<int>(count);
         for (i = 0; i < count; i++)
         {
             Entity entity = entities[i];
@@ -71,10 +71,10 @@ sealed class SubfigureDefinition : IgesEntity
                     part.SetStatus("7");
                     Children.Add(part);
                     // A two-part result is a surface followed by its trimmed wrapper; only the
-                    // wrapper goes into the segment list.
+                    // wrapper goes into the member list.
                     if (parts.Length == 2 && part is TrimmedSurface)
                     {
-                        segmentIds.Add(newId);
+                        memberIds.Add(newId);
                         ((TrimmedSurface)part).SurfaceIndex = previousId;
                     }
                     else if (parts.Length > 2)
@@ -92,7 +92,7 @@ sealed class SubfigureDefinition : IgesEntity
                         }
                         else if (part is BoundedSurface2)
                         {
-                            segmentIds.Add(newId);
+                            memberIds.Add(newId);
                             BoundedSurface2 bounded = (BoundedSurface2)part;
                             bounded.SurfacePointer = surfaceId;
                             bounded.BoundaryPointers = boundaryIds.ToArray();
@@ -100,8 +100,8 @@ sealed class SubfigureDefinition : IgesEntity
                     }
                     else if (parts.Length == 1)
                     {
-                        // A single-part result is itself the segment.
-                        segmentIds.Add(newId);
+                        // A single-part result is itself the member.
+                        memberIds.Add(newId);
                     }
                     // newId is read as this part's id before AdvanceId moves it past the part, so
                     // the order of these two lines matters.
@@ -117,18 +117,18 @@ sealed class SubfigureDefinition : IgesEntity
         base.WriteFields(s);
         AppendField(depth, ',');
 
-        AppendField(curveName, ',');
+        AppendField(name, ',');
 
-        // An empty segmentIds makes segmentIds[count - 1] throw, so AssignIds must have produced
-        // at least one segment before this runs.
-        int count = segmentIds.Count;
+        // An empty memberIds makes memberIds[count - 1] throw, so AssignIds must have produced
+        // at least one member before this runs.
+        int count = memberIds.Count;
         AppendField(count, ',');
         for (int i = 0; i < count - 1; i++)
         {
-            AppendField(segmentIds[i], ',');
+            AppendField(memberIds[i], ',');
         }
 
-        AppendField(segmentIds[count - 1], ';');
+        AppendField(memberIds[count - 1], ';');
     }
 
     internal override void ReadFields(string arrayOfStrings, List<IgesEntity> igesEntities)
@@ -137,7 +137,7 @@ sealed class SubfigureDefinition : IgesEntity
         // not parse is taken as a piece of the name.
         string[] split = arrayOfStrings.TrimEnd(new char[] { ';' }).Split(new char[] { ',' });
         int fieldCount = split.Length;
-        segmentIds = new List<int>(fieldCount);
+        memberIds = new List<int>(fieldCount);
         string text = string.Empty;
         ReadIGES.ParseIntegerField(split[1]);
         for (int i = 2; i < fieldCount; ++i)
@@ -146,7 +146,7 @@ sealed class SubfigureDefinition : IgesEntity
             if (int.TryParse(split[i], out myPtr))
             {
                 if (myPtr != 0)
-                    segmentIds.Add(myPtr);
+                    memberIds.Add(myPtr);
             }
             else
             {
@@ -159,18 +159,18 @@ sealed class SubfigureDefinition : IgesEntity
             }
         }
 
-        curveName = DecodeString(text);
+        name = DecodeString(text);
         // A record with no name falls back to its own sequence number.
-        if (string.IsNullOrEmpty(curveName))
-            curveName = SequenceNumber.ToString(System.Globalization.CultureInfo.InvariantCulture);
+        if (string.IsNullOrEmpty(name))
+            name = SequenceNumber.ToString(System.Globalization.CultureInfo.InvariantCulture);
 
 
         // The first integer read is the count field, not a pointer, so it is dropped before
         // references are resolved.
-        if (segmentIds.Count > 0)
+        if (memberIds.Count > 0)
         {
-            segmentIds.RemoveAt(0);
-            foreach (int id in segmentIds)
+            memberIds.RemoveAt(0);
+            foreach (int id in memberIds)
             {
                 ResolveReference(id, igesEntities);
             }

@@ -460,10 +460,10 @@ namespace devDept.Velsadex.Translators {
 
 							Block block = new Block();
 
-							block.BlockName = subfigureDef.GetCurveName();
+							block.BlockName = subfigureDef.GetName();
 
-							for (int cntDir = 0; cntDir < subfigureDef.GetSegmentIds().Count; cntDir++) {
-								IgesEntity blockEntity = igesEntities[subfigureDef.GetSegmentIds()[cntDir] / 2];
+							for (int cntDir = 0; cntDir < subfigureDef.GetMemberIds().Count; cntDir++) {
+								IgesEntity blockEntity = igesEntities[subfigureDef.GetMemberIds()[cntDir] / 2];
 								if (!blockEntity.BlankStatus) {
 									Entities.Entity convertedEntity = blockEntity.Convert(igesEntities, Blocks, doSimplify);
 
