@@ -125,7 +125,7 @@ internal sealed class ControlPointGridEntity : StepEntity {
 		string st3 = ",.T.";
 
 		outText = string.Empty;
-		int idLine = ReportWriter.BeginEntity("POLY_LOOP", ref outText);
+		int idLine = ReportWriter.BeginEntity("QUASI_UNIFORM_SURFACE('',", ref outText);
 
 		outText += totalData;
 		outText += tmpdata3;
