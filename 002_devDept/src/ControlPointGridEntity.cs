@@ -92,8 +92,8 @@ internal sealed class ControlPointGridEntity : StepEntity {
 		List<int> tmpLoopList;
 		int ID_PLine;
 
-		// Output starts with both degrees, then the grid of point references, then four ".T."
-		// flags.
+		// Output starts with both degrees, then the grid of point references, then the form and
+		// three flags.
 		string totalData = LS_Index_X + ", " + LS_Index_Y + ", ";
 
 		LXIDY = new List<List<int>>();
@@ -119,10 +119,12 @@ internal sealed class ControlPointGridEntity : StepEntity {
 		StepTextParser.FormatLoops(LXIDY, ref tmpdata);
 		totalData += tmpdata;
 
-		string tmpdata3 = ",.T.";
-		string st1 = ",.T.";
-		string st2 = ",.T.";
-		string st3 = ",.T.";
+		// The surface form and the closed and self-intersect flags, from the same fixed texts as
+		// BSplineSurface writes.
+		string tmpdata3 = StringLookup.Get(1484118387);
+		string st1 = StringLookup.Get(1484118377);
+		string st2 = StringLookup.Get(1484118377);
+		string st3 = StringLookup.Get(1484118377);
 
 		outText = string.Empty;
 		int idLine = ReportWriter.BeginEntity("QUASI_UNIFORM_SURFACE('',", ref outText);
