@@ -11,7 +11,7 @@ internal sealed class FixedLengthReader : ReadOperation
 
   public override void Visit(BinaryBuffer a)
   {
-    if (stream.Read(a.axq, 0, (int) this.length) != (int) this.length)
+    if (ReadFully(stream, a.axq, (int) this.length) != (int) this.length)
       throw new EndOfStreamException();
   }
 }

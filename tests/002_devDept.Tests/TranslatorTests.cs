@@ -104,4 +104,27 @@ public class TranslatorTests : IDisposable
         Assert.True(reader.Result);
         using (File.Open(path, FileMode.Open, FileAccess.ReadWrite, FileShare.None)) { }
     }
+
+    // Hands out at most three bytes a call, as a network or buffered stream may while more follows.
+    private sealed class TrickleStream : MemoryStream
+    {
+        public TrickleStream(byte[] data) : base(data) { }
+        public override int Read(byte[] buffer, int offset, int count) { return base.Read(buffer, offset, Math.Min(count, 3)); }
+    }
+
+    // Visits one point field of a LAS point with the reader class of that field.
+    private static void VisitField(BinaryBuffer buffer, Stream stream, string readerClass, params object[] args)
+    {
+        object reader = Activator.CreateInstance(typeof(ReadLAS).Assembly.GetType(readerClass), args);
+        reader.GetType().GetMethod("SetStream").Invoke(reader, new object[] { stream });
+        reader.GetType().GetMethod("Visit").Invoke(reader, new object[] { buffer });
+    }
+
+    [Fact]
+    public void FixedLengthReaderReadsAllItsBytesFromAStreamThatDeliversThemInPieces()
+    {
+        var buffer = new BinaryBuffer { axq = new byte[8] };
+        VisitField(buffer, new TrickleStream(new byte[] { 1, 2, 3, 4, 5, 6, 7, 8 }), "FixedLengthReader", 8u);
+        Assert.Equal(new byte[] { 1, 2, 3, 4, 5, 6, 7, 8 }, buffer.axq);
+    }
 }
