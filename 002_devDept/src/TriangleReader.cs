@@ -6,8 +6,8 @@ sealed class TriangleReader : ReadOperation {
 	public override void Visit(BinaryBuffer data) {
 		byte[] b=new byte[6];
 
-		// A triangle is three 16-bit indices in six bytes; a short read throws.
-		if(stream.Read(b,0,b.Length)!=b.Length)
+		// A triangle is three 16-bit indices in six bytes; a stream that ends sooner throws.
+		if(ReadFully(stream,b,b.Length)!=b.Length)
 			throw new EndOfStreamException();
 
 		data.Values[0]=BitConverter.ToUInt16(b,0);

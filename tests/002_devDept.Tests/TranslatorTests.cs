@@ -127,4 +127,12 @@ public class TranslatorTests : IDisposable
         VisitField(buffer, new TrickleStream(new byte[] { 1, 2, 3, 4, 5, 6, 7, 8 }), "FixedLengthReader", 8u);
         Assert.Equal(new byte[] { 1, 2, 3, 4, 5, 6, 7, 8 }, buffer.axq);
     }
+
+    [Fact]
+    public void TriangleReaderReadsItsSixBytesFromAStreamThatDeliversThemInPieces()
+    {
+        var values = new ushort[3];
+        VisitField(new BinaryBuffer { Values = values }, new TrickleStream(new byte[] { 1, 0, 2, 0, 3, 0 }), "TriangleReader");
+        Assert.Equal(new ushort[] { 1, 2, 3 }, values);
+    }
 }
