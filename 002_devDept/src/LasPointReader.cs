@@ -382,7 +382,7 @@ internal sealed class LasPointReader
         long tableStart;
         try
         {
-            if (stream.Read(buffer, 0, 8) != 8)
+            if (ReadOperation.ReadFully(stream, buffer, 8) != 8)
                 throw new EndOfStreamException();
             // The first 8 bytes of the point data give the offset of the chunk table.
             tableStart = BitConverter.ToInt64(buffer, 0);
@@ -427,7 +427,7 @@ internal sealed class LasPointReader
                 return false;
             try
             {
-                if (stream.Read(buffer, 0, 8) != 8)
+                if (ReadOperation.ReadFully(stream, buffer, 8) != 8)
                     throw new EndOfStreamException();
                 tableStart = BitConverter.ToInt64(buffer, 0);
             }
@@ -440,7 +440,7 @@ internal sealed class LasPointReader
         try
         {
             stream.Seek(tableStart, SeekOrigin.Begin);
-            if (stream.Read(buffer, 0, 8) != 8)
+            if (ReadOperation.ReadFully(stream, buffer, 8) != 8)
                 throw new EndOfStreamException();
             ModularCoder coder;
             uint version = BitConverter.ToUInt32(buffer, 0);

@@ -4,7 +4,7 @@ internal sealed class StartSectionReader : ReadOperation {
 
     public override void Visit(BinaryBuffer r) {
         // The header is exactly 29 bytes; a shorter read means the stream ended early.
-        int num = stream.Read(r.Data, 0, 29);
+        int num = ReadFully(stream, r.Data, 29);
         if (num != 29) {
             throw new System.IO.EndOfStreamException();
         }

@@ -1258,13 +1258,13 @@ internal sealed class RgbNirField : ReadOperation
 
 	/// <summary>
 	/// Reads exactly eight bytes as four 16-bit values at offsets 0, 2, 4 and 6, in the byte order
-	/// BitConverter uses on this machine. Fewer than eight bytes from one Read throws
+	/// BitConverter uses on this machine. A stream that ends before eight bytes throws
 	/// EndOfStreamException.
 	/// </summary>
 	public override void Visit(BinaryBuffer data)
 	{
 		byte[] buffer = new byte[8];
-		if (this.stream.Read(buffer, 0, 8) != 8)
+		if (ReadFully(this.stream, buffer, 8) != 8)
 		{
 			throw new EndOfStreamException();
 		}
