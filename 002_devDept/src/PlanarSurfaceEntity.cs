@@ -51,8 +51,9 @@ internal sealed class PlanarSurfaceEntity : IgesEntity
         IgesEntity p1 = new Point2(this.plane.Origin, devDept.Velsadex.Entities.colorMethodType.byEntity, 0, System.Drawing.Color.Black);
         this.originPointer = a;
         p1.AssignSequenceNumber(ref a);
-        // The origin point is written with fixed zero parameters.
-        p1.esg("0,0,0;");
+        // The origin point takes the status of a child entity, as the children of a face or a
+        // composite curve do; its parameters stay the plane's origin.
+        p1.esg(StringLookup.fiz(1484013241));
 
         ery.Add(p1);
 
