@@ -111,7 +111,7 @@ internal sealed class ShapeConverter
 					nextY = y + data.frp()[1] * factor * height;
 					// Bulge is signed, with +/-127 meaning a half circle. The third point sits
 					// bulge/2 of the chord length off the chord midpoint along its perpendicular.
-					double bulge = data.frp()[2] * factor / 127.0;
+					double bulge = data.frp()[2] / 127.0;
 					Vector3D chord = new Vector3D(nextX - x, nextY - y);
 					Vector3D normal = Vector3D.Cross(chord, Vector3D.AxisZ);
 					if (penDown)
@@ -143,7 +143,7 @@ internal sealed class ShapeConverter
 					{
 						nextX = x + data.frp()[j] * factor * height;
 						nextY = y + data.frp()[j + 1] * factor * height;
-						double bulge = data.frp()[j + 2] * factor / 127.0;
+						double bulge = data.frp()[j + 2] / 127.0;
 						Vector3D chord = new Vector3D(nextX - x, nextY - y);
 						Vector3D normal = Vector3D.Cross(chord, Vector3D.AxisZ);
 						if (penDown)
