@@ -802,16 +802,17 @@ internal sealed class StepFileParser
 				}
 			}
 		}
-		// Cuts every span from a start marker through the end marker. The +2 in the removal length
-		// means the end marker is taken as two characters long. Each pass searches again from the
-		// beginning, so repeated spans are removed one at a time.
+		// Cuts every span from a start marker through the first end marker after it, or through
+		// the end of the statement when none follows (a semicolon in the comment ended it). The +2
+		// in the removal length means the end marker is taken as two characters long. Each pass
+		// searches again from the beginning, so repeated spans are removed one at a time.
 		int num3 = str1.IndexOf(StringLookup.fiz(1484107407));
-		int num4 = str1.IndexOf(StringLookup.fiz(1484107446));
+		int num4 = str1.IndexOf(StringLookup.fiz(1484107446), num3 + 1);
 		while (num3 != -1)
 		{
-			str1 = str1.Remove(num3, num4 - num3 + 2);
+			str1 = num4 == -1 ? str1.Remove(num3) : str1.Remove(num3, num4 - num3 + 2);
 			num3 = str1.IndexOf(StringLookup.fiz(1484107407));
-			num4 = str1.IndexOf(StringLookup.fiz(1484107446));
+			num4 = str1.IndexOf(StringLookup.fiz(1484107446), num3 + 1);
 		}
 		// Steps past the line that ended the statement, so the next call starts on a fresh line.
 		lineIndex++;

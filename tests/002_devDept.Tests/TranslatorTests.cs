@@ -135,4 +135,19 @@ public class TranslatorTests : IDisposable
         VisitField(new BinaryBuffer { Values = values }, new TrickleStream(new byte[] { 1, 0, 2, 0, 3, 0 }), "TriangleReader");
         Assert.Equal(new ushort[] { 1, 2, 3 }, values);
     }
+
+    [Fact]
+    public void StepFileParserDropsACommentCutShortByASemicolonAndKeepsTheStatementBeforeIt()
+    {
+        // The comment markers are hidden strings; the line is: FILE_NAME('a.stp') /* rev. 2; */
+        string line = "FILE_NAME('a.stp') " + StringLookup.fiz(1484107407) + " rev. 2; " + StringLookup.fiz(1484107446);
+        var step = new ReadSTEP(new MemoryStream(System.Text.Encoding.ASCII.GetBytes(line + "\n")));
+        Type parserType = typeof(ReadSTEP).Assembly.GetType("StepFileParser");
+        object parser = Activator.CreateInstance(parserType, true);
+        var flags = System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic;
+
+        // No data section, so no entity comes out; but the header statement is read.
+        Assert.False((bool)parserType.GetMethod("ParseFile", flags).Invoke(parser, new object[] { step, null, null, null, null, null, null }));
+        Assert.Equal(new[] { "FILE_NAME('a.stp') " }, (List<string>)parserType.GetField("headerLines", flags).GetValue(parser));
+    }
 }
