@@ -1984,23 +1984,21 @@ internal sealed class StepModelLoader
     }
 
     /// <summary>
-    /// The factor produced by the angular conversion is stored in lengthScale, not angleScale.
-    /// Callers reading either field get the opposite kind of factor.
+    /// The factor produced by the angular conversion is stored in angleScale.
     /// </summary>
     private void ApplyAngularUnit(UnitEntity unit, ref double scale)
     {
         this.SetAngularUnits(unit.ToAngularUnits(ref scale));
-        lengthScale = scale;
+        angleScale = scale;
     }
 
     /// <summary>
-    /// The factor produced by the linear conversion is stored in angleScale. Swapping these
-    /// assignments would change every consumer of the two public scale fields.
+    /// The factor produced by the linear conversion is stored in lengthScale.
     /// </summary>
     private void ApplyLinearUnit(UnitEntity unit, ref double scale)
     {
         this.SetLinearUnits(unit.ToLinearUnits(ref scale));
-        angleScale = scale;
+        lengthScale = scale;
     }
 
     /// <summary>
