@@ -38,9 +38,6 @@ namespace devDept.Velsadex.Entities
 			{
 				meshObj = isStandard3DPoint ? CreatePlanar<T>((IList<Point3D>)(object)points, (IList<IList<Point3D>>)(object)subsetsPoints, meshNature) : CreatePlanar<T>(plane, (IList<Point2D>)(object)points, (IList<IList<Point2D>>)(object)subsetsPoints, meshNature);
 				mustFlip = meshObj != null && UtilityEx.CheckOrientation((IList<IndexTriangle>)meshObj.TriangleIndices, (IList<Point3D>)meshObj.vertices, outputOrientation);
-				// The orientation test result is inverted, so mustFlip holds when the face does
-				// not already test as matching the output direction.
-				mustFlip = !mustFlip;
 			}
 			else if (calledByPublic)
 			{
