@@ -1,5 +1,6 @@
 using System;
 using System.Collections.Generic;
+using System.Runtime.Serialization;
 using devDept.Geometry;
 using devDept.Velsadex.Entities;
 using Xunit;
@@ -64,5 +65,18 @@ public class MeshPrimitiveTests
         Assert.Equal(8 * 33 + 2, spring.Vertices.Length);
         Assert.Equal(-1, spring.BoxMin.Z, 9);
         Assert.Equal(2 * 3 + 1, spring.BoxMax.Z, 9);
+    }
+
+    [Fact]
+    public void Solid3DVertexKeepsItsCoordinatesThroughSerialization()
+    {
+        var vertex = new Solid3D.Vertex(1, 2, 3) { Parents = new[] { 4, 5 } };
+        var info = new SerializationInfo(typeof(Solid3D.Vertex), new FormatterConverter());
+
+        vertex.GetObjectData(info, new StreamingContext());
+        var restored = new Solid3D.Vertex(info, new StreamingContext());
+
+        Assert.Equal(new[] { 1.0, 2.0, 3.0 }, restored.ToArray());
+        Assert.Equal(new[] { 4, 5 }, restored.Parents);
     }
 }

@@ -598,6 +598,7 @@ namespace devDept.Velsadex.Entities
 			/// <param name="info">SerializationInfo.</param>
 			/// <param name="ctxt">StreamingContext.</param>
 			public Vertex(SerializationInfo info, StreamingContext ctxt)
+				: base(info.GetDouble("X"), info.GetDouble("Y"), info.GetDouble("Z"))
 			{
 				Parents = (int[])info.GetValue("Parents", typeof(int[]));
 			}
@@ -640,6 +641,9 @@ namespace devDept.Velsadex.Entities
 			/// <inheritdoc />
 			public void GetObjectData(SerializationInfo info, StreamingContext ctxt)
 			{
+				info.AddValue("X", X);
+				info.AddValue("Y", Y);
+				info.AddValue("Z", Z);
 				info.AddValue("Parents", Parents);
 			}
 
