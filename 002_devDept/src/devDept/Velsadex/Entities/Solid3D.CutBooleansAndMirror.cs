@@ -176,7 +176,7 @@ namespace devDept.Velsadex.Entities
                 // should, is kept out of both the trimmed faces and the face splitting.
                 if (userTrim.CheckSeam)
                 {
-                    if (!userTrim.OnSeam)
+                    if (userTrim.OnSeam)
                     {
                         if (IsClassicUserTrim && !IsInSeam)
                         {
