@@ -79,4 +79,17 @@ public class MeshPrimitiveTests
         Assert.Equal(new[] { 1.0, 2.0, 3.0 }, restored.ToArray());
         Assert.Equal(new[] { 4, 5 }, restored.Parents);
     }
+
+    [Fact]
+    public void Solid3DBoxReadsBackWhatItsSerializationWrites()
+    {
+        Solid3D box = Solid3D.CreateBox(1, 2, 3);
+        var info = new SerializationInfo(typeof(Solid3D), new FormatterConverter());
+
+        box.GetObjectData(info, new StreamingContext());
+        var restored = new Solid3D(info, new StreamingContext());
+
+        Assert.Equal(8, restored.Vertices.Length);
+        Assert.Equal(box.Faces.Length, restored.Faces.Length);
+    }
 }

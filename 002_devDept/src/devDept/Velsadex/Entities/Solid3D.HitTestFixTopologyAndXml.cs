@@ -66,11 +66,11 @@ namespace devDept.Velsadex.Entities
 
             // These key names are written into the serialized data, so they must stay in step with
             // whatever reads it back.
-            info.AddValue("vertices", vertexArray);
+            info.AddValue("vertices", vertices);
             info.AddValue("edges", edgeArray);
             info.AddValue("faces", faceArray);
-            info.AddValue("voids", innerArray);
-            info.AddValue("silhouetteDrawingType", SilhouettesDrawingMode);
+            info.AddValue("inners", innerArray);
+            info.AddValue("SilhouettesDrawingMode", SilhouettesDrawingMode);
         }
 
         /// <summary>
