@@ -70,9 +70,9 @@ namespace devDept.Velsadex
 					DrawImage(g, StepTranslatorResources.GetBitmap16(), x, y, width, height);
 					break;
 				default:
-					// When dark is true, this branch picks the same bitmap as the Light theme.
-					// When it is false, it picks the same bitmap as the Dark theme.
-					if (dark) 
+					// When dark is false, this branch picks the same bitmap as the Light theme.
+					// When it is true, it picks the same bitmap as the Dark theme.
+					if (!dark) 
 						DrawImage(g, StepTranslatorResources.GetBitmap15(), x, y, width, height);
 					else
 						DrawImage(g, StepTranslatorResources.GetBitmap16(), x, y, width, height);
