@@ -388,7 +388,7 @@ namespace devDept.Velsadex
                 if (selItem.Item is Entities.Entity)
                     selInfo = ((Entities.Entity)selItem.Item).ilu(selItem.Parents);
                 else if (selItem.Item is Labels.Label)
-                    selInfo = ((Entities.Entity)selItem.Item).ilu(selItem.Parents);
+                    selInfo = ((Labels.Label)selItem.Item).sel;
                 else
                     throw new VelsadexException("invalid enumeration with items that are not Entity or Label");
 
