@@ -973,8 +973,8 @@ namespace devDept.Velsadex
                 {
                     if (ent.IsVisibleAndInFrustum(drawParams.GfxParams.Parents, Layers, AttributeReferenceVisibilityMode))
                     {
-                        if (!DrawEntityForSelection(drawParams, ent, keepAttr, DrawEntitiesForSelection<T>)) continue;
-                        drawParams.SelectionCallback(ent, gfxDraw);
+                        if (DrawEntityForSelection(drawParams, ent, keepAttr, DrawEntitiesForSelection<T>))
+                            drawParams.SelectionCallback(ent, gfxDraw);
                     }
                 }
                 else
@@ -1005,8 +1005,8 @@ namespace devDept.Velsadex
                 {
                     if (ent.IsVisibleAndInFrustum(drawParams.GfxParams.Parents, Layers, AttributeReferenceVisibilityMode))
                     {
-                        if (!DrawEntityForSelection(drawParams, ent, keepAttr, DrawEntitiesForSelectionInstanced<T>)) continue;
-                        drawParams.SelectionCallback(ent, gfxDraw);
+                        if (DrawEntityForSelection(drawParams, ent, keepAttr, DrawEntitiesForSelectionInstanced<T>))
+                            drawParams.SelectionCallback(ent, gfxDraw);
                     }
                 }
                 else

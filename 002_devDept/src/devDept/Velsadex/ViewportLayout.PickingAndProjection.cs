@@ -40,11 +40,9 @@ namespace devDept.Velsadex
 					{
 						// Block references draw their own contents recursively, with this method
 						// as the callback, and return false. The selection callback therefore runs
-						// only for plain entities.
-						if (!this.DrawEntityForSelection<T>(drawParams, entity, baseAttributes, DrawEntitiesForSelection2))
-							continue;
-
-						drawParams.SelectionCallback(entity, selectionParams);
+						// only for plain entities, and the id count below still advances.
+						if (this.DrawEntityForSelection<T>(drawParams, entity, baseAttributes, DrawEntitiesForSelection2))
+							drawParams.SelectionCallback(entity, selectionParams);
 					}
 				}
 				else
