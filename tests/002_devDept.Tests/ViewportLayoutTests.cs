@@ -1,3 +1,4 @@
+using System.Reflection;
 using System.Windows.Forms;
 using devDept.Velsadex;
 using devDept.Velsadex.Entities;
@@ -21,6 +22,24 @@ public class ViewportLayoutTests
             // The picking methods check the licence first; without one they refuse.
             Assert.Throws<VelsadexException>(() => viewportLayout.GetAllEnclosedEntities(new System.Drawing.Rectangle(0, 0, 10, 10)));
             form.Close();
+        }
+    }
+
+    [Fact]
+    public void MaterialNamedAttributesKeepTheirMaterialNameWhenCloned()
+    {
+        using (var viewportLayout = new ViewportLayout())
+        {
+            viewportLayout.Materials.Add("Steel", System.Drawing.Color.SteelBlue, 2.1e11, 0.3, 2.5e8, 7850, 1.2e-5);
+            var type = typeof(ViewportLayout).GetNestedType("MaterialNamedGfxAttributes", BindingFlags.NonPublic);
+            var attributes = (System.ICloneable)System.Activator.CreateInstance(type, System.Drawing.Color.Gray, System.Drawing.Color.Black, "Steel", null);
+            var fallback = new devDept.Graphics.Material(System.Drawing.Color.White, System.Drawing.Color.White, System.Drawing.Color.Black, 0f, 0f, null, null);
+
+            // The copy (a draw-state snapshot) resolves the same named material as the original.
+            var resolve = type.GetMethod("ResolveGrayMaterial", BindingFlags.Instance | BindingFlags.NonPublic);
+            object[] arguments = { viewportLayout.Materials, fallback, false, viewportLayout, null };
+            Assert.Same(viewportLayout.Materials["Steel"], resolve.Invoke(attributes, arguments));
+            Assert.Same(viewportLayout.Materials["Steel"], resolve.Invoke(attributes.Clone(), arguments));
         }
     }
 }

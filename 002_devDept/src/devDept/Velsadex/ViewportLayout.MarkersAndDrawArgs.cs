@@ -150,7 +150,7 @@ namespace devDept.Velsadex
 			private string materialName;
 
 			public MaterialNamedGfxAttributes() { }
-			protected MaterialNamedGfxAttributes(MaterialNamedGfxAttributes other): base(other) { }
+			protected MaterialNamedGfxAttributes(MaterialNamedGfxAttributes other): base(other) { materialName = other.materialName; }
 			public MaterialNamedGfxAttributes(Color color, Color wireColor, string matName, LayerList layers): base(color, wireColor, layers) {
 				materialName = matName;
 			}
