@@ -458,8 +458,9 @@ namespace devDept.Velsadex
 				}
 			}
 
-			// other references to a re-centred block are moved the same way
-			foreach (var ent in Entities)
+			// other references to a re-centred block, at top level or in a block not re-centred
+			// above, are moved the same way
+			foreach (var ent in Entities.Concat(Blocks.Where(b => !blockNames.Contains(b.Key)).SelectMany(b => b.Value.Entities)))
 			{
 				if (ent != ret && ent is BlockReference otherRef && worldCoordinates.ContainsKey(otherRef.BlockName))
 				{
