@@ -24,6 +24,9 @@ namespace devDept.Velsadex.Entities
         /// <summary>The same vertices under the other name the entity code reads them by.</summary>
         public Point3D[] v_ { get { return vertices; } set { vertices = value; } }
 
+        /// <summary>The same vertices under the name the solid's serialization and topology repair use.</summary>
+        public Point3D[] vertexArray { get { return vertices; } set { vertices = value; } }
+
         public Point3D BoxMin { get; set; }
         public Point3D BoxMax { get; set; }
 

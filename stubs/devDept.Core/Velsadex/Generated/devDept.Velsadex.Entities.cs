@@ -528,7 +528,6 @@ namespace devDept.Velsadex.Entities
         public void Rotate(double startAngle, global::devDept.Geometry.Vector3D axisVector, global::devDept.Geometry.Point3D axisPoint) { }
         public void CollectHits(global::devDept.Velsadex.HitContext context, int mode) { }
         public bool HitTest(global::devDept.Velsadex.HitTestContext context, int mode) {  return default(bool); }
-        public global::devDept.Geometry.Point3D[] vertexArray;
         public global::devDept.Velsadex.Entities.Solid3D.silhouettesDrawingType SilhouettesDrawingMode;
         public EntityGraphicsData inc;
         public dynamic NumberOfDimensions = global::Nothing.Value;

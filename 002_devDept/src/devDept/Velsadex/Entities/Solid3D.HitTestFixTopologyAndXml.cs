@@ -66,7 +66,7 @@ namespace devDept.Velsadex.Entities
 
             // These key names are written into the serialized data, so they must stay in step with
             // whatever reads it back.
-            info.AddValue("vertices", vertices);
+            info.AddValue("vertices", vertexArray);
             info.AddValue("edges", edgeArray);
             info.AddValue("faces", faceArray);
             info.AddValue("inners", innerArray);
@@ -164,7 +164,7 @@ namespace devDept.Velsadex.Entities
             int num;
             int num2;
             int num3;
-            List<Point3D> vertices = solid3D.vertices.ToList<Point3D>();
+            List<Point3D> vertices = solid3D.vertexArray.ToList<Point3D>();
             List<Solid3D.Edge> edges = solid3D.edgeArray.ToList<Solid3D.Edge>();
             List<Solid3D.Face> list = solid3D.faceArray.ToList<Solid3D.Face>();
             List<Solid3D.Face>[] array = (from faces in solid3D.innerArray
@@ -194,7 +194,7 @@ namespace devDept.Velsadex.Entities
             }
             // Arrays are written back only after every face has succeeded. Vertex parents and
             // shells are then recomputed from the new edges and faces.
-            solid3D.vertices = vertices.ToArray();
+            solid3D.vertexArray = vertices.ToArray();
             solid3D.edgeArray = edges.ToArray();
             solid3D.faceArray = list.ToArray();
             solid3D.innerArray = (from faces in array
