@@ -139,7 +139,7 @@ public class TranslatorTests : IDisposable
     [Fact]
     public void StepFileParserDropsACommentCutShortByASemicolonAndKeepsTheStatementBeforeIt()
     {
-        // The comment markers are hidden strings; the line is: FILE_NAME('a.stp') /* rev. 2; */
+        // A header statement, then a comment (its start and end markers are hidden strings) holding a semicolon.
         string line = "FILE_NAME('a.stp') " + StringLookup.fiz(1484107407) + " rev. 2; " + StringLookup.fiz(1484107446);
         var step = new ReadSTEP(new MemoryStream(System.Text.Encoding.ASCII.GetBytes(line + "\n")));
         Type parserType = typeof(ReadSTEP).Assembly.GetType("StepFileParser");
