@@ -371,7 +371,7 @@ Partial Public Class Dialog_ProductEdit
                 '检查是否满足审核条件
                 If ProductInfoCheck(Me.m_OldProductInfo, InfoStr) Then
                     '满足审核条件
-                    passForm.PassConfirm = "YOUR_PASSWORD"
+                    passForm.PassConfirm = GetSettingStr("OPTIONS", "CheckPassword", "YOUR_PASSWORD", g_CFGFile)
                     ' The password prompt comes before any database call, so cancelling it leaves
                     ' both the database and the UI unchanged.
                     If passForm.ShowDialog() = DialogResult.OK Then
@@ -400,7 +400,7 @@ Partial Public Class Dialog_ProductEdit
                     ' the first failing rule, and DefaultButton2 makes "No" the default so Enter
                     ' does not override.
                     If MsgBox(Class_LanguageString.LangConv("Dialog_ProductEdit", "0693", "") & InfoStr & vbCrLf & vbCrLf & Class_LanguageString.LangConv("Dialog_ProductEdit", "0694", ""), MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2) = MsgBoxResult.Yes Then
-                        passForm.PassConfirm = "YOUR_PASSWORD"
+                        passForm.PassConfirm = GetSettingStr("OPTIONS", "CheckPassword", "YOUR_PASSWORD", g_CFGFile)
                         If passForm.ShowDialog() = DialogResult.OK Then
                             If g_MZFan.SetProductInfoChecked(Me.TextBox_ProductName.Text, 1, ExecuteStr) Then
                                 '审核成功只修改UI
@@ -423,7 +423,7 @@ Partial Public Class Dialog_ProductEdit
 
 
                 If MsgBox(Class_LanguageString.LangConv("Dialog_ProductEdit", "0695", ""), MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2) = MsgBoxResult.Yes Then
-                    passForm.PassConfirm = "YOUR_PASSWORD"
+                    passForm.PassConfirm = GetSettingStr("OPTIONS", "CheckPassword", "YOUR_PASSWORD", g_CFGFile)
                     If passForm.ShowDialog() = DialogResult.OK Then
                         If g_MZFan.SetProductInfoChecked(Me.TextBox_ProductName.Text, 0, ExecuteStr) = False Then
                             MsgBox(Class_LanguageString.LangConv("Dialog_ProductEdit", "0692", ""))

@@ -143,7 +143,7 @@ Partial Public Class Main
 
                     '弹出来密码输入对话框让用户输入密码
                     PassForm.Label_Hint.Text = Class_LanguageString.LangConv("Main", "0087", "")
-                    PassForm.PassConfirm = "mz2018"
+                    PassForm.PassConfirm = GetSettingStr("OPTIONS", "AdminPassword", "mz2018", g_CFGFile)
                     If (Not PassForm.ShowDialog() = Windows.Forms.DialogResult.OK) Then
                         Exit Select
                     End If

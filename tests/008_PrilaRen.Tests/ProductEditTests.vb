@@ -335,6 +335,50 @@ Public Class ProductEditTests
     End Sub
 
     <Fact>
+    Public Sub PasswordsAreTheOnesOfTheSettingsFile()
+        Dim keep As String = File.ReadAllText(g_CFGFile)
+        SelectInList("NVP-450-EC")
+        Dim done As Boolean = False
+        Dim completed As ComponentModel.RunWorkerCompletedEventHandler = Sub() done = True
+        AddHandler g_MainWin.BGW_ReadData.RunWorkerCompleted, completed
+        Try
+            Class_Function.SetSettingStr("OPTIONS", "AdminPassword", "Fans-2027", g_CFGFile)
+            Class_Function.SetSettingStr("OPTIONS", "CheckPassword", "Check-2027", g_CFGFile)
+            ' A refused password is answered with Cancel.
+            Dim given As Boolean = False
+            m_Answers(GetType(Dialog_Password)) = Sub(f)
+                                                      Dim d As Dialog_Password = CType(f, Dialog_Password)
+                                                      If given Then Click(d.Cancel_Button) : Return
+                                                      given = True
+                                                      d.TextBox_Password.Text = If(Application.OpenForms.OfType(Of Dialog_ProductEdit)().Any(), "Check-2027", "Fans-2027")
+                                                      Click(d.OK_Button)
+                                                  End Sub
+            ' Editing the checked product: its editor opens, there its check is cancelled, then it is closed.
+            Dim opened As Boolean = False
+            Dim revoked As Boolean = False
+            m_Answers(GetType(Dialog_ProductEdit)) = Sub(f)
+                                                         If revoked Then f.Close()
+                                                         If opened Then Return
+                                                         opened = True
+                                                         given = False
+                                                         m_Reply = "Yes"
+                                                         f.BeginInvoke(New Action(Sub()
+                                                                                      CType(f, Dialog_ProductEdit).Button_Checked.PerformClick()
+                                                                                      revoked = True
+                                                                                  End Sub))
+                                                     End Sub
+            g_MainWin.EditProductInfo()
+            ProgramTests.Pump(Function() done)
+            Assert.True(opened, String.Join(" | ", m_Messages))
+            Assert.Equal("0", Scalar("select [IsChecked] from FanExtInfo where [ProductName]='NVP-450-EC'"))
+        Finally
+            RemoveHandler g_MainWin.BGW_ReadData.RunWorkerCompleted, completed
+            g_AdminConfirmed = False
+            File.WriteAllText(g_CFGFile, keep)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub WrongPasswordLeavesTheProductUnchecked()
         Dim ed As Dialog_ProductEdit = OpenEditor("NVF-160-4E")
         Try
