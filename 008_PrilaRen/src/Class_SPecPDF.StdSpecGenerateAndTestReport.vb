@@ -292,12 +292,14 @@ Partial Public Class Class_SPecPDF
             PosionBegin.X = m_StdPageContentStart.X + m_StdPageMaxWidth / 4
             StdSpec_AddCover(SPec, PosionBegin, PositionEnd)
             QP.NewPage()
+            PositionEnd = m_StdPageContentStart
         End If
 
         If SPec.DSPOption.ChangeRecord = True Then
             PosionBegin = m_StdPageContentStart
             StdSpec_AddChangeRecord(SPec, PosionBegin, PositionEnd)
             QP.NewPage()
+            PositionEnd = m_StdPageContentStart
         End If
 
         If SPec.DSPOption.Photo = True Then

@@ -60,7 +60,7 @@ Public Class DocumentTests
     End Function
 
     ''' <summary>Form_Spec's export of one document; returns the PDF's text and deletes the file.</summary>
-    Private Function ExportFromSpec(ByVal Name As String, ByVal DocIndex As Integer, ByVal FileSuffix As String, ByRef ChartImages As Integer) As String
+    Private Function ExportFromSpec(ByVal Name As String, ByVal DocIndex As Integer, ByVal FileSuffix As String, ByRef ChartImages As Integer, Optional ByVal Boxes As Boolean = False) As String
         Dim spec As New Form_Spec(ProductData(Name))
         spec.Show()
         Try
@@ -70,17 +70,17 @@ Public Class DocumentTests
         Finally
             spec.Close()
         End Try
-        Return ReadPdf(Path.Combine(Application.StartupPath, "SPecPDF", Name & FileSuffix & "_EN.pdf"), ChartImages)
+        Return ReadPdf(Path.Combine(Application.StartupPath, "SPecPDF", Name & FileSuffix & "_EN.pdf"), ChartImages, Boxes)
     End Function
 
-    ''' <summary>A written PDF's text and its count of chart images; the file is deleted.</summary>
-    Private Function ReadPdf(ByVal Pdf As String, ByRef ChartImages As Integer) As String
+    ''' <summary>A written PDF's text (with Boxes, each word with its place) and its count of chart images; the file is deleted.</summary>
+    Private Function ReadPdf(ByVal Pdf As String, ByRef ChartImages As Integer, Optional ByVal Boxes As Boolean = False) As String
         Assert.True(File.Exists(Pdf), String.Join(vbLf, m_Messages))
         Try
             ' The charts are the images wider than 200 pixels (photos and logos are smaller).
             ChartImages = Poppler("pdfimages -list", Pdf).Split(CChar(vbLf)).Skip(2).
                 Count(Function(l) l.Trim <> "" AndAlso CInt(l.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)(3)) > 200)
-            Return Poppler("pdftotext -layout", Pdf, "-")
+            Return Poppler(If(Boxes, "pdftotext -bbox", "pdftotext -layout"), Pdf, "-")
         Finally
             File.Delete(Pdf)
         End Try
@@ -145,6 +145,25 @@ Public Class DocumentTests
         Dim text As String = ExportFromSpec("NVP-400-EC", 2, "_Spec", charts)
         Assert.Contains("Edited introduction for the customer", text)
         Assert.Equal(0, charts)
+    End Sub
+
+    <Fact>
+    Public Sub IntroAfterTheChangeRecordStartsHighOnTheNextPage()
+        g_VerType = "Admin"
+        m_Answers(GetType(Form_ExportDoc)) = Sub(f)
+                                                 Dim d As Form_ExportDoc = CType(f, Form_ExportDoc)
+                                                 d.Button_Preview_intro.PerformClick()
+                                                 d.RichTextBox_Preview.Text = "IntroMark"
+                                                 d.Button_Save.PerformClick()
+                                                 d.CheckBox_ChangeRecord.Checked = True
+                                                 d.CheckBox_Photo.Checked = False
+                                                 d.Button_Yes.PerformClick()
+                                             End Sub
+        Dim charts As Integer
+        Dim boxes As String = ExportFromSpec("NVP-400-EC", 2, "_Spec", charts, True)
+        ' The change record fills page 1 down to about 575; the intro goes on page 2 below the manufacture block (180 high).
+        Dim top As Double = CDbl(Regex.Match(boxes, "yMin=""([\d.]+)""[^>]*>IntroMark<").Groups(1).Value)
+        Assert.InRange(top, 120, 400)
     End Sub
 
     <Fact>
