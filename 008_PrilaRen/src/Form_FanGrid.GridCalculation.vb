@@ -473,11 +473,11 @@ Partial Public Class Form_FanGrid
 
                     ' 安装面积
                     m_ResultFans(Count).TotalInstallSpaceArea = m_ResultFans(Count).LayOut.SizeW * m_ResultFans(Count).LayOut.SizeH * m_ResultFans(Count).LayOut.FanRows(0) * m_ResultFans(Count).LayOut.FanRows.Length
-                    ' m_TotalSpaceW and m_TotalSpaceH are overwritten with this layout's size, and
-                    ' later fans in this loop are passed these values to CalcSpace.
-                    m_TotalSpaceW = m_ResultFans(Count).LayOut.SizeW * m_ResultFans(Count).LayOut.FanRows(0)
-                    m_TotalSpaceH = m_ResultFans(Count).LayOut.SizeH * m_ResultFans(Count).LayOut.FanRows.Length
-                    m_ResultFans(Count).TotalSpace = m_TotalSpaceW & "×" & m_TotalSpaceH
+                    ' This layout's size is shown; m_TotalSpaceW and m_TotalSpaceH stay the space
+                    ' that later fans in this loop are passed to CalcSpace.
+                    Dim LayoutW As Integer = m_ResultFans(Count).LayOut.SizeW * m_ResultFans(Count).LayOut.FanRows(0)
+                    Dim LayoutH As Integer = m_ResultFans(Count).LayOut.SizeH * m_ResultFans(Count).LayOut.FanRows.Length
+                    m_ResultFans(Count).TotalSpace = LayoutW & "×" & LayoutH
 
                     ' KValue
                     m_ResultFans(Count).KValue = m_FanList(Count).ProductInfo.KValue

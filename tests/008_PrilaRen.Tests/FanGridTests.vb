@@ -152,6 +152,23 @@ Public Class FanGridTests
     End Sub
 
     <Fact>
+    Public Sub EachFanIsCheckedAgainstTheWholeSpace()
+        m_Grid.RadioButton_StandardDensity.Checked = True
+        m_Grid.TextBox_Redundant.Text = ""
+        m_Grid.TextBox_Fixed.Text = "3"
+        m_Grid.CheckBox_SpaceLimit.Checked = True
+        m_Grid.TextBox_Width.Text = "644"
+        m_Grid.TextBox_Height.Text = "1849"
+        m_Grid.TextBox_MinCD.Text = "1.4"
+        DutyPoints({"8000", "300", "4000"})
+        Size()
+        ' NVP-400-EC: 3 rows of 644 × 616 (1848 high). NVP-450-EC: 3 × 630 × 630 = 1190700 mm²
+        ' fits 644 × 1849 = 1190756 mm², not 644 × 1848.
+        Assert.Equal({"NVP-400-EC", "NVP-450-EC"}, Column(m_Grid.ListView_Result, 1))
+        Assert.Equal({"644×1848", "644×1848"}, Column(m_Grid.ListView_Result, 12))
+    End Sub
+
+    <Fact>
     Public Sub FilterNarrowsTheGridsByModelAndUnitCount()
         SizeOneDutyPoint()
         ' At 300 Pa NVP-400-EC gives 3322.6 m³/h (3 units, 4397 kWh), NVP-450-EC 5167.3 m³/h
