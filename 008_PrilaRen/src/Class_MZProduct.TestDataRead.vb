@@ -443,7 +443,8 @@ Partial Public Class Class_MZProduct
 
         sSQL = "select [TestDataID],[TestID],[Voltage],[Frequency],[Current],[Power],[Speed],[AirFlow],[StaticPressure],[DynamicPressure],[TotalPressure],[PressureDifference],[NozzleSize]," & _
                "[Lw63_In],[Lw125_In],[Lw250_In],[Lw500_In],[Lw1000_In],[Lw2000_In],[Lw4000_In],[Lw8000_In],[LwA_In],[AuxFan]," & _
-               "[Lp63_In],[Lp125_In],[Lp250_In],[Lp500_In],[Lp1000_In],[Lp2000_In],[Lp4000_In],[Lp8000_In],[LpA_In]" & _
+               "[Lp63_In],[Lp125_In],[Lp250_In],[Lp500_In],[Lp1000_In],[Lp2000_In],[Lp4000_In],[Lp8000_In],[LpA_In]," & _
+               "[Lp63_Out],[Lp125_Out],[Lp250_Out],[Lp500_Out],[Lp1000_Out],[Lp2000_Out],[Lp4000_Out],[Lp8000_Out],[LpA_Out]" & _
                " from TestData where [TestDataID]='" & Replace(TestDataID, "'", "''") & "'"
 
         ' The column order in the select above fixes the field indexes used below. Inserting or

@@ -105,6 +105,16 @@ Public Class CollectionTests
     End Sub
 
     <Fact>
+    Public Sub TestDataRowIsReadByItsIDWithItsOutletLevels()
+        Dim row As Class_MZProduct.TestData
+        Dim info As String = ""
+        Assert.Equal(1, New Class_MZProduct().GetTestDataRowByID("202611150101", row, info))
+        Assert.Equal(53.1, row.Lp_In.L_Octave.F63)
+        Assert.Equal(55.1, row.Lp_Out.L_Octave.F63)
+        Assert.Equal(63.7, row.Lp_Out.LA)
+    End Sub
+
+    <Fact>
     Public Sub CommandsQueryWriteReadMemosAndMovePictures()
         Assert.Equal(0, Class_MZProduct.EXEC_CMD(1, "update FanInfo set [Memo]='note;1' where [ProductName]='NVA-300-4E'", m_Out, m_Err))
         Assert.Equal(1, Class_MZProduct.EXEC_CMD(3, "select [Memo] from FanInfo where [ProductName]='NVA-300-4E'", m_Out, m_Err))
