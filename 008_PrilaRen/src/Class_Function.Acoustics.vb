@@ -446,7 +446,7 @@ Public Shared Function BFICorrection(ByRef OctaveSrc As OctaveBand, ByVal FanTyp
         Return BasicLwSet
     End Function
 
-    Public Shared Function CalcAvgKwfromTestData(ByVal MeasureData() As TestData, ByRef Kw As OctaveBand, ByVal InOut As Integer) As Integer
+    Public Shared Function CalcAvgKwfromTestData(ByVal MeasureData() As TestData, ByRef Kw As OctaveBand, ByVal InOut As Integer, Optional ByVal Prodinfo As ProductBaseInfo = Nothing) As Integer
         Dim i, fanType, BladeCount As Integer
         Dim AuxFanW As Double = Val(GetSettingStr("OPTIONS", "AuxFan", "1", g_CFGFile))
         Dim NewKw As OctaveBand
@@ -454,7 +454,6 @@ Public Shared Function BFICorrection(ByRef OctaveSrc As OctaveBand, ByVal FanTyp
         Dim NPower, MMaxEff, NSpeed As Double
         Dim Total As Integer = 0
         Dim RstCFGFile As String = ""
-        Dim Prodinfo As ProductBaseInfo
         BladeCount = Prodinfo.BladesCount
         fanType = Prodinfo.ProductType
 

@@ -181,7 +181,7 @@ Partial Public Class Form_Curve
                     '如果有至少一个有效声学点
 
                     '根据声学点拟合f125
-                    Flag = Class_Function.CalcAvgKwfromTestData(DPDataMeasure(structCounter).TestData, Lw_Set.L_Octave, 1)
+                    Flag = Class_Function.CalcAvgKwfromTestData(DPDataMeasure(structCounter).TestData, Lw_Set.L_Octave, 1, StandProductInfo)
                     '计算A加权
                     Lw_Set.LA = Class_Function.AWeighedCalc(Lw_Set)
                 Else
@@ -259,7 +259,7 @@ Partial Public Class Form_Curve
                     '如果有至少一个有效声学点
 
                     '根据声学点拟合f125
-                    Flag = Class_Function.CalcAvgKwfromTestData(DPDataMeasure(structCounter).TestData, Lw_Set.L_Octave, 1)
+                    Flag = Class_Function.CalcAvgKwfromTestData(DPDataMeasure(structCounter).TestData, Lw_Set.L_Octave, 1, StandProductInfo)
                     '计算A加权
                     Lw_Set.LA = Class_Function.AWeighedCalc(Lw_Set)
                 Else

@@ -289,6 +289,27 @@ Public Class ChartJobsTests
     End Sub
 
     <Fact>
+    Public Sub CurveAnalysisPredictsASingleMeasuredInletPointBackToItsLevels()
+        Dim cur As Form_Curve = OpenFor(Of Form_Curve)("NVP-400-EC", g_MainWin.Button_Curve)
+        Try
+            ' Only the point at 2000 m³/h keeps its inlet reading, so the curve is predicted from
+            ' it; 7 blades at 2492 rpm pass at 291 Hz, so the 250 Hz band carries +3 dB both ways.
+            Dim data() As Class_MZProduct.TestInfoData = Nothing
+            g_MZFan.GetProductTestInfoData("NVP-400-EC", 6, data, "")
+            For i As Integer = 0 To data(0).TestData.GetUpperBound(0)
+                If i <> 2 Then data(0).TestData(i).Lp_In.LA = 0
+            Next
+            Dim measured As Class_Function.OctaveBand = data(0).TestData(2).Lp_In.L_Octave
+            cur.AcousticDataCompletion(data)
+            Dim predicted As Class_Function.OctaveBand = data(0).TestData(2).Lp_In.L_Octave
+            Assert.Equal(measured.F125, predicted.F125, 0)
+            Assert.Equal(measured.F250, predicted.F250, 0)
+        Finally
+            cur.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub CurveAnalysisCorrectsOutletLevelsWithTheDefaultBackground()
         Dim cur As Form_Curve = OpenFor(Of Form_Curve)("NVP-400-EC", g_MainWin.Button_Curve)
         Try
