@@ -21,11 +21,9 @@ Public Class LangText
     ''' <summary>
     ''' Returns the text, not the language name.
     ''' </summary>
-    Public ReadOnly Property ToString() As String
-        Get
-            Return Text
-        End Get
-    End Property
+    Public Overrides Function ToString() As String
+        Return Text
+    End Function
     ''' <summary>
     ''' Name and text are stored as given; null or empty values are accepted.
     ''' </summary>

@@ -65,4 +65,12 @@ Public Class LanguageTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub ALanguageTextInAListShowsItsText()
+        Using list As New ListBox()
+            list.Items.Add(New LangText("lblFanType", "Fan"))
+            Assert.Equal("Fan", list.GetItemText(list.Items(0)))
+        End Using
+    End Sub
+
 End Class
