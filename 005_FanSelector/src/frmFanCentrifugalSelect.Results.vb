@@ -215,7 +215,8 @@ Partial Public Class frmFanCentrifugalSelect
 
     Private Sub radStyle_CheckChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim s As CheckEdit = CType(sender, CheckEdit)
-        MinStyle = s.Text
+        ' The style being cleared fires too; only the one checked is the minimum style.
+        If s.Checked Then MinStyle = s.Text
         ClearResultGrid()
     End Sub
 
