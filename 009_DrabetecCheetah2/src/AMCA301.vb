@@ -246,8 +246,8 @@ Public Class AMCA301
                                     * Speed / 60
 
             ' Frequency axis relative to speed: 10 * log10(f / n) + 20. Example at 1000 1/min:
-            ' 1000 Hz maps to 20 and 63 Hz maps to 8.0.
-            Dim LinearBase(DeterminationBase.Length + 1) As Double
+            ' 1000 Hz maps to 20 and 63 Hz maps to 8.0. Slots 0..10, as in DeterminationDBs1.
+            Dim LinearBase(DeterminationBase.Length + 2) As Double
             LinearBase(0) = 0
             For I As Integer = 1 To 8
                 LinearBase(I) = 10.0! * (Math.Log(DeterminationBase(I - 1) / Speed) / Math.Log(10.0)) + 20.0!
@@ -296,8 +296,8 @@ Public Class AMCA301
 
 
             ' The same axis at the selection speed, so test bands can be read off at the fan's
-            ' speed.
-            Dim SpeedLogCalculated(DeterminationBase.Length - 1) As Double
+            ' speed. Bands occupy slots 1..8, as in the other band arrays.
+            Dim SpeedLogCalculated(DeterminationBase.Length) As Double
             For I As Integer = 1 To 8
                 SpeedLogCalculated(I) = 10.0! * (Math.Log(DeterminationBase(I - 1) / Fan.SelectionSpeed) / Math.Log(10.0)) + 20.0!
             Next
@@ -543,7 +543,7 @@ Public Class AMCA301
             Dim BPFerbr As Double = Fan.Blades * (Speed / 60)
 
 
-            Dim LinearBase(DeterminationBase.Length + 1) As Double
+            Dim LinearBase(DeterminationBase.Length + 2) As Double
             LinearBase(0) = 0
             For I As Integer = 1 To 8
                 LinearBase(I) = 10.0! * (Math.Log(DeterminationBase(I - 1) / Speed) / Math.Log(10.0)) + 20.0!
@@ -582,7 +582,7 @@ Public Class AMCA301
             DeterminationDBs2(l) = DeterminationDBs2(l - 1)
 
 
-            Dim SpeedLogCalculated(DeterminationBase.Length - 1) As Double
+            Dim SpeedLogCalculated(DeterminationBase.Length) As Double
             For I As Integer = 1 To 8
                 SpeedLogCalculated(I) = 10.0! * (Math.Log(DeterminationBase(I - 1) / Fan.SelectionSpeed) / Math.Log(10)) + 20.0!
             Next

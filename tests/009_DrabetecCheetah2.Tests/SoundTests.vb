@@ -47,6 +47,19 @@ Public Class AMCA301Tests
         Assert.Equal({92.0, 90, 88, 86, 84, 82, 80, 78}, f.InletSpectrum.dB.Select(Function(d) Math.Round(d, 6)).ToArray)
         Assert.Equal(1450, f.InletSpectrum.Speed)
     End Sub
+
+    ' Ten blades at the test speed: the blade-passing point (241.7 Hz) goes in between the 125 and
+    ' 250 Hz bands, and every band is read back at the same speed, so the spectrum stays the same.
+    <Fact>
+    Public Sub BladePassingCorrectionAtTheTestSpeedKeepsTheSpectrum()
+        Dim f = MakeFan()
+        f.SelectionVolume = 2.5 : f.SelectionStaticPressure = 700 : f.Blades = 10
+        Dim tests As New ArrayList From {
+            New SoundSpectrum With {.Speed = 1450, .Diameter = 630, .DeterminationVolume = 2, .dB = {90, 88, 86, 84, 82, 80, 78, 76}},
+            New SoundSpectrum With {.Speed = 1450, .Diameter = 630, .DeterminationVolume = 3, .dB = {94, 92, 90, 88, 86, 84, 82, 80}}}
+        Call New AMCA301().CalculateAMCA301(f, tests)
+        Assert.Equal({92.0, 90, 88, 86, 84, 82, 80, 78}, f.InletSpectrum.dB.Select(Function(d) Math.Round(d, 6)).ToArray)
+    End Sub
 End Class
 
 Public Class AMCAFanClassTests
