@@ -29,9 +29,12 @@ Public Class ImpellerScaling
 
     ''' <summary>
     ''' Curves must be sorted by ascending PitchAngle1, and Stepping must be above 0. A new curve is
-    ''' made at every Stepping of pitch angle, from the first curve's angle to the last.
+    ''' made at every Stepping of pitch angle, from the first curve's angle to the last. A single
+    ''' curve has no pair to interpolate between and is returned as it is.
     ''' </summary>
     Public Shared Function InterpolateCurves(ByVal Curves As Curves, ByVal Stepping As Double, ByVal UseEfficiency As Boolean) As Curves
+
+        If Curves.Count = 1 Then Return Curves
 
         Dim Result As New Curves
 

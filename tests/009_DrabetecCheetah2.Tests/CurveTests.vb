@@ -108,6 +108,17 @@ Public Class ImpellerScalingTests
         Assert.Equal(1.65018357, r(0).Power(0), 7)
     End Sub
 
+    ' A test of one curve has no pitch angles to step between: with a stepping it stays that
+    ' one curve, scaled as above.
+    <Fact>
+    Public Sub OneCurveIsKeptWhenStepping()
+        Dim above As New Curves
+        above.Add(MakeCurve(1450, 710))
+        Dim r = New ImpellerScaling(above).Calculate(630, 1450, TargetStepping:=5)
+        Assert.Equal(1, r.Count)
+        Assert.Equal(2.79451596, r(0).Volume(0), 7)
+    End Sub
+
     ' Tests at 710 and 560 mm: each is first scaled to 630 mm, then blended at
     ' (630 - 560) / (710 - 560) = 0.4667: 4 · 1.423828 + (4 · 0.698660 - 4 · 1.423828) · 0.4667.
     <Fact>
