@@ -74,17 +74,17 @@ Partial Public Class Charting
                     Dim LastItem = 0
                     For x As Integer = 0 To _Options.CustomCombinedPaneList.Count - 1
                         ' Because AndAlso short-circuits, Fan.Curves(0) is read only when a pane
-                        ' of this kind is listed. Those pane types therefore need at least one
-                        ' curve.
-                        If (_Options.CustomCombinedPaneList(x) = Constants.ChartType.Power Or _Options.CustomCombinedPaneList(x) = Constants.ChartType.Efficiency) AndAlso Not Fan.Curves(0).PowerCurve Then
+                        ' of this kind is listed and the fan has a curve. A fan without curves
+                        ' keeps every listed pane, drawn empty as in the other chart types.
+                        If (_Options.CustomCombinedPaneList(x) = Constants.ChartType.Power Or _Options.CustomCombinedPaneList(x) = Constants.ChartType.Efficiency) AndAlso Fan.Curves.Count > 0 AndAlso Not Fan.Curves(0).PowerCurve Then
                             Continue For
                         End If
                         ' Input-power and sound-power panes are kept when the first curve has
                         ' either an input-power or a power curve.
-                        If (_Options.CustomCombinedPaneList(x) = Constants.ChartType.InputPower Or _Options.CustomCombinedPaneList(x) = Constants.ChartType.SoundPower) AndAlso Not (Fan.Curves(0).InputPowerCurve Or Fan.Curves(0).PowerCurve) Then
+                        If (_Options.CustomCombinedPaneList(x) = Constants.ChartType.InputPower Or _Options.CustomCombinedPaneList(x) = Constants.ChartType.SoundPower) AndAlso Fan.Curves.Count > 0 AndAlso Not (Fan.Curves(0).InputPowerCurve Or Fan.Curves(0).PowerCurve) Then
                             Continue For
                         End If
-                        If _Options.CustomCombinedPaneList(x) = Constants.ChartType.PowerVsRPM AndAlso Not Fan.Curves(0).RPMCurve Then
+                        If _Options.CustomCombinedPaneList(x) = Constants.ChartType.PowerVsRPM AndAlso Fan.Curves.Count > 0 AndAlso Not Fan.Curves(0).RPMCurve Then
                             Continue For
                         End If
 
@@ -531,7 +531,9 @@ Partial Public Class Charting
                 ' A shading chart has exactly one pane.
                 Dim _GraphPane As GraphPane = Graph.MasterPane.PaneList(0)
 
-                If _Options.ShowTipSpeedAxis Then
+                ' The tip speeds are scaled from the first curve, so a fan without curves gets no
+                ' tip-speed axis.
+                If _Options.ShowTipSpeedAxis AndAlso Fan.Curves.Count > 0 Then
                     Dim _Y2Axis As Y2Axis
                     ' The tip-speed axis sits at index 1 of the Y2 list. It is created only when
                     ' the pane has just the default right-hand axis.

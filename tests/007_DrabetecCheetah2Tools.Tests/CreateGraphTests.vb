@@ -151,6 +151,24 @@ Public Class CreateGraphTests
         End Using
     End Sub
 
+    ' So does a custom combined chart: no curve to check the listed panes against, so each is
+    ' kept. A shading chart gets no tip-speed axis: there is no curve to scale it from.
+    <Fact>
+    Public Sub AFanWithoutCurvesGivesEmptyCustomCombinedAndShadingPanes()
+        Dim f As New Fan
+        f.ChartOptions.ChartType = Constants.ChartType.Combined
+        f.ChartOptions.CustomCombinedPaneList.AddRange({Constants.ChartType.Volume, Constants.ChartType.Power, Constants.ChartType.Efficiency})
+        Using g As New ZedGraphControl
+            Charting.CreateGraph(g, f)
+            Assert.Equal(3, g.MasterPane.PaneList.Count)
+            Assert.All(g.MasterPane.PaneList, Sub(p) Assert.Empty(p.CurveList))
+            f.ChartOptions.ChartType = Constants.ChartType.Shading
+            f.ChartOptions.ShowTipSpeedAxis = True
+            Charting.CreateGraph(g, f)
+            Assert.Single(Assert.Single(g.MasterPane.PaneList).Y2AxisList)
+        End Using
+    End Sub
+
     ' Custom combined panes skip the kinds the first curve does not carry: no RPM curve, so no
     ' power-against-speed pane. Sound power at the test speed is the curve's dB.
     <Fact>
