@@ -254,7 +254,9 @@ namespace StepTranslator
             }
             catch (Exception)
             {
-                
+                // A failed write is passed on, so the caller does not take a partly written solid
+                // for a whole one.
+                throw;
             }
 
         }
