@@ -566,9 +566,8 @@ namespace devDept.Velsadex.Translators
             textStyleCache.Clear();
             Blocks.Clear();
 
-            // The translation is the negated base point, so the reference is placed by moving the
-            // block opposite to basePoint.
-            return new BlockReference(new Translation(-basePoint.X, -basePoint.Y, -basePoint.Z), blockName);
+            // The reference is placed at basePoint, the insertion point.
+            return new BlockReference(new Translation(basePoint.X, basePoint.Y, basePoint.Z), blockName);
         }
 
         void UpdateTextStyleReferences(Dictionary<string, string> nameMap)
