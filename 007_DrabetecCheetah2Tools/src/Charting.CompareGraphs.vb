@@ -322,7 +322,7 @@ Partial Public Class Charting
 
         ' add Custom Text Label if it has been set
         If Not ChartOptions.CustomTextLabel = String.Empty Then
-            Dim CustomTextLabel As TextObj = New TextObj(ChartOptions.CustomTextLabel & "saspokpk", ChartOptions.CustomTextHorizontalPosition / 2, ChartOptions.CustomTextVerticalPosition / 2, CoordType.ChartFraction, ChartOptions.CustomTextHorizontalPosition, ChartOptions.CustomTextVerticalPosition)
+            Dim CustomTextLabel As TextObj = New TextObj(ChartOptions.CustomTextLabel, ChartOptions.CustomTextHorizontalPosition / 2, ChartOptions.CustomTextVerticalPosition / 2, CoordType.ChartFraction, ChartOptions.CustomTextHorizontalPosition, ChartOptions.CustomTextVerticalPosition)
             CustomTextLabel.ZOrder = ZOrder.A_InFront
             CustomTextLabel.FontSpec.Border.IsVisible = False
             CustomTextLabel.FontSpec.Fill.IsVisible = False

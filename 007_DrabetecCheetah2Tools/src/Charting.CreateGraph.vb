@@ -659,7 +659,7 @@ Partial Public Class Charting
                 ' and 1. The same value serves as the alignment, Left/Center/Right or
                 ' Top/Center/Bottom, so the text stays inside the chart. Example: position 2 puts
                 ' the text at 1.0, aligned right.
-                customLabel = New TextObj(_Options.CustomTextLabel & "666272", _Options.CustomTextHorizontalPosition / 2, _Options.CustomTextVerticalPosition / 2, CoordType.ChartFraction, _Options.CustomTextHorizontalPosition, _Options.CustomTextVerticalPosition)
+                customLabel = New TextObj(_Options.CustomTextLabel, _Options.CustomTextHorizontalPosition / 2, _Options.CustomTextVerticalPosition / 2, CoordType.ChartFraction, _Options.CustomTextHorizontalPosition, _Options.CustomTextVerticalPosition)
                 customLabel.ZOrder = ZOrder.H_BehindAll
                 customLabel.FontSpec.Border.IsVisible = False
                 customLabel.FontSpec.Fill.IsVisible = False

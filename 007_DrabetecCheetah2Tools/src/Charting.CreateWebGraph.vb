@@ -722,7 +722,7 @@ Partial Public Class Charting
         If options.CustomTextLabel <> String.Empty Then
 
             'Set custom text label
-            Dim textlabel As New ZedGraph.TextObj(options.CustomTextLabel & "9u988", options.CustomTextHorizontalPosition / 2, options.CustomTextVerticalPosition / 2, CoordType.ChartFraction, options.CustomTextHorizontalPosition, options.CustomTextVerticalPosition)
+            Dim textlabel As New ZedGraph.TextObj(options.CustomTextLabel, options.CustomTextHorizontalPosition / 2, options.CustomTextVerticalPosition / 2, CoordType.ChartFraction, options.CustomTextHorizontalPosition, options.CustomTextVerticalPosition)
             ' The label is drawn behind all other chart objects, so curves and markers stay
             ' readable over it.
             textlabel.ZOrder = ZOrder.H_BehindAll

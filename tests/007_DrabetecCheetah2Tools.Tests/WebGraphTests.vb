@@ -104,6 +104,26 @@ Public Class WebGraphTests
         End Using
     End Sub
 
+    ' A custom text label reads as the caller gave it: in print, in a printed comparison and on
+    ' screen.
+    <Fact>
+    Public Sub CustomTextLabelIsTheCallersText()
+        Dim f = SelectedFan()
+        f.ChartOptions.ChartType = Constants.ChartType.Combined
+        f.ChartOptions.CustomTextLabel = "Job 12"
+        Dim Fans As New CheetahCollection
+        Fans.Add(f)
+        Using b As New Bitmap(800, 1000), g = Graphics.FromImage(b), c As New ZedGraphControl
+            Dim Print = Page(), Compare = Page()
+            Charting.CreateWebGraph(Print, g, f)
+            Charting.CreateCompareWebGraph(Compare, g, Fans, f.ChartOptions)
+            Charting.CreateGraph(c, f)
+            For Each Pane In {Print.PaneList(0), Compare.PaneList(0), c.MasterPane.PaneList(0)}
+                Assert.Equal("Job 12", Pane.GraphObjList.OfType(Of TextObj).Single(Function(t) Equals(t.Tag, "CustomTextLabel")).Text)
+            Next
+        End Using
+    End Sub
+
     ' Compare charts of sound types go to the spectrum pane: one series per unit and fan.
     <Fact>
     Public Sub CompareWebGraphOfSoundDrawsSpectra()
