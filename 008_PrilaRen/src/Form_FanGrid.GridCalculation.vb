@@ -193,7 +193,7 @@ Partial Public Class Form_FanGrid
                 ' 应该基于各个点，计算出 Kw，然后所有的点实施不同的 Kw 获得方式
                 If B_In_K > 0 Then
                     '基于接近点计算
-                    KwCalcResult = Class_Function.CalcAvgKwfromTestData(Fan.TestInfoData(LoopH).TestData, Kw_Calc_In.L_Octave, 1)
+                    KwCalcResult = Class_Function.CalcAvgKwfromTestData(Fan.TestInfoData(LoopH).TestData, Kw_Calc_In.L_Octave, 1, Fan.ProductInfo)
                     ' 基于接近点计算
                     Kw_Calc_In.LA = Class_Function.AWeighedCalc(Kw_Calc_In)
                 Else
@@ -259,7 +259,7 @@ Partial Public Class Form_FanGrid
                 ' 应该基于各个点，计算出 Kw，然后所有的点实施不同的 Kw 获得方式
                 If B_Out_K > 0 Then
                     '基于接近点计算
-                    KwCalcResult = Class_Function.CalcAvgKwfromTestData(Fan.TestInfoData(LoopH).TestData, Kw_Calc_In.L_Octave, 1)
+                    KwCalcResult = Class_Function.CalcAvgKwfromTestData(Fan.TestInfoData(LoopH).TestData, Kw_Calc_In.L_Octave, 1, Fan.ProductInfo)
                     ' 基于接近点计算
                     Kw_Calc_In.LA = Class_Function.AWeighedCalc(Kw_Calc_In)
                 Else
