@@ -446,7 +446,7 @@ Public Shared Function BFICorrection(ByRef OctaveSrc As OctaveBand, ByVal FanTyp
         Return BasicLwSet
     End Function
 
-    Public Shared Function CalcAvgKwfromTestData(ByVal MeasureData() As TestData, ByRef Kw As OctaveBand, ByVal InOut As Integer, Optional ByVal Prodinfo As ProductBaseInfo = Nothing) As Integer
+    Public Shared Function CalcAvgKwfromTestData(ByVal MeasureData() As TestData, ByRef Kw As OctaveBand, ByVal InOut As Integer, ByVal Prodinfo As ProductBaseInfo) As Integer
         Dim i, fanType, BladeCount As Integer
         Dim AuxFanW As Double = Val(GetSettingStr("OPTIONS", "AuxFan", "1", g_CFGFile))
         Dim NewKw As OctaveBand
