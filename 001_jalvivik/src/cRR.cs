@@ -808,7 +808,8 @@ namespace jalvivik
 				// Diameters below 500 are calculated as a 500 mm wheel. Flows are scaled by
 				// (500/D)^2 so that face velocity stays the same; for example, D = 400 makes Vn =
 				// 1000 into 1562. The 700x750 housing only has to pass the range check for the 500
-				// mm table. Mass and code still use this object's own size.
+				// mm table. Mass and code still use this object's own size; the table id is the
+				// 500 mm table's, which iObliczOszczednosci reads through rObliczTemp2.
 				if ((int)this.SrednicaRotora < 500)
 				{
 					cRR rr500 = new cRR();
@@ -827,6 +828,7 @@ namespace jalvivik
 					int result = rr500.iOblicz();
 					this._dPn = rr500.dPn;
 					this._dPw = rr500.dPw;
+					this._idRR = rr500.idRR;
 					this._tn_out = rr500.tn_out;
 					this._fin_out_pr = rr500.fin_out_pr;
 					this._tw_out = rr500.tw_out;

@@ -101,6 +101,10 @@ namespace jalvivik.Tests
             // mass and code of the 400 mm wheel itself
             Assert.Equal(47.422643, rr.rMasa_kg, 5);
             Assert.Equal("CRA-19-200-400-600x600-V-0-1-00", rr.sKod);
+            // January's savings on the 500 mm table: 1.2*640*(22+1.8)/3600 kW * (75.68 - 0.02) % over 12 h * 31 days
+            rr.idMiasto = 1;
+            rr.iObliczOszczednosci();
+            Assert.Equal(1429.041869, rr.oszczednosci[0], 5);
         }
 
         [Fact]
