@@ -47,6 +47,9 @@ namespace Teigha.DatabaseServices
         public ObjectId Id { get { return id; } }
 
         internal ObjectId Register() { if (id.IsNull) id = new ObjectId(this); return id; }
+
+        /// <summary>Changes an object opened for read to open for write (open modes are not kept here).</summary>
+        public void UpgradeOpen() { }
     }
 
     public partial class SymbolTableRecord

@@ -250,6 +250,8 @@ namespace devDept.Velsadex.Translators
                 if (record.XrefStatus != XrefStatus.Resolved && SearchFolders != null)
                 {
                     string fileName = System.IO.Path.GetFileName(record.PathName);
+                    // The record was opened for read; writing its path needs it open for write.
+                    record.UpgradeOpen();
 
                     for (int i = 0; i < SearchFolders.Count; i++)
                     {
