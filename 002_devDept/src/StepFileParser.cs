@@ -754,7 +754,8 @@ internal sealed class StepFileParser
 
 	/// <summary>
 	/// Builds one statement from the line list starting at lineIndex, joining trimmed lines until a
-	/// semicolon ends it. lineIndex is left on the line after the last one used. If the list runs out
+	/// semicolon ends it. lineIndex is left on the line after the last one used, or on the last one
+	/// when more text follows the semicolon there (the line then holds that text). If the list runs out
 	/// first, whatever was gathered is returned without a terminator.
 	/// </summary>
 	private string ReadStatement(StringCollection lines, ref int lineIndex)
@@ -762,6 +763,7 @@ internal sealed class StepFileParser
 		string str;
 		int num;
 		string str1 = string.Empty;
+		string rest = string.Empty;
 		while (lineIndex < lines.Count)
 		{
 			str = lines[lineIndex].Trim();
@@ -775,6 +777,7 @@ internal sealed class StepFileParser
 				int num2 = str1.IndexOf(';');
 				if (num2 > 0)
 				{
+					rest = str1.Substring(num2 + 1).Trim();
 					str1 = str1.Remove(num2);
 					break;
 				}
@@ -796,6 +799,7 @@ internal sealed class StepFileParser
 				}
 				else
 				{
+					rest = str.Substring(num + 1).Trim();
 					str = str.Remove(num);
 					str1 = string.Concat(str1, str);
 					break;
@@ -810,12 +814,27 @@ internal sealed class StepFileParser
 		int num4 = str1.IndexOf(StringLookup.fiz(1484107446), num3 + 1);
 		while (num3 != -1)
 		{
+			if (num4 == -1)
+			{
+				// The semicolon fell inside this comment, so the text kept for the next call starts
+				// after the comment's end marker, or is dropped when the line holds none.
+				int num5 = rest.IndexOf(StringLookup.fiz(1484107446));
+				rest = num5 == -1 ? string.Empty : rest.Substring(num5 + StringLookup.fiz(1484107446).Length).Trim();
+			}
 			str1 = num4 == -1 ? str1.Remove(num3) : str1.Remove(num3, num4 - num3 + 2);
 			num3 = str1.IndexOf(StringLookup.fiz(1484107407));
 			num4 = str1.IndexOf(StringLookup.fiz(1484107446), num3 + 1);
 		}
-		// Steps past the line that ended the statement, so the next call starts on a fresh line.
-		lineIndex++;
+		// Steps past the line that ended the statement, unless text follows its semicolon: that
+		// text stays as the line, so the next call reads the next statement from it.
+		if (rest.Length > 0)
+		{
+			lines[lineIndex] = rest;
+		}
+		else
+		{
+			lineIndex++;
+		}
 		return str1;
 	}
 

@@ -150,4 +150,16 @@ public class TranslatorTests : IDisposable
         Assert.False((bool)parserType.GetMethod("ParseFile", flags).Invoke(parser, new object[] { step, null, null, null, null, null, null }));
         Assert.Equal(new[] { "FILE_NAME('a.stp') " }, (List<string>)parserType.GetField("headerLines", flags).GetValue(parser));
     }
+
+    [Fact]
+    public void StepFileParserReadsEveryStatementOfALineThatHoldsSeveral()
+    {
+        var step = new ReadSTEP(new MemoryStream(System.Text.Encoding.ASCII.GetBytes("FILE_DESCRIPTION(('')); FILE_NAME('a.stp');\n")));
+        Type parserType = typeof(ReadSTEP).Assembly.GetType("StepFileParser");
+        object parser = Activator.CreateInstance(parserType, true);
+        var flags = System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic;
+
+        parserType.GetMethod("ParseFile", flags).Invoke(parser, new object[] { step, null, null, null, null, null, null });
+        Assert.Equal(new[] { "FILE_DESCRIPTION((''))", "FILE_NAME('a.stp')" }, (List<string>)parserType.GetField("headerLines", flags).GetValue(parser));
+    }
 }
