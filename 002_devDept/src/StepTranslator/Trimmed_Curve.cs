@@ -509,10 +509,11 @@ namespace StepTranslator
             }
             else if (basisCurve is AxisDirectionEntity)
             {
-                // The trim points, when present, are copied onto the line before it is written, so
-                // the written line spans them. point3DS then needs at least two entries.
+                // The trim points, when both are present, are copied onto the line before it is
+                // written, so the written line spans them; a record read without two trim points
+                // leaves the line as it is.
                 AxisDirectionEntity polyline = basisCurve as AxisDirectionEntity;
-                if (point3DS != null)
+                if (point3DS != null && point3DS.Count > 1 && point3DS[0] != null && point3DS[1] != null)
                     polyline.SetCoordinates(point3DS[0].Coordinates, point3DS[1].Coordinates);
                 index = polyline.LogDirection();
             }
@@ -540,7 +541,8 @@ namespace StepTranslator
 
             // Every trim point is written again as a new point record, and only the first two ids
             // are cited. Example: basis curve 12 and point ids 34 and 35 give "12,(34),(35),.T.,"
-            // followed by the trimming preference .CARTESIAN..
+            // followed by the trimming preference .CARTESIAN.. A trim read as no point, or missing
+            // from the record, is cited as -1, as an unlisted basis curve is.
             if (isCarteisian)
             {
                 string curveType = ".CARTESIAN.";
@@ -548,9 +550,11 @@ namespace StepTranslator
                 List<int> idPoints = new List<int>();
                 foreach (CartesianPoint point3D in point3DS)
                 {
-                    int IDPoint = CartesianPoint.WriteCoordinates3D(point3D.Coordinates);
+                    int IDPoint = point3D == null ? -1 : CartesianPoint.WriteCoordinates3D(point3D.Coordinates);
                     idPoints.Add(IDPoint);
                 }
+                while (idPoints.Count < 2)
+                    idPoints.Add(-1);
 
                 string value_cs = string.Empty;
                 StepTextParser.toWrite(idPoints, ref value_cs);
