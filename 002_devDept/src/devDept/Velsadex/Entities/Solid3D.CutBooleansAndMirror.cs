@@ -775,14 +775,18 @@ namespace devDept.Velsadex.Entities
 
         private static void CopyFaceParametrics(Face source, Face target, bool reverse, Dictionary<int, int> edgeIndices, double tolerance)
         {
-            // One parametric surface is cloned for each one in the source. The edge indices are
-            // remapped on each pass when a map is given.
+            // One parametric surface is cloned for each one in the source. When a map is given,
+            // each clone's trimming curves take the new edge indices; the face's loops are
+            // renumbered by the callers.
             target.Parametric = new Surface[source.Parametric.Length];
             for (int j = 0; j < source.Parametric.Length; j++)
             {
                 target.Parametric[j] = (Surface)source.Parametric[j].Clone();
                 if (reverse) target.Parametric[j].ReverseU();
-                if (edgeIndices != null) target.UpdateEdgeIndices(edgeIndices, tolerance);
+                if (edgeIndices != null)
+                    foreach (ICurve contour in target.Parametric[j].Trimming.ContourList)
+                        foreach (ICurve trim in contour.GetIndividualCurves())
+                            if (edgeIndices.TryGetValue(trim.EdgeIndex, out int newIndex)) trim.EdgeIndex = newIndex;
             }
         }
 
