@@ -42,4 +42,12 @@ public class ViewportLayoutTests
             Assert.Same(viewportLayout.Materials["Steel"], resolve.Invoke(attributes.Clone(), arguments));
         }
     }
+
+    [Fact]
+    public void ClonedProgressBarHasACancelButtonOfItsOwn()
+    {
+        // Each bar disposes its button with itself, so a shared one would be disposed under the other.
+        var progressBar = new devDept.Velsadex.ProgressBar();
+        Assert.NotSame(progressBar.CancelButton, ((devDept.Velsadex.ProgressBar)progressBar.Clone()).CancelButton);
+    }
 }

@@ -81,9 +81,13 @@ namespace devDept.Velsadex
 		/// <param name="another"></param>
 		public ProgressBar(ProgressBar another) 
 		{
+			// The clone gets its own cancel button, so disposing one bar leaves the other's intact.
+			ToolBarButton button = another.CancelButton;
+			if (button is CancelToolBarButton)
+				button = new CancelToolBarButton(button.ToolTipText, button.StyleMode, button.Visible, button.Enabled);
 			this.Initialize(another._styleMode, another._value, another.Text,
 				another._textColor, another._textBackgroundColor, another._color,
-				another.DrawScale, another.Visible, another.CancelButton, another.Lighting);
+				another.DrawScale, another.Visible, button, another.Lighting);
 		}
 
 		#endregion
@@ -1005,9 +1009,13 @@ namespace devDept.Velsadex
 		public override void Update(IUserInterfaceElement another)
 		{
 			var another2 = (ProgressBar) another;
+			// As in the clone constructor, this bar gets its own copy of a cancel button.
+			ToolBarButton button = another2.CancelButton;
+			if (button is CancelToolBarButton)
+				button = new CancelToolBarButton(button.ToolTipText, button.StyleMode, button.Visible, button.Enabled);
             this.Initialize(another2.StyleMode, another2._value, another2.Text, another2._textColor,
 			another2._textBackgroundColor, another2._color, another2.DrawScale, another2.Visible, 
-			another2.CancelButton, another2.Lighting);
+			button, another2.Lighting);
 		}
 
 		[DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
