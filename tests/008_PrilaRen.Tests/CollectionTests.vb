@@ -115,6 +115,17 @@ Public Class CollectionTests
     End Sub
 
     <Fact>
+    Public Sub ProductTestDataHoldsEveryPointOfEveryTest()
+        Dim rows() As Class_MZProduct.TestData = Nothing
+        Dim info As String = ""
+        ' NVA-300-4E gets NVA-350-4E's test beside its own: 2 test IDs and 6 + 6 points.
+        Assert.Equal(0, Class_MZProduct.EXEC_CMD(1, "update TestInfo set [ProductName]='NVA-300-4E' where [TestID]='2026111502'", m_Out, m_Err))
+        Assert.Equal(14, New Class_MZProduct().GetProductTestDataByName("NVA-300-4E", 0, rows, info))
+        Assert.Equal({0, 500, 1000, 1500, 1900, 2150}, rows.Where(Function(r) r.TestID = "2026111501").Select(Function(r) r.AirFlow))
+        Assert.Equal(6, rows.Count(Function(r) r.TestID = "2026111502"))
+    End Sub
+
+    <Fact>
     Public Sub CommandsQueryWriteReadMemosAndMovePictures()
         Assert.Equal(0, Class_MZProduct.EXEC_CMD(1, "update FanInfo set [Memo]='note;1' where [ProductName]='NVA-300-4E'", m_Out, m_Err))
         Assert.Equal(1, Class_MZProduct.EXEC_CMD(3, "select [Memo] from FanInfo where [ProductName]='NVA-300-4E'", m_Out, m_Err))
