@@ -80,9 +80,9 @@ Partial Public Class Charting
       If Fan.SelectionInformation.PressureType = PressureType.Total Then
         IECPressure += 0.5 * cTestDensity * (Volume / Fan.Area) ^ 2
       End If
-      ' Fraction of barometric pressure left after the fan pressure, e.g. (100000 - 2000) /
-      ' 100000 = 0.98.
-      PressureReduction = (Fan.SelectionInformation.Conditions.BarometricPressure - IECPressure) / Fan.SelectionInformation.Conditions.BarometricPressure
+      ' Fraction of barometric pressure left after the fan pressure, both in Pa, e.g.
+      ' (100000 - 2000) / 100000 = 0.98.
+      PressureReduction = (Fan.SelectionInformation.Conditions.MetricBarometricPressure - IECPressure) / Fan.SelectionInformation.Conditions.MetricBarometricPressure
       Pressure *= PressureReduction
       If Curve.PowerCurve Or Curve.InputPowerCurve Then Power *= PressureReduction
     End If

@@ -1328,11 +1328,11 @@ Public Class AeroDynamicSelection
 
             If Info.PressureBasis = PressureBasis.pbSuction Then
 
-                ' The suction multiplier is (B − p) / B, with both values in the same unit as
-                ' the duty pressure. Example: 101325 Pa and 5000 Pa give ≈0.9507, which raises
+                ' The suction multiplier is (B − p) / B, with both values in Pa, as the duty
+                ' pressure is by now. Example: 101325 Pa and 5000 Pa give ≈0.9507, which raises
                 ' 5000 Pa to ≈5259 Pa. All output pressures and powers are multiplied by it
                 ' again at the end.
-                aeroPressureMultiplier = (Info.Conditions.BarometricPressure - preSelectionPressure) / Info.Conditions.BarometricPressure
+                aeroPressureMultiplier = (Info.Conditions.MetricBarometricPressure - preSelectionPressure) / Info.Conditions.MetricBarometricPressure
 
                 preSelectionPressure = preSelectionPressure / aeroPressureMultiplier
 

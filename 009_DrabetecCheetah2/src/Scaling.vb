@@ -98,12 +98,12 @@ Public Class Scaling
         '
         If Fan.SelectionInformation.PressureBasis = Constants.PressureBasis.pbSuction Then
 
-            myAtmosphericPressure = Fan.SelectionInformation.Conditions.BarometricPressure
+            myAtmosphericPressure = Fan.SelectionInformation.Conditions.MetricBarometricPressure
 
             AirDensity = Conversion.ChangeDensityUnit(Fan.SelectionInformation.Conditions.CalculatedDensity, Fan.SelectionInformation.Conditions.DensityUnit, Constants.DensityUnit.duKgM3)
 
-            ' Pressure must be in the same unit as BarometricPressure. For example, 101325 and
-            ' 2000 at a density ratio of 1 give about 0.980.
+            ' Pressure is in Pa, as the barometric pressure here. For example, 101325 and 2000
+            ' at a density ratio of 1 give about 0.980.
             myBarmoetricFactor = (myAtmosphericPressure - Pressure / mySelectionDensity) / myAtmosphericPressure
 
             myWheelDensity = AirDensity

@@ -39,6 +39,18 @@ Public Class CalculationTests
         Assert.Equal(70.3125, eff, 9)
     End Sub
 
+    ' On the inlet basis the pressure is cut by (B - p) / B, B the barometric pressure in Pa
+    ' as p is, even with conditions kept in kPa: 900 · (101325 - 900) / 101325 = 892.00592.
+    <Fact>
+    Public Sub InletBasisTakesTheBarometricPressureInPascal()
+        Dim f = SelectedFan()
+        f.SelectionInformation.PressureBasis = Constants.PressureBasis.InletStaticPressure
+        f.SelectionInformation.Conditions.PressureUnit = Constants.PressureUnit.puKPa
+        Dim v As Double = 2.5, p As Double = 900, pw As Double = 3.2, eff As Double, dyn As Double
+        Charting.ScalePerformance(f, f.Curves(0), v, p, pw, eff, dyn)
+        Assert.Equal(892.00592, p, 5)
+    End Sub
+
     ' Peak total efficiency of the selected curve at 1450 rpm: at 3 m³/s
     ' (800 + ½ · 1.204 · 6²) · 3 / 33 = 74.697455 %, above 2.5 m³/s (71.488 %) and 3.5 m³/s
     ' (68.851 %); the static peak is 3 · 800 / 33 = 72.7273 %. Without a selected curve: -1.
