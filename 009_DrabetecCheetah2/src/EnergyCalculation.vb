@@ -59,11 +59,10 @@ Public Class EnergyCalculation
     Private _ErPImpellerType As ErPImpellerType
     Private _MeasurementCategory As Constants.InstallationType
     ''' <summary>
-    ''' Shared, so every constructor call with a positive impeller type overwrites it for all
-    ''' instances. CalculatePeakEfficiencyPoint falls back to it when its EfficiencyCategory
-    ''' argument is undefined, so the last such instance built decides that default.
+    ''' This instance's own, set by the constructor for a positive impeller type. CalculateErP
+    ''' hands it to CalculatePeakEfficiencyPoint, so another instance built later cannot change it.
     ''' </summary>
-    Private Shared _EfficiencyCategory As Constants.PressureType
+    Private _EfficiencyCategory As Constants.PressureType
 
     Public Output As EnergyCalculation.OutputStructure
     Public ErPOutput As EnergyCalculation.clsErPComplianceOutput
@@ -92,7 +91,7 @@ Public Class EnergyCalculation
 
         _ErPMethod = ErPMethod
 
-        ' Only positive impeller types load tables and set the shared efficiency category.
+        ' Only positive impeller types load tables and set this instance's efficiency category.
         If _ErPImpellerType > 0 Then
 
             Select Case _ErPImpellerType
@@ -437,8 +436,6 @@ Public Class EnergyCalculation
         Dim BeltDriveLossFactor As Double = 1
         Dim CurrentEfficiency As Double = -1
         Dim NewSpeed As Double
-
-        If EfficiencyCategory = Constants.PressureType.ptUndefined Then EfficiencyCategory = _EfficiencyCategory
 
         Dim MaximumPower As Double
 
@@ -798,7 +795,7 @@ Public Class EnergyCalculation
             End If
 
             ' Supplying Lot6Curves always prevents scaling to motor power.
-            OptimalPoints = EnergyCalculation.CalculatePeakEfficiencyPoint(Fan, SelectedCurve, Motor, True, UsePeakFanMotorEfficiency, ForceScaleToMotorPower, If(Lot6Curves IsNot Nothing, True, PreventScaleToMotorPower), Constants.PressureType.ptUndefined)
+            OptimalPoints = EnergyCalculation.CalculatePeakEfficiencyPoint(Fan, SelectedCurve, Motor, True, UsePeakFanMotorEfficiency, ForceScaleToMotorPower, If(Lot6Curves IsNot Nothing, True, PreventScaleToMotorPower), _EfficiencyCategory)
 
             ' Power is halved after the peak search, so two-stage fans are rated per stage while
             ' efficiency is unchanged.

@@ -44,6 +44,18 @@ Public Class EnergyTests
         End With
     End Sub
 
+    ' A category A calculator built after the category B one leaves the B one its own
+    ' total-total basis: the same 61.9486 % as above.
+    <Fact>
+    Public Sub ErPKeepsItsOwnMeasurementCategory()
+        Dim f = SelectedFan()
+        Dim e As New EnergyCalculation(Constants.EnergyCalculationPowerType.Automatic, 1, True, 0, 0, EnergyCalculation.ErPImpellerType.CentrifugalBackwardCurvedWithHousing, Constants.InstallationType.B)
+        Dim Other As New EnergyCalculation(Constants.EnergyCalculationPowerType.Automatic, 1, True, 0, 0, EnergyCalculation.ErPImpellerType.CentrifugalBackwardCurvedWithHousing, Constants.InstallationType.A)
+        Assert.True(e.CalculateErP(f, False, False))
+        Assert.Equal(Constants.PressureType.ptTotalTotal, e.ErPOutput.EfficiencyCategory)
+        Assert.Equal(61.9486, e.ErPOutput.FanMotorEfficiency, 3)
+    End Sub
+
     ' The same fan with high-temperature grades (64 · 0.95 = 60.8) and a 70 % motor fails 2015:
     ' 74.691 · 0.9425 · 0.7 = 49.278 %, input 4.244032 / 0.7 = 6.062903 kW,
     ' N = ⌊49.278 - (4.56 ln 6.062903 - 10.5)⌋ = 51.
