@@ -52,7 +52,12 @@ Public Class Dialog_TestInfoEdit
         Dim str As String = ""
         ' The record is matched by the test ID, which the user cannot change because its box is
         ' read-only.
-        product.UpdateTestInfoByTestID(m_TestInfo.TestID, m_TestInfo, str)
+        ' A failed update is shown and the dialog stays open, so the caller never takes an edit
+        ' that was not stored.
+        If product.UpdateTestInfoByTestID(m_TestInfo.TestID, m_TestInfo, str) = False Then
+            MsgBox(str, MsgBoxStyle.Exclamation)
+            Exit Sub
+        End If
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub

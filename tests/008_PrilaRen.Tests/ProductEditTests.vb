@@ -457,6 +457,31 @@ Public Class ProductEditTests
     End Sub
 
     <Fact>
+    Public Sub TestInfoThatIsNotStoredIsReportedAndNotTaken()
+        Class_MZProduct.EXEC_CMD(1, "create trigger Locked before update on TestInfo begin select raise(abort, 'locked'); end", New StringBuilder(), m_Err)
+        Dim ed As Dialog_ProductEdit = OpenEditor("NVA-300-4E")
+        Try
+            Dim pressed As Boolean = False
+            m_Answers(GetType(Dialog_TestInfoEdit)) = Sub(f)
+                                                          Dim d As Dialog_TestInfoEdit = CType(f, Dialog_TestInfoEdit)
+                                                          If pressed Then
+                                                              If m_Messages.Any() Then Click(d.Cancel_Button)
+                                                              Return
+                                                          End If
+                                                          pressed = True
+                                                          d.TextBox_Tester.Text = "Lab B"
+                                                          Click(d.OK_Button)
+                                                      End Sub
+            ed.TabControl_Product.SelectTab(ed.TabPage_AirFlow)
+            DoubleClick(ed.ListView_TestInfo, 0)
+            Assert.Contains("locked", m_Messages.Single())
+            Assert.NotEqual("Lab B", ed.ListView_TestInfo.Items(0).SubItems(2).Text)
+        Finally
+            ed.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub TestDataRowIsEditedAndStored()
         Dim ed As Dialog_ProductEdit = OpenEditor("NVA-300-4E")
         Try
