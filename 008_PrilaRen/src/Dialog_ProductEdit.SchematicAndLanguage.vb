@@ -16,8 +16,8 @@ Partial Public Class Dialog_ProductEdit
         Dim result As MsgBoxResult
         Dim myFormat As String
 
-        ' "0" is refused before the empty check and before CInt, so an ID of zero is never
-        ' replaced; non-numeric text is refused before CInt as well.
+        ' "0" is refused before the empty check and before the conversion, so an ID of zero is
+        ' never replaced; non-numeric text and a number beyond the Integer range are refused too.
         If TextBox_PhotoID.Text.Trim = "0" Then
             MsgBox(Class_LanguageString.LangConv("Dialog_ProductEdit", "0696", ""))
             Exit Sub
@@ -28,11 +28,10 @@ Partial Public Class Dialog_ProductEdit
 
         End If
 
-        If Not IsNumeric(TextBox_PhotoID.Text.Trim) Then
+        If Not Integer.TryParse(TextBox_PhotoID.Text.Trim, myPhotoID) Then
             MsgBox(Class_LanguageString.LangConv("Dialog_ProductEdit", "0697", ""))
             Exit Sub
         End If
-        myPhotoID = CInt(TextBox_PhotoID.Text.Trim)
 
         '检查该图片是否已经被其他的产品使用，如果是，显示出使用这些图片的产品
         strMySQL = "select [ProductName] from FanInfo where [PhotoID]=" & myPhotoID & " AND [ProductName]<>'" & Replace(Me.m_OldProductInfo.BaseInfo.ProductName, "'", "''") & "'"
@@ -110,11 +109,10 @@ Partial Public Class Dialog_ProductEdit
 
         End If
 
-        If Not IsNumeric(TextBox_DrawingID.Text.Trim) Then
+        If Not Integer.TryParse(TextBox_DrawingID.Text.Trim, myDrawingID) Then
             MsgBox(Class_LanguageString.LangConv("Dialog_ProductEdit", "0697", ""))
             Exit Sub
         End If
-        myDrawingID = CInt(TextBox_DrawingID.Text.Trim)
 
         '检查该图片是否已经被其他的产品使用，如果是，显示出使用这些图片的产品
         strMySQL = "select [ProductName] from FanInfo where [DrawingID]=" & myDrawingID & " AND [ProductName]<>'" & Replace(Me.m_OldProductInfo.BaseInfo.ProductName, "'", "''") & "'"
@@ -196,11 +194,10 @@ Partial Public Class Dialog_ProductEdit
 
         End If
 
-        If Not IsNumeric(myWiringIDstr) Then
+        If Not Integer.TryParse(myWiringIDstr, myWiringID) Then
             MsgBox(Class_LanguageString.LangConv("Dialog_ProductEdit", "0697", ""))
             Exit Sub
         End If
-        myWiringID = CInt(myWiringIDstr)
 
 
         '检查该图片是否已经被其他的产品使用，如果是，显示出使用这些图片的产品
@@ -507,11 +504,10 @@ Partial Public Class Dialog_ProductEdit
 
         End If
 
-        If Not IsNumeric(Me.TextBox_SchematicID.Text.Trim) Then
+        If Not Integer.TryParse(Me.TextBox_SchematicID.Text.Trim, mySchematicID) Then
             MsgBox(Class_LanguageString.LangConv("Dialog_ProductEdit", "0697", ""))
             Exit Sub
         End If
-        mySchematicID = CInt(Me.TextBox_SchematicID.Text.Trim)
 
         '检查该图片是否已经被其他的产品使用，如果是，显示出使用这些图片的产品
         strMySQL = "select [ProductName] from FanInfo where [SchematicID]=" & mySchematicID & " AND [ProductName]<>'" & Replace(Me.m_OldProductInfo.BaseInfo.ProductName, "'", "''") & "'"

@@ -435,6 +435,21 @@ Public Class ProductEditTests
     End Sub
 
     <Fact>
+    Public Sub PhotoIDBeyondTheIntegerRangeIsRefusedWithAMessage()
+        Dim ed As Dialog_ProductEdit = OpenEditor("NVP-400-EC")
+        Dim id As String = ed.TextBox_PhotoID.Text
+        Try
+            ed.TabControl_Product.SelectTab(ed.TabPage_Photo)
+            ed.TextBox_PhotoID.Text = "99999999999"
+            ed.Button_ChangePhoto.PerformClick()
+            Assert.Equal(Class_LanguageString.LangConv("Dialog_ProductEdit", "0697", ""), m_Messages.Single())
+        Finally
+            ed.TextBox_PhotoID.Text = id
+            ed.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub TestInfoIsEditedAndStored()
         Dim ed As Dialog_ProductEdit = OpenEditor("NVA-300-4E")
         Try
