@@ -445,8 +445,11 @@ Partial Public Class Class_SPecPDF
 
         Directory.CreateDirectory(Application.StartupPath & "\SPecPDF\")
         ' File.Delete is silent when the file does not exist, but throws if the file is open
-        ' elsewhere. That exception is not caught in this method.
-        File.Delete(SavePath)
+        ' elsewhere. Then the save below fails and shows its message.
+        Try
+            File.Delete(SavePath)
+        Catch ex As IOException
+        End Try
         ' A return value other than 1 only shows a message; the path is still returned.
         If (QP.SaveToFile(SavePath) <> 1) Then
             MsgBox(LangConv("Class_SPecPDF", "0261", ""))
