@@ -82,12 +82,20 @@ namespace devDept.Velsadex
 		public ProgressBar(ProgressBar another) 
 		{
 			// The clone gets its own cancel button, so disposing one bar leaves the other's intact.
-			ToolBarButton button = another.CancelButton;
-			if (button is CancelToolBarButton)
-				button = new CancelToolBarButton(button.ToolTipText, button.StyleMode, button.Visible, button.Enabled);
 			this.Initialize(another._styleMode, another._value, another.Text,
 				another._textColor, another._textBackgroundColor, another._color,
-				another.DrawScale, another.Visible, button, another.Lighting);
+				another.DrawScale, another.Visible, OwnCancelButton(another.CancelButton), another.Lighting);
+		}
+
+		/// <summary>
+		/// A copy of a cancel button, with its tooltip, style, visibility and enabled state, for a
+		/// bar built from another; any other button is handed on as it is.
+		/// </summary>
+		private static ToolBarButton OwnCancelButton(ToolBarButton button)
+		{
+			return button is CancelToolBarButton
+				? new CancelToolBarButton(button.ToolTipText, button.StyleMode, button.Visible, button.Enabled)
+				: button;
 		}
 
 		#endregion
@@ -1010,12 +1018,9 @@ namespace devDept.Velsadex
 		{
 			var another2 = (ProgressBar) another;
 			// As in the clone constructor, this bar gets its own copy of a cancel button.
-			ToolBarButton button = another2.CancelButton;
-			if (button is CancelToolBarButton)
-				button = new CancelToolBarButton(button.ToolTipText, button.StyleMode, button.Visible, button.Enabled);
             this.Initialize(another2.StyleMode, another2._value, another2.Text, another2._textColor,
 			another2._textBackgroundColor, another2._color, another2.DrawScale, another2.Visible, 
-			button, another2.Lighting);
+			OwnCancelButton(another2.CancelButton), another2.Lighting);
 		}
 
 		[DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
