@@ -183,6 +183,7 @@ Partial Public Class Class_MZProduct
         Dim lngCurrCount As Integer
         Dim lngTestID As Integer
         Dim lngCurrLine As Integer
+        Dim lngRow As Integer
         Dim lngFanType As Integer = 2
         lngTestDataCount = 0
 
@@ -214,67 +215,68 @@ Partial Public Class Class_MZProduct
                     For lngCurrLine = 0 To arrCurrTestData.GetUpperBound(0)
                         arrCurrLine = Split(arrCurrTestData(lngCurrLine), "#")
                         If arrCurrLine.GetUpperBound(0) = 39 Then
-                            TestData(lngTestDataCount - lngCurrCount + lngCurrLine).TestID = TestID(lngTestID)
-                            TestData(lngTestDataCount - lngCurrCount + lngCurrLine).TestDataID = arrCurrLine(0)
-                            TestData(lngTestDataCount - lngCurrCount + lngCurrLine).Current = Val(arrCurrLine(1))
-                            TestData(lngTestDataCount - lngCurrCount + lngCurrLine).Power = CInt(arrCurrLine(2))
-                            TestData(lngTestDataCount - lngCurrCount + lngCurrLine).Speed = CInt(arrCurrLine(3))
-                            TestData(lngTestDataCount - lngCurrCount + lngCurrLine).AirFlow = CInt(arrCurrLine(4))
-                            TestData(lngTestDataCount - lngCurrCount + lngCurrLine).StPressure = CInt(arrCurrLine(5))
-                            TestData(lngTestDataCount - lngCurrCount + lngCurrLine).DnPressure = CInt(arrCurrLine(6))
-                            TestData(lngTestDataCount - lngCurrCount + lngCurrLine).TotalPressure = CInt(arrCurrLine(7))
-                            TestData(lngTestDataCount - lngCurrCount + lngCurrLine).PressureDifference = CInt(arrCurrLine(8))
-                            TestData(lngTestDataCount - lngCurrCount + lngCurrLine).NozzleSize = arrCurrLine(9)
-                            TestData(lngTestDataCount - lngCurrCount + lngCurrLine).Voltage = Val(arrCurrLine(10))
-                            TestData(lngTestDataCount - lngCurrCount + lngCurrLine).Frequency = CInt(arrCurrLine(11))
+                            lngRow = lngTestDataCount - lngCurrCount + lngCurrLine
+                            TestData(lngRow).TestID = TestID(lngTestID)
+                            TestData(lngRow).TestDataID = arrCurrLine(0)
+                            TestData(lngRow).Current = Val(arrCurrLine(1))
+                            TestData(lngRow).Power = CInt(arrCurrLine(2))
+                            TestData(lngRow).Speed = CInt(arrCurrLine(3))
+                            TestData(lngRow).AirFlow = CInt(arrCurrLine(4))
+                            TestData(lngRow).StPressure = CInt(arrCurrLine(5))
+                            TestData(lngRow).DnPressure = CInt(arrCurrLine(6))
+                            TestData(lngRow).TotalPressure = CInt(arrCurrLine(7))
+                            TestData(lngRow).PressureDifference = CInt(arrCurrLine(8))
+                            TestData(lngRow).NozzleSize = arrCurrLine(9)
+                            TestData(lngRow).Voltage = Val(arrCurrLine(10))
+                            TestData(lngRow).Frequency = CInt(arrCurrLine(11))
 
-                            TestData(lngTestDataCount - lngCurrCount + lngCurrLine).Lw_In.L_Octave.F63 = Val(arrCurrLine(12))
-                            TestData(lngTestDataCount - lngCurrCount + lngCurrLine).Lw_In.L_Octave.F125 = Val(arrCurrLine(13))
-                            TestData(lngTestDataCount - lngCurrCount + lngCurrLine).Lw_In.L_Octave.F250 = Val(arrCurrLine(14))
-                            TestData(lngTestDataCount - lngCurrCount + lngCurrLine).Lw_In.L_Octave.F500 = Val(arrCurrLine(15))
-                            TestData(lngTestDataCount - lngCurrCount + lngCurrLine).Lw_In.L_Octave.F1000 = Val(arrCurrLine(16))
-                            TestData(lngTestDataCount - lngCurrCount + lngCurrLine).Lw_In.L_Octave.F2000 = Val(arrCurrLine(17))
-                            TestData(lngTestDataCount - lngCurrCount + lngCurrLine).Lw_In.L_Octave.F4000 = Val(arrCurrLine(18))
-                            TestData(lngTestDataCount - lngCurrCount + lngCurrLine).Lw_In.L_Octave.F8000 = Val(arrCurrLine(19))
-                            TestData(lngTestDataCount - lngCurrCount + lngCurrLine).Lw_In.LA = Val(arrCurrLine(20))
+                            TestData(lngRow).Lw_In.L_Octave.F63 = Val(arrCurrLine(12))
+                            TestData(lngRow).Lw_In.L_Octave.F125 = Val(arrCurrLine(13))
+                            TestData(lngRow).Lw_In.L_Octave.F250 = Val(arrCurrLine(14))
+                            TestData(lngRow).Lw_In.L_Octave.F500 = Val(arrCurrLine(15))
+                            TestData(lngRow).Lw_In.L_Octave.F1000 = Val(arrCurrLine(16))
+                            TestData(lngRow).Lw_In.L_Octave.F2000 = Val(arrCurrLine(17))
+                            TestData(lngRow).Lw_In.L_Octave.F4000 = Val(arrCurrLine(18))
+                            TestData(lngRow).Lw_In.L_Octave.F8000 = Val(arrCurrLine(19))
+                            TestData(lngRow).Lw_In.LA = Val(arrCurrLine(20))
                             ' CInt(Val(...)) turns an empty or non-numeric AuxFan field into 0
                             ' instead of throwing.
-                            TestData(lngTestDataCount - lngCurrCount + lngCurrLine).AuxFan = CInt(Val(arrCurrLine(21)))
+                            TestData(lngRow).AuxFan = CInt(Val(arrCurrLine(21)))
 
-                            TestData(lngTestDataCount - lngCurrCount + lngCurrLine).Lp_In.L_Octave.F63 = Val(arrCurrLine(22))
-                            TestData(lngTestDataCount - lngCurrCount + lngCurrLine).Lp_In.L_Octave.F125 = Val(arrCurrLine(23))
-                            TestData(lngTestDataCount - lngCurrCount + lngCurrLine).Lp_In.L_Octave.F250 = Val(arrCurrLine(24))
-                            TestData(lngTestDataCount - lngCurrCount + lngCurrLine).Lp_In.L_Octave.F500 = Val(arrCurrLine(25))
-                            TestData(lngTestDataCount - lngCurrCount + lngCurrLine).Lp_In.L_Octave.F1000 = Val(arrCurrLine(26))
-                            TestData(lngTestDataCount - lngCurrCount + lngCurrLine).Lp_In.L_Octave.F2000 = Val(arrCurrLine(27))
-                            TestData(lngTestDataCount - lngCurrCount + lngCurrLine).Lp_In.L_Octave.F4000 = Val(arrCurrLine(28))
-                            TestData(lngTestDataCount - lngCurrCount + lngCurrLine).Lp_In.L_Octave.F8000 = Val(arrCurrLine(29))
-                            TestData(lngTestDataCount - lngCurrCount + lngCurrLine).Lp_In.LA = Val(arrCurrLine(30))
+                            TestData(lngRow).Lp_In.L_Octave.F63 = Val(arrCurrLine(22))
+                            TestData(lngRow).Lp_In.L_Octave.F125 = Val(arrCurrLine(23))
+                            TestData(lngRow).Lp_In.L_Octave.F250 = Val(arrCurrLine(24))
+                            TestData(lngRow).Lp_In.L_Octave.F500 = Val(arrCurrLine(25))
+                            TestData(lngRow).Lp_In.L_Octave.F1000 = Val(arrCurrLine(26))
+                            TestData(lngRow).Lp_In.L_Octave.F2000 = Val(arrCurrLine(27))
+                            TestData(lngRow).Lp_In.L_Octave.F4000 = Val(arrCurrLine(28))
+                            TestData(lngRow).Lp_In.L_Octave.F8000 = Val(arrCurrLine(29))
+                            TestData(lngRow).Lp_In.LA = Val(arrCurrLine(30))
 
-                            TestData(lngTestDataCount - lngCurrCount + lngCurrLine).Lp_Out.L_Octave.F63 = Val(arrCurrLine(31))
-                            TestData(lngTestDataCount - lngCurrCount + lngCurrLine).Lp_Out.L_Octave.F125 = Val(arrCurrLine(32))
-                            TestData(lngTestDataCount - lngCurrCount + lngCurrLine).Lp_Out.L_Octave.F250 = Val(arrCurrLine(33))
-                            TestData(lngTestDataCount - lngCurrCount + lngCurrLine).Lp_Out.L_Octave.F500 = Val(arrCurrLine(34))
-                            TestData(lngTestDataCount - lngCurrCount + lngCurrLine).Lp_Out.L_Octave.F1000 = Val(arrCurrLine(35))
-                            TestData(lngTestDataCount - lngCurrCount + lngCurrLine).Lp_Out.L_Octave.F2000 = Val(arrCurrLine(36))
-                            TestData(lngTestDataCount - lngCurrCount + lngCurrLine).Lp_Out.L_Octave.F4000 = Val(arrCurrLine(37))
-                            TestData(lngTestDataCount - lngCurrCount + lngCurrLine).Lp_Out.L_Octave.F8000 = Val(arrCurrLine(38))
-                            TestData(lngTestDataCount - lngCurrCount + lngCurrLine).Lp_Out.LA = Val(arrCurrLine(39))
+                            TestData(lngRow).Lp_Out.L_Octave.F63 = Val(arrCurrLine(31))
+                            TestData(lngRow).Lp_Out.L_Octave.F125 = Val(arrCurrLine(32))
+                            TestData(lngRow).Lp_Out.L_Octave.F250 = Val(arrCurrLine(33))
+                            TestData(lngRow).Lp_Out.L_Octave.F500 = Val(arrCurrLine(34))
+                            TestData(lngRow).Lp_Out.L_Octave.F1000 = Val(arrCurrLine(35))
+                            TestData(lngRow).Lp_Out.L_Octave.F2000 = Val(arrCurrLine(36))
+                            TestData(lngRow).Lp_Out.L_Octave.F4000 = Val(arrCurrLine(37))
+                            TestData(lngRow).Lp_Out.L_Octave.F8000 = Val(arrCurrLine(38))
+                            TestData(lngRow).Lp_Out.LA = Val(arrCurrLine(39))
 
                             '20kw声源转换存储入库Lw_In.L_Octave.F63
-                            TestData(lngTestDataCount - lngCurrCount + lngCurrLine).Lw_In.L_Octave.F63 = Class_Function.LP2LW(TestData(lngTestDataCount - lngCurrCount + lngCurrLine).Lp_In.L_Octave.F63, 1, lngFanType)
+                            TestData(lngRow).Lw_In.L_Octave.F63 = Class_Function.LP2LW(TestData(lngRow).Lp_In.L_Octave.F63, 1, lngFanType)
                             ' Together with the F63 line above, these overwrite every Lw_In value
                             ' parsed from fields 12 to 20 with one computed from the inlet sound
                             ' pressure. They must stay after the Lp_In fields are filled; moved
                             ' above them, they would convert zeros.
-                            TestData(lngTestDataCount - lngCurrCount + lngCurrLine).Lw_In.L_Octave.F125 = Class_Function.LP2LW(TestData(lngTestDataCount - lngCurrCount + lngCurrLine).Lp_In.L_Octave.F125, 1, lngFanType)
-                            TestData(lngTestDataCount - lngCurrCount + lngCurrLine).Lw_In.L_Octave.F250 = Class_Function.LP2LW(TestData(lngTestDataCount - lngCurrCount + lngCurrLine).Lp_In.L_Octave.F250, 1, lngFanType)
-                            TestData(lngTestDataCount - lngCurrCount + lngCurrLine).Lw_In.L_Octave.F500 = Class_Function.LP2LW(TestData(lngTestDataCount - lngCurrCount + lngCurrLine).Lp_In.L_Octave.F500, 1, lngFanType)
-                            TestData(lngTestDataCount - lngCurrCount + lngCurrLine).Lw_In.L_Octave.F1000 = Class_Function.LP2LW(TestData(lngTestDataCount - lngCurrCount + lngCurrLine).Lp_In.L_Octave.F1000, 1, lngFanType)
-                            TestData(lngTestDataCount - lngCurrCount + lngCurrLine).Lw_In.L_Octave.F2000 = Class_Function.LP2LW(TestData(lngTestDataCount - lngCurrCount + lngCurrLine).Lp_In.L_Octave.F2000, 1, lngFanType)
-                            TestData(lngTestDataCount - lngCurrCount + lngCurrLine).Lw_In.L_Octave.F4000 = Class_Function.LP2LW(TestData(lngTestDataCount - lngCurrCount + lngCurrLine).Lp_In.L_Octave.F4000, 1, lngFanType)
-                            TestData(lngTestDataCount - lngCurrCount + lngCurrLine).Lw_In.L_Octave.F8000 = Class_Function.LP2LW(TestData(lngTestDataCount - lngCurrCount + lngCurrLine).Lp_In.L_Octave.F8000, 1, lngFanType)
-                            TestData(lngTestDataCount - lngCurrCount + lngCurrLine).Lw_In.LA = Class_Function.LP2LW(TestData(lngTestDataCount - lngCurrCount + lngCurrLine).Lp_In.LA, 1, lngFanType)
+                            TestData(lngRow).Lw_In.L_Octave.F125 = Class_Function.LP2LW(TestData(lngRow).Lp_In.L_Octave.F125, 1, lngFanType)
+                            TestData(lngRow).Lw_In.L_Octave.F250 = Class_Function.LP2LW(TestData(lngRow).Lp_In.L_Octave.F250, 1, lngFanType)
+                            TestData(lngRow).Lw_In.L_Octave.F500 = Class_Function.LP2LW(TestData(lngRow).Lp_In.L_Octave.F500, 1, lngFanType)
+                            TestData(lngRow).Lw_In.L_Octave.F1000 = Class_Function.LP2LW(TestData(lngRow).Lp_In.L_Octave.F1000, 1, lngFanType)
+                            TestData(lngRow).Lw_In.L_Octave.F2000 = Class_Function.LP2LW(TestData(lngRow).Lp_In.L_Octave.F2000, 1, lngFanType)
+                            TestData(lngRow).Lw_In.L_Octave.F4000 = Class_Function.LP2LW(TestData(lngRow).Lp_In.L_Octave.F4000, 1, lngFanType)
+                            TestData(lngRow).Lw_In.L_Octave.F8000 = Class_Function.LP2LW(TestData(lngRow).Lp_In.L_Octave.F8000, 1, lngFanType)
+                            TestData(lngRow).Lw_In.LA = Class_Function.LP2LW(TestData(lngRow).Lp_In.LA, 1, lngFanType)
                         End If
                     Next lngCurrLine
                 ElseIf lngCurrCount = 0 Then
