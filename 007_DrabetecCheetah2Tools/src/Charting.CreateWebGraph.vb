@@ -614,12 +614,13 @@ Partial Public Class Charting
             For n = 0 To MasterPane.PaneList(0).Y2AxisList.Count - 1
                 If MasterPane.PaneList(0).Y2AxisList(n).Tag = "Eff" Then Continue For 'Skip efficiency
                 Dim rightScale As Scale = MasterPane.PaneList(0).Y2AxisList(n).Scale
-                ' Auto step is switched off before Max is changed, so the step stays fixed and the
-                ' axis keeps the interval count set here.
+                ' Auto step is switched off, so the axis keeps the step and the interval count set
+                ' here.
                 rightScale.MajorStepAuto = False
                 steps = rightScale.Max / rightScale.MajorStep
                 If steps <> leftSteps Then
-                    rightScale.Max = CalcStepSize(rightScale.Max - rightScale.Min, leftSteps) * leftSteps
+                    rightScale.MajorStep = CalcStepSize(rightScale.Max - rightScale.Min, leftSteps)
+                    rightScale.Max = rightScale.MajorStep * leftSteps
                 End If
             Next
         End If

@@ -54,10 +54,11 @@ Public Class WebGraphTests
             Assert.Equal(100, Pane.Y2AxisList(1).Scale.Max)
             Dim Left = Pane.YAxis.Scale, Power = Pane.Y2AxisList(0).Scale
             ' Left 0-1200 Pa in 6 steps; power auto 0-3.5 kW (step 0.5, 7 steps) is stretched to
-            ' CalcStepSize(3.5, 6) · 6 = 1 · 6 = 6 kW.
+            ' CalcStepSize(3.5, 6) · 6 = 1 · 6 = 6 kW, in 6 steps of 1 kW.
             Assert.Equal(6, (Left.Max - Left.Min) / Left.MajorStep, 9)
             Assert.Equal(0, Power.Min)
             Assert.Equal(6, Power.Max, 9)
+            Assert.Equal(1, Power.MajorStep, 9)
             Assert.True(Only(Pane, "Power").IsY2Axis)
             Assert.Equal(1, Only(Pane, "Efficiency").YAxisIndex)
             Near({1000, 980, 950, 900, 800, 600, 300}, Ys(Only(Pane, "Pressure")))
