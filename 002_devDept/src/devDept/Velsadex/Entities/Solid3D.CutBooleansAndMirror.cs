@@ -833,10 +833,10 @@ namespace devDept.Velsadex.Entities
                                         edgeA = solidA.Edges[edgeIndexA];
 
                                         // A closed edge has a single vertex, so only its start
-                                        // point is mapped.
+                                        // point is mapped, unless an earlier edge or face mapped it.
                                         if (edgeB.Curve.IsClosed)
                                         {
-                                            vertexMap.Add(edgeB.StartPointIndex, edgeA.StartPointIndex);
+                                            if (!vertexMap.ContainsKey(edgeB.StartPointIndex)) vertexMap.Add(edgeB.StartPointIndex, edgeA.StartPointIndex);
                                         }
                                         else
                                         {
